@@ -1,0 +1,52 @@
+Partial Class FormAddNXOper
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelCreatTool1 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents OpenFileDialog As OpenFileDialog
+    Friend WithEvents ImageList As ImageList
+    Friend WithEvents CheckBox_CreateProg As CheckBox
+    Friend WithEvents CheckBoxSubProgToOper As CheckBox
+    Friend WithEvents TextBoxSubProg As TextBox
+    Friend WithEvents TextBoxSubGroupIndex As TextBox
+    Friend WithEvents BtnCleanNth As Button
+    Friend WithEvents BtnCleanCut As Button
+    Friend WithEvents BtnCleanGeo As Button
+    Friend WithEvents BtnCleanProg As Button
+    Friend WithEvents ChkDivByFontColor As CheckBox
+    Friend WithEvents Label19 As Label
+    Friend WithEvents TextBoxNameCharNum As TextBox
+    Friend WithEvents ChkNameDivBySpaceChar As CheckBox
+    Friend WithEvents TextBox_WordNum As TextBox
+    Friend WithEvents RdbManulFirst As RadioButton
+    Friend WithEvents TextBoxShortCurve As TextBox
+    Friend WithEvents CheckBoxShortCurve As CheckBox
+    Friend WithEvents BtnSelectOutCurve As Button
+    Friend WithEvents BtnSelectInCurve As Button
+    Friend WithEvents ContextMenuStripBndColor As ContextMenuStrip
+    Friend WithEvents BlueToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GreenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CyanToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RedToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MagentToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents YellowToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WhiteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OliveToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PinkToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BrownToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OrangeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PurpleToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DarkredToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AquamrToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GrayToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BtnClearClosedCurve As Button
+    Friend WithEvents GroupBoxBoundary As GroupBox
+    Friend WithEvents LabelDisplayToolAxis As Label
+    Friend WithEvents BtnImportOperation As Button
+    Friend WithEvents BtnCreateSingleCurveOper As Button
+    Friend WithEvents TextBox_StartAngle As TextBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label23 As Label
+    Friend WithEvents LabelSaveSetup As Label
+    Friend WithEvents LabelLocalSetup As Label
+End Class

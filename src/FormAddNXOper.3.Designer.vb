@@ -1,0 +1,52 @@
+Partial Class FormAddNXOper
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBoxBufferOper As CheckBox
+    Friend WithEvents LabelBufferOper As Label
+    Friend WithEvents TextBoxBufferOper As TextBox
+    Friend WithEvents GroupBoxOperIni As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelBufferOperAndGroup As System.Windows.Forms.Label
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+    Friend WithEvents Rdb_FromPoint As RadioButton
+    Friend WithEvents Rdb_NXToolAxis As RadioButton
+    Friend WithEvents Rdb_ToPoint As RadioButton
+    Friend WithEvents ImageList2 As ImageList
+    Friend WithEvents Rdb_NormalFace As RadioButton
+    Friend WithEvents LabelDisplayFromPoint As Label
+    Friend WithEvents LabelDisplayToPoint As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents CheckBoxConvenMill As CheckBox
+    Friend WithEvents RdbCurve As RadioButton
+    Friend WithEvents BtnAddOpenCurveBoundary As Button
+    Friend WithEvents BtnClearSelectOpenCurve As Button
+    Friend WithEvents BtnClearLastCurve As Button
+    Friend WithEvents LabelMoreSetup As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents ChkJoin As CheckBox
+    Friend WithEvents GroupBoxMoreCutParam As GroupBox
+    Friend WithEvents RdbDefaultCutParam As RadioButton
+    Friend WithEvents RdbMoreCutParam As RadioButton
+    Friend WithEvents ImageListCloseSmallSelect As ImageList
+    Friend WithEvents BtnSelectInternalCloseCurve As Button
+    Friend WithEvents BtnSelectExternalCloseCurve As Button
+    Friend WithEvents ImageListClosedLargeSelect As ImageList
+    Friend WithEvents BtnSelectAllClosedBoundary As Button
+    Friend WithEvents LabelSelectRem As Label
+    Friend WithEvents TextBoxLayerDepth As TextBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents TextBoxDepth As TextBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents CheckBoxAutoGetLine As CheckBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents TextBoxAutoLineStep As TextBox
+    Friend WithEvents LabelSetupDriceColor As Label
+    Friend WithEvents CheckBoxFromOutToIn As CheckBox
+    Friend WithEvents BtnImportAutoOperation As Button
+    Friend WithEvents ImageList1 As ImageList
+    Friend WithEvents ImageList3 As ImageList
+    Friend WithEvents Label_UpdateAuto As Label
+    Friend WithEvents BtnSelectLinkTextCurve As Button
+    Friend WithEvents ImageList4 As System.Windows.Forms.ImageList
+    Friend WithEvents Label_ShowMore As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_AutoStartAngle As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,53 @@
+Partial Class FormAddNXOper
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBoxNotCreatSurfacePath As CheckBox
+    Friend WithEvents LabelDisplayMulitToolPath As Label
+    Friend WithEvents LabelToPoint As Label
+    Friend WithEvents LabelFromPoint As Label
+    Friend WithEvents LabelReadCutLib As Label
+    Friend WithEvents CheckBoxUseCutterLib As CheckBox
+    Friend WithEvents LabelWriteLayerDepthToOperation As Label
+    Friend WithEvents ImageList5 As ImageList
+    Friend WithEvents LabelBoundaryRem As Label
+    Friend WithEvents Label41 As Label
+    Public WithEvents ToolTip1 As ToolTip
+    Friend WithEvents PanelManuSetBoundary As Panel
+    Friend WithEvents PanelAutoSetBoundary As Panel
+    Friend WithEvents FlowLayoutPanelBondary As FlowLayoutPanel
+    Friend WithEvents LabelSetupBoundary As Label
+    Friend WithEvents RdbDriveManu As RadioButton
+    Friend WithEvents RdbDriveAuto As RadioButton
+    Friend WithEvents TextBoxOperationDepthOffset As TextBox
+    Friend WithEvents Label35 As Label
+    Friend WithEvents CheckBoxAddNormalDepth As CheckBox
+    Friend WithEvents LabelCreateTool As Label
+    Friend WithEvents ImageList6 As ImageList
+    Friend WithEvents TextBoxPartStock As TextBox
+    Friend WithEvents LabelPartStock As Label
+    Friend WithEvents TextBoxRotateAngle As TextBox
+    Friend WithEvents CheckBoxRotate As CheckBox
+    Friend WithEvents TimerFlash As Timer
+    Friend WithEvents ImageList_SaveOpen As ImageList
+    Friend WithEvents LabelSave As Label
+    Friend WithEvents LabelOpen As Label
+    Friend WithEvents LabelSpecifyIndexCenPt As Label
+    Friend WithEvents LabelSpecifyToolAxis As Label
+    Friend WithEvents LabelSelectInsertToolAxis As Label
+    Friend WithEvents LabelImportLastOperation As Label
+    Friend WithEvents SaveFileDialog As SaveFileDialog
+    Friend WithEvents CheckBoxShowDepthWhenCreated As CheckBox
+    Friend WithEvents BtnAddCloseBoundary As Button
+    Friend WithEvents BtnRemoveManuClosedBoundary As Button
+    Friend WithEvents LabelCreateProg As Label
+    Friend WithEvents LabelLayerManage As Label
+    Friend WithEvents ContextMenuStrip_LayerManage As ContextMenuStrip
+    Friend WithEvents PickObjCloseLayerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OpenLastLayerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents SetSelectLayerToWorkToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BtnStringClosedCurveSelect As Button
+    Friend WithEvents ComboBoxSetLayer As ComboBox
+    Friend WithEvents BtnAddStringOpenCurve As Button
+    Friend WithEvents BtnAddStringCloseCurve As Button
+End Class

@@ -1,0 +1,55 @@
+Partial Class FormAddNXOper
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As Label
+    Friend WithEvents TextBox_Oper As TextBox
+    Friend WithEvents RdbOpen As RadioButton
+    Friend WithEvents RdbClose As RadioButton
+    Friend WithEvents BtnOk As Button
+    Friend WithEvents BtnCancel As Button
+    Friend WithEvents ChkBoundaryOn As CheckBox
+    Friend WithEvents RdbDivByLine As RadioButton
+    Friend WithEvents RdbDivByChar As RadioButton
+    Friend WithEvents ChBDiv As CheckBox
+    Friend WithEvents BtnOk2 As Button
+    Friend WithEvents GroupBoxSetup As GroupBox
+    Friend WithEvents RdbOperType1 As RadioButton
+    Friend WithEvents RdbOperType0 As RadioButton
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents BtnSelectText As Button
+    Friend WithEvents ChkSelectFaceHilight As CheckBox
+    Friend WithEvents BtnSelectOpenCurve As Button
+    Friend WithEvents Chk_RightToLeft As CheckBox
+    Friend WithEvents TextBoxCharNum As TextBox
+    Friend WithEvents ChkAddFixToolAxis As CheckBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Label10 As Label
+    Friend WithEvents TextBox_Z As TextBox
+    Friend WithEvents TextBox_Y As TextBox
+    Friend WithEvents TextBox_X As TextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents LabelInsertBreakPt As Label
+    Friend WithEvents TextBoxProg As TextBox
+    Friend WithEvents LabelProg As Label
+    Friend WithEvents GroupBox_Group As GroupBox
+    Friend WithEvents RdbMth As RadioButton
+    Friend WithEvents RdbTool As RadioButton
+    Friend WithEvents RdbMcs As RadioButton
+    Friend WithEvents RdbProg As RadioButton
+    Friend WithEvents ChkUpToLow As CheckBox
+    Friend WithEvents Chk_CW As CheckBox
+    Friend WithEvents RdbRadFirst As RadioButton
+    Friend WithEvents RdbCircleFirst As RadioButton
+    Friend WithEvents TextBoxMth As TextBox
+    Friend WithEvents TextBoxTool As TextBox
+    Friend WithEvents TextBoxMcs As TextBox
+    Friend WithEvents LabelMth As Label
+    Friend WithEvents LabelTool As Label
+    Friend WithEvents LabelMcs As Label
+    Friend WithEvents BtnExit As Button
+    Friend WithEvents LabelOper As Label
+End Class

@@ -1,0 +1,63 @@
+Partial Class FormFont_More
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox_Delat1 As TextBox
+    Friend WithEvents LabelChar1 As Label
+    Friend WithEvents ChkFilletLine1 As CheckBox
+    Friend WithEvents TextBoxDlt1 As TextBox
+    Friend WithEvents TextBoxNum1 As TextBox
+    Friend WithEvents TextBoxRad1 As TextBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Chk_Arc1 As CheckBox
+    Friend WithEvents TextBox_Delat2 As TextBox
+    Friend WithEvents LabelChar2 As Label
+    Friend WithEvents ChkFilletLine2 As CheckBox
+    Friend WithEvents TextBoxDlt2 As TextBox
+    Friend WithEvents TextBoxNum2 As TextBox
+    Friend WithEvents TextBoxRad2 As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Chk_Arc2 As CheckBox
+    Friend WithEvents BtnOk As Button
+    Friend WithEvents BtnCancel As Button
+    Friend WithEvents BtnApply As Button
+    Friend WithEvents TextBoxVer1 As TextBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents TextBoxHor1 As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TextBoxVer2 As TextBox
+    Friend WithEvents Label11 As Label
+    Friend WithEvents TextBoxHor2 As TextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents RdBLine1 As RadioButton
+    Friend WithEvents TextBox_Angle1 As TextBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents RdbRadLine1 As RadioButton
+    Friend WithEvents RdbCircle1 As RadioButton
+    Friend WithEvents TextBox_UnitDist1 As TextBox
+    Friend WithEvents Label_DiaType1 As Label
+    Friend WithEvents RdbRadLine2 As RadioButton
+    Friend WithEvents RdbCircle2 As RadioButton
+    Friend WithEvents TextBox_UnitDist2 As TextBox
+    Friend WithEvents Label_DiaType2 As Label
+    Friend WithEvents TextBox_Angle2 As TextBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents RdBLine2 As RadioButton
+    Friend WithEvents TextBox_DelatChar1 As TextBox
+    Friend WithEvents TextBox_DelatChar2 As TextBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents RadioButton_RectEnd1 As RadioButton
+    Friend WithEvents RadioButton_CircleEnd1 As RadioButton
+    Friend WithEvents TextBox_OffsetExtValue1 As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents CheckBox_DeleteInputCurve As CheckBox
+    Friend WithEvents TextBox_OffsetValue1 As TextBox
+    Friend WithEvents Label19 As Label
+    Friend WithEvents CheckBox_OffsetValue1 As CheckBox
+    Friend WithEvents RadioButton_RectEnd2 As RadioButton
+    Friend WithEvents RadioButton_CircleEnd2 As RadioButton
+
+End Class

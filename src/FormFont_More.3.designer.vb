@@ -1,0 +1,56 @@
+Partial Class FormFont_More
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox_OffsetExtValue2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_OffsetValue2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_OffsetValue2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_OffsetSingle1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_CharSingle1 As System.Windows.Forms.TextBox
+    Friend WithEvents ChkOffset_Single1 As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox_OffsetSingle2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_CharSingle2 As System.Windows.Forms.TextBox
+    Friend WithEvents ChkOffset_Single2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_DistScale1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_DistScale2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Chk_LockCharHight As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_0W2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_0W1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_RoughOffset1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_RoughOffset2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkOverlap As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents ChkFillByLib2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkFillByLib1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents RdbAddSpecifyChar As System.Windows.Forms.RadioButton
+    Friend WithEvents RdbBlankNoAddArc As System.Windows.Forms.RadioButton
+    Friend WithEvents Rdb_AllAddArc As System.Windows.Forms.RadioButton
+    Friend WithEvents TextBoxAddArc5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxAddArc4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxAddArc3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxAddArc2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxAddArc1 As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxConnetTanCurveForOffset As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelSetupOffset As System.Windows.Forms.Label
+    Friend WithEvents TextBoxFillLineExtenValue As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_WScaleValue2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_WScaleValue1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_WScaleChar2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_WScaleChar1 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelReset2 As System.Windows.Forms.Label
+    Friend WithEvents LabelReset1 As System.Windows.Forms.Label
+End Class

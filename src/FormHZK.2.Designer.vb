@@ -1,0 +1,57 @@
+Partial Class FormHZK
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BtnOk As System.Windows.Forms.Button
+    Friend WithEvents BtnCancel As System.Windows.Forms.Button
+    Friend WithEvents BtnApply As System.Windows.Forms.Button
+    Friend WithEvents TextBox_AngDelat As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_RadDelat As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_ConerRad As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Width As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TextBoxTotalLen_F As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TextBoxTotalLen_Y As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxArcLen As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxLen As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CenExten As System.Windows.Forms.TextBox
+    Friend WithEvents ChkHZK_CenLine As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxCenRadius As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxArcArrayNum As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxArcArrayLen As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_BoundOffset As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_BoundNum As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_ConerRad2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_Upd As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_AutoHZK As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox_AutoLenDelat As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_AutoRadDelat As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Rdb_Y As System.Windows.Forms.RadioButton
+    Friend WithEvents Rdb_F As System.Windows.Forms.RadioButton
+    Friend WithEvents ChkBoxArcLenLock As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox_LockArcLen As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,55 @@
+Imports System.ComponentModel
+Imports NXOpen
+Imports NXOpen.UF
+
+Partial Public Class FormHZK_PlanMill
+    Inherits System.Windows.Forms.Form
+
+    'Required by the Windows Form Designer
+
+    Private LocalYesToAll As Boolean = False
+    Private LocalNoToAll As Boolean = False
+    Private LocalMsgBoxResult As MsgBoxResult = MsgBoxResult.Abort
+    ''' <summary>
+    ''' Field initializers run before InitializeComponent, so this path is read once per form
+    ''' instance.
+    ''' </summary>
+    Private LocalIniFilePath As String = TheVBtoGripPathName
+    Private LocalIniFileName As String = "DalbezoConfigFile.ini"
+    'TAG #940 Start
+    Private LocalBottomStock As Double = 0.0R 'TAG #949
+    Private LocalSectionIndex As Integer = -1
+    Private LocalHzkWidth As Double = 0.0R
+    'TAG #940 End
+    'TAG #1041 Start
+    Private LocalHzkCenRad As Double = 235.0R
+    'TAG #1041 End
+    'TAG #1254 Start
+    Private LocalPreDrillPt(2) As String
+    'TAG #1254 End
+    'TAG #1420 Start
+    Private LocalStartLocation As Integer = 0
+    'TAG #1420 End
+    Private LocalHzk_Type As Integer = 0
+    Private LocalHzk_PerimeterCutLenScale As Double = 3.6R
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            ' Skip components when called from the finalizer (disposing False) or when none were
+            ' created.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            ' MyBase.Dispose sits in Finally so the base form still releases its resources even if
+            ' disposing the components throws.
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+End Class

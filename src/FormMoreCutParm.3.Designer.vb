@@ -1,0 +1,4 @@
+Partial Class FormMoreCutParm
+    Inherits System.Windows.Forms.Form
+
+End Class

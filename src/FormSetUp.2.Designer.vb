@@ -1,0 +1,55 @@
+Partial Class FormSetUp
+	Inherits System.Windows.Forms.Form
+
+	Friend WithEvents TextBoxBoundaryColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxBoundaryColor_G As System.Windows.Forms.TextBox
+	Friend WithEvents Label22 As System.Windows.Forms.Label
+	Friend WithEvents LabelBoundaryColor As System.Windows.Forms.Label
+	Friend WithEvents Label24 As System.Windows.Forms.Label
+	Friend WithEvents TextBoxBoundaryColor_R As System.Windows.Forms.TextBox
+	Friend WithEvents Label25 As System.Windows.Forms.Label
+	Friend WithEvents TextBoxFillColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxFillColor_G As System.Windows.Forms.TextBox
+	Friend WithEvents Label18 As System.Windows.Forms.Label
+	Friend WithEvents LabelFillColor As System.Windows.Forms.Label
+	Friend WithEvents Label20 As System.Windows.Forms.Label
+	Friend WithEvents TextBoxFillColor_R As System.Windows.Forms.TextBox
+	Friend WithEvents Label21 As System.Windows.Forms.Label
+	Friend WithEvents TextBoxCenterlineColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxCenterlineColor_G As System.Windows.Forms.TextBox
+	Friend WithEvents OtherToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents Label_CenLineColor As System.Windows.Forms.Label
+	Friend WithEvents Label_TextColor As System.Windows.Forms.Label
+	Friend WithEvents Label_BounDaryColor As System.Windows.Forms.Label
+	Friend WithEvents Label_FillColor As System.Windows.Forms.Label
+	Friend WithEvents ChkHighLight As System.Windows.Forms.CheckBox
+	Friend WithEvents FromToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents LabelSelectText As System.Windows.Forms.Label
+	Friend WithEvents ImageListBtn As System.Windows.Forms.ImageList
+	Friend WithEvents Label_3DColor As System.Windows.Forms.Label
+	Friend WithEvents TextBox3DColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox3DColor_G As System.Windows.Forms.TextBox
+	Friend WithEvents Label10 As System.Windows.Forms.Label
+	Friend WithEvents Label3DColor As System.Windows.Forms.Label
+	Friend WithEvents Label19 As System.Windows.Forms.Label
+	Friend WithEvents TextBox3DColor_R As System.Windows.Forms.TextBox
+	Friend WithEvents Label23 As System.Windows.Forms.Label
+	Public WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents TextBoxSplineDivLen As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxArcMaxExplodeAngle As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox_TanAngle As System.Windows.Forms.TextBox
+	Friend WithEvents Label13 As System.Windows.Forms.Label
+	Friend WithEvents Label9 As System.Windows.Forms.Label
+	Friend WithEvents TextBoxSplineDivChord As System.Windows.Forms.TextBox
+	Friend WithEvents Label32 As System.Windows.Forms.Label
+	Friend WithEvents Label_OutSideColor As System.Windows.Forms.Label
+	Friend WithEvents Label29 As System.Windows.Forms.Label
+	Friend WithEvents Label_InSideColor As System.Windows.Forms.Label
+	Friend WithEvents TextBoxInsideColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxOutColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxInsideColor_G As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxOutColor_G As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxOpenColor_B As System.Windows.Forms.TextBox
+	Friend WithEvents TextBoxOpenColor_G As System.Windows.Forms.TextBox
+End Class

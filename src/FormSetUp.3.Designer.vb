@@ -1,0 +1,56 @@
+Partial Class FormSetUp
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label_OpenColor As System.Windows.Forms.Label
+    Friend WithEvents LabelSelectNcolor As System.Windows.Forms.Label
+    Friend WithEvents LabelSelectWcolor As System.Windows.Forms.Label
+    Friend WithEvents LabelSelectOpenColor As System.Windows.Forms.Label
+    Friend WithEvents LabelInSideColor As System.Windows.Forms.Label
+    Friend WithEvents LabelOutSideColor As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxInsideColor_R As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxOutColor_R As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxOpenColor_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents LabelOpenColor As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBoxTanLineLen As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox3DText As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBoxAngleTolScale As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxDistTolScale As System.Windows.Forms.TextBox
+    Friend WithEvents BtnSave As System.Windows.Forms.Button
+    Friend WithEvents BtnOpen As System.Windows.Forms.Button
+    Friend WithEvents ImageList_SaveOpen As System.Windows.Forms.ImageList
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxMinSegNum As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxTanArcLen As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label_MHoleColor As System.Windows.Forms.Label
+    Friend WithEvents TextBoxMHoleColor_B As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxMHoleColor_G As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents LabelMHoleColor As System.Windows.Forms.Label
+    Friend WithEvents LabelSelectMHoleColor As System.Windows.Forms.Label
+    Friend WithEvents TextBoxMHoleColor_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label_HoleColor As System.Windows.Forms.Label
+    Friend WithEvents TextBoxHoleColor_B As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxHoleColor_G As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents LabelHoleColor As System.Windows.Forms.Label
+    Friend WithEvents LabelSelectHoleColor As System.Windows.Forms.Label
+    Friend WithEvents TextBoxHoleColor_R As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label_SinkHoleColor As System.Windows.Forms.Label
+    Friend WithEvents TextBoxSinkHoleColor_B As System.Windows.Forms.TextBox
+End Class

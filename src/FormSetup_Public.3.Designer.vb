@@ -1,0 +1,4 @@
+Partial Class FormSetup_Public
+    Inherits System.Windows.Forms.Form
+
+End Class

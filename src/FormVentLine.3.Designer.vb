@@ -1,0 +1,69 @@
+Partial Class FormVentLine
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelPt_09 As Label
+    Friend WithEvents TextBox_09 As TextBox
+    Friend WithEvents LabelIndex_09 As Label
+    Friend WithEvents LabelPt_08 As Label
+    Friend WithEvents TextBox_08 As TextBox
+    Friend WithEvents LabelIndex_08 As Label
+    Friend WithEvents LabelPt_07 As Label
+    Friend WithEvents TextBox_07 As TextBox
+    Friend WithEvents LabelIndex_07 As Label
+    Friend WithEvents LabelPt_06 As Label
+    Friend WithEvents TextBox_06 As TextBox
+    Friend WithEvents LabelIndex_06 As Label
+    Friend WithEvents LabelPt_05 As Label
+    Friend WithEvents TextBox_05 As TextBox
+    Friend WithEvents LabelIndex_05 As Label
+
+    Friend WithEvents FlowLayoutPanel7 As FlowLayoutPanel
+    Friend WithEvents Label49 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents TextBox_Out_Short As TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TextBox_In_Short As TextBox
+    Friend WithEvents Label6 As Label
+
+    Friend WithEvents BtnBack As Button
+    Friend WithEvents BtnSelectHole As Button
+    Friend WithEvents BtnDeleteVentLine As Button
+    Friend WithEvents BtnUpdVentLine As Button
+    Friend WithEvents ImageListBtn As ImageList
+    Friend WithEvents CheckBox_Hole_15 As CheckBox
+    Friend WithEvents CheckBox_Hole_14 As CheckBox
+    Friend WithEvents CheckBox_Hole_13 As CheckBox
+    Friend WithEvents CheckBox_Hole_12 As CheckBox
+    Friend WithEvents CheckBox_Hole_11 As CheckBox
+    Friend WithEvents CheckBox_Hole_10 As CheckBox
+    Friend WithEvents CheckBox_Hole_09 As CheckBox
+    Friend WithEvents CheckBox_Hole_08 As CheckBox
+    Friend WithEvents CheckBox_Hole_07 As CheckBox
+    Friend WithEvents CheckBox_Hole_06 As CheckBox
+    Friend WithEvents CheckBox_Hole_05 As CheckBox
+    Friend WithEvents CheckBox_Hole_04 As CheckBox
+    Friend WithEvents CheckBox_Hole_03 As CheckBox
+    Friend WithEvents CheckBox_Hole_02 As CheckBox
+    Friend WithEvents CheckBox_Hole_01 As CheckBox
+    Friend WithEvents CheckBox_Hole_00 As CheckBox
+    Friend WithEvents TextBox_OffsetDist As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents TextBox_X As TextBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents TextBox_Y As TextBox
+    Friend WithEvents TextBox_Z As TextBox
+    Friend WithEvents ImageList1 As ImageList
+    Friend WithEvents BtnSelectLine As Button
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents LabelHoleStAngle As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents LabelSpliter As Label
+    Friend WithEvents LabelLineStAngle As Label
+    Friend WithEvents TextBoxShortLineNum As TextBox
+    Friend WithEvents FlowLayoutPanel5 As FlowLayoutPanel
+    Friend WithEvents Label_In_Short As Label
+    Friend WithEvents Label_Out_Short As Label
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+End Class
