@@ -6,17 +6,14 @@ Imports NXOpen.UF, System.Diagnostics
 Partial Module Comput
     '======新Mct Module==========
     '********************************************************************************************************
-    Public Const PI As Double = 3.141592653589793 '2 * ACos(0)
     ''' <summary>
     ''' This multiplies degrees to give radians.
     ''' </summary>
-    Public Const PiDivBy180 As Double = PI / 180.0#
 
 
     ''' <summary>
     ''' This is the number of decimals used when LineOut compares and writes coordinates.
     ''' </summary>
-    Public Const RoundRemain As Integer = 10
 
     '计算时的旋转角度，可用于累积自动旋转角度
     '根据标记点记录的文字定位旋转角度
@@ -24,7 +21,6 @@ Partial Module Comput
     ''' <summary>
     ''' A spline with more points than this makes LineToSplineToGrip reallocate the scratch arrays.
     ''' </summary>
-    Public Const TheSplinePtNumBoundary As Integer = 300
 
     '===================================
 

@@ -5,12 +5,9 @@ Partial Module Comput
     ''' <summary>
     ''' Degrees-to-radians factor; EndOfPi is its inverse, 180/π, used to write angles in degrees.
     ''' </summary>
-    Public Const PiDivBy180 As Double = 0.017453292519943295
-    Public Const EndOfPi As Double = 57.29577951308232
     ''' <summary>
     ''' Number of decimals kept when a scale factor is rounded before being compared with 1.
     ''' </summary>
-    Public Const RoundRemain As Integer = 10
 
 
 #Region "Add Arc"

@@ -13,20 +13,15 @@ Imports NXOpen.Features
 
 Partial Module Comput
 
-    Public Const PI As Double = 3.141592653589793
-    Public Const PI_2 As Double = 6.283185307179586
     ''' <summary>
     ''' Degrees per radian, 180/PI.
     ''' </summary>
-    Public Const EndOfPi As Double = 57.29577951308232
     ''' <summary>
     ''' Decimal digits passed to Math.Round in VectAngle.
     ''' </summary>
-    Public Const RoundRemain As Integer = 10
     ''' <summary>
     ''' Decimal digits passed to Math.Round in UnitVect.
     ''' </summary>
-    Public Const NumOutFormat As Integer = 12         '坐标清除为零的有效数字格式
 
     '############################################################################################################################
     '    手工输入文字的对齐模式和修正

@@ -6,16 +6,12 @@ Partial Module Comput
     ''' <summary>
     ''' Multiplying radians by this gives degrees.
     ''' </summary>
-    Public Const EndOfPi As Double = 180 / PI
     ''' <summary>
     ''' Number of decimals Round keeps before distances are compared.
     ''' </summary>
-    Public Const RoundRemain As Integer = 10
-    Public Const NumOutFormat As Integer = 12
     ''' <summary>
     ''' Upper bound of the printable range checked by RangeInAscii.
     ''' </summary>
-    Public Const ThePairOfCharBoundary As Integer = 126
 
     '以下几个变量用于弹出表达式窗体上
 

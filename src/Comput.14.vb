@@ -11,11 +11,9 @@ Partial Module Comput
     ''' <summary>
     ''' Degree-to-radian factor for Math.Tan calls on slant angles given in degrees.
     ''' </summary>
-    Public Const PiDivBy180 As Double = Math.PI / 180.0
     ''' <summary>
     ''' Number of decimals kept when rounding mapped coordinates with Math.Round.
     ''' </summary>
-    Public Const NumOutFormat As Integer = 12
 
     '*************************************************************************************************************************
     Sub SeparateLineCurveText(ByRef ThisInputCurveTag() As Tag, ByVal ThisInputIndex As Integer, ByVal LineVect() As Double, ByVal IniPt() As Double, ByVal StepLen As Double, _

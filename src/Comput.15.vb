@@ -9,7 +9,6 @@ Imports NXOpen.GeometricUtilities
 
 
 Partial Module Comput
-    Public Const EndOfPi = 180 / PI
 
     Public Sub SeparateDriveCurve(ByRef ThisInputCurveTag() As Tag, ByVal ThisInputIndex As Integer, ByVal CenPt() As Double, ByVal StepLen As Double, ByVal SlantAngle As Double, ByVal ThisAngleTolearnce As Double, ByVal ThisDistTolearnce As Double, ByVal Chk_CW As Boolean, ByRef OutCurveTextTag() As SeparateCurveTextStruct, ByRef OutCurveTextIndex As Integer, ByRef ThisRadius As Double)
 

@@ -9,7 +9,6 @@ Imports System.Runtime.Serialization.Formatters.Binary
 
 Partial Module Comput
 
-    Public Const EndOfPi As Double = 180 / Pi
 
     ''' <summary>
     ''' Extents of one input curve: xa angles in degrees and yr radial distances, both in the

@@ -3,8 +3,6 @@ Imports NXOpen
 Imports NXOpen.UF
 Partial Module Comput
 
-  Public Const RoundRemain As Integer = 10   '圆弧的分段数
-    Public Const NumOutFormat As Integer = 12  '输出表格项目的个数
 
     Public Sub IniTheHzkExcelStruct()
 

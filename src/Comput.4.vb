@@ -7,12 +7,9 @@ Imports System.Text
 Imports System.Runtime.InteropServices
 Partial Module Comput
 
-    Public Const NumOutFormat As Integer = 12
-    Public Const TheWindowsCharUpBoundary As Integer = 65535
     ''' <summary>
     ''' Equals the initial ClassTxt capacity in GetClassTxt.
     ''' </summary>
-    Public Const Char_Count_Boundary As Integer = 5000
     Public Const TheOtherFillCurveBoundary As Integer = 99
 
     Public Sub StartSub()

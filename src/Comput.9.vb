@@ -6,14 +6,10 @@ Partial Module Comput
     ''' <summary>
     ''' These convert between degrees and radians. Example: 30 × PiDivBy180 ≈ 0.5236.
     ''' </summary>
-    Public Const PiDivBy180 As Double = PI / 180.0#
-    Public Const EndOfPi As Double = 180.0# / PI
     ''' <summary>
     ''' RoundRemain sets the decimals of written coordinates, and NumOutFormat sets the decimals
     ''' used in zero and equality tests.
     ''' </summary>
-    Public Const RoundRemain As Integer = 10
-    Public Const NumOutFormat As Integer = 12
     ''' <summary>
     ''' Straight 3-D distance that reads indices 0–2 of each array. Example: (0,0,0) to (3,4,0)
     ''' gives 5.

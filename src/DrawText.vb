@@ -119,7 +119,7 @@ Module DrawText
     ''' </summary>
     Public Function AskStandardHeigth(ByRef ThisTop As Double, ByRef ThisBottom As Double) As Double
         Dim TheBound As New RectangleF
-        Dim myPointF As New Point(0, 0)
+        Dim myPointF As New System.Drawing.Point(0, 0)
         Dim myStringFormat As StringFormat = StringFormat.GenericTypographic
         ThePath = New GraphicsPath(Drawing2D.FillMode.Alternate)
         ThePath.AddString("H", TheFontToChange.FontFamily, TheFontToChange.Style, TheFontToChange.SizeInPoints, myPointF, myStringFormat)
@@ -139,7 +139,7 @@ Module DrawText
         Dim TheBound As RectangleF
         Dim CharIndex As Integer = 0
         Dim TheChar As Char
-        Dim myPointF As New Point(0, 0)
+        Dim myPointF As New System.Drawing.Point(0, 0)
         Dim myStringFormat As StringFormat = StringFormat.GenericTypographic
         Dim MyPathIter As New GraphicsPathIterator(ThePath)
         Dim BeCanSaveFontToHard As Boolean = False
@@ -272,7 +272,7 @@ Module DrawText
             ' file always ends with the space entry.
             If BeCanSaveFontToHard Then
                 If Not BeFindSpace Then
-                    Dim TheSpaceTopat100Point As New Point(0, 0)
+                    Dim TheSpaceTopat100Point As New System.Drawing.Point(0, 0)
                     Dim TheSpaceStringFormat As StringFormat = StringFormat.GenericTypographic
                     Dim TheSpacePath As GraphicsPath = New GraphicsPath(Drawing2D.FillMode.Alternate)
                     TheSpacePath.AddString(SpaceCharDefaultWidthBy, TheFontToChange.FontFamily, TheFontToChange.Style, TheFontToChange.SizeInPoints, TheSpaceTopat100Point, TheSpaceStringFormat)

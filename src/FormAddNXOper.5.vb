@@ -781,7 +781,7 @@ Partial Public Class FormAddNXOper
                                     TheAttribInfo.Title = "TheReferBaseParentCurve"
 
                                     TheAttribInfo.StringValue = "This is base refParentCurve for index boundary"
-                                    TempCurve1.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                                    TempCurve1.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                     '扩充驱动轮廓
                                     Dim ThisIndex As Integer = CamDriveCurveTag.Length
@@ -1122,7 +1122,7 @@ Partial Public Class FormAddNXOper
                                     TheAttribInfo.Title = "TheReferBaseParentCurve"
 
                                     TheAttribInfo.StringValue = "This is base refParentCurve for index boundary"
-                                    TempCurve1.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                                    TempCurve1.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                     '扩充驱动轮廓
                                     Dim ThisIndex As Integer = CamDriveCurveTag.Length
@@ -1462,12 +1462,12 @@ Partial Public Class FormAddNXOper
 
             ElseIf CreatedOrGetThisGroup = True Then
                 '设置程序组的参数
-                OperGroup.DeleteUserAttributes(NXObject.AttributeType.String, Update.Option.Now)
+                OperGroup.DeleteUserAttributes(NXObject.AttributeType.String, NXOpen.Update.Option.Now)
                 ' The existing string attributes of the target are deleted first, so no stale
                 ' parameters remain beside the new ones.
                 SetFormParamDataConfigToCamObject(OperGroup)
             Else
-                TheAttribCamOperation.DeleteUserAttributes(NXObject.AttributeType.String, Update.Option.Now)
+                TheAttribCamOperation.DeleteUserAttributes(NXObject.AttributeType.String, NXOpen.Update.Option.Now)
                 SetFormParamDataConfigToCamObject(TheAttribCamOperation)
             End If
 
@@ -1652,7 +1652,7 @@ Partial Public Class FormAddNXOper
                 ' they can be found again later.
                 TheAttribInfo.Title = "TheOperationJournalIdentifier"
                 TheAttribInfo.StringValue = TheAttribCamOperation.JournalIdentifier
-                TheAttribCamOperation.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                TheAttribCamOperation.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                 ' Rotation is applied only if the angle is non-zero after rounding to 6 decimals.
                 ' For example, 0.0000001 counts as zero.
                 If (NXCAMSetup.OperationRotateID = True And (Math.Round(NXCAMSetup.OperationRotateAngle, 6) <> 0)) Then
@@ -1664,7 +1664,7 @@ Partial Public Class FormAddNXOper
             If OperGroup IsNot Nothing Then
                 TheAttribInfo.Title = "TheNcGroupJournalIdentifier"
                 TheAttribInfo.StringValue = OperGroup.JournalIdentifier
-                OperGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                OperGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
             End If
 
             gate.CloseShowMessageDialog = False

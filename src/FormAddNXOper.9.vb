@@ -199,7 +199,7 @@ Partial Public Class FormAddNXOper
                         OutDriveCurve(findex).DisplayProps.color = CurrentLayer
                     Else
                         TheAttribInfo.StringValue = OutDriveCurve(findex).DisplayProps.color.ToString
-                        TheAttributeObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                        TheAttributeObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                     End If
                     ' 1 marks an outer boundary entry and 2 marks an inner one.
                     OutDriveCurve(findex).ProjPtNum = 1
@@ -318,7 +318,7 @@ Partial Public Class FormAddNXOper
                         InDriveCurve(findex).DisplayProps.color = CurrentLayer
                     Else
                         TheAttribInfo.StringValue = InDriveCurve(findex).DisplayProps.color.ToString
-                        TheAttributeObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                        TheAttributeObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                     End If
                     InDriveCurve(findex).ProjPtNum = 2
                     InDriveCurve(findex).SelectedColor = TheInSideColor

@@ -146,7 +146,7 @@ Partial Public Class FormAddNXOper
                         TheSameLayerNum += 1
                         TheSameLayerTag(TheSameLayerNum) = addedCurveTag(i)
                         TheAttribInfo.StringValue = LocalManuIndexNum.ToString
-                        NXObjectManager.Get(addedCurveTag(i)).SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                        NXObjectManager.Get(addedCurveTag(i)).SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                     Next
                 End If
                 '------------------------------------------------------------------

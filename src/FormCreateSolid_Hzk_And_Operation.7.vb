@@ -18,7 +18,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     ''' key a reader looks up, so renaming a title leaves curves tagged earlier under the old name.
     ''' All writes share the one TheAttribInfo field, so Title and StringValue must both be set
     ''' before each SetUserAttribute call, or the previous value is stored under the new title. Each
-    ''' call uses Update.Option.Now, so NX updates once per attribute rather than once at the end.
+    ''' call uses NXOpen.Update.Option.Now, so NX updates once per attribute rather than once at the end.
     ''' </summary>
     Private Sub SetCamAttribOnFormToHzkBoundary(ByVal ThisCurve As Curve)
         Dim TestInteger As Integer = 0
@@ -41,242 +41,242 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
         End Select
         TheAttribInfo.Title = "HZK_ThickLocationOpt"
         TheAttribInfo.StringValue = TestInteger.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         ' Text boxes are stored as typed, with no trimming or number check. A blank box becomes an
         ' empty attribute, and a reader that parses these values must accept blank or non-numeric
         ' text.
         TheAttribInfo.Title = "TextBoxDepth"
         TheAttribInfo.StringValue = TextBoxDepth.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxMateWidth"
         TheAttribInfo.StringValue = TextBoxMateWidth.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxSideOffsetValue"
         TheAttribInfo.StringValue = TextBoxSideOffsetValue.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxSingleTaperAngle"
         TheAttribInfo.StringValue = TextBoxSingleTaperAngle.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxMinDistToolTip"
         TheAttribInfo.StringValue = TextBoxMinDistToolTip.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxStepOver_Finish"
         TheAttribInfo.StringValue = TextBoxStepOver_Finish.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxLayerDepth_F"
         TheAttribInfo.StringValue = TextBoxLayerDepth_F.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTopExtend_F"
         TheAttribInfo.StringValue = TextBoxTopExtend_F.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxBotExtend_F"
         TheAttribInfo.StringValue = TextBoxBotExtend_F.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxLayerDepth_Chmf"
         TheAttribInfo.StringValue = TextBoxLayerDepth_Chmf.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTopExtend_Chmf"
         TheAttribInfo.StringValue = TextBoxTopExtend_Chmf.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxBotExtend_Chmf"
         TheAttribInfo.StringValue = TextBoxBotExtend_Chmf.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxLayerDepth_Offset"
         TheAttribInfo.StringValue = TextBoxLayerDepth_Offset.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTopExtend_Offset"
         TheAttribInfo.StringValue = TextBoxTopExtend_Offset.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxBotExtend_Offset"
         TheAttribInfo.StringValue = TextBoxBotExtend_Offset.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxLayerDepth_K1"
         TheAttribInfo.StringValue = TextBoxLayerDepth_K1.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTopExtend_K1"
         TheAttribInfo.StringValue = TextBoxTopExtend_K1.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxBotExtend_K1"
         TheAttribInfo.StringValue = TextBoxBotExtend_K1.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxLayerDepth_K2"
         TheAttribInfo.StringValue = TextBoxLayerDepth_K2.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTopExtend_K2"
         TheAttribInfo.StringValue = TextBoxTopExtend_K2.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxBotExtend_K2"
         TheAttribInfo.StringValue = TextBoxBotExtend_K2.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxStock_F"
         TheAttribInfo.StringValue = TextBoxStock_F.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxStock_Chmf"
         TheAttribInfo.StringValue = TextBoxStock_Chmf.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxStock_Offset"
         TheAttribInfo.StringValue = TextBoxStock_Offset.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxStock_K1"
         TheAttribInfo.StringValue = TextBoxStock_K1.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxHzkBlankThick"
         TheAttribInfo.StringValue = TextBoxHzkBlankThick.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxHzkMinThick"
         TheAttribInfo.StringValue = TextBoxHzkMinThick.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "CheckBoxBreakChp"
         ' Boolean.ToString writes "True" or "False", so readers must parse that text rather than 1
         ' or 0.
         TheAttribInfo.StringValue = CheckBoxBreakChp.Checked.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxStep"
         TheAttribInfo.StringValue = TextBoxStep.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxBoxRtrcto"
         TheAttribInfo.StringValue = TextBoxBoxRtrcto.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "CheckBoxDell"
         TheAttribInfo.StringValue = CheckBoxDell.Checked.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxDwell"
         TheAttribInfo.StringValue = TextBoxDwell.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "CheckBoxChmfDwell"
         TheAttribInfo.StringValue = CheckBoxChmfDwell.Checked.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxChmfDwell"
         TheAttribInfo.StringValue = TextBoxChmfDwell.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxChmfSize"
         TheAttribInfo.StringValue = TextBoxChmfSize.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         TheAttribInfo.Title = "TextBoxHoleDepth"
         TheAttribInfo.StringValue = TextBoxHoleDepth.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxMinDistToolTip"
         TheAttribInfo.StringValue = TextBoxMinDistToolTip.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxDrillMinDist"
         TheAttribInfo.StringValue = TextBoxDrillMinDist.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxClearncePlan"
         TheAttribInfo.StringValue = TextBoxClearncePlan.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxProg"
         TheAttribInfo.StringValue = TextBoxProg.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxNewBaseMcs"
         TheAttribInfo.StringValue = TextBoxNewBaseMcs.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxMth"
         TheAttribInfo.StringValue = TextBoxMth.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTool_Top_R"
         TheAttribInfo.StringValue = TextBoxTool_Top_R.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTool_Side_R"
         TheAttribInfo.StringValue = TextBoxTool_Side_R.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTool_MillFinished"
         TheAttribInfo.StringValue = TextBoxTool_MillHalfFinished.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxTool_QiCao"
         TheAttribInfo.StringValue = TextBoxTool_QiCao.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBox_FinishedMill"
         TheAttribInfo.StringValue = TextBox_FinishedMill.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxCutFeed_K1"
         TheAttribInfo.StringValue = TextBoxCutFeed_K1.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '粗加工进给
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '粗加工进给
         TheAttribInfo.Title = "TextBoxCutFeed_Offset"
         TheAttribInfo.StringValue = TextBoxCutFeed_Offset.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '中加工进给
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '中加工进给
         TheAttribInfo.Title = "TextBoxCutFeed_Chmf"
         TheAttribInfo.StringValue = TextBoxCutFeed_Chmf.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '倒角加工进给
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '倒角加工进给
         TheAttribInfo.Title = "TextBoxCutFeed_F"
         TheAttribInfo.StringValue = TextBoxCutFeed_F.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '精加工进给
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '精加工进给
         TheAttribInfo.Title = "TextBoxCutFeed_Finish"
         TheAttribInfo.StringValue = TextBoxCutFeed_Finish.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '精轮边1
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '精轮边1
         TheAttribInfo.Title = "TextBoxSpindleRPM_K1"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_K1.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '粗加工主轴转速
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '粗加工主轴转速
         TheAttribInfo.Title = "TextBoxSpindleRPM_Offset"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_Offset.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '中加工主轴转速
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '中加工主轴转速
         TheAttribInfo.Title = "TextBoxSpindleRPM_Chmf"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_Chmf.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '倒角加工主轴转速
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '倒角加工主轴转速
         TheAttribInfo.Title = "TextBoxSpindleRPM_F"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_F.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '精加工主轴转速
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '精加工主轴转速
         TheAttribInfo.Title = "TextBoxSpindleRPM_Finish"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_Finish.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '精轮边2
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '精轮边2
         TheAttribInfo.Title = "TextBoxSpindleRPM_D"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_D.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '倒斜度加工主轴转速
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '倒斜度加工主轴转速
         TheAttribInfo.Title = "TextBoxCutFeed_D"
         TheAttribInfo.StringValue = TextBoxCutFeed_D.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '倒斜度加工进给量
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '倒斜度加工进给量
         TheAttribInfo.Title = "TextBoxSpindleRPM_ZK"
         TheAttribInfo.StringValue = TextBoxSpindleRPM_ZK.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '钻空主轴转速
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '钻空主轴转速
         TheAttribInfo.Title = "TextBoxStock_JG"
         TheAttribInfo.StringValue = TextBoxStock_JG.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '精轮边够给量
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '精轮边够给量
 
         TheAttribInfo.Title = "TextBoxToolPathOverlapLen"
         TheAttribInfo.StringValue = TextBoxToolPathOverlapLen.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "CheckBoxThreadTap"
         TheAttribInfo.StringValue = CheckBoxThreadTap.Checked.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '螺纹攻牙
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '螺纹攻牙
         TheAttribInfo.Title = "CheckBoxTapDelay"
         TheAttribInfo.StringValue = CheckBoxTapDelay.Checked.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '刚性攻牙
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '刚性攻牙
         TheAttribInfo.Title = "TextBoxTapDelay"
         TheAttribInfo.StringValue = TextBoxTapDelay.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '刚性攻牙暂停时间
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '刚性攻牙暂停时间
         TheAttribInfo.Title = "TextBoxTapPitch"
         TheAttribInfo.StringValue = TextBoxTapPitch.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '攻牙螺距
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '攻牙螺距
 
         TheAttribInfo.Title = "TextBoxTapSpindleSpeed"
         TheAttribInfo.StringValue = TextBoxTapSpindleSpeed.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)    '攻牙主轴速度
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)    '攻牙主轴速度
         TheAttribInfo.Title = "ComboBoxSpindleType"
         ' SelectedIndex is stored rather than the item text, so reordering the combo items changes
         ' what saved curves mean. It is -1 when nothing is selected, and that is stored as "-1".
         TheAttribInfo.StringValue = ComboBoxSpindleType.SelectedIndex.ToString
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
         TheAttribInfo.Title = "TextBoxProfileTolearnce"
         TheAttribInfo.StringValue = TextBoxProfileTolearnce.Text
-        ThisCurve.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
 
         ' From here the helper does the same three steps: set Title, set StringValue, write to the
@@ -328,7 +328,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     Private Sub SetDataFromGroupAttrib_Sub(ByRef ThisNcGroup As Curve, ByVal ThisTitle As String, ByVal ThisStrValue As String)
         TheAttribInfo.Title = ThisTitle
         TheAttribInfo.StringValue = ThisStrValue
-        ThisNcGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+        ThisNcGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
     End Sub
 
 #End Region

@@ -409,7 +409,7 @@ Partial Public Class FormMain
 
         ' Zone 2 at ZoomFactor 1.25, for example, shows "当前输入区：02 (125%)". The "00" format pads
         ' single-digit zones.
-        PartToolStripMenuItem.Text = "当前输入区：" & Format(CurrentBox, "00") & " (" & Format(TheCurrentRichBox.ZoomFactor * 100, "0") & "%)"
+        PartToolStripMenuItem.Text = "当前输入区：" & Strings.Format(CurrentBox, "00") & " (" & Strings.Format(TheCurrentRichBox.ZoomFactor * 100, "0") & "%)"
 
         PartToolStripMenuItem.ForeColor = RtBox1.SelectionColor '字体颜色新增代码
 
@@ -579,7 +579,7 @@ Partial Public Class FormMain
         Label_2_1.Text = "二类字对齐一类字位置" & "2"
 
         CurrentBox = 2
-        PartToolStripMenuItem.Text = "当前输入区：" & Format(CurrentBox, "00") & " (" & Format(TheCurrentRichBox.ZoomFactor * 100, "0") & "%)"
+        PartToolStripMenuItem.Text = "当前输入区：" & Strings.Format(CurrentBox, "00") & " (" & Strings.Format(TheCurrentRichBox.ZoomFactor * 100, "0") & "%)"
 
         PartToolStripMenuItem.ForeColor = RtBox2.SelectionColor '字体颜色新增代码
 

@@ -502,7 +502,7 @@ Partial Public Class FormMain
                 ufSess.Disp.DisplayTemporaryLine(WorkView, CType(4, UFDisp.ViewType), Pt3, Pt4, DispProps)
                 ufSess.Disp.DisplayTemporaryLine(WorkView, CType(4, UFDisp.ViewType), Pt2, Pt4, DispProps)
                 '显示字符名称
-                If ThisCharStruct.CharName(0) <= 127 Then        '第一阶段，只支持Ascii码中的文字
+                If AscW(ThisCharStruct.CharName(0)) <= 127 Then        '第一阶段，只支持Ascii码中的文字
                     ufSess.Disp.DisplayTemporaryText(WorkView, CType(4, UFDisp.ViewType), CStr(ThisCharStruct.CharName(0)), LineStartPoint, CType(5, UFDisp.TextRef), DispProps, 10.0, 1)
                 End If
             End If

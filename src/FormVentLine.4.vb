@@ -19,179 +19,179 @@ Partial Public Class FormVentLine
         ' carries over.
         TheAttribInfo.Title = "TextBox_OffsetDist"
         TheAttribInfo.StringValue = TextBox_OffsetDist.Text
-        ' Update.Option.Later defers the model update, so the many attribute writes here do not
+        ' NXOpen.Update.Option.Later defers the model update, so the many attribute writes here do not
         ' each trigger one.
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_X"
         TheAttribInfo.StringValue = TextBox_X.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_Y"
         TheAttribInfo.StringValue = TextBox_Y.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_Z"
         TheAttribInfo.StringValue = TextBox_Z.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         ' Only RdbToOneLine is stored. The other option button is rebuilt on read as its opposite,
         ' so the pair stays exclusive.
         TheAttribInfo.Title = "RdbToOneLine"
         TheAttribInfo.StringValue = RdbToOneLine.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBoxZeroAngleDefine"
         TheAttribInfo.StringValue = TextBoxZeroAngleDefine.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBoxHoleNum"
         TheAttribInfo.StringValue = TextBoxHoleNum.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBoxHoleDia"
         TheAttribInfo.StringValue = TextBoxHoleDia.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_00"
         TheAttribInfo.StringValue = TextBox_00.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_01"
         TheAttribInfo.StringValue = TextBox_01.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_02"
         TheAttribInfo.StringValue = TextBox_02.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_03"
         TheAttribInfo.StringValue = TextBox_03.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_04"
         TheAttribInfo.StringValue = TextBox_04.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_05"
         TheAttribInfo.StringValue = TextBox_05.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_06"
         TheAttribInfo.StringValue = TextBox_06.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_07"
         TheAttribInfo.StringValue = TextBox_07.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_08"
         TheAttribInfo.StringValue = TextBox_08.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_09"
         TheAttribInfo.StringValue = TextBox_09.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_10"
         TheAttribInfo.StringValue = TextBox_10.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_11"
         TheAttribInfo.StringValue = TextBox_11.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_12"
         TheAttribInfo.StringValue = TextBox_12.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_13"
         TheAttribInfo.StringValue = TextBox_13.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_14"
         TheAttribInfo.StringValue = TextBox_14.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "TextBox_15"
         TheAttribInfo.StringValue = TextBox_15.Text
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         ' Booleans are stored as Boolean.ToString, which gives "True" or "False". The reader
         ' lowercases before comparing, so the capital letter does not matter.
         TheAttribInfo.Title = "CheckBox_Hole_00"
         TheAttribInfo.StringValue = CheckBox_Hole_00.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_01"
         TheAttribInfo.StringValue = CheckBox_Hole_01.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_02"
         TheAttribInfo.StringValue = CheckBox_Hole_02.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_03"
         TheAttribInfo.StringValue = CheckBox_Hole_03.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_04"
         TheAttribInfo.StringValue = CheckBox_Hole_04.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_05"
         TheAttribInfo.StringValue = CheckBox_Hole_05.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_06"
         TheAttribInfo.StringValue = CheckBox_Hole_06.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_07"
         TheAttribInfo.StringValue = CheckBox_Hole_07.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_08"
         TheAttribInfo.StringValue = CheckBox_Hole_08.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_09"
         TheAttribInfo.StringValue = CheckBox_Hole_09.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_10"
         TheAttribInfo.StringValue = CheckBox_Hole_10.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_11"
         TheAttribInfo.StringValue = CheckBox_Hole_11.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_12"
         TheAttribInfo.StringValue = CheckBox_Hole_12.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_13"
         TheAttribInfo.StringValue = CheckBox_Hole_13.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_14"
         TheAttribInfo.StringValue = CheckBox_Hole_14.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBox_Hole_15"
         TheAttribInfo.StringValue = CheckBox_Hole_15.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         ' CheckBoxNormalAngle and CheckBoxDrawAll are the last attributes. Anything added here
         ' also needs a matching read in GetCurveAttribute_VentHole.
         TheAttribInfo.Title = "CheckBoxNormalAngle"
         TheAttribInfo.StringValue = CheckBoxNormalAngle.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
         TheAttribInfo.Title = "CheckBoxDrawAll"
         TheAttribInfo.StringValue = CheckBoxDrawAll.Checked.ToString
-        ThisGroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+        ThisGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
     End Sub
 

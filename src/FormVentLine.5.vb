@@ -272,7 +272,7 @@ Partial Public Class FormVentLine
                         TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                         TheAttribInfo.StringValue = "TheManuVentHoleTitle"
                         Dim objAir As NXObject = NXObjectManager.Get(TheAirVentHoleTag(TheAirVentHoleIndex))
-                        objAir.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                        objAir.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                         If DrawHoleShowIndex = True Then
                             Dim DispPt As Double()
@@ -418,7 +418,7 @@ Partial Public Class FormVentLine
                                         TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                                         TheAttribInfo.StringValue = "TheManuVentHoleTitle"
                                         Dim objAir As NXObject = NXObjectManager.Get(TheAirVentHoleTag(TheAirVentHoleIndex))
-                                        objAir.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                                        objAir.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                                     Next
                                     ' This removes both the projected points and the centre
                                     ' backups once the new circles exist.
@@ -462,7 +462,7 @@ Partial Public Class FormVentLine
                 airholeGroup.SetName(TheVentHoleCurveBaseName + "_Group")
                 TheAttribInfo.Title = "TheAirVentHoleCurveGroup_ID"
                 TheAttribInfo.StringValue = "This is AirVentHoleGroup"
-                airholeGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                 Dim TempHandleStr As String = ""
                 Dim ReMapPrtName As String
@@ -479,16 +479,16 @@ Partial Public Class FormVentLine
                     Dim TempObj As NXObject = NXObjectManager.Get(TheAirVentHoleTag(i))
 
                     '增加一个属性
-                    TempObj.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                    TempObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                     ufSess.Tag.AskHandleFromTag(TheAirVentHoleTag(i), TempMethodHandleStr)
                     TempMethodHandleStr = TempMethodHandleStr.Replace(TheDisplayPartName, "MelbetoEvlaniaBelrefenTemp.prt")
                     TheAttribInfo.Title = "TheManuVentHoleTitle_" + i.ToString()
                     TheAttribInfo.StringValue = TempMethodHandleStr
-                    airholeGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                    airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                     TheAttribInfo.Title = "TheAirVentHoleCurveGroup_ID"
                     TheAttribInfo.StringValue = "This is AirVentHoleCurve"
-                    TempObj.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                    TempObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                 Next
 
 
@@ -496,11 +496,11 @@ Partial Public Class FormVentLine
                 ' This stores the last index, not the count. For example, 12 holes store "11",
                 ' matching the -1 adjustment applied when the group is read back.
                 TheAttribInfo.StringValue = TheAirVentHoleIndex.ToString
-                airholeGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                 TheAttribInfo.Title = "AirVentHoleGroupByTelvizo1990EvlaniaBelrefen"
                 TheAttribInfo.StringValue = "This is group of ArcText"
-                airholeGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                 '增加边界曲线的关联
                 For i = 0 To LocalAddCurveIndex
@@ -508,13 +508,13 @@ Partial Public Class FormVentLine
                     TempMethodHandleStr = TempMethodHandleStr.Replace(TheDisplayPartName, "MelbetoEvlaniaBelrefenTemp.prt")
                     TheAttribInfo.Title = "TheManuVentBoundaryTitle_" + i.ToString()
                     TheAttribInfo.StringValue = TempMethodHandleStr
-                    airholeGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                    airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                 Next
 
 
                 TheAttribInfo.Title = "TheManuVentBoundaryTitle_AllIndex"
                 TheAttribInfo.StringValue = TheAirVentHoleIndex.ToString
-                airholeGroup.SetUserAttribute(TheAttribInfo, Update.Option.Now)
+                airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                 SetCurveAttribute_VentHole(airholeGroup)
 

@@ -179,7 +179,7 @@ Partial Public Class FormVentLine
                                     TheAttribInfo.Title = "MyCurveMainTitle_ByNornetec"
                                     TheAttribInfo.StringValue = "TheManuVentLineTitle"
                                     Dim TheNeedDelObj As NXObject = NXObjectManager.Get(TheAirVentLineTag(k))
-                                    TheNeedDelObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                                    TheNeedDelObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                                 Next k
                             End If
                         End If
@@ -232,7 +232,7 @@ Partial Public Class FormVentLine
             ' before each SetUserAttribute call.
             TheAttribInfo.Title = "TheAirVentLineCurveGroup_ID"
             TheAttribInfo.StringValue = "This is AirVentLineGroup"
-            GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+            GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
             Dim TheCamObjectHandleStr As String = ""
             ufSess.Tag.AskHandleFromTag(TmpGroupTag, TheCamObjectHandleStr)
@@ -245,7 +245,7 @@ Partial Public Class FormVentLine
                 TheAttribInfo.Title = "LinkToCamObjectHandleStr"         '注意修改此处的名称，如果需要传递CAM文件的信息，则需要修改成其他的名称
                 TheAttribInfo.StringValue = TheCamObjectHandleStr
                 Dim TmpNXObj As NXObject = NXObjectManager.Get(TheAirVentLineTag(k))
-                TmpNXObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                TmpNXObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 ufSess.Tag.AskHandleFromTag(TheAirVentLineTag(k), ThisCurveNXObjHandleStr)
                 ThisCurveNXObjHandleStr = ThisCurveNXObjHandleStr.Replace(TheDisplayPartName, "VelmeVikTemp.prt") '将ThisCurveNXObjHandleStr中的部件名换掉
@@ -254,11 +254,11 @@ Partial Public Class FormVentLine
                 ' _1, _2 and AllIndex "2".
                 TheAttribInfo.Title = "TheManuVentLineTitle_" + k.ToString
                 TheAttribInfo.StringValue = ThisCurveNXObjHandleStr
-                GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "TheAirVentLineCurveGroup_ID"
                 TheAttribInfo.StringValue = "This is AirVentLineCurve"
-                TmpNXObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                TmpNXObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
             Next
             If TheAirVentHoleWithLineIndex >= 0 Then
                 For k = 0 To TheAirVentHoleWithLineIndex
@@ -266,30 +266,30 @@ Partial Public Class FormVentLine
                     TheAttribInfo.Title = "LinkToCamObjectHandleStr"         '注意修改此处的名称，如果需要传递CAM文件的信息，则需要修改成其他的名称
                     TheAttribInfo.StringValue = TheCamObjectHandleStr
                     Dim TmpNXObj As NXObject = NXObjectManager.Get(TheAirVentHoleWithLineTag(k))
-                    TmpNXObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                    TmpNXObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                     ufSess.Tag.AskHandleFromTag(TheAirVentHoleWithLineTag(k), ThisCurveNXObjHandleStr)
                     ThisCurveNXObjHandleStr = ThisCurveNXObjHandleStr.Replace(TheDisplayPartName, "VelmeVikTemp.prt")
                     TheAttribInfo.Title = "TheManuVentLineWithHoleTitle_" + k.ToString
                     TheAttribInfo.StringValue = ThisCurveNXObjHandleStr
-                    GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                    GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                     TheAttribInfo.Title = "TheAirVentLineCurveGroup_ID"
                     TheAttribInfo.StringValue = "This is AirVentLineCurve"
-                    TmpNXObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                    TmpNXObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 Next
             End If
             TheAttribInfo.Title = "TheManuVentLineTitle_AllIndex"
             TheAttribInfo.StringValue = TheAirVentLineIndex.ToString
-            GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+            GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
             TheAttribInfo.Title = "TheManuVentLineWithHoleTitle_AllIndex"
             TheAttribInfo.StringValue = TheAirVentHoleWithLineIndex.ToString
-            GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+            GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
             '保存成组是便于后续零件的加工，不用再有花很多时间重新查找了
             TheAttribInfo.Title = "AirVentLineGroupByNornetecSyteRia"
             TheAttribInfo.StringValue = "This is group of ArcText"
-            GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+            GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
             '****************************************************************************
             '**************************************另外存储外形的轮廓曲线的位置******************************
             For k = 0 To LocalAddCurveIndex
@@ -297,11 +297,11 @@ Partial Public Class FormVentLine
                 ThisCurveNXObjHandleStr = ThisCurveNXObjHandleStr.Replace(TheDisplayPartName, "VelmeVikTemp.prt")
                 TheAttribInfo.Title = "TheManuVentBoundaryTitle_" + k.ToString
                 TheAttribInfo.StringValue = ThisCurveNXObjHandleStr
-                GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+                GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
             Next
             TheAttribInfo.Title = "TheManuVentBoundaryTitle_AllIndex"
             TheAttribInfo.StringValue = LocalAddCurveIndex.ToString
-            GroupObj.SetUserAttribute(TheAttribInfo, Update.Option.Later)
+            GroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
             ''‘存储曲线参数
             SetCurveAttribute_VentLine(GroupObj)

@@ -120,7 +120,6 @@ Partial Public Class FormVentLine
 
         Dim TextToBasePtOffset As Double = 0.0
 
-        Dim CurrentBox As Box = Comput.CurrentBox()
 
         Try
             Me.Enabled = False

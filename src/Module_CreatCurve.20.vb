@@ -196,12 +196,6 @@ Partial Module Module_CreatCurve
         Public z As Double
     End Structure
 
-    Structure NXObjectClassifyByColorStruct
-        Public Index As Integer
-        Public Color As Integer
-        Public ObjectTag() As Tag
-    End Structure
-
     Structure HzkMoveDataStruct
         Public MoveArcLen As Double
         Public DeleteThisHole As Boolean

@@ -125,7 +125,7 @@ Partial Module Module_NX_CAM
                             ' AskFaceUvMinmax fills the array as u min, u max, v min, v max.
                             V_min = ThisUVMima(2)
                             '
-                            Dim ThisIsoCurveNum%, ThisIsoCurveTagArr() As Tag
+                            Dim ThisIsoCurveNum As Integer, ThisIsoCurveTagArr() As Tag
                             Dim ArcLenght1#, ArcLenght2#, ArcLenght3#
                             Dim ArcLenght4#, ArcLenght5#, ArcLenght6#
                             '

@@ -8,7 +8,6 @@ Imports NXOpen.UF
 Imports NXOpen.Utilities
 Imports NXOpen.CAM
 Imports NXOpen.Tool
-Imports NXOpen.Point       '点定位器
 
 Partial Module Module_NX_CAM
     ''' <summary>

@@ -3,9 +3,6 @@ Imports NXOpen
 
 Partial Module gate
 
-    Public Const SWP_NOACTIVATE = &H10
-    Public TheExpessionName As String
-    Public TheShowTempMessage As String
 
     ''' <summary>
     ''' Decides whether the edge between its two faces is a notch, working in the WCS XY plane. The

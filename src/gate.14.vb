@@ -725,12 +725,12 @@ Public Class GZip
     Private NotInheritable Class SerializeFileInfoBinder
         Inherits System.Runtime.Serialization.SerializationBinder
 
-        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As System.Type
             ' Types are matched by full name against this fixed list, and anything else throws
             ' SerializationException before an object of that type is built. SerializeFileInfo
             ' must stay in the list for archives to load.
-            Dim allowedTypes() As Type = {GetType(ArrayList), GetType(GZip.SerializeFileInfo), GetType(Object()), GetType(Byte())}
-            For Each allowedType As Type In allowedTypes
+            Dim allowedTypes() As System.Type = {GetType(ArrayList), GetType(GZip.SerializeFileInfo), GetType(Object()), GetType(Byte())}
+            For Each allowedType As System.Type In allowedTypes
                 If String.Equals(allowedType.FullName, typeName, StringComparison.Ordinal) Then Return allowedType
             Next
             Throw New System.Runtime.Serialization.SerializationException("Unexpected type: " & typeName)

@@ -7,7 +7,6 @@ Imports NXOpen.Utilities
 
 Partial Module gate
 
-    Public Const SWP_NOACTIVATE As Integer = 16
 
     ''' <summary>
     ''' Reads "Key/value" lines, as written by SaveCostomColorFile, into the module's colour arrays

@@ -9,7 +9,6 @@ Imports NXOpenUI
 
 Partial Module gate
 
-    Public PointSturctBase_Method As UFUi.PointBaseMethod
 
     Public Sub ReadLastDeleteFile()
         Dim LastDeleteFileName As String

@@ -9,7 +9,6 @@ Imports NXOpen.Features
 
 Partial Module gate
 
-    Public TheMainForm As FormMain
 
     ''' <summary>
     ''' Lets the user pick groups in the work part and fills the name plus the first curve, center

@@ -10,7 +10,6 @@ Imports System.Math
 
 Partial Module gate
 
-    Public TheStartPartTag As NXOpen.Tag
 
     ''' <summary>
     ''' Compares the point values stored on the arc with the arc's current start, middle, end and

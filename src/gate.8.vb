@@ -5,7 +5,6 @@ Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.IO
 Partial Module gate
-    Public TheFlagTextbox As TextBox
     ''' <summary>
     ''' These two values are also used as colour components in Main, so changing them changes
     ''' colours as well as window flags.
@@ -13,8 +12,6 @@ Partial Module gate
     Public Const SWP_SHOWWINDOW As Integer = &H40
     Public Const SWP_HIDEWINDOW As Integer = &H80
     '================================
-    Public TheVersionNum As String
-    Public TheMainNameVersion As String
     Public Sub Main()
         TheComputerName = System.Environment.MachineName
         TheComputerNumByName = GetNumByComputName(TheComputerName)

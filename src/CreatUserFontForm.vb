@@ -1,0 +1,2 @@
+Public Class CreatUserFontForm
+End Class

@@ -1,0 +1,2 @@
+Public Class FormAbout
+End Class

@@ -1,0 +1,2 @@
+Public Class FormCharComb
+End Class

@@ -1,0 +1,2 @@
+Public Class FormCustomFontLib
+End Class

@@ -1,0 +1,2 @@
+Public Class FormMoveHzkHole
+End Class

@@ -1,0 +1,2 @@
+Public Class FormReg
+End Class

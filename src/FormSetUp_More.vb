@@ -1,0 +1,2 @@
+Public Class FormSetUp_More
+End Class

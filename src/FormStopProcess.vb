@@ -1,0 +1,2 @@
+Public Class FormStopProcess
+End Class

@@ -1,0 +1,2 @@
+Public Class FormTransScaleCurve
+End Class

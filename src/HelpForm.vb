@@ -1,0 +1,2 @@
+Public Class HelpForm
+End Class
