@@ -25,10 +25,12 @@ Namespace Global.Microsoft.Office.Interop.Excel
     End Class
 
     Partial Public Class [Range]
-        Default Public ReadOnly Property Item(ByVal row As Object, Optional ByVal column As Object = Nothing) As Global.Microsoft.Office.Interop.Excel.Range
+        Default Public Property Item(ByVal row As Object, Optional ByVal column As Object = Nothing) As Object
             Get
                 Return New Global.Microsoft.Office.Interop.Excel.Range()
             End Get
+            Set(value As Object)
+            End Set
         End Property
         Public Sub [AutoFit]()
         End Sub

@@ -1,0 +1,17 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen
+
+    Partial Public Class [Body]
+        Inherits Global.NXOpen.DisplayableObject
+        Public Property [GetEdges] As Global.NXOpen.Edge()
+        Public Function [GetFaces]() As Global.NXOpen.Face()
+            Return Nothing
+        End Function
+    End Class
+
+End Namespace

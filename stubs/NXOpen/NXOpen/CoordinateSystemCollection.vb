@@ -1,0 +1,16 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen
+
+    Partial Public Class [CoordinateSystemCollection]
+        Inherits Global.NXOpen.TaggedObject
+        Public Function [CreateCoordinateSystem](ByRef a0 As Object, ByVal a1 As Object, Optional ByVal a2 As Boolean = Nothing) As Global.NXOpen.CartesianCoordinateSystem
+            Return Nothing
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,16 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen
+
+    Partial Public Class [ExpressionCollection]
+        Inherits Global.NXOpen.TaggedObject
+        Public Function [FindObject](Optional ByRef a0 As String = Nothing) As Global.NXOpen.Expression
+            Return Nothing
+        End Function
+    End Class
+
+End Namespace

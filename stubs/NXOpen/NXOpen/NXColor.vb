@@ -1,0 +1,18 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen
+
+    Partial Public Class [NXColor]
+        Inherits Global.NXOpen.NXObject
+        Partial Public Structure [Rgb]
+            Public [B] As Integer
+            Public [G] As Integer
+            Public [R] As Integer
+        End Structure
+    End Class
+
+End Namespace

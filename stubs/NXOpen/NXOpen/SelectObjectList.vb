@@ -1,0 +1,16 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen
+
+    Partial Public Class [SelectObjectList]
+        Inherits Global.NXOpen.TaggedObject
+        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Plane = Nothing)
+        End Sub
+        Public Property [GetArray] As Global.NXOpen.TaggedObject()
+    End Class
+
+End Namespace

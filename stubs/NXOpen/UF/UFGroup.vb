@@ -1,0 +1,22 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen.UF
+
+    Partial Public Class [UFGroup]
+        Public Sub [AddMemberToGroup](Optional ByRef a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Global.NXOpen.Tag = Nothing)
+        End Sub
+        Public Sub [AskGroupData](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Global.NXOpen.Tag() = Nothing, Optional ByRef a2 As Integer = Nothing)
+        End Sub
+        Public Sub [AskGroupOfTag](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Global.NXOpen.Tag = Nothing)
+        End Sub
+        Public Sub [CreateGroup](Optional ByRef a0 As Global.NXOpen.Tag() = Nothing, Optional ByVal a1 As Integer = Nothing, Optional ByRef a2 As Global.NXOpen.Tag = Nothing)
+        End Sub
+        Public Sub [UngroupAll](Optional ByRef a0 As Global.NXOpen.Tag = Nothing)
+        End Sub
+    End Class
+
+End Namespace

@@ -1,0 +1,18 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen.UF
+
+    Partial Public Class [UFLayer]
+        Public Sub [AskStatus](Optional ByRef a0 As Integer = Nothing, Optional ByRef a1 As Integer = Nothing)
+        End Sub
+        Public Sub [AskWorkLayer](Optional ByRef a0 As Integer = Nothing)
+        End Sub
+        Public Sub [SetStatus](Optional ByRef a0 As Integer = Nothing, Optional ByVal a1 As Integer = Nothing)
+        End Sub
+    End Class
+
+End Namespace

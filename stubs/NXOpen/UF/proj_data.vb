@@ -1,0 +1,15 @@
+' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen.UF
+
+    Partial Public Class [proj_data]
+        Public Property [multiplicity] As Integer
+        Public Property [proj_type] As Integer
+        Public Property [proj_vec] As Object
+    End Class
+
+End Namespace
