@@ -1,0 +1,290 @@
+' Stand-in for NX: surface geometry for faces (planes, surfaces of revolution such as cylinders, cones and tyre side walls, extrusions).
+
+Option Strict On
+Option Explicit On
+
+Namespace Global.NXOpen.Geom
+
+    ''' <summary>A parametric surface S(u, v) over the box [UMin, UMax] x [VMin, VMax].</summary>
+    Public MustInherit Class SurfaceGeom
+        Public UMin As Double, UMax As Double, VMin As Double, VMax As Double
+        ''' <summary>True when the face normal is opposite to Su x Sv.</summary>
+        Public Reversed As Boolean
+        ''' <summary>Optional boundary loops in (u, v) (polygons); a point is on the face when inside the outer and outside the others.</summary>
+        Public Loops As New List(Of List(Of V3))
+
+        Public MustOverride Sub Eval(u As Double, v As Double, ByRef p As V3, ByRef su As V3, ByRef sv As V3, ByRef suu As V3, ByRef svv As V3, ByRef suv As V3)
+        Public MustOverride Function Transformed(x As Xf) As SurfaceGeom
+        Public MustOverride ReadOnly Property Kind As String
+
+        Public Function Point(u As Double, v As Double) As V3
+            Dim p, a, b, c, d, e As V3
+            Eval(u, v, p, a, b, c, d, e)
+            Return p
+        End Function
+        Public Function Normal(u As Double, v As Double) As V3
+            Dim p, su, sv, c, d, e As V3
+            Eval(u, v, p, su, sv, c, d, e)
+            Dim n = su.Cross(sv).Unit()
+            Return If(Reversed, -n, n)
+        End Function
+
+        ''' <summary>Principal radii of curvature at (u, v); 0 for a direction that does not bend.</summary>
+        Public Function Radii(u As Double, v As Double) As Double()
+            Dim p, su, sv, suu, svv, suv As V3
+            Eval(u, v, p, su, sv, suu, svv, suv)
+            Dim n = su.Cross(sv).Unit()
+            Dim e = su.Dot(su), f = su.Dot(sv), g = sv.Dot(sv)
+            Dim l = suu.Dot(n), m = suv.Dot(n), nn = svv.Dot(n)
+            Dim den = e * g - f * f
+            If den <= 0 Then Return New Double() {0, 0}
+            Dim k = (l * nn - m * m) / den, h = (e * nn + g * l - 2 * f * m) / (2 * den)
+            Dim disc = Math.Sqrt(Math.Max(0, h * h - k))
+            Dim k1 = h + disc, k2 = h - disc
+            Return New Double() {If(Math.Abs(k1) < 0.000000000001, 0, 1 / k1), If(Math.Abs(k2) < 0.000000000001, 0, 1 / k2)}
+        End Function
+
+        Protected Function Copy(Of T As SurfaceGeom)(s As T) As T
+            s.UMin = UMin : s.UMax = UMax : s.VMin = VMin : s.VMax = VMax : s.Reversed = Reversed
+            s.Loops = Loops.Select(Function(l) l.ToList()).ToList()
+            Return s
+        End Function
+
+        ''' <summary>True when (u, v) lies on the face: inside the box and the boundary loops.</summary>
+        Public Function Contains(u As Double, v As Double, Optional tol As Double = 0.000001) As Boolean
+            Dim tu = tol * Math.Max(1, UMax - UMin), tv = tol * Math.Max(1, VMax - VMin)
+            If u < UMin - tu OrElse u > UMax + tu OrElse v < VMin - tv OrElse v > VMax + tv Then Return False
+            If Loops.Count = 0 Then Return True
+            Dim inside = InPoly(Loops(0), u, v)
+            For i = 1 To Loops.Count - 1
+                If InPoly(Loops(i), u, v) Then inside = False
+            Next
+            Return inside
+        End Function
+        Private Shared Function InPoly(poly As List(Of V3), u As Double, v As Double) As Boolean
+            Dim c = False
+            Dim j = poly.Count - 1
+            For i = 0 To poly.Count - 1
+                Dim a = poly(i), b = poly(j)
+                If (a.Y > v) <> (b.Y > v) AndAlso u < (b.X - a.X) * (v - a.Y) / (b.Y - a.Y) + a.X Then c = Not c
+                j = i
+            Next
+            Return c
+        End Function
+
+        ''' <summary>Closest point to p with (u, v) kept in the box; u, v receive the parameters.</summary>
+        Public Overridable Function Closest(p As V3, ByRef u As Double, ByRef v As Double) As V3
+            Dim best = Double.MaxValue
+            Const g As Integer = 12
+            For i = 0 To g
+                For j = 0 To g
+                    Dim uu = UMin + (UMax - UMin) * i / g, vv = VMin + (VMax - VMin) * j / g
+                    Dim d = Point(uu, vv).Dist(p)
+                    If d < best Then best = d : u = uu : v = vv
+                Next
+            Next
+            NewtonClosest(p, u, v)
+            Return Point(u, v)
+        End Function
+        Protected Sub NewtonClosest(p As V3, ByRef u As Double, ByRef v As Double)
+            For it = 0 To 40
+                Dim s, su, sv, suu, svv, suv As V3
+                Eval(u, v, s, su, sv, suu, svv, suv)
+                Dim r = s - p
+                Dim gu = r.Dot(su), gv = r.Dot(sv)
+                Dim a = su.Dot(su) + r.Dot(suu), b = su.Dot(sv) + r.Dot(suv), c = sv.Dot(sv) + r.Dot(svv)
+                Dim det = a * c - b * b
+                Dim du, dv As Double
+                If Math.Abs(det) > 1.0E-20 AndAlso a > 0 AndAlso c > 0 Then
+                    du = -(c * gu - b * gv) / det : dv = -(a * gv - b * gu) / det
+                Else
+                    du = If(su.Dot(su) > 0, -gu / su.Dot(su), 0) : dv = If(sv.Dot(sv) > 0, -gv / sv.Dot(sv), 0)
+                End If
+                Dim nu = Math.Max(UMin, Math.Min(UMax, u + du)), nv = Math.Max(VMin, Math.Min(VMax, v + dv))
+                Dim moved = Math.Abs(nu - u) + Math.Abs(nv - v)
+                u = nu : v = nv
+                If moved < 0.000000000001 * (1 + Math.Abs(UMax - UMin) + Math.Abs(VMax - VMin)) Then Exit For
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Points where the line p + s d meets the surface inside its face, as (u, v, s) in X, Y, Z, nearest
+        ''' to the seed first. seedU/seedV, when given, start the search (a neighbour's answer).
+        ''' </summary>
+        Public Overridable Function LineHits(p As V3, d As V3, Optional seedU As Double = Double.NaN, Optional seedV As Double = Double.NaN) As List(Of V3)
+            Dim res As New List(Of V3)
+            Dim seeds As New List(Of V3)
+            If Not Double.IsNaN(seedU) Then seeds.Add(New V3(seedU, seedV, 0))
+            Dim cu, cv As Double
+            Closest(p, cu, cv)
+            seeds.Add(New V3(cu, cv, 0))
+            Const g As Integer = 4
+            For i = 0 To g
+                For j = 0 To g
+                    seeds.Add(New V3(UMin + (UMax - UMin) * i / g, VMin + (VMax - VMin) * j / g, 0))
+                Next
+            Next
+            Dim dd = d.Unit()
+            For Each sd In seeds
+                Dim u = sd.X, v = sd.Y, s = (Point(u, v) - p).Dot(dd)
+                Dim ok = False
+                For it = 0 To 40
+                    Dim q, su, sv, a, b, c As V3
+                    Eval(u, v, q, su, sv, a, b, c)
+                    Dim f = q - (p + s * dd)
+                    If f.Length() < 0.000000001 * (1 + Math.Abs(s)) Then ok = True : Exit For
+                    ' Solve [su sv -d] x = -f.
+                    Dim m0 = su, m1 = sv, m2 = -dd
+                    Dim det = m0.Dot(m1.Cross(m2))
+                    If Math.Abs(det) < 1.0E-18 Then Exit For
+                    Dim x0 = -f.Dot(m1.Cross(m2)) / det, x1 = -m0.Dot(f.Cross(m2)) / det, x2 = -m0.Dot(m1.Cross(f)) / det
+                    u += x0 : v += x1 : s += x2
+                    If Math.Abs(u) > 1.0E+9 OrElse Math.Abs(v) > 1.0E+9 Then Exit For
+                Next
+                If ok AndAlso Contains(u, v) AndAlso Not res.Any(Function(h) Math.Abs(h.Z - s) < 0.0000001 * (1 + Math.Abs(s))) Then res.Add(New V3(u, v, s))
+                ' A seed from a neighbour that hits is taken as it is.
+                If ok AndAlso res.Count > 0 AndAlso sd.Equals(seeds(0)) AndAlso Not Double.IsNaN(seedU) Then Exit For
+            Next
+            Return res.OrderBy(Function(h) Math.Abs(h.Z)).ToList()
+        End Function
+    End Class
+
+    ''' <summary>A plane through Origin spanned by the unit X and Y: S = O + u X + v Y.</summary>
+    Public Class PlaneSurf
+        Inherits SurfaceGeom
+        Public F As Frame
+        Public Sub New(f As Frame, Optional size As Double = 1.0E+6)
+            Me.F = f
+            UMin = -size : UMax = size : VMin = -size : VMax = size
+        End Sub
+        Public Overrides ReadOnly Property Kind As String
+            Get
+                Return "PLANE"
+            End Get
+        End Property
+        Public Overrides Sub Eval(u As Double, v As Double, ByRef p As V3, ByRef su As V3, ByRef sv As V3, ByRef suu As V3, ByRef svv As V3, ByRef suv As V3)
+            p = F.Origin + u * F.X + v * F.Y : su = F.X : sv = F.Y
+            suu = New V3() : svv = New V3() : suv = New V3()
+        End Sub
+        Public Overrides Function Closest(p As V3, ByRef u As Double, ByRef v As Double) As V3
+            Dim l = F.ToLocal(p)
+            u = Math.Max(UMin, Math.Min(UMax, l.X)) : v = Math.Max(VMin, Math.Min(VMax, l.Y))
+            Return Point(u, v)
+        End Function
+        Public Overrides Function LineHits(p As V3, d As V3, Optional seedU As Double = Double.NaN, Optional seedV As Double = Double.NaN) As List(Of V3)
+            Dim res As New List(Of V3)
+            Dim dd = d.Unit(), den = dd.Dot(F.Z)
+            If Math.Abs(den) < 0.000000000001 Then Return res
+            Dim s = (F.Origin - p).Dot(F.Z) / den
+            Dim l = F.ToLocal(p + s * dd)
+            If Contains(l.X, l.Y) Then res.Add(New V3(l.X, l.Y, s))
+            Return res
+        End Function
+        Public Overrides Function Transformed(x As Xf) As SurfaceGeom
+            Return Copy(New PlaneSurf(F.Transformed(x)))
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A surface of revolution: the profile curve (in the half plane of F.X and F.Z) turned by u radians
+    ''' about the axis through F.Origin along F.Z; v is the profile's parameter. A line profile parallel
+    ''' to the axis gives a cylinder, a slanted one a cone, an arc a torus or tyre side wall.
+    ''' </summary>
+    Public Class RevolvedSurf
+        Inherits SurfaceGeom
+        Public F As Frame
+        Public Profile As CurveGeom
+        Public Sub New(f As Frame, profile As CurveGeom, Optional a0 As Double = 0, Optional a1 As Double = 2 * Math.PI)
+            Me.F = f : Me.Profile = profile
+            UMin = a0 : UMax = a1 : VMin = profile.T0 : VMax = profile.T1
+        End Sub
+        ''' <summary>Cylinder of radius r around the axis from base, height h.</summary>
+        Public Shared Function Cylinder(f As Frame, r As Double, h As Double) As RevolvedSurf
+            Return New RevolvedSurf(f, New LineGeom(f.ToAbs(New V3(r, 0, 0)), f.ToAbs(New V3(r, 0, h))))
+        End Function
+        ''' <summary>Cone from radius r0 at the base to r1 at height h.</summary>
+        Public Shared Function Cone(f As Frame, r0 As Double, r1 As Double, h As Double) As RevolvedSurf
+            Return New RevolvedSurf(f, New LineGeom(f.ToAbs(New V3(r0, 0, 0)), f.ToAbs(New V3(r1, 0, h))))
+        End Function
+        Public Overrides ReadOnly Property Kind As String
+            Get
+                Return "REVOLVED"
+            End Get
+        End Property
+        Public Overrides Sub Eval(u As Double, v As Double, ByRef p As V3, ByRef su As V3, ByRef sv As V3, ByRef suu As V3, ByRef svv As V3, ByRef suv As V3)
+            Dim c, c1, c2 As V3
+            Profile.Eval(v, c, c1, c2)
+            Dim rot = Xf.Rotation(F.Origin, F.Z, u)
+            p = rot.Apply(c)
+            Dim r = p - F.Origin
+            su = F.Z.Cross(r)
+            suu = F.Z.Cross(su)
+            sv = rot.ApplyVec(c1)
+            svv = rot.ApplyVec(c2)
+            suv = F.Z.Cross(sv)
+        End Sub
+        Public Overrides Function Closest(p As V3, ByRef u As Double, ByRef v As Double) As V3
+            Dim l = F.ToLocal(p)
+            Dim a = Math.Atan2(l.Y, l.X)
+            While a < UMin : a += 2 * Math.PI : End While
+            While a > UMin + 2 * Math.PI : a -= 2 * Math.PI : End While
+            If a > UMax Then
+                ' Outside the swept angle: the nearer end, then a 2-D search.
+                a = If(a - UMax < UMin + 2 * Math.PI - a, UMax, UMin)
+            End If
+            ' The point turned into the profile's half plane.
+            Dim rr = Math.Sqrt(l.X * l.X + l.Y * l.Y)
+            Dim q = F.ToAbs(New V3(rr, 0, l.Z))
+            Profile.Closest(q, v)
+            u = a
+            NewtonClosest(p, u, v)
+            Return Point(u, v)
+        End Function
+        Public Overrides Function Transformed(x As Xf) As SurfaceGeom
+            Return Copy(New RevolvedSurf(F.Transformed(x), Profile.Transformed(x), UMin, UMax))
+        End Function
+    End Class
+
+    ''' <summary>A curve swept along a direction: S = C(u) + v D (D a unit vector).</summary>
+    Public Class ExtrudedSurf
+        Inherits SurfaceGeom
+        Public Base As CurveGeom
+        Public D As V3
+        Public Sub New(base As CurveGeom, dir As V3, v0 As Double, v1 As Double)
+            Me.Base = base : D = dir.Unit()
+            UMin = base.T0 : UMax = base.T1 : VMin = v0 : VMax = v1
+        End Sub
+        Public Overrides ReadOnly Property Kind As String
+            Get
+                Return "EXTRUDED"
+            End Get
+        End Property
+        Public Overrides Sub Eval(u As Double, v As Double, ByRef p As V3, ByRef su As V3, ByRef sv As V3, ByRef suu As V3, ByRef svv As V3, ByRef suv As V3)
+            Dim c, c1, c2 As V3
+            Base.Eval(u, c, c1, c2)
+            p = c + v * D : su = c1 : suu = c2 : sv = D : svv = New V3() : suv = New V3()
+        End Sub
+        Public Overrides Function Closest(p As V3, ByRef u As Double, ByRef v As Double) As V3
+            ' Nearest base point seen along D, then the height.
+            Dim best = Double.MaxValue
+            Dim ts = Base.SampleParams(0, 0, 0, 16)
+            For Each t In ts
+                Dim c = Base.Point(t)
+                Dim r = p - c
+                Dim dd = (r - r.Dot(D) * D).Length()
+                If dd < best Then best = dd : u = t
+            Next
+            v = Math.Max(VMin, Math.Min(VMax, (p - Base.Point(u)).Dot(D)))
+            NewtonClosest(p, u, v)
+            Return Point(u, v)
+        End Function
+        Public Overrides Function Transformed(x As Xf) As SurfaceGeom
+            Dim nd = x.ApplyVec(D)
+            Dim sc = nd.Length()
+            Dim s = Copy(New ExtrudedSurf(Base.Transformed(x), nd, 0, 0))
+            s.VMin = VMin * sc : s.VMax = VMax * sc
+            Return s
+        End Function
+    End Class
+
+End Namespace
