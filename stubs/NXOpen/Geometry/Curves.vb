@@ -306,11 +306,13 @@ Namespace Global.NXOpen.Geom
             Return Point(t)
         End Function
         Public Overrides Function Transformed(x As Xf) As CurveGeom
-            Dim sc As Double
-            If x.IsSimilarity(sc) Then
-                Dim nf = New Frame With {.Origin = x.Apply(F.Origin), .X = x.ApplyVec(F.X).Unit(), .Y = x.ApplyVec(F.Y).Unit()}
+            ' A circle stays a circle when the map keeps its plane's axes equal and square.
+            Dim ax = x.ApplyVec(F.X), ay = x.ApplyVec(F.Y)
+            Dim lx = ax.Length(), ly = ay.Length()
+            If lx > 1.0E-12 AndAlso Math.Abs(lx - ly) <= 1.0E-9 * lx AndAlso Math.Abs(ax.Dot(ay)) <= 1.0E-9 * lx * ly Then
+                Dim nf = New Frame With {.Origin = x.Apply(F.Origin), .X = ax.Unit(), .Y = ay.Unit()}
                 nf.Z = nf.X.Cross(nf.Y)
-                Return New ArcGeom(nf, R * sc, A0, A1)
+                Return New ArcGeom(nf, R * lx, A0, A1)
             End If
             Return NurbsGeom.FromArc(Me).Transformed(x)
         End Function

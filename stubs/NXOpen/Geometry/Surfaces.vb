@@ -113,40 +113,45 @@ Namespace Global.NXOpen.Geom
         ''' </summary>
         Public Overridable Function LineHits(p As V3, d As V3, Optional seedU As Double = Double.NaN, Optional seedV As Double = Double.NaN) As List(Of V3)
             Dim res As New List(Of V3)
-            Dim seeds As New List(Of V3)
-            If Not Double.IsNaN(seedU) Then seeds.Add(New V3(seedU, seedV, 0))
+            Dim dd = d.Unit()
+            ' A neighbour's answer usually leads straight to this one.
+            If Not Double.IsNaN(seedU) Then
+                LineNewton(p, dd, seedU, seedV, res)
+                If res.Count > 0 Then Return res
+            End If
             Dim cu, cv As Double
             Closest(p, cu, cv)
-            seeds.Add(New V3(cu, cv, 0))
+            LineNewton(p, dd, cu, cv, res)
             Const g As Integer = 4
             For i = 0 To g
                 For j = 0 To g
-                    seeds.Add(New V3(UMin + (UMax - UMin) * i / g, VMin + (VMax - VMin) * j / g, 0))
+                    LineNewton(p, dd, UMin + (UMax - UMin) * i / g, VMin + (VMax - VMin) * j / g, res)
                 Next
-            Next
-            Dim dd = d.Unit()
-            For Each sd In seeds
-                Dim u = sd.X, v = sd.Y, s = (Point(u, v) - p).Dot(dd)
-                Dim ok = False
-                For it = 0 To 40
-                    Dim q, su, sv, a, b, c As V3
-                    Eval(u, v, q, su, sv, a, b, c)
-                    Dim f = q - (p + s * dd)
-                    If f.Length() < 0.000000001 * (1 + Math.Abs(s)) Then ok = True : Exit For
-                    ' Solve [su sv -d] x = -f.
-                    Dim m0 = su, m1 = sv, m2 = -dd
-                    Dim det = m0.Dot(m1.Cross(m2))
-                    If Math.Abs(det) < 1.0E-18 Then Exit For
-                    Dim x0 = -f.Dot(m1.Cross(m2)) / det, x1 = -m0.Dot(f.Cross(m2)) / det, x2 = -m0.Dot(m1.Cross(f)) / det
-                    u += x0 : v += x1 : s += x2
-                    If Math.Abs(u) > 1.0E+9 OrElse Math.Abs(v) > 1.0E+9 Then Exit For
-                Next
-                If ok AndAlso Contains(u, v) AndAlso Not res.Any(Function(h) Math.Abs(h.Z - s) < 0.0000001 * (1 + Math.Abs(s))) Then res.Add(New V3(u, v, s))
-                ' A seed from a neighbour that hits is taken as it is.
-                If ok AndAlso res.Count > 0 AndAlso sd.Equals(seeds(0)) AndAlso Not Double.IsNaN(seedU) Then Exit For
             Next
             Return res.OrderBy(Function(h) Math.Abs(h.Z)).ToList()
         End Function
+        ''' <summary>Newton on S(u, v) = p + s d from one start; a hit inside the face is added once.</summary>
+        Private Sub LineNewton(p As V3, dd As V3, u As Double, v As Double, res As List(Of V3))
+            Dim s = (Point(u, v) - p).Dot(dd)
+            For it = 0 To 40
+                Dim q, su, sv, a, b, c As V3
+                Eval(u, v, q, su, sv, a, b, c)
+                Dim f = q - (p + s * dd)
+                If f.Length() < 0.000000001 * (1 + Math.Abs(s)) Then
+                    Dim ss = s
+                    If Contains(u, v) AndAlso Not res.Any(Function(h) Math.Abs(h.Z - ss) < 0.0000001 * (1 + Math.Abs(ss))) Then res.Add(New V3(u, v, s))
+                    Return
+                End If
+                ' Solve [su sv -d] x = -f for the steps in u, v and s.
+                Dim m2 = -dd
+                Dim det = su.Dot(sv.Cross(m2))
+                If Math.Abs(det) < 1.0E-18 Then Return
+                u += -f.Dot(sv.Cross(m2)) / det
+                v += -su.Dot(f.Cross(m2)) / det
+                s += -su.Dot(sv.Cross(f)) / det
+                If Math.Abs(u) > 1.0E+9 OrElse Math.Abs(v) > 1.0E+9 Then Return
+            Next
+        End Sub
     End Class
 
     ''' <summary>A plane through Origin spanned by the unit X and Y: S = O + u X + v Y.</summary>
