@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): part preferences kept as plain state. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -9,17 +8,18 @@ Namespace Global.NXOpen.Preferences
     Partial Public Class [PartModeling]
         Inherits Global.NXOpen.TaggedObject
         Public Property [OptimizeCurve] As Boolean
-        Public Property [OptimizeCurveAngleToleranceFactor] As Double
-        Public Property [OptimizeCurveDistanceToleranceFactor] As Double
+        Public Property [OptimizeCurveAngleToleranceFactor] As Double = 1.0
+        Public Property [OptimizeCurveDistanceToleranceFactor] As Double = 1.0
     End Class
 
     Partial Public Class [PartObject]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [GetColor](Optional ByVal a0 As Global.NXOpen.Preferences.PartObject.ObjectType = Nothing) As Integer
-            Return Nothing
+        ' New objects' colour and line font (UF numbers: colour index, font 1 = solid).
+        Public Function [GetColor](ByVal type As Global.NXOpen.Preferences.PartObject.ObjectType) As Integer
+            Return 1
         End Function
-        Public Function [GetLineFont](Optional ByVal a0 As Global.NXOpen.Preferences.PartObject.ObjectType = Nothing) As Integer
-            Return Nothing
+        Public Function [GetLineFont](ByVal type As Global.NXOpen.Preferences.PartObject.ObjectType) As Integer
+            Return 1
         End Function
         Public Enum [ObjectType]
             [General] = 0

@@ -1,5 +1,6 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): NXObjectManager over the stand-in's object registry.
+' Not the real product. Get returns NXObject (the real one returns TaggedObject) because the code
+' calls .Name and .SetUserAttribute on its result.
 
 Option Strict Off
 Option Explicit On
@@ -7,8 +8,9 @@ Option Explicit On
 Namespace Global.NXOpen.Utilities
 
     Partial Public Class [NXObjectManager]
-        Public Shared Function [Get](ByVal a0 As Global.NXOpen.Tag) As Global.NXOpen.TaggedObject
-            Return Nothing
+        ''' <summary>The live object of a tag; Nothing for Tag.Null, an unknown or a deleted tag.</summary>
+        Public Shared Function [Get](ByVal objectTag As Global.NXOpen.Tag) As Global.NXOpen.NXObject
+            Return TryCast(Global.NXOpen.TaggedObject.Find(objectTag), Global.NXOpen.NXObject)
         End Function
     End Class
 

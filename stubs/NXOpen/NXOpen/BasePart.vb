@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part base class. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,6 +7,16 @@ Namespace Global.NXOpen
 
     Partial Public Class [BasePart]
         Inherits Global.NXOpen.NXObject
+
+        Public Property [FullPath] As String = ""
+
+        ''' <summary>The file name without folder and extension.</summary>
+        Public ReadOnly Property [Leaf] As String
+            Get
+                Return System.IO.Path.GetFileNameWithoutExtension(If(FullPath, ""))
+            End Get
+        End Property
+
         Private _ScRuleFactory As Global.NXOpen.ScRuleFactory
         Public Property [ScRuleFactory] As Global.NXOpen.ScRuleFactory
             Get

@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the colour ColorCollection.Find returns (chain-only name).
+' Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,8 +7,7 @@ Option Explicit On
 Namespace Global.NXOpen
 
     Partial Public Class [Find]
-        Inherits Global.NXOpen.TaggedObject
-        Public Property [GetRgb] As Global.NXOpen.NXColor.Rgb
+        Inherits Global.NXOpen.NXColor
     End Class
 
 End Namespace

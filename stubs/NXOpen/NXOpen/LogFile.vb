@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the session log file's name. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,7 +7,7 @@ Namespace Global.NXOpen
 
     Partial Public Class [LogFile]
         Inherits Global.NXOpen.TaggedObject
-        Public Property [FileName] As Object
+        Public ReadOnly Property [FileName] As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "nx_standin_" & System.Diagnostics.Process.GetCurrentProcess().Id & ".syslog")
     End Class
 
 End Namespace

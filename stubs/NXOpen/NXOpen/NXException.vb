@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the exception NX calls throw. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,6 +6,11 @@ Option Explicit On
 Namespace Global.NXOpen
 
     Partial Public Class [NXException]
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
     End Class
 
 End Namespace

@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): part cleanup on the display part. Not the real product.
+' Of the group options the stand-in deletes only groups left empty, never a group holding objects.
 
 Option Strict Off
 Option Explicit On
@@ -14,14 +14,38 @@ Namespace Global.NXOpen
         Public Property [DeleteBrokenInterpartLinks] As Boolean
         Public Property [DeleteUnusedExpressions] As Boolean
         Public Property [DeleteUnusedObjects] As Boolean
-        Public Sub [Dispose]()
-        End Sub
-        Public Function [DoCleanup]() As Integer
-            Return Nothing
-        End Function
+        Private _GroupsToDelete As DeleteGroups
+        Private GroupsToDeleteSet As Boolean
         Public Property [GroupsToDelete] As Global.NXOpen.PartCleanup.DeleteGroups
+            Get
+                Return _GroupsToDelete
+            End Get
+            Set(value As Global.NXOpen.PartCleanup.DeleteGroups)
+                _GroupsToDelete = value
+                GroupsToDeleteSet = True
+            End Set
+        End Property
         Public Property [PartsToCleanup] As Global.NXOpen.PartCleanup.CleanupParts
         Public Property [TurnOffHighlighting] As Boolean
+
+        Public Function [DoCleanup]() As Integer
+            Dim p As Part = Session.GetSession().Parts.Display
+            If p Is Nothing Then Return 0
+            For Each o As NXObject In p.Objects()
+                Dim g As Group = TryCast(o, Group)
+                If g IsNot Nothing AndAlso GroupsToDeleteSet AndAlso g.Members().Length = 0 Then
+                    p.DeleteObject(g)
+                ElseIf TurnOffHighlighting AndAlso TypeOf o Is DisplayableObject Then
+                    CType(o, DisplayableObject).Unhighlight()
+                End If
+            Next
+            Return 0
+        End Function
+
+        Public Sub [Dispose]()
+            Unregister()
+        End Sub
+
         Public Enum [CleanupParts]
             [CleanCurrentDisplay] = 0
         End Enum

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): the UF constants the code names. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -13,6 +12,8 @@ Namespace Global.NXOpen.UF
         Public Const [UF_NULLSIGN] As Integer = 0
         Public Const [UF_OBJ_ALIVE] As Integer = 3
         Public Const [UF_OBJ_BLANKED] As Integer = 1
+        Public Const [UF_OBJ_NOT_BLANKED] As Integer = 0
+        Public Const [UF_OBJ_DELETED] As Integer = 0
         Public Const [UF_OBJ_FONT_CENTERLINE] As Integer = 4
         Public Const [UF_OBJ_FONT_DASHED] As Integer = 2
         Public Const [UF_OBJ_FONT_LONG_DASHED] As Integer = 6

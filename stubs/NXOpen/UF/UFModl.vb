@@ -29,12 +29,6 @@ Namespace Global.NXOpen.UF
         End Sub
         Public Sub [AskEdgeVerts](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Double() = Nothing, Optional ByRef a2 As Double() = Nothing, Optional ByRef a3 As Integer = Nothing)
         End Sub
-        Public Sub [AskExp](Optional ByVal a0 As String = Nothing, Optional ByRef a1 As String = Nothing)
-        End Sub
-        Public Sub [AskExpTagString](Optional ByRef a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As String = Nothing)
-        End Sub
-        Public Sub [AskExpsOfPart](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Integer = Nothing, Optional ByRef a2 As Global.NXOpen.Tag() = Nothing)
-        End Sub
         Public Sub [AskFaceBody](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Global.NXOpen.Tag = Nothing)
         End Sub
         Public Sub [AskFaceEdges](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As Global.NXOpen.Tag() = Nothing)
@@ -61,19 +55,11 @@ Namespace Global.NXOpen.UF
         End Sub
         Public Sub [CreateCylinder](Optional ByVal a0 As Global.NXOpen.UF.FeatureSigns = Nothing, Optional ByRef a1 As Global.NXOpen.Tag = Nothing, Optional ByRef a2 As Double() = Nothing, Optional ByRef a3 As String = Nothing, Optional ByRef a4 As String = Nothing, Optional ByRef a5 As Double() = Nothing, Optional ByRef a6 As Global.NXOpen.Tag = Nothing)
         End Sub
-        Public Sub [CreateExp](Optional ByVal a0 As String = Nothing)
-        End Sub
         Public Sub [CreateIsocurve](Optional ByRef a0 As Global.NXOpen.Tag = Nothing, Optional ByVal a1 As Integer = Nothing, Optional ByVal a2 As Double = Nothing, Optional ByRef a3 As Double = Nothing, Optional ByRef a4 As Global.NXOpen.Tag() = Nothing, Optional ByRef a5 As Global.NXOpen.Tag = Nothing)
         End Sub
         Public Sub [DeleteBodyParms](Optional ByRef a0 As Global.NXOpen.Tag() = Nothing)
         End Sub
-        Public Sub [DeleteExp](Optional ByRef a0 As String = Nothing)
-        End Sub
         Public Sub [DeleteObjectParms](Optional ByRef a0 As Global.NXOpen.Tag() = Nothing)
-        End Sub
-        Public Sub [EditExp](Optional ByVal a0 As String = Nothing)
-        End Sub
-        Public Sub [EvalExp](Optional ByRef a0 As String = Nothing, Optional ByRef a1 As Double = Nothing)
         End Sub
         Public Sub [SetAngleTolerance](Optional ByRef a0 As Double = Nothing)
         End Sub

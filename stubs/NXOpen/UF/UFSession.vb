@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): the UF session, one per process, and its function groups.
+' Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -67,11 +67,10 @@ Namespace Global.NXOpen.UF
                 _Drf = value
             End Set
         End Property
-        Public Shared ReadOnly Property [GetUFSession] As Global.NXOpen.UF.UFSession
-            Get
-                Return Nothing
-            End Get
-        End Property
+        Private Shared ReadOnly TheUFSession As New Global.NXOpen.UF.UFSession
+        Public Shared Function [GetUFSession]() As Global.NXOpen.UF.UFSession
+            Return TheUFSession
+        End Function
         Private _Group As Global.NXOpen.UF.UFGroup
         Public Property [Group] As Global.NXOpen.UF.UFGroup
             Get

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): persistent handles of objects (kept in the part file). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,10 +6,20 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFTag]
-        Public Sub [AskHandleFromTag](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByRef a1 As String = Nothing)
+
+        Public Sub [AskHandleFromTag](ByVal objectTag As Global.NXOpen.Tag, ByRef handle As String)
+            handle = UFObj.Live(objectTag).Handle
         End Sub
-        Public Function [AskTagOfHandle](Optional ByRef a0 As String = Nothing) As Global.NXOpen.Tag
-            Return Nothing
+
+        ''' <summary>The live object of a handle in an open part, Tag.Null when there is none.</summary>
+        Public Function [AskTagOfHandle](ByVal handle As String) As Global.NXOpen.Tag
+            For Each p As Global.NXOpen.Part In Global.NXOpen.Session.GetSession().Parts.ToArray()
+                If p.Handle = handle Then Return p.Tag
+                For Each o As Global.NXOpen.NXObject In p.Objects()
+                    If o.Handle = handle Then Return o.Tag
+                Next
+            Next
+            Return Global.NXOpen.Tag.Null
         End Function
     End Class
 
