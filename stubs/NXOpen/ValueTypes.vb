@@ -20,11 +20,5 @@ Namespace Global.NXOpen
         Inherits System.Exception
     End Class
 
-    Partial Public Class NXMatrix
-        Public Property Element As Matrix3x3
-        Public Shared Widening Operator CType(ByVal m As NXMatrix) As Matrix3x3
-            Return m.Element
-        End Operator
-    End Class
 
 End Namespace

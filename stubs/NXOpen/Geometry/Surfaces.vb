@@ -293,3 +293,49 @@ Namespace Global.NXOpen.Geom
     End Class
 
 End Namespace
+
+Namespace Global.NXOpen.Geom
+    Public Module Iso
+        ''' <summary>
+        ''' The curve of the surface where u (uConst) or v is held at value, over the face's box; Nothing when it
+        ''' shrinks to a point.
+        ''' </summary>
+        Public Function IsoCurve(s As SurfaceGeom, uConst As Boolean, value As Double) As CurveGeom
+            If TypeOf s Is PlaneSurf Then
+                Dim f = DirectCast(s, PlaneSurf).F
+                If uConst Then Return New LineGeom(s.Point(value, s.VMin), s.Point(value, s.VMax))
+                Return New LineGeom(s.Point(s.UMin, value), s.Point(s.UMax, value))
+            ElseIf TypeOf s Is RevolvedSurf Then
+                Dim r = DirectCast(s, RevolvedSurf)
+                If uConst Then Return r.Profile.Piece(s.VMin, s.VMax).Transformed(Xf.Rotation(r.F.Origin, r.F.Z, value))
+                Dim p = r.Profile.Point(value)
+                Dim c = r.F.Origin + (p - r.F.Origin).Dot(r.F.Z) * r.F.Z
+                Dim rad = p.Dist(c)
+                If rad < 0.000000001 Then Return Nothing
+                Dim x = (p - c).Unit()
+                Return New ArcGeom(New Frame(c, x, r.F.Z.Cross(x)), rad, s.UMin, s.UMax)
+            Else
+                Dim e = DirectCast(s, ExtrudedSurf)
+                If uConst Then Return New LineGeom(s.Point(value, s.VMin), s.Point(value, s.VMax))
+                Return e.Base.Piece(s.UMin, s.UMax).Transformed(Xf.Translation(value * e.D))
+            End If
+        End Function
+
+        ''' <summary>The sides of the face's box as curves (closed directions and points left out).</summary>
+        Public Function BoxEdges(s As SurfaceGeom) As List(Of CurveGeom)
+            Dim res As New List(Of CurveGeom)
+            Dim closedU = TypeOf s Is RevolvedSurf AndAlso s.UMax - s.UMin >= 2 * Math.PI - 0.000000001
+            For Each v In {s.VMin, s.VMax}
+                Dim c = IsoCurve(s, False, v)
+                If c IsNot Nothing AndAlso c.TotalLength() > 0.000000001 Then res.Add(c)
+            Next
+            If Not closedU Then
+                For Each u In {s.UMin, s.UMax}
+                    Dim c = IsoCurve(s, True, u)
+                    If c IsNot Nothing AndAlso c.TotalLength() > 0.000000001 Then res.Add(c)
+                Next
+            End If
+            Return res
+        End Function
+    End Module
+End Namespace

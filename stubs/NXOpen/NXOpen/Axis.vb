@@ -1,13 +1,35 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): an axis smart object: an origin and a direction. Not the real product.
 
 Option Strict Off
 Option Explicit On
+
+Imports NXOpen.Geom
 
 Namespace Global.NXOpen
 
     Partial Public Class [Axis]
         Inherits Global.NXOpen.SmartObject
+
+        Public Property Origin As Point3d
+        Public Property Direction As Vector3d
+
+        Protected Friend Overrides Function TransformBy(ByVal x As Xf) As Boolean
+            Origin = P3(x.Apply(ToV3(Origin)))
+            Dim d = x.ApplyVec(ToV3(Direction))
+            Direction = New Vector3d(d.X, d.Y, d.Z)
+            Return True
+        End Function
+
+        Protected Friend Overrides Sub WriteGeometry(ByVal w As PartTextWriter)
+            w.WriteLine("axis", ToV3(Origin).ToArr(), ToV3(Direction).ToArr())
+        End Sub
+
+        Protected Friend Overrides Function ReadGeometry(ByVal key As String, ByVal values As String(), ByVal r As PartTextReader) As Boolean
+            If key <> "axis" Then Return False
+            Dim d = PartText.Numbers(values, 0, 6)
+            Origin = New Point3d(d(0), d(1), d(2)) : Direction = New Vector3d(d(3), d(4), d(5))
+            Return True
+        End Function
     End Class
 
 End Namespace

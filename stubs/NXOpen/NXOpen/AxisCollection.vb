@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part's axes. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,8 +7,10 @@ Namespace Global.NXOpen
 
     Partial Public Class [AxisCollection]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateAxis](Optional ByRef a0 As Global.NXOpen.Point = Nothing, Optional ByRef a1 As Global.NXOpen.Direction = Nothing, Optional ByVal a2 As Global.NXOpen.SmartObject.UpdateOption = Nothing) As Global.NXOpen.Axis
-            Return Nothing
+        Public Function [CreateAxis](ByVal point As Global.NXOpen.Point, ByVal direction As Global.NXOpen.Direction, ByVal update As Global.NXOpen.SmartObject.UpdateOption) As Global.NXOpen.Axis
+            Dim a As New Axis With {.Origin = If(point Is Nothing, direction.Origin, point.Coordinates), .Direction = direction.Vector}
+            Global.NXOpen.Geom.PartFor(OwnerPart).AddObject(a)
+            Return a
         End Function
     End Class
 

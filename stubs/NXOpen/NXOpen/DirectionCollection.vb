@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part's directions. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,8 +7,18 @@ Namespace Global.NXOpen
 
     Partial Public Class [DirectionCollection]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateDirection](ByRef a0 As Object, ByRef a1 As Object, Optional ByVal a2 As Global.NXOpen.SmartObject.UpdateOption = Nothing) As Global.NXOpen.Direction
-            Return Nothing
+        Public Function [CreateDirection](ByVal origin As Global.NXOpen.Point3d, ByVal vector As Global.NXOpen.Vector3d, Optional ByVal update As Global.NXOpen.SmartObject.UpdateOption = SmartObject.UpdateOption.WithinModeling) As Global.NXOpen.Direction
+            Dim d As New Direction With {.Origin = origin, .Vector = vector}
+            Global.NXOpen.Geom.PartFor(OwnerPart).AddObject(d)
+            Return d
+        End Function
+        Public Function [CreateDirection](ByVal origin As Global.NXOpen.Point, ByVal vector As Global.NXOpen.Vector3d, Optional ByVal update As Global.NXOpen.SmartObject.UpdateOption = SmartObject.UpdateOption.WithinModeling) As Global.NXOpen.Direction
+            Return CreateDirection(origin.Coordinates, vector, update)
+        End Function
+        ''' <summary>The direction from one point to another.</summary>
+        Public Function [CreateDirection](ByVal startPoint As Global.NXOpen.Point, ByVal endPoint As Global.NXOpen.Point, ByVal update As Global.NXOpen.SmartObject.UpdateOption) As Global.NXOpen.Direction
+            Dim a = startPoint.Coordinates, b = endPoint.Coordinates
+            Return CreateDirection(a, New Vector3d(b.X - a.X, b.Y - a.Y, b.Z - a.Z), update)
         End Function
     End Class
 

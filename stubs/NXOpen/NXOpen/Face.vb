@@ -1,23 +1,63 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): a face of a body (UF_solid_type, face subtype): its surface, edges and body. Not the real product.
 
 Option Strict Off
 Option Explicit On
+
+Imports NXOpen.Geom
 
 Namespace Global.NXOpen
 
     Partial Public Class [Face]
         Inherits Global.NXOpen.DisplayableObject
-        Private _GetBody As Global.NXOpen.NXObject
-        Public Property [GetBody] As Global.NXOpen.NXObject
+
+        ''' <summary>Stand-in only: the face's surface (its uv box and boundary loops bound the face).</summary>
+        Public Property Surf As SurfaceGeom
+        ''' <summary>Stand-in only: the face's edges and body.</summary>
+        Public Property EdgeTags As New List(Of Tag)
+        Public Property BodyTag As Tag
+
+        Public Function GetBody() As Body
+            Return TryCast(TaggedObject.Find(BodyTag), Body)
+        End Function
+        Public Function GetEdges() As Edge()
+            Return EdgeTags.Select(Function(t) TryCast(TaggedObject.Find(t), Edge)).Where(Function(e) e IsNot Nothing).ToArray()
+        End Function
+
+        Protected Friend Overrides ReadOnly Property UFType As Integer
             Get
-                If _GetBody Is Nothing Then _GetBody = New Global.NXOpen.NXObject()
-                Return _GetBody
+                Return Global.NXOpen.UF.UFConstants.UF_solid_type
             End Get
-            Set(value As Global.NXOpen.NXObject)
-                _GetBody = value
-            End Set
         End Property
+        Protected Friend Overrides ReadOnly Property UFSubtype As Integer
+            Get
+                Return 2
+            End Get
+        End Property
+
+        Protected Friend Overrides Function TransformBy(ByVal x As Xf) As Boolean
+            Surf = Surf.Transformed(x)
+            Return True
+        End Function
+
+        Protected Friend Overrides Sub WriteGeometry(ByVal w As PartTextWriter)
+            w.WriteLine("surface", GeomText.SurfaceTokens(Surf))
+            For Each l In Surf.Loops
+                w.WriteLine("loop", GeomText.LoopTokens(l))
+            Next
+            w.WriteLine("faceedges", EdgeTags.ToArray())
+            w.WriteLine("facebody", BodyTag)
+        End Sub
+
+        Protected Friend Overrides Function ReadGeometry(ByVal key As String, ByVal values As String(), ByVal r As PartTextReader) As Boolean
+            Select Case key
+                Case "surface" : Surf = GeomText.ReadSurface(values)
+                Case "loop" : Surf.Loops.Add(GeomText.ReadLoop(values))
+                Case "faceedges" : EdgeTags = values.Select(Function(v) r.ToTag(v)).ToList()
+                Case "facebody" : BodyTag = r.ToTag(values(0))
+                Case Else : Return False
+            End Select
+            Return True
+        End Function
     End Class
 
 End Namespace

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): a straight line (UF_line_type); its geometry is a Geom.LineGeom. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,6 +7,17 @@ Namespace Global.NXOpen
 
     Partial Public Class [Line]
         Inherits Global.NXOpen.Curve
+
+        Public ReadOnly Property StartPoint As Point3d
+            Get
+                Return Global.NXOpen.Geom.P3(Geom.StartPoint)
+            End Get
+        End Property
+        Public ReadOnly Property EndPoint As Point3d
+            Get
+                Return Global.NXOpen.Geom.P3(Geom.EndPoint)
+            End Get
+        End Property
     End Class
 
 End Namespace

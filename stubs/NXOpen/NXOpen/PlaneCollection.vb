@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part's planes. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,8 +7,10 @@ Namespace Global.NXOpen
 
     Partial Public Class [PlaneCollection]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [CreatePlane](Optional ByRef a0 As Global.NXOpen.Point3d = Nothing, Optional ByRef a1 As Global.NXOpen.Vector3d = Nothing, Optional ByVal a2 As Global.NXOpen.SmartObject.UpdateOption = Nothing) As Global.NXOpen.Plane
-            Return Nothing
+        Public Function [CreatePlane](ByVal origin As Global.NXOpen.Point3d, ByVal normal As Global.NXOpen.Vector3d, ByVal update As Global.NXOpen.SmartObject.UpdateOption) As Global.NXOpen.Plane
+            Dim p As New Plane With {.Origin = origin, .Normal = normal, .UpdateOption = update}
+            Global.NXOpen.Geom.PartFor(OwnerPart).AddObject(p)
+            Return p
         End Function
     End Class
 

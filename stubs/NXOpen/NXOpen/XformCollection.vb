@@ -1,15 +1,18 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part's xforms. Not the real product.
 
 Option Strict Off
 Option Explicit On
+
+Imports NXOpen.Geom
 
 Namespace Global.NXOpen
 
     Partial Public Class [XformCollection]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateXform](Optional ByRef a0 As Global.NXOpen.Point3d = Nothing, Optional ByRef a1 As Global.NXOpen.Vector3d = Nothing, Optional ByRef a2 As Global.NXOpen.Vector3d = Nothing, Optional ByVal a3 As Global.NXOpen.SmartObject.UpdateOption = Nothing, Optional ByVal a4 As Double = Nothing) As Global.NXOpen.Xform
-            Return Nothing
+        Public Function [CreateXform](ByVal origin As Global.NXOpen.Point3d, ByVal xDirection As Global.NXOpen.Vector3d, ByVal yDirection As Global.NXOpen.Vector3d, ByVal update As Global.NXOpen.SmartObject.UpdateOption, ByVal scale As Double) As Global.NXOpen.Xform
+            Dim x As New Xform With {.Frame = New Frame(ToV3(origin), ToV3(xDirection), ToV3(yDirection)), .Scale = scale}
+            PartFor(OwnerPart).AddObject(x)
+            Return x
         End Function
     End Class
 
