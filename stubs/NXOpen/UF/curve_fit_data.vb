@@ -1,4 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
+' Stand-in for Siemens NX (NXOpen .NET API): the curve-fit settings of UF_CURVE_proj1 (method, maximum degree and segments).
 ' Not the real product: a plain replacement so the plug-in can be built and run without the host.
 
 Option Strict Off
@@ -6,10 +6,10 @@ Option Explicit On
 
 Namespace Global.NXOpen.UF
 
-    Partial Public Class [curve_fit_data]
-        Public Property [curve_fit_method] As Integer
-        Public Property [maximum_degree] As Integer
-        Public Property [maximum_segments] As Integer
-    End Class
+    Partial Public Structure [curve_fit_data]
+        Public [curve_fit_method] As Integer
+        Public [maximum_degree] As Integer
+        Public [maximum_segments] As Integer
+    End Structure
 
 End Namespace
