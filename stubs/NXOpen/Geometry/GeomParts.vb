@@ -46,6 +46,21 @@ Namespace Global.NXOpen.Geom
             Return New Spline With {.Geom = g}
         End Function
 
+        ''' <summary>A copy of an object in the same part: its common lines (name, display, attributes) and geometry, under a new tag.</summary>
+        Public Function CopyObject(o As NXObject) As NXObject
+            Dim sw As New IO.StringWriter(Globalization.CultureInfo.InvariantCulture)
+            Dim w As New PartTextWriter(sw)
+            o.WriteCommon(w)
+            o.WriteGeometry(w)
+            Dim c = PartText.CreateObject(PartText.TypeName(o))
+            Dim p = If(TryCast(o.OwningPart, Part), WorkPart())
+            p.AddObject(c)
+            Dim lines = sw.ToString().Split({ControlChars.CrLf, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).
+                Select(Function(l) l.Split(" "c)).Where(Function(l) l(0) <> "handle").ToList()
+            PartText.ApplyLines(c, lines, New PartTextReader())
+            Return c
+        End Function
+
         Public Function P3(p As V3) As Point3d
             Return New Point3d(p.X, p.Y, p.Z)
         End Function
