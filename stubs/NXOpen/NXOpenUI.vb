@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpenUI): parenting a form to NX's main window is a plain no-op here.
+' Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,7 +7,7 @@ Option Explicit On
 Namespace Global.NXOpenUI
 
     Partial Public Class [FormUtilities]
-        Public Shared Sub [ReparentForm](Optional ByVal a0 As Global.System.Windows.Forms.Form = Nothing)
+        Public Shared Sub [ReparentForm](ByVal form As Global.System.Windows.Forms.Form)
         End Sub
     End Class
 

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): selection preferences, kept as plain state. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,19 +7,20 @@ Namespace Global.NXOpen.Display
 
     Partial Public Class [SelPref]
         Inherits Global.NXOpen.TaggedObject
-        Private _CreateSelPref As Global.NXOpen.Display.SelPref
-        Public Property [CreateSelPref] As Global.NXOpen.Display.SelPref
+
+        ''' <summary>The chaining tolerance.</summary>
+        Public Property [Tolerance] As Double = 0.0254
+
+        ''' <summary>A copy of the preferences, to be read and destroyed.</summary>
+        Public ReadOnly Property [CreateSelPref] As Global.NXOpen.Display.SelPref
             Get
-                If _CreateSelPref Is Nothing Then _CreateSelPref = New Global.NXOpen.Display.SelPref()
-                Return _CreateSelPref
+                Return New Global.NXOpen.Display.SelPref With {.Tolerance = Tolerance}
             End Get
-            Set(value As Global.NXOpen.Display.SelPref)
-                _CreateSelPref = value
-            End Set
         End Property
+
         Public Sub [Destroy]()
+            Unregister()
         End Sub
-        Public Property [Tolerance] As Double
     End Class
 
 End Namespace

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part's font table. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,8 +7,13 @@ Namespace Global.NXOpen
 
     Partial Public Class [FontCollection]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [AddFont](Optional ByVal a0 As String = Nothing, Optional ByVal a1 As Global.NXOpen.FontCollection.Type = Nothing) As Integer
-            Return Nothing
+        Private ReadOnly Fonts As New List(Of String)
+
+        ''' <summary>The font's index in the part (1-based), adding it when it is new.</summary>
+        Public Function [AddFont](ByVal name As String, ByVal type As Global.NXOpen.FontCollection.Type) As Integer
+            Dim i As Integer = Fonts.FindIndex(Function(f) String.Equals(f, name, StringComparison.OrdinalIgnoreCase))
+            If i < 0 Then Fonts.Add(name) : i = Fonts.Count - 1
+            Return i + 1
         End Function
         Public Enum [Type]
             [Standard] = 0

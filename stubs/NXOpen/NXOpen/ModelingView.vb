@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): a modeling view, kept as plain state. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,11 +7,13 @@ Namespace Global.NXOpen
 
     Partial Public Class [ModelingView]
         Inherits Global.NXOpen.View
-        Public Sub [ChangePerspective](Optional ByVal a0 As Boolean = Nothing)
+        Public Sub [ChangePerspective](ByVal perspective As Boolean)
+            Me.Perspective = perspective
         End Sub
         Public Sub [Fit]()
         End Sub
-        Public Sub [Orient](Optional ByRef a0 As Global.NXOpen.Matrix3x3 = Nothing)
+        Public Sub [Orient](ByVal matrix As Global.NXOpen.Matrix3x3)
+            Me.Matrix = matrix
         End Sub
     End Class
 

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the part's modeling views (its work view). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -9,14 +8,15 @@ Namespace Global.NXOpen
     Partial Public Class [ModelingViewCollection]
         Inherits Global.NXOpen.TaggedObject
         Private _WorkView As Global.NXOpen.ModelingView
-        Public Property [WorkView] As Global.NXOpen.ModelingView
+        Public ReadOnly Property [WorkView] As Global.NXOpen.ModelingView
             Get
-                If _WorkView Is Nothing Then _WorkView = New Global.NXOpen.ModelingView()
+                If _WorkView Is Nothing Then
+                    _WorkView = New Global.NXOpen.ModelingView()
+                    _WorkView.SetName("TFR-TRI")
+                    _WorkView.SetOwningPart(OwnerPart)
+                End If
                 Return _WorkView
             End Get
-            Set(value As Global.NXOpen.ModelingView)
-                _WorkView = value
-            End Set
         End Property
     End Class
 

@@ -1,13 +1,18 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): NX's message box, shown as a plain message box. Not the real product.
 
 Option Strict Off
 Option Explicit On
 
+Imports System.Windows.Forms
+
 Namespace Global.NXOpen
 
     Partial Public Class [NXMessageBox]
-        Public Sub [Show](Optional ByVal a0 As String = Nothing, Optional ByVal a1 As Global.NXOpen.NXMessageBox.DialogType = Nothing, Optional ByVal a2 As String = Nothing)
+        Public Sub [Show](ByVal title As String, ByVal type As Global.NXOpen.NXMessageBox.DialogType, ByVal message As String)
+            Dim icon As MessageBoxIcon = MessageBoxIcon.Information
+            If type = DialogType.Error Then icon = MessageBoxIcon.Error
+            If type = DialogType.Warning Then icon = MessageBoxIcon.Warning
+            MessageBox.Show(message, title, MessageBoxButtons.OK, icon)
         End Sub
         Public Enum [DialogType]
             [Error] = 0

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): string attributes through the object's attribute store. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,7 +6,9 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFAttr]
-        Public Sub [SetStringUserAttribute](Optional ByRef a0 As Global.NXOpen.Tag = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As Integer = Nothing, Optional ByRef a3 As String = Nothing, Optional ByVal a4 As Boolean = Nothing)
+        Public Sub [SetStringUserAttribute](ByVal objectTag As Global.NXOpen.Tag, ByVal title As String, ByVal index As Integer, ByVal value As String, ByVal updateNow As Boolean)
+            Dim info As New Global.NXOpen.NXObject.AttributeInformation With {.Title = title, .Type = Global.NXOpen.NXObject.AttributeType.String, .StringValue = value}
+            UFObj.Live(objectTag).SetUserAttribute(info, Global.NXOpen.Update.Option.Now)
         End Sub
     End Class
 

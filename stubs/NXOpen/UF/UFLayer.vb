@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): layer states of the work part (UF_LAYER_* numbers, see LayerManager).
+' Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,11 +7,23 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFLayer]
-        Public Sub [AskStatus](Optional ByRef a0 As Integer = Nothing, Optional ByRef a1 As Integer = Nothing)
+        Private Shared Function Layers() As Global.NXOpen.Layer.LayerManager
+            Dim p As Global.NXOpen.Part = Global.NXOpen.Session.GetSession().Parts.Work
+            If p Is Nothing Then Throw New Global.NXOpen.NXException("没有工作部件")
+            Return p.Layers
+        End Function
+
+        Public Sub [AskStatus](ByVal layer As Integer, ByRef status As Integer)
+            If layer < 1 OrElse layer > 256 Then Throw New Global.NXOpen.NXException("图层号无效: " & layer)
+            status = Layers().GetState(layer)
         End Sub
-        Public Sub [AskWorkLayer](Optional ByRef a0 As Integer = Nothing)
+
+        Public Sub [SetStatus](ByVal layer As Integer, ByVal status As Integer)
+            Layers().SetState(layer, status)
         End Sub
-        Public Sub [SetStatus](Optional ByRef a0 As Integer = Nothing, Optional ByVal a1 As Integer = Nothing)
+
+        Public Sub [AskWorkLayer](ByRef layer As Integer)
+            layer = Layers().WorkLayer
         End Sub
     End Class
 

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): part queries on the session's parts. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,12 +7,20 @@ Namespace Global.NXOpen.UF
 
     Partial Public Class [UFPart]
         Public Function [AskDisplayPart]() As Global.NXOpen.Tag
-            Return Nothing
+            Dim p As Global.NXOpen.Part = Global.NXOpen.Session.GetSession().Parts.Display
+            Return If(p Is Nothing, Global.NXOpen.Tag.Null, p.Tag)
         End Function
+
         Public Function [AskNumParts]() As Integer
-            Return Nothing
+            Return Global.NXOpen.Session.GetSession().Parts.ToArray().Length
         End Function
-        Public Sub [Cleanup](Optional ByVal a0 As Integer = Nothing)
+
+        ''' <summary>Part cleanup (UF_PART_cleanup): as PartCleanup with highlight turned off.</summary>
+        Public Sub [Cleanup](ByVal options As Integer)
+            Dim c As Global.NXOpen.PartCleanup = Global.NXOpen.Session.GetSession().NewPartCleanup
+            c.TurnOffHighlighting = True
+            c.DoCleanup()
+            c.Dispose()
         End Sub
     End Class
 

@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): the current application module (see Session.ApplicationModule).
+' Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,7 +7,8 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFUf]
-        Public Sub [AskApplicationModule](Optional ByRef a0 As Integer = Nothing)
+        Public Sub [AskApplicationModule](ByRef applicationModule As Integer)
+            applicationModule = Global.NXOpen.Session.GetSession().ApplicationModule
         End Sub
     End Class
 

@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): the operation navigator, kept as plain state (its view and selected
+' nodes). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,13 +7,21 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFUiOnt]
-        Public Sub [AskSelectedNodes](Optional ByRef a0 As Integer = Nothing, Optional ByRef a1 As Global.NXOpen.Tag() = Nothing)
+        Private CurrentView As TreeMode = TreeMode.ProgramOrder
+        ''' <summary>Stand-in only: the nodes selected in the navigator (the CAM stand-in or a try sets them).</summary>
+        Public Property SelectedNodes As Global.NXOpen.Tag() = New Global.NXOpen.Tag() {}
+
+        Public Sub [AskSelectedNodes](ByRef count As Integer, ByRef nodes As Global.NXOpen.Tag())
+            nodes = SelectedNodes.Where(Function(t) Global.NXOpen.Utilities.NXObjectManager.Get(t) IsNot Nothing).ToArray()
+            count = nodes.Length
         End Sub
-        Public Sub [AskView](Optional ByRef a0 As Global.NXOpen.UF.UFUiOnt.TreeMode = Nothing)
+        Public Sub [AskView](ByRef view As TreeMode)
+            view = CurrentView
+        End Sub
+        Public Sub [SwitchView](ByVal view As TreeMode)
+            CurrentView = view
         End Sub
         Public Sub [Refresh]()
-        End Sub
-        Public Sub [SwitchView](ByVal a0 As Global.NXOpen.UF.UFUiOnt.TreeMode)
         End Sub
         Public Enum [TreeMode]
             [Geometry] = 0
