@@ -11,7 +11,9 @@ Namespace Global.NXOpen
         Private Shared Function Candidates(ByVal masks As MaskTriple()) As NXObject()
             Dim p As Part = Session.GetSession().Parts.Work
             If p Is Nothing Then Return New NXObject() {}
+            ' Shown and selectable: not blanked, on the work layer or an active (selectable) layer.
             Return p.Objects().Where(Function(o) TypeOf o Is DisplayableObject AndAlso Not CType(o, DisplayableObject).IsBlanked AndAlso
+                                         p.Layers.GetState(CType(o, DisplayableObject).Layer) <= Layer.LayerManager.ActiveState AndAlso
                                          (masks Is Nothing OrElse masks.Length = 0 OrElse masks.Any(Function(m) o.FitsMask(m)))).ToArray()
         End Function
 
