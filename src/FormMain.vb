@@ -204,7 +204,7 @@ Partial Public Class FormMain
         SplitTotal_Fill()
     End Sub
 
-    Private Function LicenseIsOk() As Boolean
+    Friend Function LicenseIsOk() As Boolean
         Dim tempstring As String = ""
         Dim rString As String
 
