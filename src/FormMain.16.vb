@@ -22,12 +22,12 @@ Partial Public Class FormMain
                 Exit Sub
             End If
         End If
-        TxtOriPath = Me.SourceFilePathName
+        TxtOriPath = SourceFilePathName
 
         ModelBlock = 0
-        ReadSourceFile(Me.SourceFilePathName)
+        ReadSourceFile(SourceFilePathName)
 
-        TheMainSourcePath = Me.SourceFilePathName
+        TheMainSourcePath = SourceFilePathName
 
         Call SetShowPartMothed()
         If ModelBlock = 1 Then
@@ -91,14 +91,14 @@ Partial Public Class FormMain
             Me.Visible = False
             If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 SourceFilePathName = OpenFileDialog1.FileName
-                SourceFileName = System.IO.Path.GetFileName(Me.SourceFilePathName)
+                SourceFileName = System.IO.Path.GetFileName(SourceFilePathName)
 
-                TxtOriPath = System.IO.Path.GetDirectoryName(Me.SourceFilePathName)
+                TxtOriPath = System.IO.Path.GetDirectoryName(SourceFilePathName)
 
                 SourceFileOnlyPath = TxtOriPath
-                ReadSourceFile(Me.SourceFilePathName)
+                ReadSourceFile(SourceFilePathName)
 
-                TheMainSourcePath = Me.SourceFilePathName
+                TheMainSourcePath = SourceFilePathName
 
             End If
 

@@ -316,6 +316,7 @@ Partial Module Module_CreatCurve
     End Sub
 
     Public Sub CreateVirtualArc(ByVal sPt_Wcs() As Double, ByVal mPt_Wcs() As Double, ByVal ePt_Wcs() As Double)
+        If HzkOutlineToCreate Then CreateHzkOutlineArc(sPt_Wcs, mPt_Wcs, ePt_Wcs) : Exit Sub
         Dim ArcCenPt(2) As Double
         ' GetArcRadiusAndCenPt leaves the centre's Z untouched, so it is preset here to the middle
         ' point's Z.
@@ -370,6 +371,7 @@ Partial Module Module_CreatCurve
     End Sub
 
     Public Sub CreateVirtualLine(ByVal sPt_Wcs() As Double, ByVal ePt_Wcs() As Double)
+        If HzkOutlineToCreate Then CreateHzkOutlineLine(sPt_Wcs, ePt_Wcs) : Exit Sub
         ' No copy is made here: the caller's own arrays are passed to MapWCS_to_ACS.
         Comput.MapWCS_to_ACS(sPt_Wcs)
         Comput.MapWCS_to_ACS(ePt_Wcs)
