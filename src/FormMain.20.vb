@@ -190,9 +190,9 @@ Partial Public Class FormMain
             ufSess.Obj.AskTypeAndSubtype(TheTag, Tobjtype, Tobjsubtype)     '后面的Tobjsubtype不用检测，已经确保是组了
             If Tobjtype = UFConstants.UF_group_type Then
                 Thegroup = NXObjectManager.Get(TheTag)
-                ' Only groups that carry the ArcTextGroupMarkerKey string attribute count as text
+                ' Only groups that carry the group marker string attribute that the drawing sets count as text
                 ' blocks.
-                If Thegroup.HasUserAttribute("ArcTextGroupMarkerKey", NXObject.AttributeType.String, -1) Then     '检查组标志，如果不是相应的组，就退出
+                If Thegroup.HasUserAttribute(ArcTextGroupMarkerTitle, NXObject.AttributeType.String, -1) Then     '检查组标志，如果不是相应的组，就退出
                     TheGroupCount = TheGroupCount + 1
                     If TheGroupCount > UG_Curve.TheIniPtIndexBoundary Then
                         ReDim Preserve TheGroupTagArray(TheGroupCount)
@@ -212,7 +212,7 @@ Partial Public Class FormMain
         For CountAllText = 0 To TheGroupCount
             SaveFileResult = 0
             Thegroup = NXObjectManager.Get(TheGroupTagArray(CountAllText))
-            If Thegroup.HasUserAttribute("ArcTextGroupMarkerKey", NXObject.AttributeType.String, -1) Then     '检查组标志，如果不是相应的组，就退出
+            If Thegroup.HasUserAttribute(ArcTextGroupMarkerTitle, NXObject.AttributeType.String, -1) Then     '检查组标志，如果不是相应的组，就退出
                 ThisState = False
                 GetArcTextInformationAndOpenIt(True, True, True, Thegroup, SaveFileResult, ThisState)    '重新读取源，并保存
                 ' A file is written only when the call leaves ThisState False. The name is

@@ -91,23 +91,23 @@ Partial Public Class FormMain
                 End If
 
                 If NowRTBox_Text_06 <> "" Then
-                    RtBox5.SaveFile(gate.TheLinkSourceFileName & "6", RichTextBoxStreamType.RichText)
+                    RtBox6.SaveFile(gate.TheLinkSourceFileName & "6", RichTextBoxStreamType.RichText)
                 End If
 
                 If NowRTBox_Text_07 <> "" Then
-                    RtBox5.SaveFile(gate.TheLinkSourceFileName & "7", RichTextBoxStreamType.RichText)
+                    RtBox7.SaveFile(gate.TheLinkSourceFileName & "7", RichTextBoxStreamType.RichText)
                 End If
 
                 If NowRTBox_Text_08 <> "" Then
-                    RtBox5.SaveFile(gate.TheLinkSourceFileName & "8", RichTextBoxStreamType.RichText)
+                    RtBox8.SaveFile(gate.TheLinkSourceFileName & "8", RichTextBoxStreamType.RichText)
                 End If
 
                 If NowRTBox_Text_09 <> "" Then
-                    RtBox5.SaveFile(gate.TheLinkSourceFileName & "9", RichTextBoxStreamType.RichText)
+                    RtBox9.SaveFile(gate.TheLinkSourceFileName & "9", RichTextBoxStreamType.RichText)
                 End If
 
                 If NowRTBox_Text_10 <> "" Then
-                    RtBox5.SaveFile(gate.TheLinkSourceFileName & "10", RichTextBoxStreamType.RichText)
+                    RtBox10.SaveFile(gate.TheLinkSourceFileName & "10", RichTextBoxStreamType.RichText)
                 End If
 
 
