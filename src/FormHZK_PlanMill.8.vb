@@ -35,6 +35,7 @@ Partial Public Class FormHZK_PlanMill
             RdbToolDiaPercent.Checked = True
             Mill_K_Type_VerLevel = False
             RdbCircleDia.Checked = False
+            CheckBoxPreDrill.Checked = False
             Dim OneLineText As String
             ' An empty file skips the loop. Only the defaults above and the LocalBottomStock
             ' update then apply.
@@ -224,9 +225,6 @@ Partial Public Class FormHZK_PlanMill
                 If OneLineText.StartsWith("TextBoxMillMinDistB_C/") Then TextBoxMillMinDistB_C.Text = OneLineText.Replace("TextBoxMillMinDistB_C/", "")
                 If OneLineText.StartsWith("TextBoxMillMinDistB_F1/") Then TextBoxMillMinDistB_F1.Text = OneLineText.Replace("TextBoxMillMinDistB_F1/", "")
                 If OneLineText.StartsWith("TextBoxMillMinDistB_F2/") Then TextBoxMillMinDistB_F2.Text = OneLineText.Replace("TextBoxMillMinDistB_F2/", "")
-                ' This runs on every line, before the CheckBoxPreDrill check, so the pre-drill box
-                ' is reset each time a line is read.
-                CheckBoxPreDrill.Checked = False
                 If OneLineText.StartsWith("CheckBoxPreDrill/") Then CheckBoxPreDrill.Checked = OneLineText.ToLower().Contains("true")
                 ' Rdb_PreDrillDef is forced to the opposite of Rdb_PreDrillCen so exactly one
                 ' stays checked.
