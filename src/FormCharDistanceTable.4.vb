@@ -426,6 +426,7 @@ Partial Public Class FormCharDistanceTable
                 ' Each entry holds the index of the last character, so it is -1 for an empty line.
                 ' For example, "ABC" gives 2.
                 LocalLineCharIndex(It) = LocalStrLine(It).Length - 1
+                If LocalStrLine(It).Contains("  ") Then ThisSrLineHasTwoSpace &= LocalStrLine(It) & vbCrLf
             Next
 
             ' The vertical range covers one step per line. For example, 5 lines give 0 to 4.
