@@ -148,7 +148,6 @@ Partial Public Class FormManuFill3DCreate
         Me.Visible = False
         Try
             If SelectSingleObj("选择实体文字对话框", "选择要删除的实体文字", True, GroupMask, SelObj) = Selection.Response.ObjectSelected Then
-                Call CloseObjHilight()
                 Dim ObjType, ObjSubtype As Integer
                 ufSess.Obj.AskTypeAndSubtype(SelObj.Tag, ObjType, ObjSubtype)
                 If ObjType = UFConstants.UF_group_type Then
