@@ -1619,7 +1619,7 @@ Partial Public Class FormMain
     ''' <summary>
     ''' 零点位置视图: the work view looks down the absolute Z axis.
     ''' </summary>
-    Private Sub RestoreViewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RestoreViewToolStripButton.Click
+    Public Sub RestoreViewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RestoreViewToolStripButton.Click
         Try
             OrientWorkView(New Double() {1, 0, 0, 0, 1, 0, 0, 0, 1})
         Catch ex As Exception
