@@ -46,6 +46,8 @@ Module Program
             part = parts.NewPart(partPath)
         End If
 
+        ' The CAD stand-ins are "installed": their classes registered under the CLSIDs the code asks for.
+        CadStandIn.ComRegistration.Register(GetType(AutoCAD.AcadApplication), GetType(ZWCAD.ZcadApplication))
         ' NX finds the plug-in's Main by name in the loaded DLL (gate is a Friend module).
         Dim gate As Type = GetType(ArcText.FormMain).Assembly.GetType("ArcText.gate", True)
         gate.GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, Type.EmptyTypes, Nothing).Invoke(Nothing, Nothing)
