@@ -26,11 +26,9 @@ Namespace Global.NXOpen.UF
             wcs_id = Wcs().Tag
         End Sub
 
-        ''' <summary>The WCS takes the coordinate system's place; it stays its own object.</summary>
+        ''' <summary>Sets the WCS to a coordinate system (temporary or kept); AskWcs then answers that one.</summary>
         Public Sub [SetWcs](ByVal csys_id As Global.NXOpen.Tag)
-            Dim w = Wcs()
-            If csys_id = w.Tag Then Return
-            w.Frame = CsysOf(csys_id).Frame.Clone()
+            WorkPart().SetWcsCsys(CsysOf(csys_id))
         End Sub
 
         Public Sub [SetWcsDisplay](ByVal display_status As Integer)
