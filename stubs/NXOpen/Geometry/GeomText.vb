@@ -5,6 +5,15 @@ Option Explicit On
 
 Namespace Global.NXOpen.Geom
 
+    ' Curves (after "curve" of a Line/Arc/Spline, "edge" of an Edge, or inside a surface):
+    '   L x0 y0 z0 x1 y1 z1                                  line from start to end, parameter 0..1
+    '   A ox oy oz  xx xy xz  yx yy yz  r a0 a1              arc: centre, X and Y axes, radius, angles (radians)
+    '   N deg npoles rational  knots(npoles+deg+1)  poles(x y z each)  [weights]
+    ' Surfaces (after "surface" of a Face): kind, then umin umax vmin vmax reversed(0/1), then
+    '   PLANE    ox oy oz  xx xy xz  yx yy yz               S = O + u X + v Y
+    '   REVOLVED ox oy oz  xx xy xz  yx yy yz  <curve>      profile in the X-Z half plane turned u radians about Z
+    '   EXTRUDED dx dy dz  <curve>                           S = C(u) + v D
+    ' A face's "loop u v u v ..." lines bound it inside its uv box (first loop outer, others holes).
     ''' <summary>Curves and surfaces as tokens: a kind letter, then numbers (see PartTextWriter).</summary>
     Public Module GeomText
 
