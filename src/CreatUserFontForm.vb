@@ -39,11 +39,13 @@ Public Class CreatUserFontForm
         SaveFileDialog1.Filter = "字库文件(*.flb)|*.flb"
         SaveFileDialog1.FileName = Path.GetFileName(DrawText.FontLibrary)
         If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-        CreatFontToFile(SaveFileDialog1.FileName)
+        If CreatFontToFile(SaveFileDialog1.FileName) Then
+            MsgBox("转换完毕！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "提示")
+        End If
     End Sub
 
     ''' <summary>Empties the queue into ThisFileName (a new file), one character at a time.</summary>
-    Public Sub CreatFontToFile(ByVal ThisFileName As String)
+    Public Function CreatFontToFile(ByVal ThisFileName As String) As Boolean
         Dim UnitFont(65535) As UnitFontFormat
         Dim DoneChar As New HashSet(Of Char)
         Dim OneCharBox As New RichTextBox
@@ -89,7 +91,7 @@ Public Class CreatUserFontForm
             DrawText.TheWriter.WriteLine("$ ")
             ShowForm.Label1.Text = ""
             ShowForm.TextBox1.Text = ""
-            MsgBox("转换完毕！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "提示")
+            CreatFontToFile = True
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
@@ -99,7 +101,7 @@ Public Class CreatUserFontForm
             If Not ShowForm.IsDisposed Then ShowForm.Close()
             BtnStart.Enabled = True
         End Try
-    End Sub
+    End Function
 
     Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles BtnClose.Click
         Me.Close()

@@ -28,6 +28,7 @@ Partial Class FormReg
         Me.TextBoxLicenseNum = New System.Windows.Forms.TextBox()
         Me.BtnOk = New System.Windows.Forms.Button()
         Me.BtnCancel = New System.Windows.Forms.Button()
+        Me.LabelState = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
         'Label1
@@ -66,7 +67,7 @@ Partial Class FormReg
         'BtnOk
         '
         Me.BtnOk.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.BtnOk.Location = New System.Drawing.Point(238, 74)
+        Me.BtnOk.Location = New System.Drawing.Point(238, 100)
         Me.BtnOk.Name = "BtnOk"
         Me.BtnOk.Size = New System.Drawing.Size(64, 24)
         Me.BtnOk.TabIndex = 4
@@ -77,12 +78,21 @@ Partial Class FormReg
         '
         Me.BtnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.BtnCancel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.BtnCancel.Location = New System.Drawing.Point(308, 74)
+        Me.BtnCancel.Location = New System.Drawing.Point(308, 100)
         Me.BtnCancel.Name = "BtnCancel"
         Me.BtnCancel.Size = New System.Drawing.Size(64, 24)
         Me.BtnCancel.TabIndex = 5
         Me.BtnCancel.Text = "取消"
         Me.BtnCancel.UseVisualStyleBackColor = True
+        '
+        'LabelState
+        '
+        Me.LabelState.AutoSize = True
+        Me.LabelState.ForeColor = System.Drawing.Color.Red
+        Me.LabelState.Location = New System.Drawing.Point(12, 80)
+        Me.LabelState.Name = "LabelState"
+        Me.LabelState.Size = New System.Drawing.Size(0, 12)
+        Me.LabelState.TabIndex = 6
         '
         'FormReg
         '
@@ -90,7 +100,8 @@ Partial Class FormReg
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.BtnCancel
-        Me.ClientSize = New System.Drawing.Size(384, 110)
+        Me.ClientSize = New System.Drawing.Size(384, 134)
+        Me.Controls.Add(Me.LabelState)
         Me.Controls.Add(Me.BtnCancel)
         Me.Controls.Add(Me.BtnOk)
         Me.Controls.Add(Me.TextBoxLicenseNum)
@@ -116,4 +127,5 @@ Partial Class FormReg
     Friend WithEvents TextBoxLicenseNum As System.Windows.Forms.TextBox
     Friend WithEvents BtnOk As System.Windows.Forms.Button
     Friend WithEvents BtnCancel As System.Windows.Forms.Button
+    Friend WithEvents LabelState As System.Windows.Forms.Label
 End Class

@@ -5,6 +5,7 @@ Public Class FormReg
     Private Sub FormReg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Win32_Processor_SerialNum_BeenGot Then Get_CPU_Num()
         TextBoxMachineNum.Text = Win32_Processor_SerialNum
+        LabelState.Text = If(SerialNumberBeenPassed, "软件已经注册", "软件还没有注册！请将机器码发给作者，并输入得到的注册码")
     End Sub
 
     ''' <summary>
