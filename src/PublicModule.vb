@@ -1,5 +1,7 @@
 Imports NXOpen
 
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("ArcText.Tests")>
+
 ''' <summary>
 ''' 公用的启动模式、字体模式、对话框按钮返回值和空标签。
 ''' </summary>

@@ -1,0 +1,121 @@
+Imports System.Windows.Forms
+Imports ArcText
+
+<Collection("ArcText globals")>
+Public Class FormJobTests
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndCopyrightTheCodeHolds()
+        Dim About = ShowForm(New FormAbout)
+        Assert.Contains(gate.TheVersionNum, About.LabelVersion.Text)
+        Assert.Equal(gate.TheCopyRightStr, About.LabelCopyRight.Text)
+        About.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PairDistanceEditorChangesTheDistanceTheLayoutReads()
+        Comput.CurrentBox = 2
+        Comput.TheCombStrValue2(AscW("A"), AscW("V")) = 0.5
+        Dim Editor = ShowForm(New FormCharComb)
+        Editor.Text1.Text = "A"
+        Editor.Text2.Text = "V"
+        Assert.Equal(0.5, Val(Editor.Text3.Text))
+        Editor.Text3.Text = "-1.25"
+        Editor.BtnOk.PerformClick()
+        Assert.Equal(-1.25, Comput.TheCombStrValue2(AscW("A"), AscW("V")))
+        Assert.Equal(-1.25, Comput.CombStrValue(AscW("A"), AscW("V")))
+        Assert.Equal(0.0, Comput.TheCombStrValue1(AscW("A"), AscW("V")))
+    End Sub
+
+    <Fact>
+    Public Sub NxFontPickerChoiceIsUsedByMakeFontForm()
+        Dim Maker = ShowForm(New MakeFontForm)
+        Maker.RichTextBox1.Text = "字A"
+        Dim Chosen As String = Nothing
+        RunAnswering(Sub() Maker.MenuItem10.PerformClick(),
+                     Function(ThisForm)
+                         Dim Picker = TryCast(ThisForm, FormCustomFontLib)
+                         If Picker Is Nothing Then Return False
+                         Picker.ListBoxFont.SelectedIndex = Picker.ListBoxFont.Items.Count - 1
+                         Chosen = CStr(Picker.ListBoxFont.SelectedItem)
+                         Picker.BtnOk.PerformClick()
+                         Return True
+                     End Function)
+        Assert.NotNull(Chosen)
+        Assert.True(Comput.TheUGNXFontHasBeenSet)
+        Assert.Equal(Chosen, DrawText.TheFontToChange.FontFamily.Name)
+        Maker.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MoreHoleSettingsStoreTheBoltTable()
+        Dim More = ShowForm(New FormSetUp_More)
+        More.DataGridViewHole.Rows(2).Cells(2).Value = "16.5"
+        More.DataGridViewBolt.Rows(2).Cells(3).Value = "11"
+        More.BtnOk.PerformClick()
+        Assert.Equal(16.5, Comput.HzkBottomSinkDia(2))
+        Assert.Equal(11.0, Comput.HzkBottomBoltMateLen(2))
+    End Sub
+
+    <Fact>
+    Public Sub HoleMoveFormStoresMoveAndDeleteOfEachHole()
+        Module_CreatCurve.HzkHoleMoveIndex = 2
+        ReDim Module_CreatCurve.HzkHoleMoveArcLen(3)
+        Dim Mover = ShowForm(New FormMoveHzkHole)
+        Assert.Equal(3, Mover.DataGridViewHole.Rows.Count)
+        Mover.DataGridViewHole.Rows(1).Cells(1).Value = "4.5"
+        Mover.DataGridViewHole.Rows(2).Cells(2).Value = True
+        Mover.BtnOk.PerformClick()
+        Assert.Equal(4.5, Module_CreatCurve.HzkHoleMoveArcLen(1).MoveArcLen)
+        Assert.True(Module_CreatCurve.HzkHoleMoveArcLen(2).DeleteThisHole)
+        Assert.False(Module_CreatCurve.HzkHoleMoveFormShow)
+        Module_CreatCurve.HzkHoleMoveIndex = -1
+        Module_CreatCurve.HzkHoleMoveArcLen = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub ToolPathDivisionDataStoresTheLengthOfEachTool()
+        Module_NX_CAM.ToolPathLenDataStruct(0).ToolName = "T1"
+        Module_NX_CAM.ToolPathLenDataStruct(0).ToolPathLength = 1800
+        Module_NX_CAM.ToolPathLenDataStruct(1).ToolName = "T2"
+        Module_NX_CAM.ToolPathLenDataStruct(1).ToolPathLength = 1800
+        Dim DivData = ShowForm(New FormToolPathDivData(1))
+        Assert.Equal(2, DivData.DataGridViewTool.Rows.Count)
+        DivData.DataGridViewTool.Rows(1).Cells(1).Value = "650"
+        DivData.BtnOk.PerformClick()
+        Assert.Equal(1800.0, Module_NX_CAM.ToolPathLenDataStruct(0).ToolPathLength)
+        Assert.Equal(650.0, Module_NX_CAM.ToolPathLenDataStruct(1).ToolPathLength)
+    End Sub
+
+    <Fact>
+    Public Sub UserFontQueueIsWrittenToALibraryTheReaderReads()
+        Dim LibFile As String = Path.Combine(Path.GetTempPath(), "ArcTextUserFont_" & Guid.NewGuid().ToString("N") & ".flb")
+        Dim Creator = ShowForm(New CreatUserFontForm)
+        Creator.RtBox_Low.Text = "AB"
+        Try
+            Assert.True(Creator.CreatFontToFile(LibFile))
+            Assert.Equal("", Creator.RtBox_Low.Text)
+            Dim Lib1(65535) As Comput.UnitFontFormat
+            Dim Ready As Boolean
+            ModuleCreateInsideLib.ReadOutFontLibrary(Lib1, LibFile, Ready)
+            Assert.True(Ready)
+            Assert.True(Lib1(AscW("A")).BeInput AndAlso Lib1(AscW("A")).NumLine > 0)
+            Assert.True(Lib1(AscW("B")).BeInput AndAlso Lib1(AscW("B")).NumSpline > 0)
+            Assert.True(Lib1(AscW(" ")).BeInput)
+        Finally
+            Creator.Close()
+            File.Delete(LibFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StopButtonRaisesTheStopFlag()
+        UG_Curve.StopProcessNow = True
+        Dim StopForm = ShowForm(New FormStopProcess)
+        Assert.False(UG_Curve.StopProcessNow)
+        StopForm.BtnStop.PerformClick()
+        Assert.True(UG_Curve.StopProcessNow)
+        StopForm.Close()
+        UG_Curve.StopProcessNow = False
+    End Sub
+End Class

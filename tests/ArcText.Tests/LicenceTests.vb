@@ -1,0 +1,90 @@
+Imports System.Runtime.Serialization
+Imports ArcText
+
+<Collection("ArcText globals")>
+Public Class LicenceTests
+    Implements IDisposable
+
+    Private ReadOnly TheIniPath As String = Path.Combine(Path.GetTempPath(), "ArcTextLicenceTest_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly SavedIniPath As String = Module_NX_CAM.IniFilePath
+    Private ReadOnly SavedMainForm As FormMain = gate.TheMainForm
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.Combine(TheIniPath, "iniFile"))
+        Module_NX_CAM.IniFilePath = TheIniPath
+        ' LicenseIsOk uses no control of the main form, so its layout is not built here.
+        gate.TheMainForm = CType(FormatterServices.GetUninitializedObject(GetType(FormMain)), FormMain)
+        SerialNumberBeenPassed = False
+        Sense5_SerialNumberBeenPassed = False
+        SerialPassedType = 0
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Module_NX_CAM.IniFilePath = SavedIniPath
+        gate.TheMainForm = SavedMainForm
+        SerialNumberBeenPassed = False
+        Directory.Delete(TheIniPath, True)
+    End Sub
+
+    Private ReadOnly Property LicFile As String
+        Get
+            Return TheIniPath & "\iniFile\ArcText.lic"
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub TrialPassesNoLaterThanTheCodesLastDate()
+        Assert.True(LicenceDateControl(New Date(2021, 12, 19)))
+        Assert.False(LicenceDateControl(New Date(2021, 12, 20)))
+        Assert.False(LicenceDateControl())
+    End Sub
+
+    <Fact>
+    Public Sub MissingOrWrongLicenceFileIsRefused()
+        Dim Texts = RunAnswering(Sub() Get_CPU_Num())
+        Assert.True(Win32_Processor_SerialNum_BeenGot)
+        Assert.False(SerialNumberBeenPassed)
+        Assert.Empty(Texts)
+
+        File.WriteAllText(LicFile, "0000-0000-0000-0000-0000" & vbCrLf)
+        Texts = RunAnswering(Sub() Get_CPU_Num())
+        Assert.False(SerialNumberBeenPassed)
+        Assert.Contains("验证码错误，软件只能作为试用版使用", Texts)
+    End Sub
+
+    <Fact>
+    Public Sub NoDongleIsFound()
+        Sense_5_SetVerifyNumByEnv()
+        Assert.False(SerialNumberBeenPassed)
+        Assert.False(Sense5_SerialNumberBeenPassed)
+        ' An earlier dongle pass does not survive a check that finds no dongle.
+        SerialNumberBeenPassed = True
+        Sense5_SerialNumberBeenPassed = True
+        SerialPassedType = 2
+        Sense_5_SetVerifyNumByEnv()
+        Assert.False(SerialNumberBeenPassed)
+        Assert.False(Sense5_SerialNumberBeenPassed)
+    End Sub
+
+    <Fact>
+    Public Sub FormRegStoresTheCodeWhereTheCheckReadsItAndPassesNothing()
+        Dim Reg = ShowForm(New FormReg)
+        Assert.Equal(Win32_Processor_SerialNum, Reg.TextBoxMachineNum.Text)
+        Reg.TextBoxLicenseNum.Text = "1234-5678"
+        Dim Texts = RunAnswering(Sub() Reg.BtnOk.PerformClick())
+        Assert.Equal("1234-5678", File.ReadAllLines(LicFile)(0))
+        Assert.False(SerialNumberBeenPassed)
+        Assert.Contains("验证码错误，软件只能作为试用版使用", Texts)
+        Reg.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SingleInstanceCheckFindsAnOpenWindowByCaption()
+        Dim Caption As String = "TtsSingleInstance_form_start_id" & Guid.NewGuid().ToString("N")
+        Assert.Equal(0, FindExistFormByName(Caption))
+        Dim Flag = ShowForm(New System.Windows.Forms.Form With {.Text = Caption})
+        Assert.True(FindExistFormByName(Caption) > 0)
+        Flag.Close()
+        Assert.Equal(0, FindExistFormByName(Caption))
+    End Sub
+End Class

@@ -1,0 +1,42 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Runs code that opens modal windows: a timer on the test thread answers them. Message boxes
+''' are closed and their texts kept; other modal forms go to the given handler.
+''' </summary>
+Public Module UiHelpers
+    Public Function RunAnswering(ByVal Work As Action, Optional ByVal OnForm As Func(Of Form, Boolean) = Nothing) As List(Of String)
+        Dim Texts As New List(Of String)
+        Dim Answered As New HashSet(Of Form)
+        Dim TheTimer As New Timer With {.Interval = 100}
+        AddHandler TheTimer.Tick,
+            Sub()
+                For Each ThisForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    If Answered.Contains(ThisForm) Then Continue For
+                    If ThisForm.GetType.Name.Contains("MessageBox") Then
+                        Dim TextField As FieldInfo = ThisForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        Texts.Add(If(TextField Is Nothing, ThisForm.Text, CStr(TextField.GetValue(ThisForm))))
+                        Answered.Add(ThisForm)
+                        ThisForm.Close()
+                    ElseIf OnForm IsNot Nothing AndAlso ThisForm.Modal AndAlso OnForm(ThisForm) Then
+                        Answered.Add(ThisForm)
+                    End If
+                Next
+            End Sub
+        TheTimer.Start()
+        Try
+            Work()
+        Finally
+            TheTimer.Stop()
+            TheTimer.Dispose()
+        End Try
+        Return Texts
+    End Function
+
+    Public Function ShowForm(Of T As Form)(ByVal ThisForm As T) As T
+        ThisForm.Show()
+        Application.DoEvents()
+        Return ThisForm
+    End Function
+End Module
