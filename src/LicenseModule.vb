@@ -1,4 +1,4 @@
-Option Compare Text
+' Registration and trial checks; Sense_5_SetVerifyNumByEnv is a stand-in for the Sense5 USB dongle that finds no dongle.
 Imports System.Globalization
 Imports System.IO
 Imports System.Security.Cryptography
