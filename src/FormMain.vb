@@ -97,7 +97,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub FormMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) ' 确定窗口大小属性
+    Private Sub FormMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize ' 确定窗口大小属性
         FormMainSize()
         ' Maximized always shows Panel2 again, overriding the width check.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Maximized Then
@@ -105,13 +105,13 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub FormMain_ResizeBegin(sender As Object, e As EventArgs)
+    Private Sub FormMain_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
         LocalLaseWindowsStatus = WindowState
         ' Hidden while dragging and shown again when resizing ends.
         TextBoxDetail.Visible = False
     End Sub
 
-    Private Sub FormMain_ResizeEnd(sender As Object, e As EventArgs)
+    Private Sub FormMain_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         If Me.Height < LocalMainFormMinHeight Then
             Me.Height = LocalMainFormMinHeight
         End If
