@@ -312,4 +312,539 @@ Partial Public Class FormMain
 
 #End Region
 
+#Region "面板上作为按钮的标签"
+
+    Private Sub Label_HZK_1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label_HZK_1.Click, Label_HZK_2.Click, Label_HZK_3.Click, Label_HZK_4.Click, Label_HZK_5.Click,
+            Label_HZK_6.Click, Label_HZK_7.Click, Label_HZK_8.Click, Label_HZK_9.Click, Label_HZK_10.Click
+        ' Label_HZK_N sets up the movable-type block of zone N.
+        OpenHzkSetup(CInt(CType(sender, Label).Name.Substring("Label_HZK_".Length)))
+    End Sub
+
+    Private Sub BtnPickUpCurveText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnPickUpCurveText.Click
+        PickTextCurveBlock(False)
+    End Sub
+
+    ' The text centre as the panel shows it (WCS).
+    Private Function TextCentreWcs() As Double()
+        Return New Double() {Val(TextBox_X.Text), Val(TextBox_Y.Text), Val(TextBox_Z.Text)}
+    End Function
+
+    ' The angle in degrees and the radius of a WCS point about the text centre.
+    Private Function AngleAboutCentre(ByVal Pt() As Double) As Double
+        Dim c() As Double = TextCentreWcs()
+        Return Math.Atan2(Pt(1) - c(1), Pt(0) - c(0)) * 180.0 / Math.PI
+    End Function
+
+    Private Function RadiusAboutCentre(ByVal Pt() As Double) As Double
+        Dim c() As Double = TextCentreWcs()
+        Return Math.Sqrt((Pt(0) - c(0)) ^ 2 + (Pt(1) - c(1)) ^ 2)
+    End Function
+
+    ''' <summary>
+    ''' Picks one point (two with ThisTwo: reference, then target) in WCS; False on cancel.
+    ''' </summary>
+    Private Function PickPoints(ByVal ThisTwo As Boolean, ByRef Pt1() As Double, ByRef Pt2() As Double) As Boolean
+        Pt1 = New Double(2) {} : Pt2 = New Double(2) {}
+        Try
+            Me.Visible = False
+            If Not gate.SelectWcsPosition(If(ThisTwo, "选择参考点", "选择目标点"), Pt1) Then Return False
+            If ThisTwo AndAlso Not gate.SelectWcsPosition("选择目标点", Pt2) Then Return False
+            Return True
+        Finally
+            Me.Visible = True
+            Me.BringToFront()
+        End Try
+    End Function
+
+    Private Shared Function AddToBoxValue(ByVal ThisBox As TextBox, ByVal ThisDelta As Double) As String
+        Return Math.Round(Val(ThisBox.Text) + ThisDelta, 9).ToString
+    End Function
+
+    ' 排布角度 from one target point (zone 1's circumferential zero is the phase) or from a reference and a target point.
+    Private Sub Label31_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label31.Click
+        Dim p1(), p2() As Double
+        If PickPoints(False, p1, p2) Then TextBox_RotAngle.Text = Math.Round(AngleAboutCentre(p1) - Val(TextBoxPhase.Text), 9).ToString
+    End Sub
+
+    Private Sub Label45_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label45.Click
+        Dim p1(), p2() As Double
+        If PickPoints(True, p1, p2) Then TextBox_RotAngle.Text = AddToBoxValue(TextBox_RotAngle, AngleAboutCentre(p2) - AngleAboutCentre(p1))
+    End Sub
+
+    ' 整体角度 the same way.
+    Private Sub Label_Totalangle1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label_Totalangle1.Click
+        Dim p1(), p2() As Double
+        If PickPoints(False, p1, p2) Then TextBox_TotalAngle.Text = Math.Round(AngleAboutCentre(p1) - Val(TextBoxPhase.Text), 9).ToString
+    End Sub
+
+    Private Sub Label_Totalangle2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label_Totalangle2.Click
+        Dim p1(), p2() As Double
+        If PickPoints(True, p1, p2) Then TextBox_TotalAngle.Text = AddToBoxValue(TextBox_TotalAngle, AngleAboutCentre(p2) - AngleAboutCentre(p1))
+    End Sub
+
+    ' 排布中心点 at a point, or moved by the step between two points.
+    Private Sub Label32_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label32.Click
+        Dim p1(), p2() As Double
+        If Not PickPoints(False, p1, p2) Then Exit Sub
+        TextBox_X.Text = Math.Round(p1(0), 9).ToString : TextBox_Y.Text = Math.Round(p1(1), 9).ToString : TextBox_Z.Text = Math.Round(p1(2), 9).ToString
+    End Sub
+
+    Private Sub Label51_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label51.Click
+        Dim p1(), p2() As Double
+        If Not PickPoints(True, p1, p2) Then Exit Sub
+        TextBox_X.Text = AddToBoxValue(TextBox_X, p2(0) - p1(0))
+        TextBox_Y.Text = AddToBoxValue(TextBox_Y, p2(1) - p1(1))
+        TextBox_Z.Text = AddToBoxValue(TextBox_Z, p2(2) - p1(2))
+    End Sub
+
+    ' 排布半径 of the zone through a point, or changed by the radial step between two points.
+    Private Sub Label40_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label40.Click
+        Dim p1(), p2() As Double
+        If PickPoints(False, p1, p2) Then TextBoxRadius.Text = Math.Round(RadiusAboutCentre(p1), 9).ToString
+    End Sub
+
+    Private Sub Label48_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label48.Click
+        Dim p1(), p2() As Double
+        If Not PickPoints(True, p1, p2) Then Exit Sub
+        Dim Box As TextBox = If(TextBox_DelatRad.Visible, TextBox_DelatRad, TextBoxRadius)
+        Box.Text = AddToBoxValue(Box, RadiusAboutCentre(p2) - RadiusAboutCentre(p1))
+    End Sub
+
+    ' 整体半径 through a point, or changed by a radial step; with LabelTotalLocateByPt the total angle too.
+    Private Sub Label55_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label55.Click
+        Dim p1(), p2() As Double
+        If PickPoints(False, p1, p2) Then TextBox_AllRadius.Text = Math.Round(RadiusAboutCentre(p1), 9).ToString
+    End Sub
+
+    Private Sub Label54_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label54.Click
+        Dim p1(), p2() As Double
+        If PickPoints(True, p1, p2) Then TextBox_AllRadius.Text = AddToBoxValue(TextBox_AllRadius, RadiusAboutCentre(p2) - RadiusAboutCentre(p1))
+    End Sub
+
+    Private Sub LabelTotalLocateByPt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelTotalLocateByPt.Click
+        Dim p1(), p2() As Double
+        If Not PickPoints(False, p1, p2) Then Exit Sub
+        TextBox_AllRadius.Text = Math.Round(RadiusAboutCentre(p1), 9).ToString
+        TextBox_TotalAngle.Text = Math.Round(AngleAboutCentre(p1) - Val(TextBoxPhase.Text), 9).ToString
+    End Sub
+
+    ' The radial offset of class-2 characters from class 1, from two points.
+    Private Sub Label_DelatScondChar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label_DelatScondChar.Click
+        Dim p1(), p2() As Double
+        If PickPoints(True, p1, p2) Then TextBoxVerDistChar2ToChar1.Text = Math.Round(RadiusAboutCentre(p2) - RadiusAboutCentre(p1), 9).ToString
+    End Sub
+
+    ' The circumferential block offset, the arc between two points on the zone's radius.
+    Private Sub Lbl_Default_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Lbl_Default.Click
+        Dim p1(), p2() As Double
+        If Not PickPoints(True, p1, p2) Then Exit Sub
+        Dim ZoneRadius As Double = GetValueFromExpression(TextBoxRadius.Text, 235)
+        TextBox_BlockDefault.Text = Math.Round((AngleAboutCentre(p2) - AngleAboutCentre(p1)) * Math.PI / 180.0 * ZoneRadius, 9).ToString
+    End Sub
+
+    ''' <summary>
+    ''' Lb_AngleN switches zone N's offset to zone 1 between an angle and an arc length.
+    ''' </summary>
+    Private Sub Lb_Angle2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Lb_Angle2.Click, Lb_Angle3.Click, Lb_Angle4.Click, Lb_Angle5.Click,
+            Lb_Angle6.Click, Lb_Angle7.Click, Lb_Angle8.Click, Lb_Angle9.Click, Lb_Angle10.Click
+        Dim N As Integer = CInt(CType(sender, Label).Name.Substring("Lb_Angle".Length))
+        Dim f As Reflection.FieldInfo = GetType(Comput).GetField("Use" & N.ToString & "AngleToOne")
+        f.SetValue(Nothing, Not CBool(f.GetValue(Nothing)))
+        GroupBoxBlockOffset_ControlDisplay(CurrentBox)
+    End Sub
+
+    ''' <summary>
+    ''' Lb_IdPtN: zone N's offset to zone 1 from a reference and a target point, as an angle or as the
+    ''' arc on zone 1's radius.
+    ''' </summary>
+    Private Sub Lb_IdPt2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Lb_IdPt2.Click, Lb_IdPt3.Click, Lb_IdPt4.Click, Lb_IdPt5.Click,
+            Lb_IdPt6.Click, Lb_IdPt7.Click, Lb_IdPt8.Click, Lb_IdPt9.Click, Lb_IdPt10.Click
+        Dim N As Integer = CInt(CType(sender, Label).Name.Substring("Lb_IdPt".Length))
+        Dim p1(), p2() As Double
+        If Not PickPoints(True, p1, p2) Then Exit Sub
+        Dim DeltaDeg As Double = AngleAboutCentre(p2) - AngleAboutCentre(p1)
+        If UseAngleToOne(N) Then
+            Panel_AngleLocation.Controls("Ang" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg, 9).ToString
+        Else
+            Panel_AngleLocation.Controls("Arc" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg * Math.PI / 180.0 * Radius_1, 9).ToString
+        End If
+    End Sub
+
+    ' The block alignment labels step through left, middle and right; the direction label through clockwise and counter-clockwise.
+    Private Sub LabelAlign_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelAlign.Click, LabelFromLocation.Click, LabelToLocation.Click, LabelArcLocation.Click
+        Dim ThisLabel As Label = CType(sender, Label)
+        Dim Names() As String = If(ThisLabel Is LabelArcLocation, New String() {"居左", "居中", "居右"}, New String() {"左侧", "中部", "右侧"})
+        Dim NextCode As Integer = (BlockSideCode(ThisLabel.Text) + 1) Mod 3
+        ThisLabel.Text = Names(NextCode)
+        If CurrentBox < 1 Or CurrentBox > 10 Then Exit Sub
+        With TheTextFormatParam(CurrentBox - 1)
+            If ThisLabel Is LabelAlign Then .BlockAlignType = NextCode
+            If ThisLabel Is LabelFromLocation Then .BlockAlignFromType = NextCode
+            If ThisLabel Is LabelToLocation Then .BlockAlignToType = NextCode
+            If ThisLabel Is LabelArcLocation Then .BlockAlignSelfType = NextCode
+        End With
+    End Sub
+
+    Private Sub LabelAlignDir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelAlignDir.Click
+        Dim Dir As Integer = If(LabelAlignDir.Text.Contains("逆时针"), 1, -1)
+        LabelAlignDir.Text = If(Dir = 1, "再顺时针偏移", "再逆时针偏移")
+        If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).BlockAlignDir = Dir
+    End Sub
+
+    ' The radius reference of the relative radius: bottom, middle or top.
+    Private Sub LabelRadLocation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelRadLocation.Click, LabelThisRadLocation.Click
+        Dim ThisLabel As Label = CType(sender, Label)
+        Dim NextCode As Integer = RadLocationCode(ThisLabel.Text) + 1
+        If NextCode > 1 Then NextCode = -1
+        ThisLabel.Text = If(NextCode < 0, "底径", If(NextCode = 0, "中径", "顶径"))
+        If CurrentBox < 1 Or CurrentBox > 10 Then Exit Sub
+        If ThisLabel Is LabelRadLocation Then TheTextFormatParam(CurrentBox - 1).DelatRadLocation = NextCode
+        If ThisLabel Is LabelThisRadLocation Then TheTextFormatParam(CurrentBox - 1).DelatThisRadLocation = NextCode
+    End Sub
+
+    ' 弧长 / 弦长: how the character distance is measured.
+    Private Sub LabelDistType_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelDistType.Click
+        LabelDistType.Text = If(LabelDistType.Text = "弧长", "弦长", "弧长")
+        If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).CharDistType = If(LabelDistType.Text = "弧长", 0, 1)
+    End Sub
+
+    ' 默认空格 / 定义空格, shown as SetInterFaceControlParm shows a zone's space setting.
+    Private Sub LabelSpace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSpace.Click
+        Dim Defined As Boolean = (LabelSpace.Text = "默认空格")
+        LabelSpace.Text = If(Defined, "定义空格", "默认空格")
+        LabelSpace.ForeColor = If(Defined, Color.Blue, SystemColors.WindowText)
+        TextBoxSPACE.BackColor = If(Defined, Color.SlateBlue, SystemColors.Window)
+        TextBoxSPACE.ForeColor = If(Defined, Color.White, SystemColors.WindowText)
+        TextBoxSPACE.Visible = Defined
+        TextBoxSpaceCharWidthBy.Visible = Not Defined
+        CharSpace = Defined
+        IfSpace = Not Defined
+        If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).SpaceWidth = LabelSpace.Text & "/" & TextBoxSPACE.Text
+    End Sub
+
+    ' 排布半径 / 相对半径 of zones 2 to 10; zone 1 has only the absolute radius.
+    Private Sub LabelDelatRad_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelDelatRad.Click
+        If CurrentBox < 2 Or CurrentBox > 10 Then Exit Sub
+        TheTextFormatParam(CurrentBox - 1).UseRelativeRadius = Not TheTextFormatParam(CurrentBox - 1).UseRelativeRadius
+        FocusZone(CurrentBox)
+    End Sub
+
+    ' 排布角度 / 整体角度.
+    Private Sub Label42_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label42.Click
+        TotalRotAngleOn = Not TotalRotAngleOn
+        TotalBoxControl_ini_Set()
+    End Sub
+
+    ' The labels that open their context menu where they are clicked.
+    Private Sub Label_012_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Label_012.MouseDown, LabelAngleRefRtBoxIndex.MouseDown,
+            LabelRadialRefRtBoxIndex.MouseDown, LabelHilightTireFace.MouseDown, LabelClearTireFace.MouseDown
+        Dim Menus As New Dictionary(Of Object, ContextMenuStrip) From {
+            {Label_012, LineDistTypeContextMenuStrip}, {LabelAngleRefRtBoxIndex, AngleRefRtBoxIndexContextMenuStrip},
+            {LabelRadialRefRtBoxIndex, RadialRefRtBoxIndexContextMenuStrip}, {LabelHilightTireFace, TireFaceHilightContextMenuStrip},
+            {LabelClearTireFace, ClearTireFaceContextMenuStrip}}
+        Menus(sender).Show(CType(sender, Control), e.Location)
+    End Sub
+
+    ''' <summary>
+    ''' Picks arcs; the radius is their mean and the angle that of the first arc, taken at its middle,
+    ''' start or end (ThisAngleType) and at its middle, inside or outside (ThisRadType), each plus its
+    ''' offset.
+    ''' </summary>
+    Private Function PickArcsRadiusAngle(ByVal ThisAngleType As Integer, ByVal ThisAngleOffset As String, ByVal ThisRadType As Integer, ByVal ThisRadOffset As String,
+                                         ByRef ThisRadius As Double, ByRef ThisAngleDeg As Double, ByRef ThisArcs() As Tag) As Boolean
+        Dim Mask(0) As Selection.MaskTriple
+        Mask(0).Type = UFConstants.UF_circle_type
+        Mask(0).Subtype = 0
+        Mask(0).SolidBodySubtype = 0
+        ThisArcs = Nothing
+        Try
+            Me.Visible = False
+            If Not SelectNXObjectsTag("选择圆弧", False, Mask, ThisArcs) OrElse ThisArcs Is Nothing OrElse ThisArcs.Length = 0 Then Return False
+        Finally
+            Me.Visible = True
+            Me.BringToFront()
+        End Try
+        Dim Center(2) As Double, StAngle, EdAngle, Rad, RadSum As Double
+        For i As Integer = ThisArcs.Length - 1 To 0 Step -1
+            GetArcDateToWCS(ThisArcs(i), Center, StAngle, EdAngle, Rad)
+            RadSum += Rad
+        Next
+        ThisRadius = RadSum / ThisArcs.Length + GetValueFromExpression(ThisRadOffset, 0.0)
+        Dim Half As Double = 0.5 * GetValueFromExpression(TheTextFormatParam(Math.Max(CurrentBox - 1, 0)).TheCharHeight(0), 10.0)
+        If ThisRadType = 1 Then ThisRadius += Half
+        If ThisRadType = 2 Then ThisRadius -= Half
+        ' After the loop the first arc's centre and angles are left.
+        Dim Angle As Double = If(ThisAngleType = 1, StAngle, If(ThisAngleType = 2, EdAngle, 0.5 * (StAngle + EdAngle)))
+        ThisAngleDeg = Angle * 180.0 / Math.PI + GetValueFromExpression(ThisAngleOffset, 0.0) - Val(TextBoxPhase.Text)
+        TextBox_X.Text = Center(0).ToString : TextBox_Y.Text = Center(1).ToString : TextBox_Z.Text = Center(2).ToString
+        Return True
+    End Function
+
+    ' 关联圆弧: the text follows the picked arcs (kept with the text block); a right click sets the alignment on them.
+    Private Sub LabelSelectArc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSelectArc.Click
+        Dim Arcs() As Tag = Nothing
+        Dim r, a As Double
+        If Not PickArcsRadiusAngle(ArcAlignLinkType, ArcAlignLinkOffsetValueStr, ArcAlignRadLinkType, ArcAlignRadLinkOffsetValueStr, r, a, Arcs) Then Exit Sub
+        TheLinkedArcIndex = Arcs.Length - 1
+        TheLinkedArcTagForPart1 = Arcs
+        SetUpRadLinkArc(LabelSelectArc, ArcAlignLinkType)
+        GetLinkedArcDataToUse()
+    End Sub
+
+    ' 非关联圆弧 of the zone: its radius and angle once; and of the whole text: the total radius and angle.
+    Private Sub LabelRadArc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelRadArc.Click
+        Dim Arcs() As Tag = Nothing
+        Dim r, a As Double
+        If Not PickArcsRadiusAngle(ArcAlignType, ArcAlignOffsetValueStr, ArcAlignRadType, ArcAlignRadOffsetValueStr, r, a, Arcs) Then Exit Sub
+        TextBoxRadius.Text = Math.Round(r, 9).ToString
+        TextBox_RotAngle.Text = Math.Round(a, 9).ToString
+    End Sub
+
+    Private Sub Label53_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label53.Click
+        Dim Arcs() As Tag = Nothing
+        Dim r, a As Double
+        If Not PickArcsRadiusAngle(ArcAlignTotalType, ArcAlignOffsetTotalValueStr, ArcAlignRadTotalType, ArcAlignRadOffsetTotalValueStr, r, a, Arcs) Then Exit Sub
+        TextBox_AllRadius.Text = Math.Round(r, 9).ToString
+        TextBox_TotalAngle.Text = Math.Round(a, 9).ToString
+    End Sub
+
+    Private Sub LabelSelectArc_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles LabelSelectArc.MouseDown, LabelRadArc.MouseDown, Label53.MouseDown
+        If e.Button <> MouseButtons.Right Then Exit Sub
+        Dim ThisForm As New FormArcAlignPosition
+        ThisForm.LocalArcAlignID = If(sender Is LabelSelectArc, 1, 0)
+        ThisForm.LocalArcAlignTotal = (sender Is Label53)
+        ThisForm.ShowDialog(Me)
+    End Sub
+
+    ' 选择对象，获取对象图层: the text goes to the layer of the picked object.
+    Private Sub LabelSelectLayer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSelectLayer.Click
+        Dim Obj As TaggedObject = Nothing
+        Dim Mask(0) As Selection.MaskTriple
+        Try
+            Me.Visible = False
+            If SelectSingleObj("选择对象", "选择对象，获取对象图层", False, Mask, Obj) <> Selection.Response.ObjectSelected OrElse Obj Is Nothing Then Exit Sub
+        Finally
+            Me.Visible = True
+            Me.BringToFront()
+        End Try
+        Dim Props As UFObj.DispProps = Nothing
+        ufSess.Obj.AskDisplayProperties(Obj.Tag, Props)
+        TextBoxCustomLayer.Text = Props.layer.ToString
+        CmbLayer.SelectedIndex = 1
+    End Sub
+
+    ' 工作层 / 指定层 / 原始层; the layer box is used with 指定层.
+    Private Sub CmbLayer_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CmbLayer.SelectedIndexChanged
+        If CmbLayer.SelectedIndex >= 0 Then DrawToLayerType = CmbLayer.SelectedIndex
+        TextBoxCustomLayer.Enabled = (CmbLayer.SelectedIndex = 1)
+    End Sub
+
+    ' The internal library chosen for class 1 or 2 of the current zone.
+    Private Sub ComboBox_Lib1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox_Lib1.SelectedIndexChanged, ComboBox_Lib2.SelectedIndexChanged
+        If CurrentBox < 1 Or CurrentBox > 10 Then Exit Sub
+        Dim Box As ComboBox = CType(sender, ComboBox)
+        If Box Is ComboBox_Lib1 Then
+            TheTextFormatParam(CurrentBox - 1).InsideFont1Name = Box.GetItemText(Box.SelectedItem)
+        Else
+            TheTextFormatParam(CurrentBox - 1).InsideFont2Name = Box.GetItemText(Box.SelectedItem)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 设置WCS: the WCS moves to a picked point (orientation kept) and the text centre becomes its
+    ''' origin.
+    ''' </summary>
+    Private Sub LabelSetupWCS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSetupWCS.Click
+        Dim Pt(2) As Double
+        Try
+            Me.Visible = False
+            If Not gate.SelectAcsPosition("选择新的WCS原点", Pt) Then Exit Sub
+        Finally
+            Me.Visible = True
+            Me.BringToFront()
+        End Try
+        Dim WcsTag As Tag = Tag.Null, MatrixTag As Tag = Tag.Null, NewWcs As Tag = Tag.Null
+        Dim Origin(2) As Double
+        ufSess.Csys.AskWcs(WcsTag)
+        ufSess.Csys.AskCsysInfo(WcsTag, MatrixTag, Origin)
+        ufSess.Csys.CreateTempCsys(Pt, MatrixTag, NewWcs)
+        ufSess.Csys.SetWcs(NewWcs)
+        TheCurrentWcs = NewWcs
+        TextBox_X.Text = "0" : TextBox_Y.Text = "0" : TextBox_Z.Text = "0"
+    End Sub
+
+    ''' <summary>
+    ''' 指定一点，快速摆正视图: the view turns about the WCS Z axis so that the direction from the text
+    ''' centre to the point is up.
+    ''' </summary>
+    Private Sub LabelSpecifyView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSpecifyView.Click
+        Dim p1(), p2() As Double
+        If Not PickPoints(False, p1, p2) Then Exit Sub
+        Dim a As Double = AngleAboutCentre(p1) * Math.PI / 180.0
+        Dim XVect() As Double = {Math.Sin(a), -Math.Cos(a), 0}
+        Dim YVect() As Double = {Math.Cos(a), Math.Sin(a), 0}
+        MapVectWCS_to_ACS(XVect)
+        MapVectWCS_to_ACS(YVect)
+        Dim ZVect(2) As Double
+        Vect1XtoVect2(XVect, YVect, ZVect)
+        OrientWorkView(New Double() {XVect(0), XVect(1), XVect(2), YVect(0), YVect(1), YVect(2), ZVect(0), ZVect(1), ZVect(2)})
+    End Sub
+
+    ''' <summary>
+    ''' Picks faces of the part, highlighted while they are picked.
+    ''' </summary>
+    Private Function PickFaces(ByVal ThisPrompt As String, ByRef ThisFaces() As Tag) As Boolean
+        Dim Mask(0) As Selection.MaskTriple
+        Mask(0).Type = UFConstants.UF_solid_type
+        Mask(0).Subtype = 0
+        Mask(0).SolidBodySubtype = 20 ' any face of a body
+        ThisFaces = Nothing
+        Try
+            Me.Visible = False
+            Return SelectNXObjectsTag(ThisPrompt, True, Mask, ThisFaces) AndAlso ThisFaces IsNot Nothing AndAlso ThisFaces.Length > 0
+        Finally
+            Me.Visible = True
+            Me.BringToFront()
+        End Try
+    End Function
+
+    ' 轮胎侧曲面: the faces the text is put on, for all text blocks.
+    Private Sub LabelPickupTopFace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelPickupTopFace.Click
+        Dim Faces() As Tag = Nothing
+        If Not PickFaces("选择轮胎侧曲面", Faces) Then Exit Sub
+        TheIniTireSideFaceIndex = Faces.Length - 1
+        TheTireSideFaceIndex = TheIniTireSideFaceIndex
+        TheIniTireSideFaceTag = Faces
+        TheTireSideFaceTag = CType(Faces.Clone, Tag())
+        ReDim TheIniTireSideFace(TheIniTireSideFaceIndex)
+        ReDim TheTireSideFace(TheIniTireSideFaceIndex)
+        For i As Integer = 0 To TheIniTireSideFaceIndex
+            TheIniTireSideFace(i) = CType(NXObjectManager.Get(Faces(i)), Face)
+            TheTireSideFace(i) = TheIniTireSideFace(i)
+        Next
+        TimerFace.Start()
+    End Sub
+
+    ' The faces of the current text, before the common ones.
+    Private Sub LabelSelectNowFace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSelectNowFace.Click
+        Dim Faces() As Tag = Nothing
+        If Not PickFaces("选择当前文字对应的曲面", Faces) Then Exit Sub
+        TheNowTireSideFaceIndex = Faces.Length - 1
+        TheNowTireSideFaceTag = Faces
+        TimerNowFace.Start()
+    End Sub
+
+    ' 侧模底面: named so that the side-mould tools find them.
+    Private Sub LabelPickupBottomFace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelPickupBottomFace.Click
+        Dim Faces() As Tag = Nothing
+        If Not PickFaces("选择侧模底面", Faces) Then Exit Sub
+        For i As Integer = 0 To Faces.Length - 1
+            ufSess.Obj.SetName(Faces(i), TheSideMouldBotFaceTitle & "_" & i.ToString)
+        Next
+        PickedBottomFaces = Faces
+        TimerBotFace.Start()
+    End Sub
+
+    Private PickedBottomFaces() As Tag
+
+    ' The picked faces stay highlighted until their timer ends.
+    Private Sub TimerFace_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerFace.Tick, TimerNowFace.Tick, TimerBotFace.Tick
+        CType(sender, Timer).Stop()
+        Dim Faces() As Tag = If(sender Is TimerFace, TheIniTireSideFaceTag, If(sender Is TimerNowFace, TheNowTireSideFaceTag, PickedBottomFaces))
+        If Faces Is Nothing Then Exit Sub
+        For Each f As Tag In Faces
+            Try
+                ufSess.Disp.SetHighlight(f, 0)
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' 选择关联曲线 / 选择非关联曲线: the width to fill is a curve's length, linked to the curve or
+    ''' taken once.
+    ''' </summary>
+    Private Sub LabelGetArcJournal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelGetArcJournal.Click, LabelGetPartLength.Click
+        Dim Obj As TaggedObject = Nothing
+        Dim Mask(0) As Selection.MaskTriple
+        Try
+            Me.Visible = False
+            If SelectSingleObj("选择曲线", "选择曲线，以曲线长度作为充填宽度", False, Mask, Obj) <> Selection.Response.ObjectSelected OrElse Obj Is Nothing Then Exit Sub
+        Finally
+            Me.Visible = True
+            Me.BringToFront()
+        End Try
+        Dim Length As Double
+        ufSess.Curve.AskArcLength(Obj.Tag, 0, 1, NXOpen.UF.ModlUnits.ModlMmeter, Length)
+        If sender Is LabelGetPartLength Then
+            TextBoxFill.Text = Math.Round(Length, 9).ToString
+            Exit Sub
+        End If
+        Dim HandleStr As String = ""
+        ufSess.Tag.AskHandleFromTag(Obj.Tag, HandleStr)
+        TextBoxParamFill.Text = HandleStr
+        If CurrentBox >= 1 And CurrentBox <= 10 Then
+            With TheTextFormatParam(CurrentBox - 1)
+                .WidthToParamFillCurveHandleStr = HandleStr
+                .WidthToParamID = True
+                .WidthToFill = Length
+            End With
+        End If
+        LabelGetArcJournal.ImageIndex = 9
+        TextBoxFill.Visible = False
+        TextBoxParamFill.Visible = True
+    End Sub
+
+    ' 高级设置 and the preview settings of the zone's font.
+    Private Sub Label_More_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label_More.Click, LabelSetupPreview.Click
+        GetValueFromInterfaceControl(CurrentBox - 1)
+        Dim ThisForm As New FormFont_More
+        ThisForm.ShowDialog(Me)
+    End Sub
+
+    ' 字体排布圆以及字间距的测量位置.
+    Private Sub LabelEditFontDist_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles LabelEditFontDist.MouseDown
+        Dim ThisForm As New FormCharDistType
+        ThisForm.ShowDialog(Me)
+        If CurrentBox >= 1 And CurrentBox <= 10 Then LabelEditFontDist.ImageIndex = TheTextFormatParam(CurrentBox - 1).CharDistLocate
+    End Sub
+
+    ' 创建: an external library from the text already laid out in NX.
+    Private Sub Label_New1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label_New1.Click, Label_New2.Click
+        TheCreatUserFontForm = New CreatUserFontForm
+        TheCreatUserFontForm.Show(Me)
+        NXOpenUI.FormUtilities.ReparentForm(TheCreatUserFontForm)
+    End Sub
+
+    ' 沿半径方向平移.
+    Private Sub Label28_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label28.Click
+        Dim ThisForm As New FormMoveAlongRadial
+        ThisForm.Show(Me)
+        NXOpenUI.FormUtilities.ReparentForm(ThisForm)
+    End Sub
+
+    ' The output options read at drawing time.
+    Private Sub CheckBoxOnlyDrawProfile_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxOnlyDrawProfile.CheckedChanged
+        DrawOnlyUsePartProfile = CheckBoxOnlyDrawProfile.Checked
+    End Sub
+
+    Private Sub ChkHighLight_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChkHighLight.CheckedChanged
+        CurveKeepHighLight = ChkHighLight.Checked
+        If CurveKeepHighLight Then HighLightLastCurve() Else UnHighLightLastCurve()
+    End Sub
+
+    Private Sub ChKAddRemStr_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChKAddRemStr.CheckedChanged
+        DrawDrftLabelText = ChKAddRemStr.Checked
+    End Sub
+
+    ' 自动法向角: the angle box is read-only and the two sub-options usable while it is on.
+    Private Sub CheckBoxAutoNormalAngle_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxAutoNormalAngle.CheckedChanged
+        CheckBoxAutoNormalAngle_Line.Enabled = CheckBoxAutoNormalAngle.Checked
+        CheckBoxAutoAngleAccurate.Enabled = CheckBoxAutoNormalAngle.Checked
+        TextBoxNormalAngle.ReadOnly = CheckBoxAutoNormalAngle.Checked
+        If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).UseAutoNormalAngle = CheckBoxAutoNormalAngle.Checked
+    End Sub
+
+#End Region
+
 End Class
