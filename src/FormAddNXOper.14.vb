@@ -61,7 +61,7 @@ Partial Public Class FormAddNXOper
         Try
             ' Attribute parameters are read only when TheMixedDriveMarker is 0. A failure here is
             ' ignored so the rest of the import still runs.
-            If NXCAMSetup.TheMixedDriveMarker = 0 Then
+            If TheMixedDriveMarker = 0 Then
                 GetAttribParamFromCamObject(NojectCamOperation)
             End If
         Catch ex As Exception
@@ -315,7 +315,7 @@ Partial Public Class FormAddNXOper
                             MsgBox(ThisCamObjectName & "操作中关联的字符已失效！更新文字时，请确认创建了CAM关联信息(注1)。", vbOKOnly + vbExclamation + vbMsgBoxSetForeground, "错误提示")
                             ThisReturnContinue = False
                         End If
-                        If NXCAMSetup.TheMixedDriveMarker = 0 Then
+                        If TheMixedDriveMarker = 0 Then
                             Call Set_Close_Opened_BoundaryByGivenCurveTag(TheTextLinkCurveTag, TheTextLinkCurveIndex, False)
                         Else
 
@@ -545,7 +545,7 @@ Partial Public Class FormAddNXOper
         TextBoxAutoLineStep.Enabled = LableEnableBoolean Or CheckBoxSparateChar.Checked
         CheckBoxFromOutToIn.Enabled = LableEnableBoolean
     End Sub
-    Private Sub CheckBoxSparateChar_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxSparateChar_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxSparateChar.CheckedChanged
         Dim LableEnableBoolean As Boolean = CheckBoxSparateChar.Checked
         If LableEnableBoolean = True Then
             CheckBoxAutoGetLine.Checked = False

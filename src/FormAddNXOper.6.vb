@@ -211,7 +211,7 @@ Partial Public Class FormAddNXOper
         FlashStartOrStop()
     End Sub
 
-    Private Sub LabelPreview_Click(sender As Object, e As EventArgs)
+    Private Sub LabelPreview_Click(sender As Object, e As EventArgs) Handles LabelPreview.Click
 
         Dim tolerance As Double = 0.0254
         Dim angleTolerance As Double = 0.5
@@ -645,7 +645,7 @@ Partial Public Class FormAddNXOper
         End Try
     End Sub
 
-    Private Sub BtnStringOpenCurveSelect_Click(sender As Object, e As EventArgs)
+    Private Sub BtnStringOpenCurveSelect_Click(sender As Object, e As EventArgs) Handles BtnStringOpenCurveSelect.Click, BtnStringClosedCurveSelect.Click
         ' Earlier drive-curve selection is cleared before the cleanup and the new string pick.
         ClearLastSelectDriveCurve()
 

@@ -12,7 +12,7 @@ Partial Public Class FormAddNXOper
     ''' the new curves are merged into the mixed boundary set and passed on with the text-link
     ''' curves.
     ''' </summary>
-    Private Sub BtnAddStringOpenCurve_Click(sender As Object, e As EventArgs) Handles BtnAddStringOpenCurve.Click
+    Private Sub BtnAddStringOpenCurve_Click(sender As Object, e As EventArgs) Handles BtnAddStringOpenCurve.Click, BtnAddStringCloseCurve.Click
         Dim Message As String
         Dim Title As String
         Dim IncludeFeatures As Boolean = True
