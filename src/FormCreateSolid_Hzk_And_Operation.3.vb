@@ -75,9 +75,9 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
                     TabControlGroupSetup.SelectedIndex = 0
                 Case UFUiOnt.TreeMode.Geometry
                     TabControlGroupSetup.SelectedIndex = 1
-                Case UFUiOnt.TreeMode.MachineMethod
-                    TabControlGroupSetup.SelectedIndex = 2
                 Case UFUiOnt.TreeMode.MachineTool
+                    TabControlGroupSetup.SelectedIndex = 2
+                Case UFUiOnt.TreeMode.MachineMethod
                     TabControlGroupSetup.SelectedIndex = 3
             End Select
         Catch ex As Exception

@@ -100,8 +100,8 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     End Sub
 
     ''' <summary>
-    ''' Tab index maps to navigator view: 0 program order, 1 geometry, 2 method, 3 machine. Any
-    ''' other index only refreshes.
+    ''' Tab index maps to navigator view: 0 program order, 1 geometry, 2 machine (tool tab), 3
+    ''' method (process tab). Any other index only refreshes.
     ''' </summary>
     Private Sub TabControlGroupSetup_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControlGroupSetup.SelectedIndexChanged
         Try
@@ -113,10 +113,10 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
                 ufSess.UiOnt.SwitchView(UFUiOnt.TreeMode.Geometry)
             End If
             If TabControlGroupSetup.SelectedIndex = 2 Then
-                ufSess.UiOnt.SwitchView(UFUiOnt.TreeMode.Method)
+                ufSess.UiOnt.SwitchView(UFUiOnt.TreeMode.Machine)
             End If
             If TabControlGroupSetup.SelectedIndex = 3 Then
-                ufSess.UiOnt.SwitchView(UFUiOnt.TreeMode.Machine)
+                ufSess.UiOnt.SwitchView(UFUiOnt.TreeMode.Method)
             End If
             ufSess.UiOnt.Refresh()
         Catch ex As Exception
