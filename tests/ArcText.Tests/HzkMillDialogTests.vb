@@ -73,7 +73,7 @@ Public Class HzkMillDialogTests
         Using f As New FormHZK_PlanMill
             f.TextBoxTool_R.Text = "EM16"
             f.TextBoxDepth.Text = "7.5"
-            f.CheckBoxBackDwell.Checked = False
+            f.TextBoxBackDwell.Text = "1.5"
             f.RdbThick_Inside.Checked = True
             CallPrivate(f, "SetDataFromGroupAttrib", group)
             CallPrivate(f, "SaveDalbezoConfigFile", first)
