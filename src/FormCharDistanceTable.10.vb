@@ -40,11 +40,17 @@ Partial Public Class FormCharDistanceTable
     End Sub
 
     ''' <summary>
-    ''' Commits the working tables to the table set of this input zone, which the save and the draw
-    ''' of that zone read.
+    ''' Commits the working tables to the table set of this input zone (kept and saved with it) and
+    ''' to the tables the layout of the next draw reads.
     ''' </summary>
     Private Sub BtnApply_Click(sender As Object, e As EventArgs) Handles BtnApply.Click
         ApplyBtnClick()
+        For i As Integer = 0 To ThePairOfCharBoundary
+            For j As Integer = 0 To ThePairOfCharBoundary
+                CombStrValue(i, j) = TheTransCombStrValue(i, j)
+                CombSpaceValue(i, j) = TheTransCombSpaceValue(i, j)
+            Next
+        Next
     End Sub
 
     ''' <summary>

@@ -381,6 +381,12 @@ Partial Public Class FormCharDistanceTable
     Private Sub FormCharDistanceTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         gate.AdvancedCharDistanceFormEdit.Visible = False
         gate.AdvancedCharDistanceFormEdit.Enabled = False
+        ' The table shows the text of its input zone, with the zone's class colours, unless the
+        ' opener filled it.
+        If RichTextBoxForDist.Text = "" AndAlso gate.TheMainForm IsNot Nothing Then
+            Dim ZoneBox() As Control = gate.TheMainForm.Controls.Find("RtBox" & TheLocalTempBox.ToString, True)
+            If ZoneBox.Length > 0 Then RichTextBoxForDist.Rtf = CType(ZoneBox(0), RichTextBox).Rtf
+        End If
         LocalTopForBigFont = 2
         LocalZoomFactor = RichTextBoxForDist.ZoomFactor
         ' Cleared before the table is filled, so the consecutive-space warning at the end reflects

@@ -435,7 +435,12 @@ Partial Public Class FormCharFillCurve
                 NotText += 1
                 Continue For
             End If
-            ufSess.Obj.AskName(GroupTag, GroupName)
+            Try
+                ufSess.Obj.AskName(GroupTag, GroupName)
+            Catch ex As Exception
+                NotText += 1
+                Continue For
+            End Try
             MainTitle = ThisObj.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1).StringValue
             Dim Found As Boolean = False
             For i As Integer = 0 To TheTextFillCenterLineIndex
