@@ -338,6 +338,22 @@ Partial Public Class FormCharFillCurve
 
 #Region "选择曲线"
     ''' <summary>
+    ''' Hides the dialog while NX asks for a pick; RestoreAfterPick shows it again if it was shown
+    ''' (a fill updated with the text runs with the dialog hidden).
+    ''' </summary>
+    Private Function HideForPick() As Boolean
+        HideForPick = Me.Visible
+        Me.Enabled = False
+        Me.Visible = False
+    End Function
+
+    Private Sub RestoreAfterPick(ByVal WasVisible As Boolean)
+        Me.Visible = WasVisible
+        Me.Enabled = True
+        If WasVisible Then Me.BringToFront()
+    End Sub
+
+    ''' <summary>
     ''' Lets the user pick curves (lines, arcs, splines, conics), with the dialog hidden meanwhile.
     ''' </summary>
     Private Function SelectFillCurves(ByVal ThisTitle As String, ByRef ThisObj() As NXObject) As Boolean
@@ -349,14 +365,11 @@ Partial Public Class FormCharFillCurve
         CurveMask(4).Type = 6 : CurveMask(4).Subtype = 2
         CurveMask(5).Type = 6 : CurveMask(5).Subtype = 4
         ThisObj = Nothing
-        Me.Enabled = False
-        Me.Visible = False
+        Dim WasVisible As Boolean = HideForPick()
         Try
             Return SelectNXObjects(ThisTitle, True, CurveMask, ThisObj) AndAlso ThisObj IsNot Nothing AndAlso ThisObj.Length > 0
         Finally
-            Me.Visible = True
-            Me.Enabled = True
-            Me.BringToFront()
+            RestoreAfterPick(WasVisible)
         End Try
     End Function
 
@@ -529,8 +542,7 @@ Partial Public Class FormCharFillCurve
 
     Private Sub LabelSelectCenPoint_Click(sender As Object, e As EventArgs) Handles LabelSelectCenPoint.Click
         Dim ThisPt() As Double = {Val(TextBox_X.Text), Val(TextBox_Y.Text), Val(TextBox_Z.Text)}
-        Me.Enabled = False
-        Me.Visible = False
+        Dim WasVisible As Boolean = HideForPick()
         Try
             If SelectWcsPosition("拾取排列中心点", ThisPt) Then
                 TextBox_X.Text = ThisPt(0).ToString
@@ -538,9 +550,7 @@ Partial Public Class FormCharFillCurve
                 TextBox_Z.Text = ThisPt(2).ToString
             End If
         Finally
-            Me.Visible = True
-            Me.Enabled = True
-            Me.BringToFront()
+            RestoreAfterPick(WasVisible)
         End Try
     End Sub
 
@@ -553,14 +563,11 @@ Partial Public Class FormCharFillCurve
         Dim Pt1() As Double = {CenPt(0), CenPt(1), CenPt(2)}
         Dim Pt2() As Double = {CenPt(0), CenPt(1), CenPt(2)}
         Dim GotPoints As Boolean
-        Me.Enabled = False
-        Me.Visible = False
+        Dim WasVisible As Boolean = HideForPick()
         Try
             GotPoints = SelectWcsPosition("角度偏移：捕捉第一点", Pt1) AndAlso SelectWcsPosition("角度偏移：捕捉第二点", Pt2)
         Finally
-            Me.Visible = True
-            Me.Enabled = True
-            Me.BringToFront()
+            RestoreAfterPick(WasVisible)
         End Try
         If Not GotPoints Then Exit Sub
         Dim DelatAngle As Double = Atan2(Pt2(1) - CenPt(1), Pt2(0) - CenPt(0)) - Atan2(Pt1(1) - CenPt(1), Pt1(0) - CenPt(0))
