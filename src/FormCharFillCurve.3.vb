@@ -117,9 +117,9 @@ Partial Public Class FormCharFillCurve
         TheTextFillBoundary = Nothing
         TheTextFillBoundaryIndex = -1
         For LinkIndex As Integer = 0 To TheTextFillCenterLineIndex
-            TextGroupTag = Tag.Null
+            TextGroupTag = NXOpen.Tag.Null
             ufSess.Obj.CycleByName(TheTextFillCenterLineNameStruct(LinkIndex).TextGroupName, TextGroupTag)
-            If TextGroupTag = Tag.Null Then Continue For
+            If TextGroupTag = NXOpen.Tag.Null Then Continue For
             GroupMemberTag = Nothing
             MemberNum = 0
             ufSess.Group.AskGroupData(TextGroupTag, GroupMemberTag, MemberNum)
@@ -184,7 +184,7 @@ Partial Public Class FormCharFillCurve
         Dim ThisTag As Tag
         For i As Integer = 0 To AllIndex
             ThisTag = GetTagFromHandleStr(GetFillAttrib(ThisObj, ThisTitle & "_" & i.ToString) & "")
-            If ThisTag <> Tag.Null Then
+            If ThisTag <> NXOpen.Tag.Null Then
                 ThisIndex += 1
                 ReDim Preserve ThisList(ThisIndex)
                 ThisList(ThisIndex) = CType(NXObjectManager.Get(ThisTag), NXObject)
@@ -225,7 +225,7 @@ Partial Public Class FormCharFillCurve
     ''' and the fill state, ready for 更新. A curve without them changes nothing.
     ''' </summary>
     Public Sub GetCurveAttribute(ByVal ThisCurveTag As Tag)
-        If ThisCurveTag = Tag.Null Then Exit Sub
+        If ThisCurveTag = NXOpen.Tag.Null Then Exit Sub
         Dim ThisObj As NXObject = CType(NXObjectManager.Get(ThisCurveTag), NXObject)
         If GetFillAttrib(ThisObj, "FillLineType") Is Nothing Then Exit Sub
         Dim ThisValue As String
@@ -282,6 +282,7 @@ Partial Public Class FormCharFillCurve
         TextBox_Y.Text = TheMainForm.TextBox_Y.Text
         TextBox_Z.Text = TheMainForm.TextBox_Z.Text
         TextBox_UnitAngle.Location = TextBox_UnitDist.Location
+        TextBox_AngleDelat.Location = TextBox_DistDelat.Location
         ShowUnitDistType()
         SetFillTypeControls()
     End Sub
@@ -442,9 +443,9 @@ Partial Public Class FormCharFillCurve
         Dim GroupTag As Tag, GroupName As String = "", MainTitle As String
         Dim NotText As Integer = 0
         For Each ThisObj As NXObject In NewObj
-            GroupTag = Tag.Null
+            GroupTag = NXOpen.Tag.Null
             ufSess.Group.AskGroupOfTag(ThisObj.Tag, GroupTag)
-            If GroupTag = Tag.Null OrElse Not ThisObj.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) Then
+            If GroupTag = NXOpen.Tag.Null OrElse Not ThisObj.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) Then
                 NotText += 1
                 Continue For
             End If
@@ -686,6 +687,11 @@ Partial Public Class FormCharFillCurve
         LabelDistOrAngleValue.Enabled = (FillType <= 3)
         TextBox_DistDelat.Enabled = (FillType <= 3)
         LabelChar1.Enabled = (FillType <= 3)
+        ' Radial lines start at an angle offset (picked with **), the others at a distance offset.
+        TextBox_AngleDelat.Visible = (FillType = 2)
+        LabelAngleDelat.Visible = (FillType = 2)
+        TextBox_DistDelat.Visible = (FillType <> 2)
+        LabelChar1.Text = If(FillType = 2, "角度偏移", "距离偏移")
         ComboBox_DistLocation.Enabled = (FillType <> 1 And FillType <> 4)
         LabelSelectUseCurve.Enabled = (FillType = 3)
         CheckBoxHilight.Enabled = (FillType = 3)
@@ -736,10 +742,10 @@ Partial Public Class FormCharFillCurve
     Private Function PickFillCurveGroup(ByVal ThisMessage As String) As Group
         Dim NewObj() As NXObject = Nothing
         If Not SelectFillCurves(ThisMessage, NewObj) Then Return Nothing
-        Dim GroupTag As Tag = Tag.Null
+        Dim GroupTag As Tag = NXOpen.Tag.Null
         ufSess.Group.AskGroupOfTag(NewObj(0).Tag, GroupTag)
         Dim FillGroup As Group = Nothing
-        If GroupTag <> Tag.Null Then FillGroup = CType(NXObjectManager.Get(GroupTag), Group)
+        If GroupTag <> NXOpen.Tag.Null Then FillGroup = CType(NXObjectManager.Get(GroupTag), Group)
         If FillGroup Is Nothing OrElse Not FillGroup.HasUserAttribute("TheFillCurveGroup_ID", NXObject.AttributeType.String, -1) Then
             MsgBox("选择的不是本软件创建的填充图案！", MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Exclamation, "提示")
             Return Nothing
@@ -789,10 +795,10 @@ Partial Public Class FormCharFillCurve
         ufSess.Group.AskGroupData(FillGroup.Tag, MemberTag, MemberNum)
         ThisOutProjCurveNum = MemberNum - 1
         ReDim ThisOutProjCurve(ThisOutProjCurveNum)
-        Dim ParamCurveTag As Tag = Tag.Null
+        Dim ParamCurveTag As Tag = NXOpen.Tag.Null
         For i As Integer = 0 To ThisOutProjCurveNum
             ThisOutProjCurve(i) = CType(NXObjectManager.Get(MemberTag(i)), NXObject)
-            If ParamCurveTag = Tag.Null AndAlso ThisOutProjCurve(i).HasUserAttribute(FillAttribPrefix & "FillLineType", NXObject.AttributeType.String, -1) Then ParamCurveTag = MemberTag(i)
+            If ParamCurveTag = NXOpen.Tag.Null AndAlso ThisOutProjCurve(i).HasUserAttribute(FillAttribPrefix & "FillLineType", NXObject.AttributeType.String, -1) Then ParamCurveTag = MemberTag(i)
         Next
         Dim GroupName As String = ""
         ufSess.Obj.AskName(FillGroup.Tag, GroupName)

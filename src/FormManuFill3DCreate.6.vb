@@ -143,7 +143,7 @@ Partial Public Class FormManuFill3DCreate
         GroupMask(0).Subtype = 15
         GroupMask(0).SolidBodySubtype = 0
         Dim SelObj As TaggedObject = Nothing
-        Dim TheGroupTag As Tag = Tag.Null
+        Dim TheGroupTag As Tag = NXOpen.Tag.Null
         Me.Enabled = False
         Me.Visible = False
         Try
@@ -156,7 +156,7 @@ Partial Public Class FormManuFill3DCreate
                     ufSess.Group.AskGroupOfTag(SelObj.Tag, TheGroupTag)
                 End If
                 Dim TheGroup As Group = Nothing
-                If TheGroupTag <> Tag.Null Then TheGroup = CType(NXObjectManager.Get(TheGroupTag), Group)
+                If TheGroupTag <> NXOpen.Tag.Null Then TheGroup = CType(NXObjectManager.Get(TheGroupTag), Group)
                 If TheGroup Is Nothing OrElse TheGroup.HasUserAttribute(SolidTextGroupMarker, NXObject.AttributeType.String, -1) = False Then
                     MsgBox("选择的不是参数化的实体文字，请选择由本软件创建的参数化实体文字！", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
                     Exit Sub

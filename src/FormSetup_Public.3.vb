@@ -79,7 +79,7 @@ Partial Public Class FormSetup_Public
                     HolePt(0) = CenPt(0) + RingRadius(Ring) * Math.Cos(HoleAngle)
                     HolePt(1) = CenPt(1) + RingRadius(Ring) * Math.Sin(HoleAngle)
                     HolePt(2) = CenPt(2)
-                    HoleTag = Tag.Null
+                    HoleTag = NXOpen.Tag.Null
                     CreateFullCircle(HolePt, 0.5 * SideWallBackLayoutHoleDia, HoleTag)
                     gate.ufSess.Obj.SetName(HoleTag, SideWallBackHoleName)
                 Next
