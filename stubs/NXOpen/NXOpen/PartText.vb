@@ -136,7 +136,7 @@ Namespace Global.NXOpen
         Public Shared Sub Read(ByVal p As Part, ByVal tr As TextReader)
             Dim r As New PartTextReader
             Dim header As New List(Of String())
-            Dim blocks As New List(Of KeyValuePair(Of NXObject, List(Of String())))
+            Dim blocks As New List(Of KeyValuePair(Of String(), List(Of String())))
             Dim current As List(Of String()) = Nothing
             Dim line As String = tr.ReadLine()
             While line IsNot Nothing
@@ -144,19 +144,8 @@ Namespace Global.NXOpen
                 If line <> "" AndAlso Not line.StartsWith("#") Then
                     Dim parts As String() = line.Split(" "c)
                     If parts(0) = "object" Then
-                        ' First pass: create every object under its saved tag where that tag is free.
-                        Dim fileTag As Integer = CInt(parts(2))
-                        TaggedObject.PendingTag = CType(fileTag, Tag)
-                        Dim o As NXObject
-                        Try
-                            o = CreateObject(parts(1))
-                        Finally
-                            TaggedObject.PendingTag = Tag.Null
-                        End Try
-                        r.Map(fileTag) = o.Tag
-                        p.AddObject(o)
                         current = New List(Of String())
-                        blocks.Add(New KeyValuePair(Of NXObject, List(Of String()))(o, current))
+                        blocks.Add(New KeyValuePair(Of String(), List(Of String()))(parts, current))
                     ElseIf parts(0) = "end" Then
                         current = Nothing
                     ElseIf current IsNot Nothing Then
@@ -167,12 +156,29 @@ Namespace Global.NXOpen
                 End If
                 line = tr.ReadLine()
             End While
+            ' First pass: create every object under its saved tag where that tag is free; the objects
+            ' made on the way (an object's own parts) get tags above the file's.
+            TaggedObject.ReserveTags(blocks.Select(Function(b) CInt(b.Key(2))).DefaultIfEmpty(0).Max())
+            Dim objects As New List(Of NXObject)
+            For Each b As KeyValuePair(Of String(), List(Of String())) In blocks
+                Dim fileTag As Integer = CInt(b.Key(2))
+                TaggedObject.PendingTag = CType(fileTag, Tag)
+                Dim o As NXObject
+                Try
+                    o = CreateObject(b.Key(1))
+                Finally
+                    TaggedObject.PendingTag = Tag.Null
+                End Try
+                r.Map(fileTag) = o.Tag
+                p.AddObject(o)
+                objects.Add(o)
+            Next
             ' Second pass: the lines, now that every tag an object names is known.
             For Each h As String() In header
                 p.ReadHeader(h(0), h.Skip(1).ToArray(), r)
             Next
-            For Each b As KeyValuePair(Of NXObject, List(Of String())) In blocks
-                ApplyLines(b.Key, b.Value, r)
+            For i As Integer = 0 To blocks.Count - 1
+                ApplyLines(objects(i), blocks(i).Value, r)
             Next
         End Sub
 

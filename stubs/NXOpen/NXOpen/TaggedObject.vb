@@ -50,6 +50,13 @@ Namespace Global.NXOpen
             End Get
         End Property
 
+        ''' <summary>Tags up to maxTag are left to objects that ask for them by PendingTag (the part reader).</summary>
+        Friend Shared Sub ReserveTags(ByVal maxTag As Integer)
+            SyncLock Registry
+                If maxTag >= NextTag Then NextTag = maxTag + 1
+            End SyncLock
+        End Sub
+
         ''' <summary>The live object of a tag, Nothing when the tag is unknown or deleted.</summary>
         Friend Shared Function Find(ByVal t As Tag) As TaggedObject
             SyncLock Registry
