@@ -545,7 +545,7 @@ Partial Public Class FormAddNXOper
         TextBoxAutoLineStep.Enabled = LableEnableBoolean Or CheckBoxSparateChar.Checked
         CheckBoxFromOutToIn.Enabled = LableEnableBoolean
     End Sub
-    Private Sub CheckBoxSparateChar_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxSparateChar_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxSparateChar.CheckedChanged
         Dim LableEnableBoolean As Boolean = CheckBoxSparateChar.Checked
         If LableEnableBoolean = True Then
             CheckBoxAutoGetLine.Checked = False
