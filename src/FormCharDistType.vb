@@ -9,7 +9,7 @@ Public Class FormCharDistType
         ' The icon, preview and description are all set from the box's stored value, so the dialog
         ' opens on the current choice. CurrentBox is 1-based, hence the -1.
         LabelEditFontDist.ImageIndex = TheTextFormatParam(CurrentBox - 1).CharDistLocate
-        PictureBoxCharDist.Image = Image.FromFile(ThisImagePath + "\P" + TheTextFormatParam(CurrentBox - 1).CharDistLocate.ToString + ".bmp")
+        PictureBoxCharDist.Image = Image.FromFile(ThisImagePath + "\p" + TheTextFormatParam(CurrentBox - 1).CharDistLocate.ToString + ".bmp")
         SetRemString(TheTextFormatParam(CurrentBox - 1).CharDistLocate)
     End Sub
 

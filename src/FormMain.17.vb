@@ -474,9 +474,8 @@ Partial Public Class FormMain
 
     Public Sub ResetMainForm()
 
-        ' This loads the start template that the template menu writes as "start.rtf"; file names
-        ' are case-insensitive on Windows.
-        ReadSourceFile(IniFilePath & "\inifile\Start.rtf")
+        ' This loads the start template that the template menu writes as "start.rtf".
+        ReadSourceFile(IniFilePath & "\inifile\start.rtf")
         ' The new file is named inside the folder of the current source file, and all three path
         ' variables get this same value.
         Dim tempStrn As String = Path.GetDirectoryName(SourceFilePathName) & "\新建源文件.rtf"
