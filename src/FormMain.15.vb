@@ -602,10 +602,9 @@ Partial Public Class FormMain
                 LabelAlignDir.Text = "再逆时针偏移"
             End If
 
-            ' SelectedIndex accepts -1 for no selection; any other index outside the list throws
-            ' into the outer Catch.
-            ComboBox_Lib1.SelectedIndex = GetComBoxSelectIndexByItemName(ComboBox_Lib1, ThisParmType.InsideFont1Name)
-            ComboBox_Lib2.SelectedIndex = GetComBoxSelectIndexByItemName(ComboBox_Lib2, ThisParmType.InsideFont2Name)
+            ' The lists are empty until the internal libraries are listed; then there is nothing to select.
+            If ComboBox_Lib1.Items.Count > 0 Then ComboBox_Lib1.SelectedIndex = GetComBoxSelectIndexByItemName(ComboBox_Lib1, ThisParmType.InsideFont1Name)
+            If ComboBox_Lib2.Items.Count > 0 Then ComboBox_Lib2.SelectedIndex = GetComBoxSelectIndexByItemName(ComboBox_Lib2, ThisParmType.InsideFont2Name)
         Catch ex As Exception
             ' Shows the full exception; controls after the failing step keep the previous area's
             ' values.

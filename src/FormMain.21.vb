@@ -241,10 +241,16 @@ Partial Public Class FormMain
             .BlockAlignToType = BlockSideCode(LabelToLocation.Text)
             .BlockAlignSelfType = BlockSideCode(LabelArcLocation.Text)
             .BlockAlignDir = If(LabelAlignDir.Text.Contains("逆时针"), -1, 1)
-            .InsideFont1Name = ComboBox_Lib1.GetItemText(ComboBox_Lib1.SelectedItem)
-            .InsideFont2Name = ComboBox_Lib2.GetItemText(ComboBox_Lib2.SelectedItem)
+            .InsideFont1Name = ComboItemText(ComboBox_Lib1)
+            .InsideFont2Name = ComboItemText(ComboBox_Lib2)
         End With
     End Sub
+
+    ' The selected item's text; "" with nothing selected.
+    Private Shared Function ComboItemText(ByVal ThisBox As ComboBox) As String
+        If ThisBox.SelectedItem Is Nothing Then Return ""
+        Return ThisBox.GetItemText(ThisBox.SelectedItem)
+    End Function
 
     Private Shared Function RadLocationCode(ByVal ThisText As String) As Integer
         If ThisText = "底径" Then Return -1
@@ -330,12 +336,20 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub IniTextFormatParam(ByVal ThisIndex As Integer, ByVal ResetLists As Boolean)
         With TheTextFormatParam(ThisIndex)
-            If .FontLibName Is Nothing Then .FontLibName = New String() {"", ""}
-            If .FontFacHor Is Nothing Then .FontFacHor = New String() {"1", "1"}
-            If .TheCharHeight Is Nothing Then .TheCharHeight = New String() {"10", "10"}
-            If .TheCharDist Is Nothing Then .TheCharDist = New String() {"1", "1"}
-            If .TheLineDist Is Nothing Then .TheLineDist = New Double() {1, 1}
-            If .LineWidth Is Nothing Then .LineWidth = New Double() {0, 0}
+            ' gate.Main gives the pairs their slots; empty slots get the values GetValueFromTxt falls back to.
+            If .FontLibName Is Nothing Then ReDim .FontLibName(1)
+            If .FontFacHor Is Nothing Then ReDim .FontFacHor(1)
+            If .TheCharHeight Is Nothing Then ReDim .TheCharHeight(1)
+            If .TheCharDist Is Nothing Then ReDim .TheCharDist(1)
+            If .TheLineDist Is Nothing Then ReDim .TheLineDist(1)
+            If .LineWidth Is Nothing Then ReDim .LineWidth(1)
+            For k As Integer = 0 To 1
+                If .FontLibName(k) Is Nothing Then .FontLibName(k) = ""
+                If String.IsNullOrEmpty(.FontFacHor(k)) Then .FontFacHor(k) = "1"
+                If String.IsNullOrEmpty(.TheCharHeight(k)) Then .TheCharHeight(k) = "10"
+                If String.IsNullOrEmpty(.TheCharDist(k)) Then .TheCharDist(k) = "1"
+            Next
+            If .TheLineDist(0) = 0 Then .TheLineDist(0) = 1
             If .TextOri Is Nothing Then .TextOri = "单字整体旋转"
             If .TextRadius Is Nothing Then .TextRadius = "235"
             If .DelatRadiusStr Is Nothing Then .DelatRadiusStr = "0"

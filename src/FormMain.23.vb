@@ -10,6 +10,15 @@ Partial Public Class FormMain
 
 #Region "窗体的打开、关闭和激活"
 
+    Public Sub New()
+        ' The zone slots get their arrays and texts before the designer's zone check boxes, set on,
+        ' focus their zones.
+        For i As Integer = 0 To 10
+            IniTextFormatParam(i, False)
+        Next
+        InitializeComponent()
+    End Sub
+
     ''' <summary>
     ''' Puts the last session's settings (lastSet.ini, read by gate.Main) into the window, gives the
     ''' zones their colours and fonts, then opens the last source file, or the start template when
@@ -33,6 +42,13 @@ Partial Public Class FormMain
         For i As Integer = 0 To 10
             IniTextFormatParam(i, False)
         Next
+        ' The internal libraries of the part fill the two lists; they start with the placeholder that
+        ' stands for "none", so that each list always has a selection.
+        For Each LibBox As ComboBox In {ComboBox_Lib1, ComboBox_Lib2}
+            If LibBox.Items.Count = 0 Then LibBox.Items.Add("NoneName")
+            If LibBox.SelectedIndex < 0 Then LibBox.SelectedIndex = 0
+        Next
+        ReadInsideFontLib_InForm()
         TheInsertHideCharForm = New FormInsertHideChar
         ThisCpt = New Double(2) {}
         SetSourceAttributeNames()
@@ -644,9 +660,9 @@ Partial Public Class FormMain
         If CurrentBox < 1 Or CurrentBox > 10 Then Exit Sub
         Dim Box As ComboBox = CType(sender, ComboBox)
         If Box Is ComboBox_Lib1 Then
-            TheTextFormatParam(CurrentBox - 1).InsideFont1Name = Box.GetItemText(Box.SelectedItem)
+            TheTextFormatParam(CurrentBox - 1).InsideFont1Name = ComboItemText(Box)
         Else
-            TheTextFormatParam(CurrentBox - 1).InsideFont2Name = Box.GetItemText(Box.SelectedItem)
+            TheTextFormatParam(CurrentBox - 1).InsideFont2Name = ComboItemText(Box)
         End If
     End Sub
 
