@@ -512,7 +512,7 @@ Partial Class FormAddNXOper
         '
         Me.TextBoxProg.Location = New System.Drawing.Point(80, 18)
         Me.TextBoxProg.Name = "TextBoxProg"
-        Me.TextBoxProg.Size = New System.Drawing.Size(156, 21)
+        Me.TextBoxProg.Size = New System.Drawing.Size(150, 21)
         Me.TextBoxProg.TabIndex = 1
         Me.TextBoxProg.Text = "PROGRAM"
         '
@@ -521,7 +521,7 @@ Partial Class FormAddNXOper
         Me.LabelProg.AutoSize = True
         Me.LabelProg.ForeColor = System.Drawing.Color.Blue
         Me.LabelProg.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelProg.Location = New System.Drawing.Point(242, 22)
+        Me.LabelProg.Location = New System.Drawing.Point(236, 22)
         Me.LabelProg.Name = "LabelProg"
         Me.LabelProg.Size = New System.Drawing.Size(28, 12)
         Me.LabelProg.TabIndex = 2
@@ -533,7 +533,7 @@ Partial Class FormAddNXOper
         Me.LabelCreateProg.AutoSize = True
         Me.LabelCreateProg.ForeColor = System.Drawing.Color.Blue
         Me.LabelCreateProg.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelCreateProg.Location = New System.Drawing.Point(276, 22)
+        Me.LabelCreateProg.Location = New System.Drawing.Point(270, 22)
         Me.LabelCreateProg.Name = "LabelCreateProg"
         Me.LabelCreateProg.Size = New System.Drawing.Size(28, 12)
         Me.LabelCreateProg.TabIndex = 3
@@ -541,12 +541,11 @@ Partial Class FormAddNXOper
         '
         'BtnCleanProg
         '
-        Me.BtnCleanProg.Image = Global.ArcText.My.Resources.Resources.DeleteProgram
-        Me.BtnCleanProg.Location = New System.Drawing.Point(336, 17)
+        Me.BtnCleanProg.Location = New System.Drawing.Point(318, 17)
         Me.BtnCleanProg.Name = "BtnCleanProg"
-        Me.BtnCleanProg.Size = New System.Drawing.Size(26, 23)
+        Me.BtnCleanProg.Size = New System.Drawing.Size(44, 23)
         Me.BtnCleanProg.TabIndex = 4
-        Me.BtnCleanProg.Text = ""
+        Me.BtnCleanProg.Text = "清除"
         Me.ToolTip1.SetToolTip(Me.BtnCleanProg, "删除所有空的程序组")
         Me.BtnCleanProg.UseVisualStyleBackColor = True
         '
@@ -565,7 +564,7 @@ Partial Class FormAddNXOper
         '
         Me.TextBoxMcs.Location = New System.Drawing.Point(80, 44)
         Me.TextBoxMcs.Name = "TextBoxMcs"
-        Me.TextBoxMcs.Size = New System.Drawing.Size(156, 21)
+        Me.TextBoxMcs.Size = New System.Drawing.Size(150, 21)
         Me.TextBoxMcs.TabIndex = 6
         Me.TextBoxMcs.Text = "WORKPIECE"
         '
@@ -574,7 +573,7 @@ Partial Class FormAddNXOper
         Me.LabelMcs.AutoSize = True
         Me.LabelMcs.ForeColor = System.Drawing.Color.Blue
         Me.LabelMcs.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelMcs.Location = New System.Drawing.Point(242, 48)
+        Me.LabelMcs.Location = New System.Drawing.Point(236, 48)
         Me.LabelMcs.Name = "LabelMcs"
         Me.LabelMcs.Size = New System.Drawing.Size(28, 12)
         Me.LabelMcs.TabIndex = 7
@@ -583,12 +582,11 @@ Partial Class FormAddNXOper
         '
         'BtnCleanGeo
         '
-        Me.BtnCleanGeo.Image = Global.ArcText.My.Resources.Resources.deleteGeom
-        Me.BtnCleanGeo.Location = New System.Drawing.Point(336, 43)
+        Me.BtnCleanGeo.Location = New System.Drawing.Point(318, 43)
         Me.BtnCleanGeo.Name = "BtnCleanGeo"
-        Me.BtnCleanGeo.Size = New System.Drawing.Size(26, 23)
+        Me.BtnCleanGeo.Size = New System.Drawing.Size(44, 23)
         Me.BtnCleanGeo.TabIndex = 8
-        Me.BtnCleanGeo.Text = ""
+        Me.BtnCleanGeo.Text = "清除"
         Me.ToolTip1.SetToolTip(Me.BtnCleanGeo, "删除所有空的几何体组")
         Me.BtnCleanGeo.UseVisualStyleBackColor = True
         '
@@ -607,7 +605,7 @@ Partial Class FormAddNXOper
         '
         Me.TextBoxTool.Location = New System.Drawing.Point(80, 70)
         Me.TextBoxTool.Name = "TextBoxTool"
-        Me.TextBoxTool.Size = New System.Drawing.Size(156, 21)
+        Me.TextBoxTool.Size = New System.Drawing.Size(150, 21)
         Me.TextBoxTool.TabIndex = 10
         Me.TextBoxTool.Text = "NONE"
         '
@@ -616,7 +614,7 @@ Partial Class FormAddNXOper
         Me.LabelTool.AutoSize = True
         Me.LabelTool.ForeColor = System.Drawing.Color.Blue
         Me.LabelTool.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelTool.Location = New System.Drawing.Point(242, 74)
+        Me.LabelTool.Location = New System.Drawing.Point(236, 74)
         Me.LabelTool.Name = "LabelTool"
         Me.LabelTool.Size = New System.Drawing.Size(28, 12)
         Me.LabelTool.TabIndex = 11
@@ -628,7 +626,7 @@ Partial Class FormAddNXOper
         Me.LabelCreateTool.AutoSize = True
         Me.LabelCreateTool.ForeColor = System.Drawing.Color.Blue
         Me.LabelCreateTool.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelCreateTool.Location = New System.Drawing.Point(276, 74)
+        Me.LabelCreateTool.Location = New System.Drawing.Point(270, 74)
         Me.LabelCreateTool.Name = "LabelCreateTool"
         Me.LabelCreateTool.Size = New System.Drawing.Size(28, 12)
         Me.LabelCreateTool.TabIndex = 12
@@ -636,12 +634,11 @@ Partial Class FormAddNXOper
         '
         'BtnCleanCut
         '
-        Me.BtnCleanCut.Image = Global.ArcText.My.Resources.Resources.DeleteToolGroup
-        Me.BtnCleanCut.Location = New System.Drawing.Point(336, 69)
+        Me.BtnCleanCut.Location = New System.Drawing.Point(318, 69)
         Me.BtnCleanCut.Name = "BtnCleanCut"
-        Me.BtnCleanCut.Size = New System.Drawing.Size(26, 23)
+        Me.BtnCleanCut.Size = New System.Drawing.Size(44, 23)
         Me.BtnCleanCut.TabIndex = 13
-        Me.BtnCleanCut.Text = ""
+        Me.BtnCleanCut.Text = "清除"
         Me.ToolTip1.SetToolTip(Me.BtnCleanCut, "删除所有未使用的刀具")
         Me.BtnCleanCut.UseVisualStyleBackColor = True
         '
@@ -660,7 +657,7 @@ Partial Class FormAddNXOper
         '
         Me.TextBoxMth.Location = New System.Drawing.Point(80, 96)
         Me.TextBoxMth.Name = "TextBoxMth"
-        Me.TextBoxMth.Size = New System.Drawing.Size(156, 21)
+        Me.TextBoxMth.Size = New System.Drawing.Size(150, 21)
         Me.TextBoxMth.TabIndex = 15
         Me.TextBoxMth.Text = "METHOD"
         '
@@ -669,7 +666,7 @@ Partial Class FormAddNXOper
         Me.LabelMth.AutoSize = True
         Me.LabelMth.ForeColor = System.Drawing.Color.Blue
         Me.LabelMth.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelMth.Location = New System.Drawing.Point(242, 100)
+        Me.LabelMth.Location = New System.Drawing.Point(236, 100)
         Me.LabelMth.Name = "LabelMth"
         Me.LabelMth.Size = New System.Drawing.Size(28, 12)
         Me.LabelMth.TabIndex = 16
@@ -678,12 +675,11 @@ Partial Class FormAddNXOper
         '
         'BtnCleanNth
         '
-        Me.BtnCleanNth.Image = Global.ArcText.My.Resources.Resources.DeleteMoth
-        Me.BtnCleanNth.Location = New System.Drawing.Point(336, 95)
+        Me.BtnCleanNth.Location = New System.Drawing.Point(318, 95)
         Me.BtnCleanNth.Name = "BtnCleanNth"
-        Me.BtnCleanNth.Size = New System.Drawing.Size(26, 23)
+        Me.BtnCleanNth.Size = New System.Drawing.Size(44, 23)
         Me.BtnCleanNth.TabIndex = 17
-        Me.BtnCleanNth.Text = ""
+        Me.BtnCleanNth.Text = "清除"
         Me.ToolTip1.SetToolTip(Me.BtnCleanNth, "删除所有空的方法组")
         Me.BtnCleanNth.UseVisualStyleBackColor = True
         '
@@ -1118,6 +1114,7 @@ Partial Class FormAddNXOper
         'ComboBox_DrillToolAxis
         '
         Me.ComboBox_DrillToolAxis.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox_DrillToolAxis.FormattingEnabled = True
         Me.ComboBox_DrillToolAxis.Items.AddRange(New Object() {"+ZM 轴", "指定矢量", "垂直于圆弧"})
         Me.ComboBox_DrillToolAxis.Location = New System.Drawing.Point(40, 94)
         Me.ComboBox_DrillToolAxis.Name = "ComboBox_DrillToolAxis"
@@ -1307,6 +1304,7 @@ Partial Class FormAddNXOper
         'ComboBoxSetLayer
         '
         Me.ComboBoxSetLayer.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBoxSetLayer.FormattingEnabled = True
         Me.ComboBoxSetLayer.Location = New System.Drawing.Point(0, 0)
         Me.ComboBoxSetLayer.Margin = New System.Windows.Forms.Padding(3, 1, 3, 0)
         Me.ComboBoxSetLayer.Name = "ComboBoxSetLayer"

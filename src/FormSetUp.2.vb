@@ -343,14 +343,6 @@ Partial Public Class FormSetUp
         TextBoxCharHeigthPercentForArcSpline.Enabled = ThisLengthUsed
     End Sub
 
-    Private Sub ChkHighLight_CheckedChanged(sender As Object, e As EventArgs) Handles ChkHighLight.CheckedChanged
-        If ChkHighLight.Checked Then
-            HighLightLastCurve()
-        Else
-            UnHighLightLastCurve()
-        End If
-    End Sub
-
     Private Sub ColorTextBox_TextChanged(sender As Object, e As EventArgs) Handles TextBoxColor_R.TextChanged, TextBoxColor_G.TextChanged, TextBoxColor_B.TextChanged,
             TextBoxCenterlineColor_R.TextChanged, TextBoxCenterlineColor_G.TextChanged, TextBoxCenterlineColor_B.TextChanged,
             TextBoxFillColor_R.TextChanged, TextBoxFillColor_G.TextChanged, TextBoxFillColor_B.TextChanged,

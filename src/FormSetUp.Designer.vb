@@ -601,7 +601,6 @@ Partial Class FormSetUp
         Me.Label1Auto.Size = New System.Drawing.Size(94, 12)
         Me.Label1Auto.TabIndex = 9
         Me.Label1Auto.Text = "直线长度(字高%)"
-        Me.Label1Auto.Visible = False
         '
         'TextBoxCharHeigthPercentForLine
         '
@@ -610,7 +609,6 @@ Partial Class FormSetUp
         Me.TextBoxCharHeigthPercentForLine.Size = New System.Drawing.Size(100, 21)
         Me.TextBoxCharHeigthPercentForLine.TabIndex = 10
         Me.TextBoxCharHeigthPercentForLine.Text = "25"
-        Me.TextBoxCharHeigthPercentForLine.Visible = False
         '
         'Label30
         '
@@ -630,7 +628,6 @@ Partial Class FormSetUp
         Me.Label38Auto.Size = New System.Drawing.Size(94, 12)
         Me.Label38Auto.TabIndex = 12
         Me.Label38Auto.Text = "圆弧长度(字高%)"
-        Me.Label38Auto.Visible = False
         '
         'TextBoxCharHeigthPercentForArcSpline
         '
@@ -639,7 +636,6 @@ Partial Class FormSetUp
         Me.TextBoxCharHeigthPercentForArcSpline.Size = New System.Drawing.Size(100, 21)
         Me.TextBoxCharHeigthPercentForArcSpline.TabIndex = 13
         Me.TextBoxCharHeigthPercentForArcSpline.Text = "50"
-        Me.TextBoxCharHeigthPercentForArcSpline.Visible = False
         '
         'Label39
         '
