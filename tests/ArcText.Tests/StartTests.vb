@@ -1,0 +1,30 @@
+Imports System.Windows.Forms
+Imports NXOpen
+Imports NXOpen.UF
+
+' The start job (A1): NX calls gate.Main with a part open; the main window opens on that part.
+Public Class StartTests
+
+    <Fact>
+    Public Sub MainOpensTheMainWindowOnThePartWithItsExpressions()
+        Dim p As Part = OpenPartAsTheHostDoes("start_test.prt")
+        Dim messages As List(Of String) = RunAnswering(Sub() gate.Main())
+        Try
+            Assert.True(messages.Count = 0, String.Join(vbLf, messages))
+            Dim main As FormMain = Application.OpenForms.OfType(Of FormMain)().Single()
+            Assert.True(main.Visible)
+            Assert.Contains(gate.TheVersionNum, main.Text)
+            Assert.Contains("start_test", main.Text)
+            Dim value As String = Nothing
+            For Each name As String In {"SLA11", "SLA102", "L0", "L10"}
+                UFSession.GetUFSession().Modl.AskExp(name, value)
+                Assert.StartsWith(name & "=", value)
+            Next
+        Finally
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                f.Dispose()
+            Next
+        End Try
+    End Sub
+
+End Class
