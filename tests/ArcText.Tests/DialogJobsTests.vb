@@ -117,4 +117,75 @@ Public Class DialogJobsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Starts the program on a new part as the host does; the settings file the test names is put back
+    ''' afterwards, since the dialogs write their settings where the program reads them.
+    ''' </summary>
+    Private Shared Sub WithProgramStarted(ByVal settingsFile As String, ByVal work As Action(Of Part))
+        Dim p As Part = OpenPartAsTheHostDoes("dialog_job.prt")
+        RunAnswering(Sub() gate.Main())
+        Dim file As String = Path.Combine(Environment.GetEnvironmentVariable("UGII_BASE_DIR"), "GALROTEC_Soft", "ArcText", "iniFile", settingsFile)
+        Dim kept As Byte() = IO.File.ReadAllBytes(file)
+        Try
+            work(p)
+        Finally
+            IO.File.WriteAllBytes(file, kept)
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                f.Dispose()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BoltHoleLayoutIsDrawnOnThePartAndDeleted()
+        WithProgramStarted("lastSideWallBackData.ini",
+            Sub(p)
+                Dim setup As FormSetup_Public = ShowForm(New FormSetup_Public)
+                setup.RdbLayout1.Checked = True
+                setup.TextBoxLayoutD0.Text = "400"
+                setup.TextBoxLayoutD1.Text = "450"
+                setup.TextBoxHoleNum.Text = "4"
+                setup.TextBoxHoleDia.Text = "12"
+                setup.RdbZeroDefine.Checked = True
+                setup.TextBoxZeroAngleDefine.Text = "0"
+                setup.RdbAngleAlign1.Checked = True
+                Assert.Empty(RunAnswering(Sub() setup.BtnUpdateLayoutHole.PerformClick()))
+                Dim holes As Arc() = p.ObjectsOf(Of Arc)().Where(Function(a) a.Name <> "").ToArray()
+                Assert.Equal(8, holes.Length)
+                Dim centre As Double() = {Val(gate.TheMainForm.TextBox_X.Text), Val(gate.TheMainForm.TextBox_Y.Text)}
+                For Each hole As Arc In holes
+                    Assert.Equal(6.0, hole.Radius, 6)
+                    Dim dx As Double = hole.CenterPoint.X - centre(0), dy As Double = hole.CenterPoint.Y - centre(1)
+                    Dim ring As Double = Math.Sqrt(dx * dx + dy * dy)
+                    Assert.True(Math.Abs(ring - 400) < 0.000001 Or Math.Abs(ring - 450) < 0.000001, ring.ToString)
+                    ' Half a pitch (45°) after the zero angle.
+                    Assert.Equal(45.0, (Math.Atan2(dy, dx) * 180 / Math.PI + 360) Mod 90, 6)
+                Next
+                Assert.Equal("4", p.GetUserAttribute("SideWallBackLayoutHoleNum", NXObject.AttributeType.String, -1).StringValue)
+                setup.BtnDelete.PerformClick()
+                Assert.Empty(p.ObjectsOf(Of Arc)().Where(Function(a) a.Name <> ""))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CutPatternAndOneSpeedFeedsGoToTheCamSetup()
+        WithProgramStarted("lastSet.ini",
+            Sub(p)
+                Module_NX_CAM.TheCreateCamOperation_Form = New FormAddNXOper
+                Comput.MoreCutParamFormShowType = 1
+                Dim more As New FormMoreCutParm With {.Owner = gate.TheMainForm}
+                ShowForm(more)
+                more.RadialZigToolStripMenuItem.PerformClick()
+                Assert.Equal("径向单向", more.LabelCutMode.Text)
+                Assert.False(more.ComboBoxCutAngle.Enabled)
+                more.CheckBoxOnlyOneSpeed.Checked = True
+                more.TextBoxCutFedrat.Text = "777"
+                Assert.Empty(RunAnswering(Sub() more.Close()))
+                Assert.Equal(11, Module_NX_CAM.NXCAMSetup.BoundaryCutMode)
+                Assert.Equal(777.0, Module_NX_CAM.NXCAMSetup.FedratFirstCut)
+                Assert.Equal(777.0, Module_NX_CAM.NXCAMSetup.FedratStepCut)
+                Assert.True(Module_NX_CAM.NXCAMSetup.UseOneCutSpeedID)
+            End Sub)
+    End Sub
+
 End Class
