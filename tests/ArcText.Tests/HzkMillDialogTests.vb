@@ -2,6 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ' The HZK block and cavity milling dialogs: their settings files, the cavity group attributes and the tap thread rule.
+<Collection("ArcText globals")>
 Public Class HzkMillDialogTests
 
     Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
@@ -87,6 +88,20 @@ Public Class HzkMillDialogTests
         Dim firstLines As String() = File.ReadAllLines(first).Where(Function(l) Not l.StartsWith("TextBoxOperName/")).ToArray()
         Dim secondLines As String() = File.ReadAllLines(second).Where(Function(l) Not l.StartsWith("TextBoxOperName/")).ToArray()
         Assert.Equal(firstLines, secondLines)
+    End Sub
+
+    <Fact>
+    Public Sub MillingWithNothingSelectedGetsTheProgramsMessages()
+        gate.TheSess = NXOpen.Session.GetSession()
+        gate.ufSess = NXOpen.UF.UFSession.GetUFSession()
+        gate.TheWorkPart = gate.TheSess.Parts.NewPart(Path.Combine(Path.GetTempPath(), "hzk_mill_test.prt"))
+        UG_Curve.TheTireSideFaceIndex = -1
+        Using cavity As New FormHZK_PlanMill
+            Assert.Equal({"还没有选择侧模曲面！请返回主界面选取"}, RunAnswering(Sub() CallPrivate(cavity, "BtnCreateSection_Click", Nothing, EventArgs.Empty)))
+        End Using
+        Using block As New FormCreateSolid_Hzk_And_Operation
+            Assert.Equal({"还没有选择活字块轮廓曲线！"}, RunAnswering(Sub() CallPrivate(block, "BtnCreateOperation_Click", Nothing, EventArgs.Empty)))
+        End Using
     End Sub
 
     <Fact>
