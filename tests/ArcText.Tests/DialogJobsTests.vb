@@ -124,12 +124,12 @@ Public Class DialogJobsTests
     Private Shared Sub WithProgramStarted(ByVal settingsFile As String, ByVal work As Action(Of Part))
         Dim p As Part = OpenPartAsTheHostDoes("dialog_job.prt")
         RunAnswering(Sub() gate.Main())
-        Dim file As String = Path.Combine(Environment.GetEnvironmentVariable("UGII_BASE_DIR"), "GALROTEC_Soft", "ArcText", "iniFile", settingsFile)
-        Dim kept As Byte() = IO.File.ReadAllBytes(file)
+        Dim file As String = Path.Combine(Environment.GetEnvironmentVariable("UGII_BASE_DIR"), "GALROTEC_Soft", "ArcText", "iniFile", settingsFile & "")
+        Dim kept As Byte() = If(settingsFile Is Nothing, Nothing, IO.File.ReadAllBytes(file))
         Try
             work(p)
         Finally
-            IO.File.WriteAllBytes(file, kept)
+            If kept IsNot Nothing Then IO.File.WriteAllBytes(file, kept)
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                 f.Dispose()
             Next
@@ -185,6 +185,31 @@ Public Class DialogJobsTests
                 Assert.Equal(777.0, Module_NX_CAM.NXCAMSetup.FedratFirstCut)
                 Assert.Equal(777.0, Module_NX_CAM.NXCAMSetup.FedratStepCut)
                 Assert.True(Module_NX_CAM.NXCAMSetup.UseOneCutSpeedID)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TextFillRadialLinesAreSpacedByTheDistanceWhateverTheDialogSwitch()
+        WithProgramStarted(Nothing,
+            Sub(p)
+                ' The fill dialog's switch set to angle spacing must not change how text is filled.
+                UG_Curve.FillCurveUnitDistType = 1
+                Dim lines() As Tag = Nothing, last As Integer
+                Try
+                    UG_Curve.CreatCharFillCurveAuto(2, 10, 6, {50.0, 0, 0}, 0, 1.0, 0, lines, last, {0.0, 0, 0}, True, 0, 0, 0)
+                Finally
+                    UG_Curve.FillCurveUnitDistType = 0
+                End Try
+                Assert.True(last >= 4)
+                Dim angles As Double() = lines.Take(last + 1).Select(
+                    Function(t)
+                        Dim l As Line = CType(Utilities.NXObjectManager.Get(t), Line)
+                        Return Math.Atan2(l.EndPoint.Y - l.StartPoint.Y, l.EndPoint.X - l.StartPoint.X)
+                    End Function).OrderBy(Function(a) a).ToArray()
+                ' An arc of 1.0 at the character's radius of 50 between neighbouring lines.
+                For i As Integer = 1 To angles.Length - 1
+                    Assert.Equal(1.0 / 50, angles(i) - angles(i - 1), 9)
+                Next
             End Sub)
     End Sub
 
