@@ -263,7 +263,7 @@ Partial Public Class FormCharFillCurve
                     End If
 
                     ThisOutProjCurve(i).SetName("FillCurve")
-                    TheAttribInfo.Title = "MyCurveMainTitle_ByDevUser2000"
+                    TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                     TheAttribInfo.StringValue = "TheManuFillCurveTitle"
                     ThisOutProjCurve(i).SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 

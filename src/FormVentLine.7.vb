@@ -176,7 +176,7 @@ Partial Public Class FormVentLine
                                     ufSess.Obj.SetColor(TheAirVentLineTag(k), TheVentLineColor)
                                     ufSess.Obj.SetName(TheAirVentLineTag(k), "AirVentLine")
                                     ufSess.Obj.SetLayer(TheAirVentLineTag(k), ObjLayer)
-                                    TheAttribInfo.Title = "MyCurveMainTitle_ByNornetec"
+                                    TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                                     TheAttribInfo.StringValue = "TheManuVentLineTitle"
                                     Dim TheNeedDelObj As NXObject = NXObjectManager.Get(TheAirVentLineTag(k))
                                     TheNeedDelObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)

@@ -158,8 +158,8 @@ Partial Module Module_CreatCurve
                         thelayer = "文字"
                         ThisCurve = NXOpen.Utilities.NXObjectManager.Get(ThisCurveTag(i))
 
-                        If ThisCurve.HasUserAttribute("MyCurveMainTitle_ByCurveTool", NXOpen.NXObject.AttributeType.String, -1) Then
-                            mycurveindicatior = ThisCurve.GetUserAttribute("MyCurveMainTitle_ByCurveTool", NXOpen.NXObject.AttributeType.String, -1).StringValue.ToLower
+                        If ThisCurve.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXOpen.NXObject.AttributeType.String, -1) Then
+                            mycurveindicatior = ThisCurve.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXOpen.NXObject.AttributeType.String, -1).StringValue.ToLower
                             If mycurveindicatior.StartsWith("text_p") Then
                                 thelayer = "文字"
                             End If

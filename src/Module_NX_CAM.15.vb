@@ -173,7 +173,7 @@ Partial Module Module_NX_CAM
 
                 ' The title/value attribute marks the circle as a vent hole that belongs to a vent
                 ' line.
-                TheAttribInfo.Title = "MyCurveMainTitle_ByDeveloper01"
+                TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                 TheAttribInfo.StringValue = "TheManuVentLineWithHoleTitle"
                 CType(NXObjectManager.Get(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex)), NXObject).SetUserAttribute(TheAttribInfo, Update.Option.Now)
             Case TheAirVentLineBaseData.VentLineWithHole = 2
@@ -187,7 +187,7 @@ Partial Module Module_NX_CAM
                 ufSess.Obj.SetName(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), "AirVentHoleWithLine")
                 ufSess.Obj.SetLayer(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), ObjLayer)
 
-                TheAttribInfo.Title = "MyCurveMainTitle_ByDeveloper01"
+                TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                 TheAttribInfo.StringValue = "TheManuVentLineWithHoleTitle"
                 CType(NXObjectManager.Get(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex)), NXObject).SetUserAttribute(TheAttribInfo, Update.Option.Now)
             Case TheAirVentLineBaseData.VentLineWithHole = 3
@@ -201,7 +201,7 @@ Partial Module Module_NX_CAM
                 ufSess.Obj.SetName(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), "AirVentHoleWithLine")
                 ufSess.Obj.SetLayer(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), ObjLayer)
 
-                TheAttribInfo.Title = "MyCurveMainTitle_ByDeveloper01"
+                TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                 TheAttribInfo.StringValue = "TheManuVentLineWithHoleTitle"
                 CType(NXObjectManager.Get(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex)), NXObject).SetUserAttribute(TheAttribInfo, Update.Option.Now)
             Case TheAirVentLineBaseData.VentLineWithHole = 4
@@ -215,7 +215,7 @@ Partial Module Module_NX_CAM
                 ufSess.Obj.SetName(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), "AirVentHoleWithLine")
                 ufSess.Obj.SetLayer(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), ObjLayer)
 
-                TheAttribInfo.Title = "MyCurveMainTitle_ByDeveloper01"
+                TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                 TheAttribInfo.StringValue = "TheManuVentLineWithHoleTitle"
                 CType(NXObjectManager.Get(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex)), NXObject).SetUserAttribute(TheAttribInfo, Update.Option.Now)
 
@@ -229,7 +229,7 @@ Partial Module Module_NX_CAM
                 ufSess.Obj.SetName(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), "AirVentHoleWithLine")
                 ufSess.Obj.SetLayer(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex), ObjLayer)
 
-                TheAttribInfo.Title = "MyCurveMainTitle_ByDeveloper01"
+                TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                 TheAttribInfo.StringValue = "TheManuVentLineWithHoleTitle"
                 CType(NXObjectManager.Get(TheAirVentHoleWithLineTag(TheAirVentHoleWithLineIndex)), NXObject).SetUserAttribute(TheAttribInfo, Update.Option.Now)
         End Select
@@ -253,7 +253,7 @@ Partial Module Module_NX_CAM
         ufSess.Obj.SetName(LineTag, "AirVentLine")
         ufSess.Obj.SetLayer(LineTag, ObjLayer)
 
-        TheAttribInfo.Title = "MyCurveMainTitle_ByDeveloper01"
+        TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
         TheAttribInfo.StringValue = "TheManuVentLineTitle"
         CType(NXObjectManager.Get(LineTag), NXObject).SetUserAttribute(TheAttribInfo, Update.Option.Now)
     End Sub

@@ -356,8 +356,8 @@ Partial Module UG_Curve
         ' The titles are set before ReadAndDraw_ug_Curve so that the curves it draws use them.
         TheAttribInfo4.Title = "SingleOffsetValueForClosedBnd"
         TheAttribInfo3.Title = "Usr0001_CurrentLineCharIndex"
-        TheAttribInfo2.Title = "MyCurveMainTitle_ByUsr0002"
-        TheAttribInfo.Title = "MyCurveMainTitle_ByUsr0002"
+        TheAttribInfo2.Title = "MyCurveMainTitle_ByTelvizo1990"
+        TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
         ReadAndDraw_ug_Curve()
     End Sub
 End Module
