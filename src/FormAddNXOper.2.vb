@@ -27,7 +27,7 @@ Partial Public Class FormAddNXOper
 
         '============================================LayerIntial
 
-        TheAttribInfo3.Title = "Melbeto1968_CurrentLineCharIndex"
+        TheAttribInfo3.Title = "Selbelix_CurrentLineCharIndex"
         ' -1 marks that no text link curve, group or mixed boundary curve is chosen yet.
         TheTextLinkCurveIndex = -1
         TheTextLinkCurveGroupIndex = -1

@@ -167,7 +167,7 @@ Partial Public Class FormManuFill3DCreate
                                     ' "_". Chain 0 at (1, 2, 3) with axis (0, 0, 1) gives
                                     ' "0_1_2_3_0_0_1". ToString uses the current culture, so the
                                     ' decimal separator follows the Windows locale.
-                                    TheAttribInfo.Title = "Melbeto1968WrapChar_CenPt_AxisVect" : TheAttribInfo.StringValue = K2.ToString + "_" + Math.Round(cPoint(0), 10).ToString() + "_" + Math.Round(cPoint(1), 10).ToString() + "_" + Math.Round(cPoint(2), 10).ToString() + "_" + Math.Round(zVect(0), 8).ToString() + "_" + Math.Round(zVect(1), 8).ToString() + "_" + Math.Round(zVect(2), 8).ToString()
+                                    TheAttribInfo.Title = "SelbelixWrapChar_CenPt_AxisVect" : TheAttribInfo.StringValue = K2.ToString + "_" + Math.Round(cPoint(0), 10).ToString() + "_" + Math.Round(cPoint(1), 10).ToString() + "_" + Math.Round(cPoint(2), 10).ToString() + "_" + Math.Round(zVect(0), 8).ToString() + "_" + Math.Round(zVect(1), 8).ToString() + "_" + Math.Round(zVect(2), 8).ToString()
                                     Call CType(NXObjectManager.Get(TempTag(TempCIndex)), NXObject).SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                                 Next
                             End If

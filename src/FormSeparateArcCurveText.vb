@@ -865,7 +865,7 @@ Public Class FormSeparateArcCurveText
                             ThisTtileMainID = CInt(ThisTitleIDList(TempColorProperty.color.ToString()).ToString())
                             ThisTilteSubIndexArray(ThisTtileMainID) = ThisTilteSubIndexArray(ThisTtileMainID) + 1
 
-                            TheAttribInfo.Title = "Melbeto1968Char_CenPt_AxisVect"
+                            TheAttribInfo.Title = "SelbelixChar_CenPt_AxisVect"
                             ' Per curve: character index, surface point (10 decimals) and normal
                             ' (8 decimals), joined by "_".
                             TheAttribInfo.StringValue = SeparationIndex.ToString + "_" + Math.Round(UVClosePoints(0), 10).ToString + "_" + Math.Round(UVClosePoints(1), 10).ToString + "_" + Math.Round(UVClosePoints(2), 10).ToString + "_" + Math.Round(NormalVector(0), 8).ToString + "_" + Math.Round(NormalVector(1), 8).ToString + "_" + Math.Round(NormalVector(2), 8).ToString

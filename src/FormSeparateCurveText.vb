@@ -452,7 +452,7 @@ Public Class FormSeparateCurveText
                             LayerLabel = CInt(AllColor(TheDispProp.color.ToString).ToString)
                             AllRedColorNum(LayerLabel) += 1
                             '文字颜色存储完毕 开始设置属性
-                            TheAttribInfo.Title = "Melbeto1968Char_CenPt_AxisVect"
+                            TheAttribInfo.Title = "SelbelixChar_CenPt_AxisVect"
                             ' Value format: character index, then centre x_y_z rounded to 10
                             ' places, then axis x_y_z rounded to 8 places, all joined by
                             ' underscores. The centre and axis come from GetCharCenXVect and

@@ -1137,7 +1137,7 @@ Partial Module UG_Curve
                             RelactionCharCurveToFace(untransCenPnt, RotCenterPoint, cTagArray1, CharRelationCount, CharRelationTag, CreateTextFeatureCurve, CenScale1, FaceXVect, FaceYVect, FaceReturnTransofrm2dTransPt)
                             RelactionCharCurveToFace(untransCenPnt, RotCenterPoint, cTagArrayScale, ScaleRelationCount, ScaleRelationTag, CreateTextFeatureCurve, CenScale1, FaceXVect, FaceYVect, FaceReturnTransofrm2dTransPt)
                             If Update_ReplaceFirst Then
-                                TheAttribInfo.Title = "Melbeto1968Char_CenPt_AxisVect"
+                                TheAttribInfo.Title = "SelbelixChar_CenPt_AxisVect"
                                 ' The center/axis attribute holds "<char
                                 ' index>_<cx>_<cy>_<cz>_<nx>_<ny>_<nz>", with the center rounded
                                 ' to 10 places and the normal to 8. An example is
@@ -1596,7 +1596,7 @@ Partial Module UG_Curve
                                             End If
                                         End If
                                         If CreateTextFeatureCurve And (Module_TransScaleCurve.WrapAutoTextOption = 0 Or Module_TransScaleCurve.WrapAutoTextOption = 2) Then
-                                            TheAttribInfo.Title = "Melbeto1968WrapChar_CenPt_AxisVect"
+                                            TheAttribInfo.Title = "SelbelixWrapChar_CenPt_AxisVect"
                                             TheAttribInfo.StringValue = ObjLayerArrayIndex.ToString & "_" & Round(CenScale1(0), 10).ToString & "_" & Round(CenScale1(1), 10).ToString & "_" & Round(CenScale1(2), 10).ToString & "_" & Round(FaceReturnTransofrm2dTransPt(0), 8).ToString & "_" & Round(FaceReturnTransofrm2dTransPt(1), 8).ToString & "_" & Round(FaceReturnTransofrm2dTransPt(2), 8).ToString
                                             objID.SetUserAttribute(TheAttribInfo, Update.Option.Now)
                                         End If
@@ -1789,7 +1789,7 @@ Partial Module UG_Curve
                             If Update_ReplaceFirst Then
                                 For tempcount5 = 0 To nCount1
                                     objID = NXObjectManager.Get(cTagArray1(tempcount5))
-                                    TheAttribInfo.Title = "Melbeto1968Char_CenPt_AxisVect"
+                                    TheAttribInfo.Title = "SelbelixChar_CenPt_AxisVect"
                                     ' The stored normal is -TheTransToVectY. For a positive radius
                                     ' it points from the character toward the cylinder axis,
                                     ' because the target point lies at the radius along
@@ -1803,7 +1803,7 @@ Partial Module UG_Curve
                                 Next
                                 For tempcount5 = 0 To nCount1Scale
                                     objID = NXObjectManager.Get(cTagArrayScale(tempcount5))
-                                    TheAttribInfo.Title = "Melbeto1968Char_CenPt_AxisVect"
+                                    TheAttribInfo.Title = "SelbelixChar_CenPt_AxisVect"
                                     TheAttribInfo.StringValue = ObjLayerArrayIndex.ToString & "_" & Round(TheTransToPt(0), 10).ToString & "_" & Round(TheTransToPt(1), 10).ToString & "_" & Round(TheTransToPt(2), 10).ToString & "_" & Round(-TheTransToVectY(0), 8).ToString & "_" & Round(-TheTransToVectY(1), 8).ToString & "_" & Round(-TheTransToVectY(2), 8).ToString
                                     objID.SetUserAttribute(TheAttribInfo, Update.Option.Now)
                                     TheAttribInfo.Title = "CylinderCharID"

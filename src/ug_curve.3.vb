@@ -355,7 +355,7 @@ Partial Module UG_Curve
         OutTextLineIndex = 0
         ' The titles are set before ReadAndDraw_ug_Curve so that the curves it draws use them.
         TheAttribInfo4.Title = "SingleOffsetValueForClosedBnd"
-        TheAttribInfo3.Title = "Usr0001_CurrentLineCharIndex"
+        TheAttribInfo3.Title = "Selbelix_CurrentLineCharIndex"
         TheAttribInfo2.Title = "MyCurveMainTitle_ByTelvizo1990"
         TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
         ReadAndDraw_ug_Curve()
