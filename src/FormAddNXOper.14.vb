@@ -427,7 +427,7 @@ Partial Public Class FormAddNXOper
 
         Dim ThisMemberListIsGroupID As Boolean = False
 
-        If ThisProgGroupTag <> Tag.Null Then
+        If ThisProgGroupTag <> NXOpen.Tag.Null Then
             Try
                 gate.ufSess.Ncgroup.AskMemberList(ThisProgGroupTag, ThisGroupNumber, ThisGroupop)
                 If ThisGroupNumber >= 1 Then

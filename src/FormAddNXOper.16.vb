@@ -861,7 +861,7 @@ Partial Public Class FormAddNXOper
         ufSess.UiOnt.AskSelectedNodes(SelectedNum, SelectedTag)
         If SelectedNum < 1 Then
             MsgBox("没有选中任何程序组或者操作！", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
-            ThisTag = Tag.Null
+            ThisTag = NXOpen.Tag.Null
             Return ""
         End If
         ThisTag = SelectedTag(0)
@@ -947,9 +947,9 @@ Partial Public Class FormAddNXOper
             TheTextLinkCurveGroupIndex = -1
             For Each ThisCurve As NXObject In SelectedArr
                 If ThisCurve.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) = False Then Continue For
-                Dim ThisGroupTag As Tag = Tag.Null
+                Dim ThisGroupTag As Tag = NXOpen.Tag.Null
                 ufSess.Group.AskGroupOfTag(ThisCurve.Tag, ThisGroupTag)
-                If ThisGroupTag = Tag.Null Then Continue For
+                If ThisGroupTag = NXOpen.Tag.Null Then Continue For
                 Dim ThisGroupName As String = ""
                 ufSess.Obj.AskName(ThisGroupTag, ThisGroupName)
                 Dim ThisTitle As String = ThisCurve.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1).StringValue

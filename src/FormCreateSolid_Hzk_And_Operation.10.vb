@@ -171,7 +171,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
         Me.Visible = False
         Try
             If SelectSingleObj(ThisMessage, ThisMessage, False, Pro, ThisCsys) = NXOpen.Selection.Response.ObjectSelected AndAlso ThisCsys IsNot Nothing Then
-                Dim MatrixTag As Tag = Tag.Null
+                Dim MatrixTag As Tag = NXOpen.Tag.Null
                 Dim Origin(2) As Double
                 Dim MatrixValue(8) As Double
                 ufSess.Csys.AskCsysInfo(ThisCsys.Tag, MatrixTag, Origin)

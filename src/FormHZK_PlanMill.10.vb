@@ -123,8 +123,8 @@ Partial Public Class FormHZK_PlanMill
             Case -1
                 ' 预钻孔点换成同一位置的导向圆(半径取刀具半径)，下次运行时由DalbezoPreDrilArcObj(0)删除。
                 Dim PreDrillArc As UFCurve.Arc = New UFCurve.Arc
-                Dim WcsTag As Tag = Tag.Null
-                Dim PreDrillArcTag As Tag = Tag.Null
+                Dim WcsTag As Tag = NXOpen.Tag.Null
+                Dim PreDrillArcTag As Tag = NXOpen.Tag.Null
                 ufSess.Csys.AskWcs(WcsTag)
                 ufSess.Csys.AskMatrixOfObject(WcsTag, PreDrillArc.matrix_tag)
                 ReDim PreDrillArc.arc_center(2)

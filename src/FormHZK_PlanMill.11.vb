@@ -334,7 +334,7 @@ Partial Public Class FormHZK_PlanMill
         If PickDalbezoObjects("选择活字槽外轮廓", DalbezoCurveMask(), Sel) Then
             DalbezoPlanMillBoundNum = Sel.Length - 1
             ReDim DalbezoPlanMillBoundCurveObj(DalbezoPlanMillBoundNum)
-            LocalHzkTopArcTag = Tag.Null
+            LocalHzkTopArcTag = NXOpen.Tag.Null
             For Ix As Integer = 0 To DalbezoPlanMillBoundNum
                 DalbezoPlanMillBoundCurveObj(Ix) = CType(Sel(Ix), Curve)
                 If Sel(Ix).HasUserAttribute("DranoTix_HzkMiddleThick", NXObject.AttributeType.String, -1) Then

@@ -1243,10 +1243,10 @@ Partial Public Class FormMain
         If ugCurve Is Nothing Then Exit Sub
         For i As Integer = 0 To Math.Min(ugCurveNum, ugCurve.Length - 1)
             Try
-                If ugCurve(i) <> Tag.Null AndAlso ufSess.Obj.AskStatus(ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(ugCurve(i))
+                If ugCurve(i) <> NXOpen.Tag.Null AndAlso ufSess.Obj.AskStatus(ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(ugCurve(i))
             Catch ex As Exception
             End Try
-            ugCurve(i) = Tag.Null
+            ugCurve(i) = NXOpen.Tag.Null
         Next
         ugCurveNum = -1
     End Sub
@@ -1287,11 +1287,11 @@ Partial Public Class FormMain
     ''' </summary>
     Private Function ArcTextGroupsInPart() As List(Of Group)
         Dim Groups As New List(Of Group)
-        Dim ThisTag As Tag = Tag.Null
+        Dim ThisTag As Tag = NXOpen.Tag.Null
         Dim ObjType, ObjSubType As Integer
         Do
             ufSess.Obj.CycleObjsInPart(gate.TheWorkPart.Tag, UFConstants.UF_group_type, ThisTag)
-            If ThisTag = Tag.Null Then Exit Do
+            If ThisTag = NXOpen.Tag.Null Then Exit Do
             ufSess.Obj.AskTypeAndSubtype(ThisTag, ObjType, ObjSubType)
             If ObjType <> UFConstants.UF_group_type Then Continue Do
             Dim ThisGroup As Group = CType(NXObjectManager.Get(ThisTag), Group)
@@ -1389,14 +1389,14 @@ Partial Public Class FormMain
         ThisFileCount = 0
         Try
             SetSourceAttributeNames()
-            Dim FirstCurve As Tag = Tag.Null
+            Dim FirstCurve As Tag = NXOpen.Tag.Null
             If ThisGroup.HasUserAttribute("ArcTextMelbetoFirstCurveHandleStr", NXObject.AttributeType.String, -1) Then
                 ReadOneHandleStringInfo_From_NXObject(ThisGroup, FirstCurve, "ArcTextMelbetoFirstCurveHandleStr")
             End If
             Dim Members() As Tag = Nothing
             Dim MemberCount As Integer = 0
             ufSess.Group.AskGroupData(ThisGroup.Tag, Members, MemberCount)
-            If FirstCurve = Tag.Null AndAlso Members IsNot Nothing Then
+            If FirstCurve = NXOpen.Tag.Null AndAlso Members IsNot Nothing Then
                 For Each m As Tag In Members
                     Dim Obj As NXObject = TryCast(NXObjectManager.Get(m), NXObject)
                     If Obj IsNot Nothing AndAlso Obj.HasUserAttribute(RtBox1BaseNum, NXObject.AttributeType.Integer, -1) Then
@@ -1405,7 +1405,7 @@ Partial Public Class FormMain
                     End If
                 Next
             End If
-            If FirstCurve = Tag.Null Then Exit Sub
+            If FirstCurve = NXOpen.Tag.Null Then Exit Sub
 
             Dim TempBase As String = TheSystemTempPath & "\ArcTextGroupSource"
             ThisFileCount = ReadSourceFromTextCurve(FirstCurve, TempBase)
@@ -1452,20 +1452,20 @@ Partial Public Class FormMain
     Public Sub PickTextCurveBlock(ByVal ThisUpdateNow As Boolean)
         SetSourceAttributeNames()
         Dim ThisName As String = ""
-        Dim FirstCurve As Tag = Tag.Null, CenterArc As Tag = Tag.Null, CenterLine As Tag = Tag.Null
+        Dim FirstCurve As Tag = NXOpen.Tag.Null, CenterArc As Tag = NXOpen.Tag.Null, CenterLine As Tag = NXOpen.Tag.Null
         Try
             Me.Visible = False
             If Not gate.SelectObjectTagAndAskName(ThisName, FirstCurve, CenterArc, CenterLine, RtBox1BaseNum) Then Exit Sub
             Dim Members() As Tag = Nothing
             Dim MemberCount As Integer = 0
-            Dim GroupTag As Tag = Tag.Null
-            If FirstCurve <> Tag.Null Then ufSess.Group.AskGroupOfTag(FirstCurve, GroupTag)
-            Dim ThisGroup As Group = If(GroupTag <> Tag.Null, TryCast(NXObjectManager.Get(GroupTag), Group), Nothing)
+            Dim GroupTag As Tag = NXOpen.Tag.Null
+            If FirstCurve <> NXOpen.Tag.Null Then ufSess.Group.AskGroupOfTag(FirstCurve, GroupTag)
+            Dim ThisGroup As Group = If(GroupTag <> NXOpen.Tag.Null, TryCast(NXObjectManager.Get(GroupTag), Group), Nothing)
             Dim Failed As Boolean = True
             Dim FileCount As Integer = 0
             If ThisGroup IsNot Nothing Then
                 GetArcTextInformationAndOpenIt(True, True, True, ThisGroup, FileCount, Failed)
-            ElseIf FirstCurve <> Tag.Null Then
+            ElseIf FirstCurve <> NXOpen.Tag.Null Then
                 Dim TempBase As String = TheSystemTempPath & "\ArcTextGroupSource"
                 If ReadSourceFromTextCurve(FirstCurve, TempBase) > 0 Then
                     ReadSourceFile(TempBase & ".rtf")
@@ -1492,7 +1492,7 @@ Partial Public Class FormMain
     Private Sub GetLinkedArcDataToUse()
         If TheLinkedArcIndex < 0 Then Exit Sub
         Dim ArcTag As Tag = TheLinkedArcTagForPart1(0)
-        If ArcTag = Tag.Null OrElse ufSess.Obj.AskStatus(ArcTag) <> UFConstants.UF_OBJ_ALIVE Then Exit Sub
+        If ArcTag = NXOpen.Tag.Null OrElse ufSess.Obj.AskStatus(ArcTag) <> UFConstants.UF_OBJ_ALIVE Then Exit Sub
         Dim Center(2) As Double
         Dim StartAngle, EndAngle, ArcRadius As Double
         GetArcDateToWCS(ArcTag, Center, StartAngle, EndAngle, ArcRadius)
@@ -1620,7 +1620,7 @@ Partial Public Class FormMain
     ''' </summary>
     Public Sub RotateViewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RotateViewToolStripButton.Click
         Try
-            Dim WcsTag As Tag = Tag.Null, MatrixTag As Tag = Tag.Null
+            Dim WcsTag As Tag = NXOpen.Tag.Null, MatrixTag As Tag = NXOpen.Tag.Null
             Dim Origin(2) As Double, Values(8) As Double
             ufSess.Csys.AskWcs(WcsTag)
             ufSess.Csys.AskCsysInfo(WcsTag, MatrixTag, Origin)

@@ -679,7 +679,7 @@ Partial Public Class FormMain
             Me.Visible = True
             Me.BringToFront()
         End Try
-        Dim WcsTag As Tag = Tag.Null, MatrixTag As Tag = Tag.Null, NewWcs As Tag = Tag.Null
+        Dim WcsTag As Tag = NXOpen.Tag.Null, MatrixTag As Tag = NXOpen.Tag.Null, NewWcs As Tag = NXOpen.Tag.Null
         Dim Origin(2) As Double
         ufSess.Csys.AskWcs(WcsTag)
         ufSess.Csys.AskCsysInfo(WcsTag, MatrixTag, Origin)

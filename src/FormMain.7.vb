@@ -354,7 +354,7 @@ Partial Public Class FormMain
     ''' settings stored on the old fill curve.
     ''' </summary>
     Private Sub UpdateFillCurve(ByVal ThisGroupTag As Tag, ByVal ThisIniName As String)
-        If ThisGroupTag = Tag.Null Then Exit Sub
+        If ThisGroupTag = NXOpen.Tag.Null Then Exit Sub
         Dim DeleteGroup As Group = NXObjectManager.Get(ThisGroupTag)
         Dim Member() As Tag = Nothing, Count As Integer = -1
         ' Member(0) is read next, so the group must have at least one member.
@@ -560,7 +560,7 @@ Partial Public Class FormMain
         TheFirstCurveTag = ugCurve(0)
         ' Errors while attaching are ignored; the files written above stay on disk.
         Try
-            If TheFirstCurveTag <> Tag.Null Then
+            If TheFirstCurveTag <> NXOpen.Tag.Null Then
                 ' Each file is attached under its box's base name and number, with
                 ' Encoding.Default, which is the system ANSI code page on .NET Framework.
                 SendSourceFileToCurveAttribute(TheFirstCurveTag, TempSourceFilePath & ".rtf",

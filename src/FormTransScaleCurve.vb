@@ -114,17 +114,17 @@ Public Class FormTransScaleCurve
             Else
                 CreateTwoBaseRefCurve(BaseRadius, CenPt)
             End If
-            If OutSideRefCurveTag = Tag.Null And InSideRefCurveTag = Tag.Null Then
+            If OutSideRefCurveTag = NXOpen.Tag.Null And InSideRefCurveTag = NXOpen.Tag.Null Then
                 MsgBox("基准半径不正确，无法贴合文字！", vbMsgBoxSetForeground + vbCritical + vbQuestion, "提示")
                 Exit Sub
             End If
             Dim ThisType, ThisSubType As Integer
             For i As Integer = 0 To LocalCurveIndex
-                Dim NewTag As Tag = Tag.Null
+                Dim NewTag As Tag = NXOpen.Tag.Null
                 Dim WrapAllCurve As Boolean = False
                 ufSess.Obj.AskTypeAndSubtype(LocalCurveTag(i), ThisType, ThisSubType)
                 If ThisType = UFConstants.UF_spline_type Then
-                    CreateTransScale_B_Spline(LocalCurveTag(i), TheLineTolearnce, MaxSplineDivChordOfCurve, MaxSplineDivLengthOfCurve, BaseRadius, IniRadius, CenPt, CenPt, ZValue, CheckBox2D.Checked, RotAngle, Tag.Null, NewTag, WrapAllCurve, ThisType, ThisSubType)
+                    CreateTransScale_B_Spline(LocalCurveTag(i), TheLineTolearnce, MaxSplineDivChordOfCurve, MaxSplineDivLengthOfCurve, BaseRadius, IniRadius, CenPt, CenPt, ZValue, CheckBox2D.Checked, RotAngle, NXOpen.Tag.Null, NewTag, WrapAllCurve, ThisType, ThisSubType)
                 Else
                     CreateTransScaleCurve(LocalCurveTag(i), TheLineTolearnce, MaxSplineDivChordOfCurve, MaxSplineDivLengthOfCurve, BaseRadius, IniRadius, CenPt, CenPt, ZValue, CheckBox2D.Checked, RotAngle, NewTag, WrapAllCurve, ThisType, ThisSubType)
                 End If
