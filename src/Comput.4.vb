@@ -32,6 +32,12 @@ Partial Module Comput
                 TheTextFormatParam(Q).OtherFillCurveTag2(w) = 0
             Next
         Next
+        ' The spline builders fill Spline_pt_Slope(0 to TheSplinePointNumBound) in place and allocate
+        ' only the entries above it, so these are made here.
+        ReDim Spline_pt_Slope(TheSplinePointNumBound)
+        For i As Integer = 0 To TheSplinePointNumBound
+            ReDim Spline_pt_Slope(i).point(2), Spline_pt_Slope(i).slope(2), Spline_pt_Slope(i).crvatr(2)
+        Next
         Dim VBtoGripPath As String = ""
         ' The file is overwritten on every start and always holds the path with a trailing
         ' backslash.

@@ -1013,7 +1013,8 @@ Partial Public Class FormMain
 #Region "加工"
 
     ''' <summary>
-    ''' 进入加工模块: as the HZK mill command enters it. False when the user has to enter it by hand.
+    ''' The CAM commands start as the HZK mill command does: in the CAM module, or the user is asked to
+    ''' enter it first. False then.
     ''' </summary>
     Private Function EnterCamModule() As Boolean
         Try
@@ -1045,8 +1046,16 @@ Partial Public Class FormMain
         End Try
     End Function
 
+    ' 进入加工模块: NX switches to manufacturing and the CAM session starts.
     Private Sub ToCAMToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToCAMToolStripMenuItem.Click
-        EnterCamModule()
+        Try
+            ClearWorkShopSpace()
+            TheSess.ApplicationSwitchImmediate("UG_APP_MANUFACTURING")
+            ufSess.Cam.InitSession()
+            TheSess.CreateCamSession()
+        Catch ex As Exception
+            MsgBox(ex.Message + vbCrLf + "--请确认已经进入加工模块。", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
+        End Try
     End Sub
 
     ' 创建NX刻字操作: one dialog at a time.

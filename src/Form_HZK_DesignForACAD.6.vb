@@ -315,7 +315,12 @@ Partial Public Class Form_HZK_DesignForACAD
     End Sub
 
 
+    ' Set while the splitter is being snapped back: Mono raises SplitterMoved for that setting too.
+    Private SplitterSnapping As Boolean
+
     Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs) Handles SplitContainer1.SplitterMoved
+        If SplitterSnapping Then Exit Sub
+        SplitterSnapping = True
         Try
             ' This snaps the splitter back on every move, keeping the right panel at the Cancel
             ' button's right edge plus 4 pixels. Errors, such as a form too narrow for that
@@ -323,6 +328,7 @@ Partial Public Class Form_HZK_DesignForACAD
             SplitContainer1.SplitterDistance = SplitContainer1.Width - (BtnCancel.Width + BtnCancel.Left + SplitContainer1.SplitterWidth + 4)
         Catch Ex As Exception
         End Try
+        SplitterSnapping = False
     End Sub
 
 

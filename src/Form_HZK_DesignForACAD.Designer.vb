@@ -233,7 +233,6 @@ Partial Class Form_HZK_DesignForACAD
         'DataGridView
         '
         Me.DataGridView.AllowUserToOrderColumns = True
-        Me.DataGridView.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.DisplayedCells
         Me.DataGridView.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.DisplayedCells
         Me.DataGridView.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.DataGridView.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText
@@ -247,6 +246,7 @@ Partial Class Form_HZK_DesignForACAD
         Me.DataGridView.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnName_00, Me.ColumnRadius_01, Me.ColumnW_02, Me.ColumnTotalLength_03, Me.ColumnWidth_04, Me.ColumnArea_05, Me.ColumnHoleNum_06, Me.ColumnRsSide_07, Me.ColumnRsOut_08, Me.Column_m_09, Me.Column_n_10, Me.Column_l_11, Me.Column_u_12, Me.ColumnTapHoleDepth_13, Me.ColumnD2_14, Me.ColumnD3_15, Me.ColumnCount_16, Me.Column_BackGrove_17, Me.ColumnUpAndLow_18, Me.Column_BK_19, Me.ColumnShape_20, Me.ColumnHoleDia_21, Me.ColumnSinkHoleia_22, Me.ColumnStickHoleCount_23, Me.ColumnHoleDepth_24, Me.ColumnSinkDepth_25, Me.ColumnLinkHoleRadMoveDist_26, Me.ColumnOffsetSideDist_27, Me.ColumnHoleTopArcTag_28, Me.ColumnHoleLong_29, Me.ColumnPerimeter_30})
+        Me.DataGridView.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.DisplayedCells
         Me.DataGridView.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView.Location = New System.Drawing.Point(0, 0)
         Me.DataGridView.Margin = New System.Windows.Forms.Padding(2)
