@@ -212,6 +212,7 @@ Partial Class FormAddNXOper
         Me.CheckBox_AutoStartAngle = New System.Windows.Forms.CheckBox()
         Me.LabelInsertBreakPt = New System.Windows.Forms.Label()
         Me.Label11 = New System.Windows.Forms.Label()
+        Me.FlowLayoutPanel3 = New System.Windows.Forms.FlowLayoutPanel()
         Me.ChBDiv = New System.Windows.Forms.CheckBox()
         Me.RdbDivByChar = New System.Windows.Forms.RadioButton()
         Me.TextBoxCharNum = New System.Windows.Forms.TextBox()
@@ -221,7 +222,6 @@ Partial Class FormAddNXOper
         Me.Label34 = New System.Windows.Forms.Label()
         Me.TextBoxAutoLineStep = New System.Windows.Forms.TextBox()
         Me.CheckBoxFromOutToIn = New System.Windows.Forms.CheckBox()
-        Me.FlowLayoutPanel3 = New System.Windows.Forms.FlowLayoutPanel()
         Me.CheckBoxSparateChar = New System.Windows.Forms.CheckBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.TextBoxDivCharFrameSlantAngle = New System.Windows.Forms.TextBox()
@@ -258,12 +258,12 @@ Partial Class FormAddNXOper
         Me.Rdb_InsertToolAxis = New System.Windows.Forms.RadioButton()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.LabelToolAxisMethod = New System.Windows.Forms.Label()
+        Me.Label39 = New System.Windows.Forms.Label()
+        Me.TextBoxInsertToolAxisStepLen = New System.Windows.Forms.TextBox()
         Me.CheckBoxInsertAngleAuto = New System.Windows.Forms.CheckBox()
         Me.Label38 = New System.Windows.Forms.Label()
         Me.TextBoxInsertToolAngle = New System.Windows.Forms.TextBox()
         Me.LabelSelectInsertToolAxis = New System.Windows.Forms.Label()
-        Me.Label39 = New System.Windows.Forms.Label()
-        Me.TextBoxInsertToolAxisStepLen = New System.Windows.Forms.TextBox()
         Me.BtnOk2 = New System.Windows.Forms.Button()
         Me.BtnOk = New System.Windows.Forms.Button()
         Me.BtnCancel = New System.Windows.Forms.Button()
@@ -2128,16 +2128,18 @@ Partial Class FormAddNXOper
         Me.Panel1.Controls.Add(Me.CheckBox_AutoStartAngle)
         Me.Panel1.Controls.Add(Me.LabelInsertBreakPt)
         Me.Panel1.Controls.Add(Me.Label11)
-        Me.Panel1.Controls.Add(Me.ChBDiv)
-        Me.Panel1.Controls.Add(Me.RdbDivByChar)
-        Me.Panel1.Controls.Add(Me.TextBoxCharNum)
-        Me.Panel1.Controls.Add(Me.RdbDivByLine)
-        Me.Panel1.Controls.Add(Me.ChkDivByFontColor)
+        Me.Panel1.Controls.Add(Me.FlowLayoutPanel3)
         Me.Panel1.Controls.Add(Me.CheckBoxAutoGetLine)
         Me.Panel1.Controls.Add(Me.Label34)
         Me.Panel1.Controls.Add(Me.TextBoxAutoLineStep)
         Me.Panel1.Controls.Add(Me.CheckBoxFromOutToIn)
-        Me.Panel1.Controls.Add(Me.FlowLayoutPanel3)
+        Me.Panel1.Controls.Add(Me.CheckBoxSparateChar)
+        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.TextBoxDivCharFrameSlantAngle)
+        Me.Panel1.Controls.Add(Me.LabelPreview)
+        Me.Panel1.Controls.Add(Me.CheckBoxOneCharOneOper)
+        Me.Panel1.Controls.Add(Me.Label37)
+        Me.Panel1.Controls.Add(Me.TextBoxOneCharDelayTime)
         Me.Panel1.Controls.Add(Me.CheckBoxDivToolPath)
         Me.Panel1.Controls.Add(Me.FlowLayoutPanel2)
         Me.Panel1.Controls.Add(Me.TextBoxToolPathLen)
@@ -2377,13 +2379,26 @@ Partial Class FormAddNXOper
         Me.Label11.TabIndex = 21
         Me.Label11.Text = "说明"
         '
+        'FlowLayoutPanel3
+        '
+        Me.FlowLayoutPanel3.Controls.Add(Me.ChBDiv)
+        Me.FlowLayoutPanel3.Controls.Add(Me.RdbDivByChar)
+        Me.FlowLayoutPanel3.Controls.Add(Me.TextBoxCharNum)
+        Me.FlowLayoutPanel3.Controls.Add(Me.RdbDivByLine)
+        Me.FlowLayoutPanel3.Controls.Add(Me.ChkDivByFontColor)
+        Me.FlowLayoutPanel3.Location = New System.Drawing.Point(0, 95)
+        Me.FlowLayoutPanel3.Name = "FlowLayoutPanel3"
+        Me.FlowLayoutPanel3.Size = New System.Drawing.Size(374, 26)
+        Me.FlowLayoutPanel3.TabIndex = 22
+        '
         'ChBDiv
         '
         Me.ChBDiv.AutoSize = True
-        Me.ChBDiv.Location = New System.Drawing.Point(4, 100)
+        Me.ChBDiv.Location = New System.Drawing.Point(0, 0)
+        Me.ChBDiv.Margin = New System.Windows.Forms.Padding(3, 5, 0, 0)
         Me.ChBDiv.Name = "ChBDiv"
         Me.ChBDiv.Size = New System.Drawing.Size(46, 16)
-        Me.ChBDiv.TabIndex = 22
+        Me.ChBDiv.TabIndex = 0
         Me.ChBDiv.Text = "分段"
         Me.ChBDiv.UseVisualStyleBackColor = True
         '
@@ -2391,50 +2406,54 @@ Partial Class FormAddNXOper
         '
         Me.RdbDivByChar.AutoSize = True
         Me.RdbDivByChar.Checked = True
-        Me.RdbDivByChar.Location = New System.Drawing.Point(56, 100)
+        Me.RdbDivByChar.Location = New System.Drawing.Point(0, 0)
+        Me.RdbDivByChar.Margin = New System.Windows.Forms.Padding(6, 5, 0, 0)
         Me.RdbDivByChar.Name = "RdbDivByChar"
         Me.RdbDivByChar.Size = New System.Drawing.Size(58, 16)
-        Me.RdbDivByChar.TabIndex = 23
+        Me.RdbDivByChar.TabIndex = 1
         Me.RdbDivByChar.TabStop = True
         Me.RdbDivByChar.Text = "按字符"
         Me.RdbDivByChar.UseVisualStyleBackColor = True
         '
         'TextBoxCharNum
         '
-        Me.TextBoxCharNum.Location = New System.Drawing.Point(122, 97)
+        Me.TextBoxCharNum.Location = New System.Drawing.Point(0, 0)
+        Me.TextBoxCharNum.Margin = New System.Windows.Forms.Padding(3, 2, 0, 0)
         Me.TextBoxCharNum.Name = "TextBoxCharNum"
         Me.TextBoxCharNum.Size = New System.Drawing.Size(36, 21)
-        Me.TextBoxCharNum.TabIndex = 24
+        Me.TextBoxCharNum.TabIndex = 2
         Me.TextBoxCharNum.Text = "1"
         Me.ToolTip1.SetToolTip(Me.TextBoxCharNum, "每段字符数")
         '
         'RdbDivByLine
         '
         Me.RdbDivByLine.AutoSize = True
-        Me.RdbDivByLine.Location = New System.Drawing.Point(166, 100)
+        Me.RdbDivByLine.Location = New System.Drawing.Point(0, 0)
+        Me.RdbDivByLine.Margin = New System.Windows.Forms.Padding(6, 5, 0, 0)
         Me.RdbDivByLine.Name = "RdbDivByLine"
         Me.RdbDivByLine.Size = New System.Drawing.Size(46, 16)
-        Me.RdbDivByLine.TabIndex = 25
+        Me.RdbDivByLine.TabIndex = 3
         Me.RdbDivByLine.Text = "按行"
         Me.RdbDivByLine.UseVisualStyleBackColor = True
         '
         'ChkDivByFontColor
         '
         Me.ChkDivByFontColor.AutoSize = True
-        Me.ChkDivByFontColor.Location = New System.Drawing.Point(218, 100)
+        Me.ChkDivByFontColor.Location = New System.Drawing.Point(0, 0)
+        Me.ChkDivByFontColor.Margin = New System.Windows.Forms.Padding(6, 5, 0, 0)
         Me.ChkDivByFontColor.Name = "ChkDivByFontColor"
         Me.ChkDivByFontColor.Size = New System.Drawing.Size(106, 16)
-        Me.ChkDivByFontColor.TabIndex = 26
+        Me.ChkDivByFontColor.TabIndex = 4
         Me.ChkDivByFontColor.Text = "按字体颜色分段"
         Me.ChkDivByFontColor.UseVisualStyleBackColor = True
         '
         'CheckBoxAutoGetLine
         '
         Me.CheckBoxAutoGetLine.AutoSize = True
-        Me.CheckBoxAutoGetLine.Location = New System.Drawing.Point(4, 124)
+        Me.CheckBoxAutoGetLine.Location = New System.Drawing.Point(4, 126)
         Me.CheckBoxAutoGetLine.Name = "CheckBoxAutoGetLine"
         Me.CheckBoxAutoGetLine.Size = New System.Drawing.Size(70, 16)
-        Me.CheckBoxAutoGetLine.TabIndex = 27
+        Me.CheckBoxAutoGetLine.TabIndex = 23
         Me.CheckBoxAutoGetLine.Text = "自动分行"
         Me.CheckBoxAutoGetLine.UseVisualStyleBackColor = True
         '
@@ -2443,72 +2462,55 @@ Partial Class FormAddNXOper
         Me.Label34.AutoSize = True
         Me.Label34.ForeColor = System.Drawing.Color.Blue
         Me.Label34.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label34.Location = New System.Drawing.Point(80, 126)
+        Me.Label34.Location = New System.Drawing.Point(80, 128)
         Me.Label34.Name = "Label34"
         Me.Label34.Size = New System.Drawing.Size(52, 12)
-        Me.Label34.TabIndex = 28
+        Me.Label34.TabIndex = 24
         Me.Label34.Text = "分行距离"
         '
         'TextBoxAutoLineStep
         '
-        Me.TextBoxAutoLineStep.Location = New System.Drawing.Point(136, 121)
+        Me.TextBoxAutoLineStep.Location = New System.Drawing.Point(136, 123)
         Me.TextBoxAutoLineStep.Name = "TextBoxAutoLineStep"
         Me.TextBoxAutoLineStep.Size = New System.Drawing.Size(44, 21)
-        Me.TextBoxAutoLineStep.TabIndex = 29
+        Me.TextBoxAutoLineStep.TabIndex = 25
         Me.TextBoxAutoLineStep.Text = "0.5"
         '
         'CheckBoxFromOutToIn
         '
         Me.CheckBoxFromOutToIn.AutoSize = True
-        Me.CheckBoxFromOutToIn.Location = New System.Drawing.Point(190, 124)
+        Me.CheckBoxFromOutToIn.Location = New System.Drawing.Point(190, 126)
         Me.CheckBoxFromOutToIn.Name = "CheckBoxFromOutToIn"
         Me.CheckBoxFromOutToIn.Size = New System.Drawing.Size(70, 16)
-        Me.CheckBoxFromOutToIn.TabIndex = 30
+        Me.CheckBoxFromOutToIn.TabIndex = 26
         Me.CheckBoxFromOutToIn.Text = "由外向内"
         Me.CheckBoxFromOutToIn.UseVisualStyleBackColor = True
-        '
-        'FlowLayoutPanel3
-        '
-        Me.FlowLayoutPanel3.Controls.Add(Me.CheckBoxSparateChar)
-        Me.FlowLayoutPanel3.Controls.Add(Me.Label4)
-        Me.FlowLayoutPanel3.Controls.Add(Me.TextBoxDivCharFrameSlantAngle)
-        Me.FlowLayoutPanel3.Controls.Add(Me.LabelPreview)
-        Me.FlowLayoutPanel3.Controls.Add(Me.CheckBoxOneCharOneOper)
-        Me.FlowLayoutPanel3.Controls.Add(Me.Label37)
-        Me.FlowLayoutPanel3.Controls.Add(Me.TextBoxOneCharDelayTime)
-        Me.FlowLayoutPanel3.Location = New System.Drawing.Point(0, 144)
-        Me.FlowLayoutPanel3.Name = "FlowLayoutPanel3"
-        Me.FlowLayoutPanel3.Size = New System.Drawing.Size(374, 24)
-        Me.FlowLayoutPanel3.TabIndex = 31
         '
         'CheckBoxSparateChar
         '
         Me.CheckBoxSparateChar.AutoSize = True
-        Me.CheckBoxSparateChar.Location = New System.Drawing.Point(0, 0)
-        Me.CheckBoxSparateChar.Margin = New System.Windows.Forms.Padding(3, 4, 0, 0)
+        Me.CheckBoxSparateChar.Location = New System.Drawing.Point(4, 150)
         Me.CheckBoxSparateChar.Name = "CheckBoxSparateChar"
         Me.CheckBoxSparateChar.Size = New System.Drawing.Size(70, 16)
-        Me.CheckBoxSparateChar.TabIndex = 0
+        Me.CheckBoxSparateChar.TabIndex = 27
         Me.CheckBoxSparateChar.Text = "分离字符"
         Me.CheckBoxSparateChar.UseVisualStyleBackColor = True
         '
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(0, 0)
-        Me.Label4.Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)
+        Me.Label4.Location = New System.Drawing.Point(80, 152)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(52, 12)
-        Me.Label4.TabIndex = 1
+        Me.Label4.TabIndex = 28
         Me.Label4.Text = "边框倾角"
         '
         'TextBoxDivCharFrameSlantAngle
         '
-        Me.TextBoxDivCharFrameSlantAngle.Location = New System.Drawing.Point(0, 0)
-        Me.TextBoxDivCharFrameSlantAngle.Margin = New System.Windows.Forms.Padding(3, 2, 0, 0)
+        Me.TextBoxDivCharFrameSlantAngle.Location = New System.Drawing.Point(136, 147)
         Me.TextBoxDivCharFrameSlantAngle.Name = "TextBoxDivCharFrameSlantAngle"
         Me.TextBoxDivCharFrameSlantAngle.Size = New System.Drawing.Size(44, 21)
-        Me.TextBoxDivCharFrameSlantAngle.TabIndex = 2
+        Me.TextBoxDivCharFrameSlantAngle.TabIndex = 29
         Me.TextBoxDivCharFrameSlantAngle.Text = "0"
         '
         'LabelPreview
@@ -2516,21 +2518,19 @@ Partial Class FormAddNXOper
         Me.LabelPreview.AutoSize = True
         Me.LabelPreview.ForeColor = System.Drawing.Color.Blue
         Me.LabelPreview.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelPreview.Location = New System.Drawing.Point(0, 0)
-        Me.LabelPreview.Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)
+        Me.LabelPreview.Location = New System.Drawing.Point(186, 152)
         Me.LabelPreview.Name = "LabelPreview"
         Me.LabelPreview.Size = New System.Drawing.Size(28, 12)
-        Me.LabelPreview.TabIndex = 3
+        Me.LabelPreview.TabIndex = 30
         Me.LabelPreview.Text = "预览"
         '
         'CheckBoxOneCharOneOper
         '
         Me.CheckBoxOneCharOneOper.AutoSize = True
-        Me.CheckBoxOneCharOneOper.Location = New System.Drawing.Point(0, 0)
-        Me.CheckBoxOneCharOneOper.Margin = New System.Windows.Forms.Padding(12, 4, 0, 0)
+        Me.CheckBoxOneCharOneOper.Location = New System.Drawing.Point(220, 150)
         Me.CheckBoxOneCharOneOper.Name = "CheckBoxOneCharOneOper"
         Me.CheckBoxOneCharOneOper.Size = New System.Drawing.Size(82, 16)
-        Me.CheckBoxOneCharOneOper.TabIndex = 4
+        Me.CheckBoxOneCharOneOper.TabIndex = 31
         Me.CheckBoxOneCharOneOper.Text = "一字一操作"
         Me.CheckBoxOneCharOneOper.UseVisualStyleBackColor = True
         '
@@ -2539,20 +2539,18 @@ Partial Class FormAddNXOper
         Me.Label37.AutoSize = True
         Me.Label37.ForeColor = System.Drawing.Color.Blue
         Me.Label37.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label37.Location = New System.Drawing.Point(0, 0)
-        Me.Label37.Margin = New System.Windows.Forms.Padding(3, 6, 0, 0)
+        Me.Label37.Location = New System.Drawing.Point(300, 152)
         Me.Label37.Name = "Label37"
         Me.Label37.Size = New System.Drawing.Size(28, 12)
-        Me.Label37.TabIndex = 5
+        Me.Label37.TabIndex = 32
         Me.Label37.Text = "延时"
         '
         'TextBoxOneCharDelayTime
         '
-        Me.TextBoxOneCharDelayTime.Location = New System.Drawing.Point(0, 0)
-        Me.TextBoxOneCharDelayTime.Margin = New System.Windows.Forms.Padding(3, 2, 0, 0)
+        Me.TextBoxOneCharDelayTime.Location = New System.Drawing.Point(332, 147)
         Me.TextBoxOneCharDelayTime.Name = "TextBoxOneCharDelayTime"
         Me.TextBoxOneCharDelayTime.Size = New System.Drawing.Size(36, 21)
-        Me.TextBoxOneCharDelayTime.TabIndex = 6
+        Me.TextBoxOneCharDelayTime.TabIndex = 33
         Me.TextBoxOneCharDelayTime.Text = "0.75"
         '
         'CheckBoxDivToolPath
@@ -2561,7 +2559,7 @@ Partial Class FormAddNXOper
         Me.CheckBoxDivToolPath.Location = New System.Drawing.Point(4, 176)
         Me.CheckBoxDivToolPath.Name = "CheckBoxDivToolPath"
         Me.CheckBoxDivToolPath.Size = New System.Drawing.Size(70, 16)
-        Me.CheckBoxDivToolPath.TabIndex = 32
+        Me.CheckBoxDivToolPath.TabIndex = 34
         Me.CheckBoxDivToolPath.Text = "刀轨分段"
         Me.CheckBoxDivToolPath.UseVisualStyleBackColor = True
         '
@@ -2572,7 +2570,7 @@ Partial Class FormAddNXOper
         Me.FlowLayoutPanel2.Location = New System.Drawing.Point(76, 171)
         Me.FlowLayoutPanel2.Name = "FlowLayoutPanel2"
         Me.FlowLayoutPanel2.Size = New System.Drawing.Size(120, 24)
-        Me.FlowLayoutPanel2.TabIndex = 33
+        Me.FlowLayoutPanel2.TabIndex = 35
         '
         'RdbLenOnly
         '
@@ -2603,7 +2601,7 @@ Partial Class FormAddNXOper
         Me.TextBoxToolPathLen.Location = New System.Drawing.Point(198, 173)
         Me.TextBoxToolPathLen.Name = "TextBoxToolPathLen"
         Me.TextBoxToolPathLen.Size = New System.Drawing.Size(48, 21)
-        Me.TextBoxToolPathLen.TabIndex = 34
+        Me.TextBoxToolPathLen.TabIndex = 36
         Me.TextBoxToolPathLen.Text = "1700"
         Me.ToolTip1.SetToolTip(Me.TextBoxToolPathLen, "刀轨分段长度")
         '
@@ -2613,7 +2611,7 @@ Partial Class FormAddNXOper
         Me.Label27.Location = New System.Drawing.Point(250, 177)
         Me.Label27.Name = "Label27"
         Me.Label27.Size = New System.Drawing.Size(34, 12)
-        Me.Label27.TabIndex = 35
+        Me.Label27.TabIndex = 37
         Me.Label27.Text = "误差%"
         '
         'TextBoxDivPercent
@@ -2621,7 +2619,7 @@ Partial Class FormAddNXOper
         Me.TextBoxDivPercent.Location = New System.Drawing.Point(288, 173)
         Me.TextBoxDivPercent.Name = "TextBoxDivPercent"
         Me.TextBoxDivPercent.Size = New System.Drawing.Size(36, 21)
-        Me.TextBoxDivPercent.TabIndex = 36
+        Me.TextBoxDivPercent.TabIndex = 38
         Me.TextBoxDivPercent.Text = "5.0"
         '
         'LabelSetup
@@ -2632,7 +2630,7 @@ Partial Class FormAddNXOper
         Me.LabelSetup.Location = New System.Drawing.Point(330, 177)
         Me.LabelSetup.Name = "LabelSetup"
         Me.LabelSetup.Size = New System.Drawing.Size(28, 12)
-        Me.LabelSetup.TabIndex = 37
+        Me.LabelSetup.TabIndex = 39
         Me.LabelSetup.Text = "刀具"
         '
         'Label14
@@ -2701,22 +2699,19 @@ Partial Class FormAddNXOper
         'PanelVarToolAxis
         '
         Me.PanelVarToolAxis.Controls.Add(Me.FlowLayoutPanel1)
-        Me.PanelVarToolAxis.Controls.Add(Me.Rdb_TowardLine)
-        Me.PanelVarToolAxis.Controls.Add(Me.Rdb_AwayFromLine)
-        Me.PanelVarToolAxis.Controls.Add(Me.Rdb_InsertToolAxis)
         Me.PanelVarToolAxis.Controls.Add(Me.Label2)
         Me.PanelVarToolAxis.Controls.Add(Me.LabelToolAxisMethod)
+        Me.PanelVarToolAxis.Controls.Add(Me.Label39)
+        Me.PanelVarToolAxis.Controls.Add(Me.TextBoxInsertToolAxisStepLen)
         Me.PanelVarToolAxis.Controls.Add(Me.CheckBoxInsertAngleAuto)
         Me.PanelVarToolAxis.Controls.Add(Me.Label38)
         Me.PanelVarToolAxis.Controls.Add(Me.TextBoxInsertToolAngle)
         Me.PanelVarToolAxis.Controls.Add(Me.LabelSelectInsertToolAxis)
-        Me.PanelVarToolAxis.Controls.Add(Me.Label39)
-        Me.PanelVarToolAxis.Controls.Add(Me.TextBoxInsertToolAxisStepLen)
         Me.PanelVarToolAxis.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PanelVarToolAxis.Enabled = False
-        Me.PanelVarToolAxis.Location = New System.Drawing.Point(380, 490)
+        Me.PanelVarToolAxis.Location = New System.Drawing.Point(380, 488)
         Me.PanelVarToolAxis.Name = "PanelVarToolAxis"
-        Me.PanelVarToolAxis.Size = New System.Drawing.Size(376, 96)
+        Me.PanelVarToolAxis.Size = New System.Drawing.Size(376, 100)
         Me.PanelVarToolAxis.TabIndex = 17
         '
         'FlowLayoutPanel1
@@ -2729,9 +2724,13 @@ Partial Class FormAddNXOper
         Me.FlowLayoutPanel1.Controls.Add(Me.Rdb_FromPoint)
         Me.FlowLayoutPanel1.Controls.Add(Me.LabelFromPoint)
         Me.FlowLayoutPanel1.Controls.Add(Me.LabelDisplayFromPoint)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Rdb_TowardLine)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Rdb_AwayFromLine)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Rdb_InsertToolAxis)
+        Me.FlowLayoutPanel1.SetFlowBreak(Me.LabelDisplayFromPoint, True)
         Me.FlowLayoutPanel1.Location = New System.Drawing.Point(0, 0)
         Me.FlowLayoutPanel1.Name = "FlowLayoutPanel1"
-        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(374, 24)
+        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(374, 46)
         Me.FlowLayoutPanel1.TabIndex = 0
         '
         'Rdb_NormalFace
@@ -2831,81 +2830,103 @@ Partial Class FormAddNXOper
         'Rdb_TowardLine
         '
         Me.Rdb_TowardLine.AutoSize = True
-        Me.Rdb_TowardLine.Location = New System.Drawing.Point(4, 26)
+        Me.Rdb_TowardLine.Location = New System.Drawing.Point(0, 0)
+        Me.Rdb_TowardLine.Margin = New System.Windows.Forms.Padding(3, 4, 0, 0)
         Me.Rdb_TowardLine.Name = "Rdb_TowardLine"
         Me.Rdb_TowardLine.Size = New System.Drawing.Size(70, 16)
-        Me.Rdb_TowardLine.TabIndex = 1
+        Me.Rdb_TowardLine.TabIndex = 8
         Me.Rdb_TowardLine.Text = "朝向直线"
         Me.Rdb_TowardLine.UseVisualStyleBackColor = True
         '
         'Rdb_AwayFromLine
         '
         Me.Rdb_AwayFromLine.AutoSize = True
-        Me.Rdb_AwayFromLine.Location = New System.Drawing.Point(84, 26)
+        Me.Rdb_AwayFromLine.Location = New System.Drawing.Point(0, 0)
+        Me.Rdb_AwayFromLine.Margin = New System.Windows.Forms.Padding(3, 4, 0, 0)
         Me.Rdb_AwayFromLine.Name = "Rdb_AwayFromLine"
         Me.Rdb_AwayFromLine.Size = New System.Drawing.Size(70, 16)
-        Me.Rdb_AwayFromLine.TabIndex = 2
+        Me.Rdb_AwayFromLine.TabIndex = 9
         Me.Rdb_AwayFromLine.Text = "远离直线"
         Me.Rdb_AwayFromLine.UseVisualStyleBackColor = True
         '
         'Rdb_InsertToolAxis
         '
         Me.Rdb_InsertToolAxis.AutoSize = True
-        Me.Rdb_InsertToolAxis.Location = New System.Drawing.Point(164, 26)
+        Me.Rdb_InsertToolAxis.Location = New System.Drawing.Point(0, 0)
+        Me.Rdb_InsertToolAxis.Margin = New System.Windows.Forms.Padding(3, 4, 0, 0)
         Me.Rdb_InsertToolAxis.Name = "Rdb_InsertToolAxis"
         Me.Rdb_InsertToolAxis.Size = New System.Drawing.Size(70, 16)
-        Me.Rdb_InsertToolAxis.TabIndex = 3
+        Me.Rdb_InsertToolAxis.TabIndex = 10
         Me.Rdb_InsertToolAxis.Text = "插补刀轴"
         Me.Rdb_InsertToolAxis.UseVisualStyleBackColor = True
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(244, 28)
+        Me.Label2.Location = New System.Drawing.Point(4, 53)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(28, 12)
-        Me.Label2.TabIndex = 4
-        Me.Label2.Text = "方式"
+        Me.Label2.Size = New System.Drawing.Size(52, 12)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "插补方式"
         '
         'LabelToolAxisMethod
         '
         Me.LabelToolAxisMethod.AutoSize = True
         Me.LabelToolAxisMethod.ForeColor = System.Drawing.Color.Blue
         Me.LabelToolAxisMethod.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelToolAxisMethod.Location = New System.Drawing.Point(276, 28)
+        Me.LabelToolAxisMethod.Location = New System.Drawing.Point(60, 53)
         Me.LabelToolAxisMethod.Name = "LabelToolAxisMethod"
         Me.LabelToolAxisMethod.Size = New System.Drawing.Size(52, 12)
-        Me.LabelToolAxisMethod.TabIndex = 5
+        Me.LabelToolAxisMethod.TabIndex = 2
         Me.LabelToolAxisMethod.Text = "刀轴插补"
         Me.ToolTip1.SetToolTip(Me.LabelToolAxisMethod, "单击切换：刀轴插补 / 刀轨驱动")
+        '
+        'Label39
+        '
+        Me.Label39.AutoSize = True
+        Me.Label39.ForeColor = System.Drawing.Color.Blue
+        Me.Label39.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Label39.Location = New System.Drawing.Point(130, 53)
+        Me.Label39.Name = "Label39"
+        Me.Label39.Size = New System.Drawing.Size(52, 12)
+        Me.Label39.TabIndex = 3
+        Me.Label39.Text = "插补步长"
+        '
+        'TextBoxInsertToolAxisStepLen
+        '
+        Me.TextBoxInsertToolAxisStepLen.Location = New System.Drawing.Point(186, 49)
+        Me.TextBoxInsertToolAxisStepLen.Name = "TextBoxInsertToolAxisStepLen"
+        Me.TextBoxInsertToolAxisStepLen.Size = New System.Drawing.Size(48, 21)
+        Me.TextBoxInsertToolAxisStepLen.TabIndex = 4
+        Me.TextBoxInsertToolAxisStepLen.Text = "-1"
         '
         'CheckBoxInsertAngleAuto
         '
         Me.CheckBoxInsertAngleAuto.AutoSize = True
         Me.CheckBoxInsertAngleAuto.Checked = True
         Me.CheckBoxInsertAngleAuto.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.CheckBoxInsertAngleAuto.Location = New System.Drawing.Point(4, 50)
+        Me.CheckBoxInsertAngleAuto.Location = New System.Drawing.Point(4, 75)
         Me.CheckBoxInsertAngleAuto.Name = "CheckBoxInsertAngleAuto"
         Me.CheckBoxInsertAngleAuto.Size = New System.Drawing.Size(70, 16)
-        Me.CheckBoxInsertAngleAuto.TabIndex = 6
+        Me.CheckBoxInsertAngleAuto.TabIndex = 5
         Me.CheckBoxInsertAngleAuto.Text = "自动角度"
         Me.CheckBoxInsertAngleAuto.UseVisualStyleBackColor = True
         '
         'Label38
         '
         Me.Label38.AutoSize = True
-        Me.Label38.Location = New System.Drawing.Point(84, 52)
+        Me.Label38.Location = New System.Drawing.Point(84, 77)
         Me.Label38.Name = "Label38"
         Me.Label38.Size = New System.Drawing.Size(28, 12)
-        Me.Label38.TabIndex = 7
+        Me.Label38.TabIndex = 6
         Me.Label38.Text = "倾角"
         '
         'TextBoxInsertToolAngle
         '
-        Me.TextBoxInsertToolAngle.Location = New System.Drawing.Point(116, 48)
+        Me.TextBoxInsertToolAngle.Location = New System.Drawing.Point(116, 73)
         Me.TextBoxInsertToolAngle.Name = "TextBoxInsertToolAngle"
         Me.TextBoxInsertToolAngle.Size = New System.Drawing.Size(48, 21)
-        Me.TextBoxInsertToolAngle.TabIndex = 8
+        Me.TextBoxInsertToolAngle.TabIndex = 7
         Me.TextBoxInsertToolAngle.Text = "0"
         '
         'LabelSelectInsertToolAxis
@@ -2913,30 +2934,11 @@ Partial Class FormAddNXOper
         Me.LabelSelectInsertToolAxis.AutoSize = True
         Me.LabelSelectInsertToolAxis.ForeColor = System.Drawing.Color.Blue
         Me.LabelSelectInsertToolAxis.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelSelectInsertToolAxis.Location = New System.Drawing.Point(170, 52)
+        Me.LabelSelectInsertToolAxis.Location = New System.Drawing.Point(170, 77)
         Me.LabelSelectInsertToolAxis.Name = "LabelSelectInsertToolAxis"
         Me.LabelSelectInsertToolAxis.Size = New System.Drawing.Size(28, 12)
-        Me.LabelSelectInsertToolAxis.TabIndex = 9
+        Me.LabelSelectInsertToolAxis.TabIndex = 8
         Me.LabelSelectInsertToolAxis.Text = "选取"
-        '
-        'Label39
-        '
-        Me.Label39.AutoSize = True
-        Me.Label39.ForeColor = System.Drawing.Color.Blue
-        Me.Label39.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label39.Location = New System.Drawing.Point(210, 52)
-        Me.Label39.Name = "Label39"
-        Me.Label39.Size = New System.Drawing.Size(52, 12)
-        Me.Label39.TabIndex = 10
-        Me.Label39.Text = "插补步长"
-        '
-        'TextBoxInsertToolAxisStepLen
-        '
-        Me.TextBoxInsertToolAxisStepLen.Location = New System.Drawing.Point(266, 48)
-        Me.TextBoxInsertToolAxisStepLen.Name = "TextBoxInsertToolAxisStepLen"
-        Me.TextBoxInsertToolAxisStepLen.Size = New System.Drawing.Size(48, 21)
-        Me.TextBoxInsertToolAxisStepLen.TabIndex = 11
-        Me.TextBoxInsertToolAxisStepLen.Text = "-1"
         '
         'BtnOk2
         '
