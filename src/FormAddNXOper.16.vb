@@ -465,14 +465,20 @@ Partial Public Class FormAddNXOper
         TheWorkPart.CAMSetup.OutputClsf(TheOperationArray, "CLSF_STANDARD", ClsFile, CAMSetup.OutputUnits.Metric)
         If Not File.Exists(ClsFile) Then Exit Sub
 
-        ' 每个操作的深度信息写在刀轨之前，每段刀轨结束后加上显示标记。
+        ' 每个操作的深度信息写在刀轨之前，每段刀轨结束后加上显示标记。没有深度信息的操作按零深度显示。
         Using ShowWriter As New StreamWriter(ShowFile, False, System.Text.Encoding.Default)
-            For i As Integer = 0 To TheOperationInformationIndex
-                With TheOperationInformation(i)
-                    If .PathName <> "" Then
-                        ShowWriter.WriteLine("LetterDepthInfo/" & .PathName & "/" & .LetterDepth.ToString & "/" & .LetterLayerDepth.ToString & "/" & .LetterNormalOffset.ToString)
+            Dim WrittenNames As New HashSet(Of String)
+            For Each ThisOperation As Operation In TheOperations
+                If Not WrittenNames.Add(ThisOperation.Name) Then Continue For
+                Dim LetterDepth As Double = 0, LetterLayerDepth As Double = 0.01, LetterNormalOffset As Double = 0
+                For i As Integer = 0 To TheOperationInformationIndex
+                    If TheOperationInformation(i).PathName = ThisOperation.Name Then
+                        LetterDepth = TheOperationInformation(i).LetterDepth
+                        LetterLayerDepth = TheOperationInformation(i).LetterLayerDepth
+                        LetterNormalOffset = TheOperationInformation(i).LetterNormalOffset
                     End If
-                End With
+                Next
+                ShowWriter.WriteLine("LetterDepthInfo/" & ThisOperation.Name & "/" & LetterDepth.ToString & "/" & LetterLayerDepth.ToString & "/" & LetterNormalOffset.ToString)
             Next
             Using ClsReader As New StreamReader(ClsFile, System.Text.Encoding.Default)
                 While Not ClsReader.EndOfStream
