@@ -836,8 +836,8 @@ Partial Public Class FormAddNXOper
     Private Sub CheckBoxUseCutterLib_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxUseCutterLib.CheckedChanged
         If CheckBoxUseCutterLib.Checked Then
             If File.Exists(TheReadCutterLibTxtFile) Then ReadCutLibFromTxtFile(TheReadCutterLibTxtFile)
+            ' 没有读到刀具库时取消勾选，与 Load 中的处理相同；可用【读入刀具库】指定文件。
             If TheReadCutterLibIndex < 0 Then
-                MsgBox("没有读到刀具库：" & TheReadCutterLibTxtFile, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
                 CheckBoxUseCutterLib.Checked = False
                 Exit Sub
             End If
