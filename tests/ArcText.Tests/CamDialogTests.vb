@@ -144,4 +144,31 @@ Public Class CamDialogTests
             Comput.TheLineTolearnce = 0.0254
         End Try
     End Sub
+    <Fact>
+    Public Sub OpenBoundaryCurvesTakeTheBoundaryColourAndGetTheirOwnBackWhenCleared()
+        NewWorkPart()
+        Dim Lines(2) As Tag
+        For i As Integer = 0 To 2
+            Dim ThisLine As New UFCurve.Line With {.start_point = New Double() {i, 0, 0}, .end_point = New Double() {i, 5, 0}}
+            gate.ufSess.Curve.CreateLine(ThisLine, Lines(i))
+            gate.ufSess.Obj.SetColor(Lines(i), 7)
+        Next
+        Comput.TheOpenColor = 6
+        Dim Props As UFObj.DispProps = Nothing
+        Using f As New FormAddNXOper
+            f.RdbOpen.Checked = True
+            Invoke(f, "Set_Close_Opened_BoundaryByGivenCurveTag", Lines, 2, False)
+            Assert.Equal(3, Module_NX_CAM.TheSingleOpenCurve.Length)
+            Assert.Equal(3, Module_NX_CAM.OpenDriveCurve.Length)
+            For Each ThisTag As Tag In Lines
+                gate.ufSess.Obj.AskDisplayProperties(ThisTag, Props)
+                Assert.Equal(6, Props.color)
+            Next
+            Invoke(f, "ClearLastSelectDriveCurve")
+            For Each ThisTag As Tag In Lines
+                gate.ufSess.Obj.AskDisplayProperties(ThisTag, Props)
+                Assert.Equal(7, Props.color)
+            Next
+        End Using
+    End Sub
 End Class
