@@ -175,6 +175,7 @@ Namespace Global.NXOpen
             If a IsNot Nothing Then Return If(a.Kind = Kind.Cancel, Nothing, a.Values)
             Dim captions As String() = If(k = Kind.Point, {"X", "Y", "Z"}, {"方向 I", "方向 J", "方向 K", "原点 X", "原点 Y", "原点 Z"})
             Dim f As Form = NewForm(If(k = Kind.Point, "点", "矢量"), message)
+            f.Height = If(k = Kind.Point, 190, 240)
             Dim boxes As TextBox() = NumberBoxes(f, captions, defaults, 44)
             AddButtons(f, "确定", "取消")
             Dim result As Double() = Nothing
