@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen.UF): UI calls. Not the real product: the access lock and the status line
-' are kept as state, the listing window writes to standard error, and the message, point and vector
+' Stand-in for Siemens NX (NXOpen.UF): UI calls. Not the real product: the access lock always succeeds, the
+' status line is kept, the listing window writes to standard error, and the message, point and vector
 ' dialogs are plain WinForms dialogs or answers queued in NXOpen.StandInDialogs.
 
 Option Strict Off
@@ -18,15 +18,12 @@ Namespace Global.NXOpen.UF
         Public ReadOnly Property Status As String = ""
         Public ReadOnly Property ListingText As New System.Text.StringBuilder
         Private ListingOpen As Boolean
-        Private Locked As Boolean
 
         Public Function [LockUgAccess](ByVal from As Integer) As Integer
-            Locked = True
             Return LockSet
         End Function
 
         Public Sub [UnlockUgAccess](ByVal from As Integer)
-            Locked = False
         End Sub
 
         Public Sub [SetStatus](ByVal message As String)
