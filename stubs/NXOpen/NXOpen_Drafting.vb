@@ -83,7 +83,7 @@ Namespace Global.NXOpen.Drafting
     Partial Public Class [SettingsManager]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreatePreferencesBuilder]() As Global.NXOpen.Drafting.PreferencesBuilder
-            Return Nothing
+            Return New Global.NXOpen.Drafting.PreferencesBuilder()
         End Function
     End Class
 

@@ -1,0 +1,290 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports NXOpen
+Imports NXOpen.UF
+
+' FormMain's menu bar, tool bar and context menus, clicked as a user clicks them after the start.
+<Collection("ArcText globals")>
+Public Class MenuJobTests
+    Implements IDisposable
+
+    Private ReadOnly ThePart As Part
+    Private ReadOnly Main As FormMain
+    Private ReadOnly Uf As UFSession = UFSession.GetUFSession()
+
+    Public Sub New()
+        ThePart = OpenPartAsTheHostDoes("menu_job.prt")
+        RunAnswering(Sub() gate.Main())
+        Main = gate.TheMainForm
+        StandInDialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StandInDialogs.Clear()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
+    End Sub
+
+    Private Function Line(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As TaggedObject
+        Dim l As New UFCurve.Line With {.start_point = {x1, y1, 0}, .end_point = {x2, y2, 0}}
+        Dim t As Tag
+        Uf.Curve.CreateLine(l, t)
+        Return CType(NXOpen.Utilities.NXObjectManager.Get(t), TaggedObject)
+    End Function
+
+    Private Function Arc(ByVal r As Double, ByVal a0 As Double, ByVal a1 As Double) As TaggedObject
+        Dim Wcs, Matrix As Tag
+        Uf.Csys.AskWcs(Wcs)
+        Uf.Csys.AskMatrixOfObject(Wcs, Matrix)
+        Dim a As New UFCurve.Arc With {.arc_center = {0, 0, 0}, .radius = r, .start_angle = a0, .end_angle = a1, .matrix_tag = Matrix}
+        Dim t As Tag
+        Uf.Curve.CreateArc(a, t)
+        Return CType(NXOpen.Utilities.NXObjectManager.Get(t), TaggedObject)
+    End Function
+
+    Private Function Curves() As Curve()
+        Return ThePart.ObjectsOf(Of Curve)()
+    End Function
+
+    ' The click that reaches the draw: what Sample reads while the draw's licence refusal is on screen.
+    Private Shared Function AtTheDraw(Of T)(ByVal Click As Action, ByVal Sample As Func(Of T), ByRef Texts As List(Of String)) As T
+        Dim Seen As T = Nothing
+        Dim Watch As New Timer With {.Interval = 10}
+        AddHandler Watch.Tick, Sub()
+                                   If Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name.Contains("MessageBox")) Then
+                                       Seen = Sample()
+                                       Watch.Stop()
+                                   End If
+                               End Sub
+        Watch.Start()
+        Try
+            Texts = RunAnswering(Click)
+        Finally
+            Watch.Dispose()
+        End Try
+        Return Seen
+    End Function
+
+    Private Const Refused As String = "软件还没有注册！无法使用。建议立即注册，或者插入USB软件锁"
+
+    <Fact>
+    Public Sub SelectedCurvesAreExportedToTheCadDrawing()
+        ' The CAD classes are found by their CLSIDs, as the host registers them.
+        Assembly.Load("CadStandIn").GetType("CadStandIn.ComRegistration").GetMethod("Register").Invoke(Nothing,
+            {New Type() {Assembly.Load("AutoCAD").GetType("AutoCAD.AcadApplication"), Assembly.Load("ZWCAD").GetType("ZWCAD.ZcadApplication")}})
+        Comput.ExportToZWCAD_AutoCAD = 0
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Line(0, 0, 10, 0), Line(10, 0, 10, 5), Arc(20, 0, Math.PI / 2))
+        RunAnswering(Sub() Main.AcadOutToolStripMenuItem.PerformClick())
+        Dim Kinds As String() = CType(CType(Comput.ZWCADDoc, Object).Drawing.Entities, IEnumerable).Cast(Of Object).Select(Function(x) CStr(x.Kind)).ToArray()
+        Assert.Equal(2, Kinds.Count(Function(k) k = "LINE"))
+        Assert.Equal(1, Kinds.Count(Function(k) k = "ARC"))
+    End Sub
+
+    <Fact>
+    Public Sub AnUpdateOptionDrawsWithItsFlagAndStaysTheTextsType()
+        Main.RdB_Arc.Checked = True
+        Dim Texts As List(Of String) = Nothing
+        Dim Seen = AtTheDraw(Sub() Main.UpdateType4ToolStripMenuItem.PerformClick(),
+                             Function() {gate.StartWithProjectText, gate.StartWidthWrap, gate.StartWidthTransform}, Texts)
+        Assert.Contains(Refused, Texts)
+        Assert.Equal({True, False, False}, Seen)
+        Assert.Equal(4, gate.TheArcTextUpdateType)
+        Assert.False(gate.StartWithProjectText)
+        ' 绘制 draws the text with its own type again.
+        Seen = AtTheDraw(Sub() Main.CUpdToolStripMenuItem.PerformClick(), Function() {gate.StartWithProjectText, gate.StartWidthWrap, gate.StartWidthTransform}, Texts)
+        Assert.Equal({True, False, False}, Seen)
+    End Sub
+
+    <Fact>
+    Public Sub OnlyTheCurrentZoneIsDrawnByItsUpdate()
+        Main.RtBox3_GotFocus(Nothing, Nothing)
+        Dim Texts As List(Of String) = Nothing
+        Dim Seen = AtTheDraw(Sub() Main.CurrentPartToolStripMenuItem.PerformClick(), Function() {gate.StartOnlyDrawCurrentBox, gate.TheStartPartIndex = 2}, Texts)
+        Assert.Contains(Refused, Texts)
+        Assert.Equal({True, True}, Seen)
+        Assert.False(gate.StartOnlyDrawCurrentBox)
+    End Sub
+
+    <Fact>
+    Public Sub TheZoneMenuShowsTheUpdateTypeAndTheUpdatesTheLayoutAllows()
+        gate.TheArcTextUpdateType = 3
+        Main.RdB_Line.Checked = True
+        Main.CheckBoxCylinder.Checked = False
+        Main.ContextMenuStrip1.Show(Main.RtBox1, New Drawing.Point(2, 2))
+        Try
+            Assert.True(Main.UpdateType3ToolStripMenuItem.Checked)
+            Assert.False(Main.UpdateType0ToolStripMenuItem.Checked)
+            Assert.False(Main.UpdateType2ToolStripMenuItem.Enabled)
+            Assert.True(Main.UpdateType4ToolStripMenuItem.Enabled)
+            Assert.False(Main.UpdDateIni2ToolStripMenuItem.Enabled)
+        Finally
+            Main.ContextMenuStrip1.Close()
+            gate.TheArcTextUpdateType = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FontJustificationIsTheCurrentZones()
+        Main.RtBox2_GotFocus(Nothing, Nothing)
+        Main.FontJustMenuItem_5.PerformClick()
+        Assert.Equal(5, Comput.TheTextFormatParam(1).CharDistLocate)
+        Assert.Equal(5, Main.LabelEditFontDist.ImageIndex)
+        Main.ContextMenuStripFontJust.Show(Main.LabelEditFontDist, New Drawing.Point(2, 2))
+        Main.ContextMenuStripFontJust.Close()
+        Assert.True(Main.FontJustMenuItem_5.Checked)
+        Assert.False(Main.FontJustMenuItem_3.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub RadialReferenceIsAZoneLaidOutBefore()
+        Main.RtBox3_GotFocus(Nothing, Nothing)
+        Main.RadialRefRtBoxIndexContextMenuStrip.Show(Main.LabelRadialRefRtBoxIndex, New Drawing.Point(2, 2))
+        Main.RadialRefRtBoxIndexContextMenuStrip.Close()
+        Assert.True(Main.ToolStripMenuItem02.Enabled)
+        Assert.False(Main.ToolStripMenuItem03.Enabled)
+        Main.ToolStripMenuItem02.PerformClick()
+        Assert.Equal(1, Comput.TheTextFormatParam(2).RefRadiaPartIndex)
+        Assert.Equal("2区", Main.LabelRadialRefRtBoxIndex.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LineSpacingTypeIsSetForTheLayout()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.ToolStripMenuItem2.PerformClick()
+        Assert.Equal(2, Comput.TypeLineDist)
+        Assert.Equal(2.0, Comput.TheTextFormatParam(0).TheLineDist(0))
+        Assert.Equal("行间距-2", Main.Label_012.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ShortCurvesAreDeleted()
+        Dim LongOne = Line(0, 0, 10, 0), ShortOne = Line(10, 0, 10, 0.2)
+        StandInDialogs.QueueSelection(Selection.Response.Ok, LongOne, ShortOne)
+        Dim Texts = RunAnswering(Sub() Main.DeleteShortCurveToolStripButton.PerformClick())
+        Assert.Equal({LongOne.Tag}, Curves().Select(Function(c) c.Tag).ToArray())
+        Assert.Contains("共删除了 1 条长度小于 0.5 的碎线段。", Texts)
+    End Sub
+
+    <Fact>
+    Public Sub OverlappingCurvesKeepOneOfEach()
+        Dim First = Line(0, 0, 10, 0), Reversed = Line(10, 0, 0, 0), Other = Line(0, 1, 10, 1)
+        StandInDialogs.QueueSelection(Selection.Response.Ok, First, Reversed, Other)
+        RunAnswering(Sub() Main.DeleteOverlapCurveToolStripMenuItem.PerformClick())
+        Assert.Equal({First.Tag, Other.Tag}, Curves().Select(Function(c) c.Tag).OrderBy(Function(t) t).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub EnvelopeEnclosesTheCurvesAtTheOffset()
+        gate.TheEnvelopeOffsetValue = 2.0
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Line(0, 0, 10, 0), Line(10, 0, 10, 5), Line(10, 5, 0, 5))
+        RunAnswering(Sub() Main.OutOffsetLineToolStripMenuItem.PerformClick())
+        Dim Outline As Spline = ThePart.ObjectsOf(Of Spline)().Single()
+        Dim Pts As Double() = Nothing, n As Integer
+        Uf.Modl.AskCurvePoints(Outline.Tag, 0.001, 0, 0, n, Pts)
+        Dim Xs = Enumerable.Range(0, n).Select(Function(i) Pts(3 * i)).ToArray(), Ys = Enumerable.Range(0, n).Select(Function(i) Pts(3 * i + 1)).ToArray()
+        Assert.Equal(-2.0, Xs.Min(), 6)
+        Assert.Equal(12.0, Xs.Max(), 6)
+        Assert.Equal(-2.0, Ys.Min(), 6)
+        Assert.Equal(7.0, Ys.Max(), 6)
+        ' Closed: it ends where it starts.
+        Assert.Equal(Pts(0), Pts(3 * n - 3), 9)
+        Assert.Equal(Pts(1), Pts(3 * n - 2), 9)
+    End Sub
+
+    <Fact>
+    Public Sub CompositeFileBringsTheWorkspaceBack()
+        Dim Target As String = Path.Combine(Path.GetTempPath(), "ArcTextTests", "menu_whole.gz")
+        If File.Exists(Target) Then File.Delete(Target)
+        If Directory.Exists(Path.ChangeExtension(Target, Nothing)) Then Directory.Delete(Path.ChangeExtension(Target, Nothing), True)
+        ' The file dialogs are answered with the composite file's path.
+        Dim Answer As Func(Of Form, Boolean) =
+            Function(f)
+                For Each Dialog As FileDialog In {CType(Main.SaveFileDialog1, FileDialog), Main.OpenFileDialog1}
+                    Dim NameBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), ComboBox)
+                    If NameBox Is Nothing OrElse NameBox.FindForm() IsNot f Then Continue For
+                    NameBox.Text = Target
+                    CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), Button).PerformClick()
+                    Return True
+                Next
+                Return False
+            End Function
+        Main.RtBox1.Text = "TYRE 195"
+        Main.RtBox2.Text = "ZONE2"
+        RunAnswering(Sub() Main.ExportWholeFileToolStripMenuItem.PerformClick(), Answer)
+        Assert.True(File.Exists(Target))
+        Main.RtBox1.Text = ""
+        Main.RtBox2.Text = ""
+        RunAnswering(Sub() Main.ImportWholeFileToolStripMenuItem.PerformClick(), Answer)
+        Assert.Equal("TYRE 195", Main.RtBox1.Text.TrimEnd())
+        Assert.Equal("ZONE2", Main.RtBox2.Text.TrimEnd())
+        Assert.StartsWith(Path.ChangeExtension(Target, Nothing), Comput.SourceFilePathName)
+    End Sub
+
+    <Fact>
+    Public Sub PointInfoGivesTheWcsCoordinatesAndPolarPosition()
+        StandInDialogs.QueuePoint(30, 40, 5)
+        Dim Texts = RunAnswering(Sub() Main.PointInfoToolStripMenuItem.PerformClick())
+        Dim Info As String = Texts.Single()
+        Assert.Contains("X = 30", Info)
+        Assert.Contains("Z = 5", Info)
+        Assert.Contains("半径 = 50", Info)
+    End Sub
+
+    <Fact>
+    Public Sub BottomViewAreaIsClosedAndOpened()
+        Dim WasClosed As Boolean = gate.UpDownViewClose
+        Main.UpDownToolStripMenuItem.PerformClick()
+        Assert.Equal(Not WasClosed, gate.UpDownViewClose)
+        Assert.Equal(gate.UpDownViewClose, Main.SplitTotal.Panel2Collapsed)
+        Main.Up_Down_ToolStripMenuItem.PerformClick()
+        Assert.Equal(WasClosed, gate.UpDownViewClose)
+    End Sub
+
+    <Theory>
+    <InlineData("FillCurveToolStripMenuItem", "FormCharFillCurve")>
+    <InlineData("VentLineToolStripButton", "FormVentLine")>
+    <InlineData("SeparateArcTextToolStripButton", "FormSeparateArcCurveText")>
+    <InlineData("SeparateLineCharToolStripButtonToolStripMenuItem", "FormSeparateCurveText")>
+    <InlineData("CreateSolidTextToolStripButton", "FormManuFill3DCreate")>
+    <InlineData("ToolAxisToolStripButton", "FormCreateTireFaceNormalLine")>
+    <InlineData("ArcToLineToolStripMenuItem", "FormArcToLine")>
+    <InlineData("Pt3ToCenToolStripMenuItem", "FormPt3_To_Cen")>
+    <InlineData("CurveLengthToolStripMenuItem", "FormCurveLength")>
+    <InlineData("TireComputToolStripMenuItem", "TireDiaComputForm")>
+    <InlineData("ToolStripMenuItemExp", "FormEditUserExpression")>
+    <InlineData("HZKToolStripMenuItem", "Form_HZK_DesignForACAD")>
+    <InlineData("CapitalToolStripMenuItem", "CharForm")>
+    <InlineData("FontPathStripMenuItem", "FormFontPath")>
+    <InlineData("DataSetupToolStripMenuItem", "FormSetUp")>
+    <InlineData("CombFontFileToolStripMenuItem", "FormJoinFontLib")>
+    <InlineData("UpdAdvToolStripMenuItem", "FormUpdateCondition")>
+    Public Sub MenuItemOpensItsDialog(ByVal ItemName As String, ByVal FormName As String)
+        Dim Item = CType(GetType(FormMain).GetProperty(ItemName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Main), ToolStripItem)
+        Dim Shown As New List(Of String)
+        Dim Texts = RunAnswering(Sub() Item.PerformClick(),
+                                 Function(f)
+                                     Shown.Add(f.GetType.Name)
+                                     f.Dispose()
+                                     Return True
+                                 End Function)
+        Assert.Empty(Texts)
+        Shown.AddRange(Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name))
+        Assert.Contains(FormName, Shown)
+    End Sub
+
+    <Fact>
+    Public Sub CamCommandsRunInTheCamModule()
+        Dim Texts = RunAnswering(Sub() Main.MillDalbezoToolStripButton.PerformClick())
+        Assert.Contains("请手动进入CAM模块，然后再执行本命令！", Texts)
+        Try
+            Main.ToCAMToolStripMenuItem.PerformClick()
+            Assert.True(gate.TheSess.IsCamSessionInitialized())
+            Assert.Empty(RunAnswering(Sub() Main.MillDalbezoToolStripButton.PerformClick()))
+            Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is FormHZK_PlanMill)
+        Finally
+            gate.TheSess.ApplicationSwitchImmediate("UG_APP_MODELING")
+        End Try
+    End Sub
+
+End Class
