@@ -287,6 +287,19 @@ Partial Public Class FormMain
         End Try
     End Sub
 
+    ' 创建垂直拉伸实体文字 (linked text): the picked text curves extruded along the WCS Z axis.
+    Private Sub ExtrodeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExtrodeToolStripMenuItem.Click
+        ClearWorkShopSpace()
+        Dim Curves() As Tag = Nothing
+        If Not PickCurves("选择要拉伸的文字曲线", Curves) Then Exit Sub
+        Try
+            Dim Extruded As Features.Extrude = Nothing
+            CreateExtrudeCurve(Curves, Curves.Length - 1, Extruded)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
+        End Try
+    End Sub
+
     ''' <summary>
     ''' 删除碎线段: the picked curves shorter than the short-curve length of the settings are deleted.
     ''' </summary>
@@ -706,6 +719,7 @@ Partial Public Class FormMain
         Me.LinkTextToolStripMenuItem.Checked = True
         ModelBlock = 0
         Me.CreateNXOperToolStripButton.Enabled = True
+        Me.ExtrodeToolStripMenuItem.Enabled = True
     End Sub
 
     ' The view items of the 查看 menu are the twins of the tool bar's and the panel's.
@@ -794,7 +808,7 @@ Partial Public Class FormMain
         LeftRight_ToolStripMenuItem.Checked = Not LeftRightViewClose
     End Sub
 
-    Private Sub MenuStrip_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MenuStrip.MouseEnter, ToolStrip.MouseEnter
+    Private Sub MenuStrip_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MenuStrip.MouseEnter, ToolStrip.MouseEnter, InquiryToolStripMenuItem.Click
         ShowBarStates()
     End Sub
 
@@ -1121,7 +1135,7 @@ Partial Public Class FormMain
         Left_Right_ToolStripMenuItem.Checked = Not LeftRightViewClose
     End Sub
 
-    Private Sub BtnsGroupToolStripMenuItem_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnsGroupToolStripMenuItem.MouseEnter
+    Private Sub BtnsGroupToolStripMenuItem_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnsGroupToolStripMenuItem.MouseEnter, BtnsGroupToolStripMenuItem.Click
         SetUpdateItemsState()
     End Sub
 
