@@ -301,10 +301,11 @@ Partial Public Class FormMain
         For k As Integer = 2 To 10
             Dim Shown As Boolean = (k = ThisZone)
             Dim UseAngle As Boolean = UseAngleToOne(k)
-            Dim LbAngle As Label = CType(Panel_AngleLocation.Controls("Lb_Angle" & k.ToString), Label)
-            Dim LbIdPt As Label = CType(Panel_AngleLocation.Controls("Lb_IdPt" & k.ToString), Label)
-            Dim AngBox As TextBox = CType(Panel_AngleLocation.Controls("Ang" & k.ToString & "ToOneTextBox"), TextBox)
-            Dim ArcBox As TextBox = CType(Panel_AngleLocation.Controls("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim LbAngle As Label = CType(NamedControl("Lb_Angle" & k.ToString), Label)
+            Dim LbIdPt As Label = CType(NamedControl("Lb_IdPt" & k.ToString), Label)
+            Dim AngBox As TextBox = CType(NamedControl("Ang" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim ArcBox As TextBox = CType(NamedControl("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            If LbAngle Is Nothing Or LbIdPt Is Nothing Or AngBox Is Nothing Or ArcBox Is Nothing Then Continue For
             If Shown Then
                 LbAngle.Location = Lb_Angle2.Location
                 LbIdPt.Location = Lb_IdPt2.Location
@@ -318,6 +319,13 @@ Partial Public Class FormMain
             ArcBox.Visible = Shown And Not UseAngle
         Next
     End Sub
+
+    ' A panel control by its name (the zone-numbered ones); Nothing while the designer has not put
+    ' it on the form yet.
+    Private Function NamedControl(ByVal ThisName As String) As Control
+        Dim Found() As Control = Controls.Find(ThisName, True)
+        Return If(Found.Length > 0, Found(0), Nothing)
+    End Function
 
     Private Function UseAngleToOne(ByVal ThisZone As Integer) As Boolean
         Return CBool(GetType(Comput).GetField("Use" & ThisZone.ToString & "AngleToOne").GetValue(Nothing))
@@ -637,7 +645,7 @@ Partial Public Class FormMain
                     TheTextFormatParam(Z).BlockOffsetStructDstStr = Value
                     TheTextFormatParam(Z).BlockOffsetStructDst = GetValueFromExpression(Value, 0.0)
                 Case "CHK_HZK_L"
-                    CType(GroupBox_Local_HZK.Controls("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
+                    CType(NamedControl("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
                 Case "HZK_LRAD_L" : GetType(Comput).GetField("Radius_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case "HZK_ANGLE_L" : GetType(Comput).GetField("Angle_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case Else
@@ -725,9 +733,9 @@ Partial Public Class FormMain
                 TheLinkExpressToNX = If(Value = "", New String() {}, Value.Split("|"c))
             Case Else
                 If Key Like "Angle#ToOne" Or Key Like "Angle##ToOne" Then
-                    Panel_AngleLocation.Controls("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
+                    NamedControl("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "Arc#ToOne" Or Key Like "Arc##ToOne" Then
-                    Panel_AngleLocation.Controls("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
+                    NamedControl("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "HzkBottom*_#" Then
                     Dim Arr() As Double = CType(GetType(Comput).GetField(Key.Substring(0, Key.Length - 2)).GetValue(Nothing), Double())
                     Arr(CInt(Key.Substring(Key.Length - 1))) = CDbl(Value)

@@ -480,9 +480,9 @@ Partial Public Class FormMain
         If Not PickPoints(True, p1, p2) Then Exit Sub
         Dim DeltaDeg As Double = AngleAboutCentre(p2) - AngleAboutCentre(p1)
         If UseAngleToOne(N) Then
-            Panel_AngleLocation.Controls("Ang" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg, 9).ToString
+            NamedControl("Ang" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg, 9).ToString
         Else
-            Panel_AngleLocation.Controls("Arc" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg * Math.PI / 180.0 * Radius_1, 9).ToString
+            NamedControl("Arc" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg * Math.PI / 180.0 * Radius_1, 9).ToString
         End If
     End Sub
 

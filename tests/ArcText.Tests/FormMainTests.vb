@@ -1,0 +1,165 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports NXOpen
+Imports NXOpen.UF
+Imports System.Drawing
+
+' The main window's own jobs: the workspace files, the ten input zones, the panel's value boxes and the
+' session settings, through the handlers and procedures the program runs.
+<Collection("ArcText globals")>
+Public Class FormMainTests
+
+    Private Shared Function NewMainForm() As FormMain
+        gate.TheSess = Session.GetSession()
+        gate.ufSess = UFSession.GetUFSession()
+        gate.TheWorkPart = gate.TheSess.Parts.NewPart(Path.Combine(Path.GetTempPath(), "fmain_test.prt"))
+        Try
+            gate.ufSess.Modl.CreateExp(gate.TheExpString & "=0")
+        Catch ex As NXException
+        End Try
+        ' The program works only in the part it was started from.
+        gate.TheStartPartTag = gate.ufSess.Part.AskDisplayPart()
+        gate.ufSess.Csys.AskWcs(gate.TheCurrentWcs)
+        ReDim UG_Curve.ugCurve(1000)
+        Module_NX_CAM.CAM_Ini()
+        Comput.TxtOriPath = ""
+        Module_NX_CAM.IniFilePath = Path.Combine(Path.GetTempPath(), "fmain_ini_" & Guid.NewGuid.ToString("N"))
+        ' The code names the folder in both spellings.
+        Directory.CreateDirectory(Path.Combine(Module_NX_CAM.IniFilePath, "iniFile"))
+        Directory.CreateDirectory(Path.Combine(Module_NX_CAM.IniFilePath, "inifile"))
+        Return ShowForm(New FormMain)
+    End Function
+
+    Private Shared Sub Run(ByVal f As FormMain, ByVal name As String, ParamArray args() As Object)
+        f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, args)
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Sub Focus(ByVal f As FormMain, ByVal zone As Integer)
+        Run(f, "RtBox" & zone.ToString & "_GotFocus", Nothing, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub WorkspaceSavedAndReopenedGivesBackTextFontsAndParameters()
+        Dim f As FormMain = NewMainForm()
+        Try
+            Focus(f, 1)
+            f.RtBox1.Text = "ABC"
+            f.RtBox1.Select(1, 1)
+            f.RtBox1.SelectionColor = Comput.RTBox1MainColor2
+            Ctl(Of TextBox)(f, "TextBoxH1").Text = "12.5"
+            Ctl(Of TextBox)(f, "TextBoxD2").Text = "0.8"
+            Focus(f, 2)
+            f.RtBox2.Text = "Zone2"
+            Ctl(Of TextBox)(f, "TextBoxH1").Text = "7"
+            Focus(f, 6)
+            f.RtBox6.Text = "xyz"
+            Ctl(Of TextBox)(f, "TextBoxW1").Text = "0.9"
+            Ctl(Of TextBox)(f, "TextBoxRadius").Text = "150"
+            Ctl(Of TextBox)(f, "TextBox_X").Text = "12"
+            Focus(f, 1)
+            Dim file As String = Path.Combine(Module_NX_CAM.IniFilePath, "ws.rtf")
+            Run(f, "SubSaveSourceFile", file)
+            Assert.False(Comput.ShowExitTip)
+
+            ' Everything is changed before the workspace is opened again.
+            f.RtBox1.Text = "" : f.RtBox2.Text = "" : f.RtBox6.Text = ""
+            Comput.TheTextFormatParam(1).TheCharHeight(0) = "99"
+            Comput.TheTextFormatParam(5).TextRadius = "1"
+            Ctl(Of TextBox)(f, "TextBox_X").Text = "0"
+            Comput.RTBox1MainColor2 = Color.Green
+            Run(f, "ReadSourceFile", file)
+
+            ' Mono's rich text boxes end the text they read with the paragraph mark they wrote.
+            Assert.Equal("ABC", f.RtBox1.Text.TrimEnd(ChrW(10)))
+            Assert.Equal("Zone2", f.RtBox2.Text.TrimEnd(ChrW(10)))
+            Assert.Equal("xyz", f.RtBox6.Text.TrimEnd(ChrW(10)))
+            ' (Mono's rich text reader drops character colours, so the class of each character is not
+            ' checked here; the zone's class colours come from the format file.)
+            Assert.Equal(Color.Red.ToArgb, Comput.RTBox1MainColor2.ToArgb)
+            Assert.Equal("12.5", Comput.TheTextFormatParam(0).TheCharHeight(0))
+            Assert.Equal("0.8", Comput.TheTextFormatParam(0).TheCharDist(1))
+            Assert.Equal("7", Comput.TheTextFormatParam(1).TheCharHeight(0))
+            Assert.Equal("0.9", Comput.TheTextFormatParam(5).FontFacHor(0))
+            Assert.Equal("150", Comput.TheTextFormatParam(5).TextRadius)
+            Assert.Equal("12", Ctl(Of TextBox)(f, "TextBox_X").Text)
+            ' Zone 1 has focus again and the panel shows its values.
+            Assert.Equal(1, Comput.CurrentBox)
+            Assert.Equal("12.5", Ctl(Of TextBox)(f, "TextBoxH1").Text)
+            Assert.Equal(f.RtBox1.Font.Name, Comput.RTBBox1MainFont1.Name)
+        Finally
+            Comput.ShowExitTip = False
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZonesFourToTenTakeFocusAndKeepTheirOwnValuesLikeZonesOneToThree()
+        Dim f As FormMain = NewMainForm()
+        Try
+            Focus(f, 1)
+            Ctl(Of TextBox)(f, "TextBoxH1").Text = "11"
+            Focus(f, 7)
+            Assert.Equal(7, Comput.CurrentBox)
+            Assert.Same(f.RtBox7, Comput.TheCurrentRichBox)
+            Assert.Equal("一类字库7", Ctl(Of Label)(f, "Label7").Text)
+            Assert.Equal("第七区字体高度预压缩设置", Ctl(Of GroupBox)(f, "GroupBox_TextAngle").Text)
+            Assert.Equal("11", Comput.TheTextFormatParam(0).TheCharHeight(0))
+            Assert.Equal("10", Ctl(Of TextBox)(f, "TextBoxH1").Text)
+            Ctl(Of TextBox)(f, "TextBoxH1").Text = "13"
+            Focus(f, 10)
+            Focus(f, 3)
+            Focus(f, 7)
+            Assert.Equal("13", Ctl(Of TextBox)(f, "TextBoxH1").Text)
+            Comput.ShowExitTip = False
+            f.RtBox7.Text = "七"
+            Assert.True(Comput.ShowExitTip)
+        Finally
+            Comput.ShowExitTip = False
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EnterInAValueBoxStoresAGoodValueAndGivesAWrongOneTheUpdatesMessage()
+        Dim f As FormMain = NewMainForm()
+        Try
+            Focus(f, 4)
+            Dim h As TextBox = Ctl(Of TextBox)(f, "TextBoxH1")
+            h.Text = "2*"
+            Dim texts As List(Of String) = RunAnswering(Sub() Run(f, "ValueBox_KeyDown", h, New KeyEventArgs(Keys.Enter)))
+            Assert.Contains(texts, Function(t) t.Contains("表达式出现错误"))
+            Assert.Equal("10", Comput.TheTextFormatParam(3).TheCharHeight(0))
+
+            ' A good value is stored in the zone, then drawn: on this unregistered copy the draw is
+            ' refused with the program's licence message.
+            h.Text = "8.5"
+            texts = RunAnswering(Sub() Run(f, "ValueBox_KeyDown", h, New KeyEventArgs(Keys.Enter)))
+            Assert.Equal("8.5", Comput.TheTextFormatParam(3).TheCharHeight(0))
+            Assert.DoesNotContain(texts, Function(t) t.Contains("表达式出现错误"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWritesTheWindowAndSourceFileTheNextStartReads()
+        Dim f As FormMain = NewMainForm()
+        Comput.SourceFilePathName = Path.Combine(Module_NX_CAM.IniFilePath, "last.rtf")
+        Assert.False(f.IsDisposed)
+        f.WindowState = FormWindowState.Normal
+        f.Width = 777
+        Comput.ShowExitTip = False
+        Dim texts As List(Of String) = RunAnswering(Sub() f.Close())
+        Assert.Empty(texts)
+        gate.MainFormWidth = 0
+        RunAnswering(Sub() GetType(gate).GetMethod("ReadIniFile", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing))
+        Assert.Equal(777, gate.MainFormWidth)
+        Dim letArray() As String = File.ReadAllLines(Path.Combine(Module_NX_CAM.IniFilePath, "inifile", "LetArray.ini"), System.Text.Encoding.Default)
+        Assert.Equal(Comput.SourceFilePathName, letArray(Array.IndexOf(letArray, "SourceFilePath") + 1))
+    End Sub
+
+End Class
