@@ -602,24 +602,26 @@ Partial Public Class FormMain
             TheTextFormatParam(Z).VerAlign = Key & "/" & Value
             TheTextFormatParam(Z).ThisHorDefValue = Value
         ElseIf Section.StartsWith("*一类字：") Or Section.StartsWith("*二类字：") Then
+            ' An empty value keeps the zone's fallback value (IniTextFormatParam).
             Dim Cls As Integer = If(Section.StartsWith("*一类字"), 0, 1)
-            If Key = "字高" Then TheTextFormatParam(Z).TheCharHeight(Cls) = Value
-            If Key = "字间距" Then TheTextFormatParam(Z).TheCharDist(Cls) = Value
+            If Key = "字高" And Value.Trim <> "" Then TheTextFormatParam(Z).TheCharHeight(Cls) = Value
+            If Key = "字间距" And Value.Trim <> "" Then TheTextFormatParam(Z).TheCharDist(Cls) = Value
         ElseIf Section.StartsWith("*字体宽度系数") Then
-            If Key = "宽度系数1" Then TheTextFormatParam(Z).FontFacHor(0) = Value
-            If Key = "宽度系数2" Then TheTextFormatParam(Z).FontFacHor(1) = Value
+            If Key = "宽度系数1" And Value.Trim <> "" Then TheTextFormatParam(Z).FontFacHor(0) = Value
+            If Key = "宽度系数2" And Value.Trim <> "" Then TheTextFormatParam(Z).FontFacHor(1) = Value
         ElseIf Section.StartsWith("*线条宽度") Then
             If Key = "线宽1" Then TheTextFormatParam(Z).LineWidth(0) = Val(Value)
             If Key = "线宽2" Then TheTextFormatParam(Z).LineWidth(1) = Val(Value)
         ElseIf Section.StartsWith("*空格与行间距") Then
-            If Key.StartsWith("行间距-") Then
-                ' Label_012 reads "行间距-1", "行间距-2" or "行间距-0" for modes 1, 2 and 3.
-                Select Case Key
-                    Case "行间距-1" : TheTextFormatParam(Z).TheLineDist(0) = 1
-                    Case "行间距-2" : TheTextFormatParam(Z).TheLineDist(0) = 2
+            If Key.StartsWith("行间距") Then
+                ' The key is Label_012's caption: "行间距-1" (or the designer's "行间距1"), "行间距-2"
+                ' or "行间距-0" for modes 1, 2 and 3.
+                Select Case Key.Substring(Key.Length - 1)
+                    Case "1" : TheTextFormatParam(Z).TheLineDist(0) = 1
+                    Case "2" : TheTextFormatParam(Z).TheLineDist(0) = 2
                     Case Else : TheTextFormatParam(Z).TheLineDist(0) = 3
                 End Select
-                TheTextFormatParam(Z).TheLineDistStr = Value
+                If Value.Trim <> "" Then TheTextFormatParam(Z).TheLineDistStr = Value
             ElseIf Key = "默认空格" Or Key = "定义空格" Then
                 TheTextFormatParam(Z).SpaceWidth = Key & "/" & Value
             End If
