@@ -162,4 +162,48 @@ Public Class FormMainTests
         Assert.Equal(Comput.SourceFilePathName, letArray(Array.IndexOf(letArray, "SourceFilePath") + 1))
     End Sub
 
+    <Fact>
+    Public Sub TextGroupSourceIsReadBackForTheBatchExport()
+        Dim f As FormMain = NewMainForm()
+        Try
+            Module_NX_CAM.TheSystemTempPath = Module_NX_CAM.IniFilePath
+            Focus(f, 1)
+            f.RtBox1.Text = "Group"
+            ' The drawing stores the source on the text's first curve and groups the curves.
+            Dim lineData As New UFCurve.Line With {.start_point = {0.0, 0.0, 0.0}, .end_point = {10.0, 0.0, 0.0}}
+            Dim line As Tag
+            gate.ufSess.Curve.CreateLine(lineData, line)
+            UG_Curve.ugCurve(0) = line
+            Comput.DrawTextReallyNow = True
+            Run(f, "SaveTempSourceFile", Path.Combine(Module_NX_CAM.IniFilePath, "temp"))
+            Dim g As Tag
+            gate.ufSess.Group.CreateGroup({line}, 1, g)
+            Dim grp As Group = CType(Utilities.NXObjectManager.Get(g), Group)
+            grp.SetName("20261215101010GROUP")
+            grp.SetUserAttribute(New NXObject.AttributeInformation With {.Title = "ArcTextGroupByTelvizo1990EvlaniaBelrefen", .Type = NXObject.AttributeType.String, .StringValue = "This Is group of ArcText"}, Update.Option.Now)
+
+            f.RtBox1.Text = ""
+            Dim args() As Object = {True, True, False, grp, 0, True}
+            Run(f, "GetArcTextInformationAndOpenIt", args)
+            Assert.False(CBool(args(5)))
+            Assert.Equal(1, CInt(args(4)))
+            Assert.Equal("Group", f.RtBox1.Text.TrimEnd(ChrW(10)))
+            Assert.Equal("20261215101010GROUP.rtf", Comput.SourceFileName)
+            Dim exported As String = Path.Combine(Module_NX_CAM.IniFilePath, Comput.SourceFileName)
+            Run(f, "SubSaveSourceFile", exported)
+            Assert.True(File.Exists(exported))
+            Assert.True(File.Exists(Path.ChangeExtension(exported, ".txt")))
+
+            ' A group that holds no stored source is reported as such.
+            Dim emptyGroup As Tag
+            gate.ufSess.Group.CreateGroup(New Tag() {}, 0, emptyGroup)
+            args = {True, True, False, Utilities.NXObjectManager.Get(emptyGroup), 0, False}
+            Run(f, "GetArcTextInformationAndOpenIt", args)
+            Assert.True(CBool(args(5)))
+        Finally
+            Comput.ShowExitTip = False
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class
