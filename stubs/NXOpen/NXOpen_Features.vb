@@ -6,15 +6,8 @@ Option Explicit On
 
 Namespace Global.NXOpen.Features
 
-    Partial Public Class [AlignCurve]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-    End Class
-
     Partial Public Class [AlignmentMethod]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AlignCurve As Global.NXOpen.Features.AlignCurve
         Public Property [AlignCurve] As Global.NXOpen.Features.AlignCurve
             Get
@@ -47,17 +40,17 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [Angle]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [AngleToProjectionVector]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [AngularLaw]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AlongSpineData As Global.NXOpen.Features.AlongSpineData
         Public Property [AlongSpineData] As Global.NXOpen.Features.AlongSpineData
             Get
@@ -111,7 +104,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [AreaLaw]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AlongSpineData As Global.NXOpen.Features.AlongSpineData
         Public Property [AlongSpineData] As Global.NXOpen.Features.AlongSpineData
             Get
@@ -164,28 +157,8 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [BaseFeatureCollection]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateMoveObjectBuilder](Optional ByRef a0 As Global.NXOpen.Features.MoveObject = Nothing) As Global.NXOpen.Features.MoveObjectBuilder
-            Return Nothing
-        End Function
-    End Class
-
-    Partial Public Class [BodyFeature]
-        Inherits Global.NXOpen.Features.Feature
-        Public Function [GetBodies]() As Global.NXOpen.Body()
-            Return Nothing
-        End Function
-        Public Function [GetEdges]() As Global.NXOpen.Edge()
-            Return Nothing
-        End Function
-        Public Function [GetFaces]() As Global.NXOpen.Face()
-            Return Nothing
-        End Function
-    End Class
-
     Partial Public Class [BodyPreference]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [BodyType] As Global.NXOpen.GeometricUtilities.FeatureOptions.BodyStyle
     End Class
 
@@ -219,19 +192,15 @@ Namespace Global.NXOpen.Features
         Public Property [ToolBodyCollector] As Global.NXOpen.ScCollector
     End Class
 
-    Partial Public Class [BooleanFeature]
-        Inherits Global.NXOpen.Features.BodyFeature
-    End Class
-
     Partial Public Class [BooleanOperation]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [SetTargetBodies](Optional ByRef a0 As Global.NXOpen.Body() = Nothing)
         End Sub
         Public Property [Type] As Global.NXOpen.GeometricUtilities.BooleanOperation.BooleanType
     End Class
 
     Partial Public Class [BooleanTool]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _ExtrudeRevolveTool As Global.NXOpen.Features.ExtrudeRevolveTool
         Public Property [ExtrudeRevolveTool] As Global.NXOpen.Features.ExtrudeRevolveTool
             Get
@@ -256,12 +225,12 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [CenterControlTrimFlat]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [ConstraintManager]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Features.GeometricConstraintData = Nothing)
         End Sub
         Public Function [CreateGeometricConstraintData]() As Global.NXOpen.Features.GeometricConstraintData
@@ -270,7 +239,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [CurveFitMethod]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [FitOption] As Global.NXOpen.GeometricUtilities.CurveFitOptions.FitMethod
         Public Property [MaximumDegree] As Integer
     End Class
@@ -281,31 +250,8 @@ Namespace Global.NXOpen.Features
         End Sub
     End Class
 
-    Partial Public Class [CurvesToOffset]
-        Inherits Global.NXOpen.Features.Feature
-        Public Sub [AddToSection](Optional ByVal a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByRef a1 As Object = Nothing, Optional ByVal a2 As Global.NXOpen.NXObject = Nothing, Optional ByVal a3 As Global.NXOpen.NXObject = Nothing, Optional ByVal a4 As Global.NXOpen.Point3d = Nothing, Optional ByVal a5 As Global.NXOpen.Section.Mode = Nothing, Optional ByVal a6 As Boolean = Nothing)
-        End Sub
-        Public Sub [AllowSelfIntersection](Optional ByVal a0 As Boolean = Nothing)
-        End Sub
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-        Public Sub [SetAllowedEntityTypes](Optional ByVal a0 As Global.NXOpen.Section.AllowTypes = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [CurvesToTrim]
-        Inherits Global.NXOpen.Features.Feature
-        Public Sub [AddToSection](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByRef a1 As Global.NXOpen.Curve = Nothing, Optional ByRef a2 As Global.NXOpen.NXObject = Nothing, Optional ByRef a3 As Global.NXOpen.NXObject = Nothing, Optional ByRef a4 As Global.NXOpen.Point3d = Nothing, Optional ByVal a5 As Global.NXOpen.Section.Mode = Nothing, Optional ByVal a6 As Boolean = Nothing)
-        End Sub
-        Public Sub [AllowSelfIntersection](Optional ByVal a0 As Boolean = Nothing)
-        End Sub
-        Public Sub [SetAllowedEntityTypes](Optional ByVal a0 As Global.NXOpen.Section.AllowTypes = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [CutLineAngle]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
@@ -317,29 +263,15 @@ Namespace Global.NXOpen.Features
         Public Property [ResizeDuringUpdate] As Boolean
     End Class
 
-    Partial Public Class [DatumPlaneFeature]
-        Inherits Global.NXOpen.Features.Feature
-        Private _DatumPlane As Global.NXOpen.DatumPlane
-        Public Property [DatumPlane] As Global.NXOpen.DatumPlane
-            Get
-                If _DatumPlane Is Nothing Then _DatumPlane = New Global.NXOpen.DatumPlane()
-                Return _DatumPlane
-            End Get
-            Set(value As Global.NXOpen.DatumPlane)
-                _DatumPlane = value
-            End Set
-        End Property
-    End Class
-
     Partial Public Class [Distance]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [Intent] As Global.NXOpen.CAM.ParamValueIntent
         Public Property [RightHandSide] As String
         Public Property [Value] As Integer
     End Class
 
     Partial Public Class [DistanceAngle]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _OrientXpress As Global.NXOpen.Features.OrientXpress
         Public Property [OrientXpress] As Global.NXOpen.Features.OrientXpress
             Get
@@ -353,7 +285,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [Draft]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [DraftOption] As Global.NXOpen.GeometricUtilities.SimpleDraft.SimpleDraftType
         Private _FrontDraftAngle As Global.NXOpen.Features.FrontDraftAngle
         Public Property [FrontDraftAngle] As Global.NXOpen.Features.FrontDraftAngle
@@ -430,7 +362,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [EndExtend]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _Value As Global.NXOpen.Features.QEndExtend_Value
         Public Property [Value] As Global.NXOpen.Features.QEndExtend_Value
             Get
@@ -444,17 +376,17 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [EndOffset]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [EndValue]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [Extender]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _EndValue As Global.NXOpen.Features.EndValue
         Public Property [EndValue] As Global.NXOpen.Features.EndValue
             Get
@@ -477,87 +409,8 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [Extrude]
-        Inherits Global.NXOpen.Features.BodyFeature
-        Public Property [GetBodies] As Global.NXOpen.Body()
-        Public Property [GetEdges] As Global.NXOpen.Edge()
-        Public Function [GetFaces]() As Global.NXOpen.Face()
-            Return Nothing
-        End Function
-    End Class
-
-    Partial Public Class [ExtrudeBuilder]
-        Inherits Global.NXOpen.Features.FeatureBuilder
-        Public Sub [AllowSelfIntersectingSection](Optional ByVal a0 As Boolean = Nothing)
-        End Sub
-        Private _BooleanOperation As Global.NXOpen.Features.BooleanOperation
-        Public Property [BooleanOperation] As Global.NXOpen.Features.BooleanOperation
-            Get
-                If _BooleanOperation Is Nothing Then _BooleanOperation = New Global.NXOpen.Features.BooleanOperation()
-                Return _BooleanOperation
-            End Get
-            Set(value As Global.NXOpen.Features.BooleanOperation)
-                _BooleanOperation = value
-            End Set
-        End Property
-        Public Property [Direction] As Global.NXOpen.Direction
-        Public Property [DistanceTolerance] As Double
-        Private _Draft As Global.NXOpen.Features.Draft
-        Public Property [Draft] As Global.NXOpen.Features.Draft
-            Get
-                If _Draft Is Nothing Then _Draft = New Global.NXOpen.Features.Draft()
-                Return _Draft
-            End Get
-            Set(value As Global.NXOpen.Features.Draft)
-                _Draft = value
-            End Set
-        End Property
-        Private _FeatureOptions As Global.NXOpen.Features.FeatureOptions
-        Public Property [FeatureOptions] As Global.NXOpen.Features.FeatureOptions
-            Get
-                If _FeatureOptions Is Nothing Then _FeatureOptions = New Global.NXOpen.Features.FeatureOptions()
-                Return _FeatureOptions
-            End Get
-            Set(value As Global.NXOpen.Features.FeatureOptions)
-                _FeatureOptions = value
-            End Set
-        End Property
-        Private _GetFeature As Global.NXOpen.TaggedObject
-        Public Property [GetFeature] As Global.NXOpen.TaggedObject
-            Get
-                If _GetFeature Is Nothing Then _GetFeature = New Global.NXOpen.TaggedObject()
-                Return _GetFeature
-            End Get
-            Set(value As Global.NXOpen.TaggedObject)
-                _GetFeature = value
-            End Set
-        End Property
-        Private _Limits As Global.NXOpen.Features.Limits
-        Public Property [Limits] As Global.NXOpen.Features.Limits
-            Get
-                If _Limits Is Nothing Then _Limits = New Global.NXOpen.Features.Limits()
-                Return _Limits
-            End Get
-            Set(value As Global.NXOpen.Features.Limits)
-                _Limits = value
-            End Set
-        End Property
-        Private _Offset As Global.NXOpen.Features.Offset
-        Public Property [Offset] As Global.NXOpen.Features.Offset
-            Get
-                If _Offset Is Nothing Then _Offset = New Global.NXOpen.Features.Offset()
-                Return _Offset
-            End Get
-            Set(value As Global.NXOpen.Features.Offset)
-                _Offset = value
-            End Set
-        End Property
-        Public Property [ParentFeatureInternal] As Boolean
-        Public Property [Section] As Global.NXOpen.Section
-    End Class
-
     Partial Public Class [ExtrudeRevolveTool]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _ToolSection As Global.NXOpen.Features.ToolSection
         Public Property [ToolSection] As Global.NXOpen.Features.ToolSection
             Get
@@ -571,13 +424,13 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [FaceCollector]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
         End Sub
     End Class
 
     Partial Public Class [FacePlaneTool]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _ToolFaces As Global.NXOpen.Features.ToolFaces
         Public Property [ToolFaces] As Global.NXOpen.Features.ToolFaces
             Get
@@ -597,116 +450,41 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [FaceSets]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Append](Optional ByRef a0 As Global.NXOpen.GeometricUtilities.FaceSetOffset = Nothing)
         End Sub
     End Class
 
     Partial Public Class [FaceToProjectTo]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Add](Optional ByRef a0 As Global.NXOpen.ScCollector = Nothing)
         End Sub
     End Class
 
     Partial Public Class [Faces]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
         End Sub
     End Class
 
-    Partial Public Class [Feature]
-        Inherits Global.NXOpen.NXObject
-        Public Enum [BooleanType]
-            [Unite] = 0
-        End Enum
-    End Class
-
-    Partial Public Class [FeatureBuilder]
-        Inherits Global.NXOpen.Builder
-    End Class
-
-    Partial Public Class [FeatureCollection]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateBooleanBuilderUsingCollector](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.BooleanBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateDatumPlaneBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.DatumPlaneBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateDraftBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.DraftBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateExtrudeBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.ExtrudeBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateJoinCurvesBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.JoinCurvesBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateNSidedSurfaceBuilder](Optional ByRef a0 As Global.NXOpen.Features.NSidedSurface = Nothing) As Global.NXOpen.Features.NSidedSurfaceBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateOffsetCurveBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.OffsetCurveBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateOffsetFaceBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.OffsetFaceBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateOffsetSurfaceBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.OffsetSurfaceBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateProjectCurveBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.ProjectCurveBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateRemoveParametersBuilder]() As Global.NXOpen.Features.RemoveParametersBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateStudioSplineBuilderEx](ByRef a0 As Object) As Global.NXOpen.Features.StudioSplineBuilderEx
-            Return Nothing
-        End Function
-        Public Function [CreateSweepAlongGuideBuilder](Optional ByRef a0 As Global.NXOpen.Features.SweepAlongGuide = Nothing) As Global.NXOpen.Features.SweepAlongGuideBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateSweptBuilder](Optional ByVal a0 As Object = Nothing) As Global.NXOpen.Features.SweptBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateTextBuilder](Optional ByRef a0 As Global.NXOpen.Features.Text = Nothing) As Global.NXOpen.Features.TextBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateThickenBuilder](Optional ByRef a0 As Global.NXOpen.Features.Feature = Nothing) As Global.NXOpen.Features.ThickenBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateTrimBody2Builder](Optional ByRef a0 As Global.NXOpen.Features.TrimBody2 = Nothing) As Global.NXOpen.Features.TrimBody2Builder
-            Return Nothing
-        End Function
-        Public Function [CreateTrimCurveBuilder](Optional ByRef a0 As Global.NXOpen.Features.TrimCurve = Nothing) As Global.NXOpen.Features.TrimCurveBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateWrapBuilder](Optional ByRef a0 As Global.NXOpen.Features.WrapUnwrap = Nothing) As Global.NXOpen.Features.WrapBuilder
-            Return Nothing
-        End Function
-        Public Function [FindObject](Optional ByRef a0 As String = Nothing) As Global.NXOpen.Features.BooleanFeature
-            Return Nothing
-        End Function
-    End Class
-
     Partial Public Class [FeatureOptions]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [BodyType] As Global.NXOpen.GeometricUtilities.FeatureOptions.BodyStyle
     End Class
 
     Partial Public Class [FirstBoundingObject]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Add](ByVal a0 As Object)
         End Sub
     End Class
 
     Partial Public Class [FirstOffset]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [FrontDraftAngle]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
@@ -716,22 +494,10 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [GetFeature]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Function [GetEntities]() As Global.NXOpen.NXObject()
             Return Nothing
         End Function
-    End Class
-
-    Partial Public Class [Guide]
-        Inherits Global.NXOpen.Features.Feature
-        Public Sub [AddToSection](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByRef a1 As Object = Nothing, Optional ByVal a2 As Global.NXOpen.NXObject = Nothing, Optional ByVal a3 As Global.NXOpen.NXObject = Nothing, Optional ByRef a4 As Global.NXOpen.Point3d = Nothing, Optional ByVal a5 As Global.NXOpen.Section.Mode = Nothing, Optional ByVal a6 As Boolean = Nothing)
-        End Sub
-        Public Sub [AllowSelfIntersection](Optional ByVal a0 As Boolean = Nothing)
-        End Sub
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-        Public Sub [SetAllowedEntityTypes](Optional ByVal a0 As Global.NXOpen.Section.AllowTypes = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [GuideList]
@@ -741,18 +507,18 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [Height]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [InputCurvesOption]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [Associative] As Boolean
         Public Property [InputCurveOption] As Global.NXOpen.GeometricUtilities.CurveOptions.InputCurve
     End Class
 
     Partial Public Class [InputCurvesOptions]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [Associative] As Boolean
         Public Property [InputCurveOption] As Global.NXOpen.GeometricUtilities.CurveOptions.InputCurve
     End Class
@@ -794,7 +560,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [LawControl]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AlongSpineData As Global.NXOpen.Features.AlongSpineData
         Public Property [AlongSpineData] As Global.NXOpen.Features.AlongSpineData
             Get
@@ -818,14 +584,14 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [LawCurve]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [AngleTolerance] As Double
         Public Property [ChainingTolerance] As Double
         Public Property [DistanceTolerance] As Double
     End Class
 
     Partial Public Class [Limits]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _EndExtend As Global.NXOpen.Features.EndExtend
         Public Property [EndExtend] As Global.NXOpen.Features.EndExtend
             Get
@@ -846,10 +612,6 @@ Namespace Global.NXOpen.Features
                 _StartExtend = value
             End Set
         End Property
-    End Class
-
-    Partial Public Class [MoveObject]
-        Inherits Global.NXOpen.Features.Feature
     End Class
 
     Partial Public Class [MoveObjectBuilder]
@@ -881,11 +643,6 @@ Namespace Global.NXOpen.Features
             [CopyOriginal] = 0
             [MoveOriginal] = 1
         End Enum
-    End Class
-
-    Partial Public Class [NSidedSurface]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [GetFaces] As Global.NXOpen.Face()
     End Class
 
     Partial Public Class [NSidedSurfaceBuilder]
@@ -931,19 +688,19 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [ObjectToMoveObject]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Add](Optional ByRef a0 As Global.NXOpen.NXObject() = Nothing)
         End Sub
     End Class
 
     Partial Public Class [Objects]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Add](ByVal a0 As Object)
         End Sub
     End Class
 
     Partial Public Class [Offset]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _EndOffset As Global.NXOpen.Features.EndOffset
         Public Property [EndOffset] As Global.NXOpen.Features.EndOffset
             Get
@@ -1047,7 +804,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [OffsetDistance]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
         Public Property [Value] As Double
     End Class
@@ -1074,16 +831,6 @@ Namespace Global.NXOpen.Features
                 _FaceCollector = value
             End Set
         End Property
-    End Class
-
-    Partial Public Class [OffsetSurface]
-        Inherits Global.NXOpen.Features.Feature
-        Public Function [GetBodies]() As Global.NXOpen.Body()
-            Return Nothing
-        End Function
-        Public Function [GetFaces]() As Global.NXOpen.Face()
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [OffsetSurfaceBuilder]
@@ -1131,33 +878,26 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [OnCurvePlacementProfile]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [SetAllowedEntityTypes](Optional ByVal a0 As Global.NXOpen.Section.AllowTypes = Nothing)
         End Sub
     End Class
 
     Partial Public Class [OrientExpress]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [AxisOption] As Global.NXOpen.GeometricUtilities.OrientXpressBuilder.Axis
         Public Property [PlaneOption] As Global.NXOpen.GeometricUtilities.OrientXpressBuilder.Plane
         Public Property [ReferenceOption] As Global.NXOpen.GeometricUtilities.OrientXpressBuilder.Reference
     End Class
 
     Partial Public Class [OrientXpress]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [AxisOption] As Global.NXOpen.GeometricUtilities.OrientXpressBuilder.Axis
         Public Property [PlaneOption] As Global.NXOpen.GeometricUtilities.OrientXpressBuilder.Plane
     End Class
 
-    Partial Public Class [OrientationCurve]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-    End Class
-
     Partial Public Class [OrientationMethod]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AngularLaw As Global.NXOpen.Features.AngularLaw
         Public Property [AngularLaw] As Global.NXOpen.Features.AngularLaw
             Get
@@ -1181,23 +921,8 @@ Namespace Global.NXOpen.Features
         Public Property [OrientationOption] As Global.NXOpen.GeometricUtilities.OrientationMethodBuilder.OrientationOptions
     End Class
 
-    Partial Public Class [OuterLoop]
-        Inherits Global.NXOpen.Features.Feature
-        Public Sub [AddToSection](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByRef a1 As Global.NXOpen.NXObject = Nothing, Optional ByRef a2 As Global.NXOpen.NXObject = Nothing, Optional ByRef a3 As Global.NXOpen.NXObject = Nothing, Optional ByRef a4 As Global.NXOpen.Point3d = Nothing, Optional ByVal a5 As Global.NXOpen.Section.Mode = Nothing, Optional ByVal a6 As Boolean = Nothing)
-        End Sub
-        Public Sub [AllowSelfIntersection](Optional ByVal a0 As Boolean = Nothing)
-        End Sub
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Sub [Clear]()
-        End Sub
-        Public Property [DistanceTolerance] As Double
-        Public Sub [SetAllowedEntityTypes](Optional ByVal a0 As Global.NXOpen.Section.AllowTypes = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [PerimeterLaw]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AlongSpineData As Global.NXOpen.Features.AlongSpineData
         Public Property [AlongSpineData] As Global.NXOpen.Features.AlongSpineData
             Get
@@ -1251,7 +976,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [PlanarFrame]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [AnchorLocation] As Global.NXOpen.GeometricUtilities.RectangularFrameBuilder.AnchorLocationType
         Public Property [CoordinateSystem] As Global.NXOpen.CartesianCoordinateSystem
         Private _Height As Global.NXOpen.Features.Height
@@ -1352,37 +1077,37 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [QAngularLaw_Value]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [QAreaLaw_Value]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [QEndExtend_Value]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [QPerimeterLaw_Value]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [QPlanarFrame_Length]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [Value] As Double
     End Class
 
     Partial Public Class [QStartExtend_Value]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [Radius]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
@@ -1400,15 +1125,8 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [ScalingCurve]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-    End Class
-
     Partial Public Class [ScalingMethod]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _AreaLaw As Global.NXOpen.Features.AreaLaw
         Public Property [AreaLaw] As Global.NXOpen.Features.AreaLaw
             Get
@@ -1444,13 +1162,13 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [SecondBoundingObject]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Section = Nothing)
         End Sub
     End Class
 
     Partial Public Class [SecondOffset]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
@@ -1460,38 +1178,8 @@ Namespace Global.NXOpen.Features
         End Sub
     End Class
 
-    Partial Public Class [SectionToProject]
-        Inherits Global.NXOpen.Features.Feature
-        Public Function [AddToSection](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Global.NXOpen.NXObject = Nothing, Optional ByVal a2 As Global.NXOpen.NXObject = Nothing, Optional ByVal a3 As Global.NXOpen.NXObject = Nothing, Optional ByRef a4 As Global.NXOpen.Point3d = Nothing, Optional ByVal a5 As Global.NXOpen.Section.Mode = Nothing, Optional ByVal a6 As Boolean = Nothing) As Boolean
-            Return Nothing
-        End Function
-        Public Sub [AllowSelfIntersection](Optional ByVal a0 As Boolean = Nothing)
-        End Sub
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Sub [CleanMappingData]()
-        End Sub
-        Public Property [DistanceTolerance] As Double
-        Public Sub [SetAllowedEntityTypes](Optional ByVal a0 As Global.NXOpen.Section.AllowTypes = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [Spine]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-    End Class
-
-    Partial Public Class [SpineCurve]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [AngleTolerance] As Double
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-    End Class
-
     Partial Public Class [StartExtend]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _Value As Global.NXOpen.Features.QStartExtend_Value
         Public Property [Value] As Global.NXOpen.Features.QStartExtend_Value
             Get
@@ -1505,25 +1193,23 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [StartOffset]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [StartValue]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
     End Class
 
     Partial Public Class [StationaryReference]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
         End Sub
     End Class
 
     Partial Public Class [StudioSplineBuilderEx]
-        Inherits Global.NXOpen.Features.Feature
-        Public Sub [Commit]()
-        End Sub
+        Inherits Global.NXOpen.Features.FeatureBuilder
         Private _ConstraintManager As Global.NXOpen.Features.ConstraintManager
         Public Property [ConstraintManager] As Global.NXOpen.Features.ConstraintManager
             Get
@@ -1535,8 +1221,6 @@ Namespace Global.NXOpen.Features
             End Set
         End Property
         Public Property [Degree] As Integer
-        Public Sub [Destroy]()
-        End Sub
         Public Property [DrawingPlane] As Global.NXOpen.Plane
         Public Property [DrawingPlaneOption] As Global.NXOpen.Features.StudioSplineBuilderEx.DrawingPlaneOptions
         Private _Extender As Global.NXOpen.Features.Extender
@@ -1549,9 +1233,6 @@ Namespace Global.NXOpen.Features
                 _Extender = value
             End Set
         End Property
-        Public Function [GetCommittedObjects]() As Global.NXOpen.NXObject()
-            Return Nothing
-        End Function
         Public Property [InputCurveOption] As Global.NXOpen.Features.StudioSplineBuilderEx.InputCurveOptions
         Public Property [IsAssociative] As Boolean
         Public Property [IsPeriodic] As Boolean
@@ -1588,13 +1269,6 @@ Namespace Global.NXOpen.Features
             [Z] = 0
             [ZX] = 1
         End Enum
-    End Class
-
-    Partial Public Class [SweepAlongGuide]
-        Inherits Global.NXOpen.Features.Feature
-        Public Function [GetBodies]() As Global.NXOpen.Body()
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [SweepAlongGuideBuilder]
@@ -1654,11 +1328,6 @@ Namespace Global.NXOpen.Features
                 _Section = value
             End Set
         End Property
-    End Class
-
-    Partial Public Class [Swept]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [GetBodies] As Global.NXOpen.Body()
     End Class
 
     Partial Public Class [SweptBuilder]
@@ -1749,13 +1418,9 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [Targets]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Body = Nothing)
         End Sub
-    End Class
-
-    Partial Public Class [Text]
-        Inherits Global.NXOpen.Features.Feature
     End Class
 
     Partial Public Class [TextBuilder]
@@ -1802,13 +1467,6 @@ Namespace Global.NXOpen.Features
         Public Enum [Types]
             [Planar] = 0
         End Enum
-    End Class
-
-    Partial Public Class [Thicken]
-        Inherits Global.NXOpen.Features.Feature
-        Public Function [GetBodies]() As Global.NXOpen.Body()
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [ThickenBuilder]
@@ -1861,7 +1519,7 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [ToolFaces]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _FaceCollector As Global.NXOpen.Features.FaceCollector
         Public Property [FaceCollector] As Global.NXOpen.Features.FaceCollector
             Get
@@ -1874,14 +1532,8 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [ToolSection]
-        Inherits Global.NXOpen.Features.Feature
-        Public Property [ChainingTolerance] As Double
-        Public Property [DistanceTolerance] As Double
-    End Class
-
     Partial Public Class [TransformMotion]
-        Inherits Global.NXOpen.Features.Feature
+        Inherits Global.NXOpen.TaggedObject
         Private _Angle As Global.NXOpen.Features.Angle
         Public Property [Angle] As Global.NXOpen.Features.Angle
             Get
@@ -1908,13 +1560,6 @@ Namespace Global.NXOpen.Features
         Public Property [ToCsys] As Global.NXOpen.CartesianCoordinateSystem
     End Class
 
-    Partial Public Class [TrimBody2]
-        Inherits Global.NXOpen.Features.Feature
-        Public Function [GetFaces]() As Global.NXOpen.Face()
-            Return Nothing
-        End Function
-    End Class
-
     Partial Public Class [TrimBody2Builder]
         Inherits Global.NXOpen.Features.FeatureBuilder
         Private _BooleanTool As Global.NXOpen.Features.BooleanTool
@@ -1932,10 +1577,6 @@ Namespace Global.NXOpen.Features
         End Function
         Public Property [TargetBodyCollector] As Global.NXOpen.ScCollector
         Public Property [Tolerance] As Double
-    End Class
-
-    Partial Public Class [TrimCurve]
-        Inherits Global.NXOpen.Features.Feature
     End Class
 
     Partial Public Class [TrimCurveBuilder]
@@ -2059,10 +1700,6 @@ Namespace Global.NXOpen.Features
         Public Enum [Types]
             [Unwrap] = 0
         End Enum
-    End Class
-
-    Partial Public Class [WrapUnwrap]
-        Inherits Global.NXOpen.Features.Feature
     End Class
 
 End Namespace

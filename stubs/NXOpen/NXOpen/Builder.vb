@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): the builder base. A builder keeps what is set on it; Commit
+' makes its result (a feature and the objects it stands for) in the part. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,16 +8,37 @@ Namespace Global.NXOpen
 
     Partial Public Class [Builder]
         Inherits Global.NXOpen.TaggedObject
+
+        ''' <summary>Stand-in only: what the last Commit made: the object Commit returns, and the committed objects.</summary>
+        Protected CommitResult As NXObject
+        Protected ReadOnly CommittedList As New List(Of NXObject)
+        Private Destroyed As Boolean
+
+        ''' <summary>Stand-in only: the work of Commit; sets CommitResult and CommittedList.</summary>
+        Protected Overridable Sub Build()
+        End Sub
+
+        ''' <summary>Stand-in only: the part the builder works in (the part that made it, else the work part).</summary>
+        Protected Function BuilderPart() As Part
+            If OwnerPart IsNot Nothing Then Return OwnerPart
+            Return Global.NXOpen.Geom.WorkPart()
+        End Function
+
         Public Function [Commit]() As Global.NXOpen.NXObject
-            Return Nothing
+            If Destroyed Then Throw New NXException("构建器已被销毁")
+            CommitResult = Nothing
+            CommittedList.Clear()
+            Build()
+            Return CommitResult
         End Function
         Public Function [CommitFeature]() As Global.NXOpen.Features.Feature
-            Return Nothing
+            Return TryCast(Commit(), Global.NXOpen.Features.Feature)
         End Function
         Public Sub [Destroy]()
+            Destroyed = True
         End Sub
         Public Function [GetCommittedObjects]() As Global.NXOpen.NXObject()
-            Return Nothing
+            Return CommittedList.ToArray()
         End Function
         Public Sub [ShowResults]()
         End Sub

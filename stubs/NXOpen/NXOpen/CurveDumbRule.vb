@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): a rule of given curves, edges or points. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,6 +7,9 @@ Namespace Global.NXOpen
 
     Partial Public Class [CurveDumbRule]
         Inherits Global.NXOpen.SelectionIntentRule
+        Friend Sub New(ByVal objs As IEnumerable)
+            MyBase.New(objs)
+        End Sub
     End Class
 
 End Namespace

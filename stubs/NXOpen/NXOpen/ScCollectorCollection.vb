@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): makes collectors. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -9,7 +8,7 @@ Namespace Global.NXOpen
     Partial Public Class [ScCollectorCollection]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateCollector]() As Global.NXOpen.ScCollector
-            Return Nothing
+            Return New ScCollector()
         End Function
     End Class
 

@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): makes the selection intent rules. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,23 +7,24 @@ Namespace Global.NXOpen
 
     Partial Public Class [ScRuleFactory]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateRuleBaseCurveDumb](ByRef a0 As Object) As Global.NXOpen.CurveDumbRule
-            Return Nothing
+
+        Public Function [CreateRuleBaseCurveDumb](ByVal curves As Object) As Global.NXOpen.CurveDumbRule
+            Return New CurveDumbRule(TryCast(curves, IEnumerable))
         End Function
-        Public Function [CreateRuleBodyDumb](Optional ByRef a0 As Global.NXOpen.Body() = Nothing, Optional ByVal a1 As Boolean = Nothing) As Global.NXOpen.BodyDumbRule
-            Return Nothing
+        Public Function [CreateRuleBodyDumb](ByVal bodies As Global.NXOpen.Body(), Optional ByVal includeSheetBodies As Boolean = True) As Global.NXOpen.BodyDumbRule
+            Return New BodyDumbRule(bodies)
         End Function
-        Public Function [CreateRuleCurveDumb](Optional ByRef a0 As Global.NXOpen.Curve() = Nothing) As Global.NXOpen.CurveDumbRule
-            Return Nothing
+        Public Function [CreateRuleCurveDumb](ByVal curves As Object) As Global.NXOpen.CurveDumbRule
+            Return New CurveDumbRule(TryCast(curves, IEnumerable))
         End Function
-        Public Function [CreateRuleCurveDumbFromPoints](Optional ByRef a0 As Global.NXOpen.Point() = Nothing) As Global.NXOpen.CurveDumbRule
-            Return Nothing
+        Public Function [CreateRuleCurveDumbFromPoints](ByVal points As Global.NXOpen.Point()) As Global.NXOpen.CurveDumbRule
+            Return New CurveDumbRule(points)
         End Function
-        Public Function [CreateRuleFaceDumb](Optional ByRef a0 As Global.NXOpen.Face() = Nothing) As Global.NXOpen.FaceDumbRule
-            Return Nothing
+        Public Function [CreateRuleFaceDumb](ByVal faces As Global.NXOpen.Face()) As Global.NXOpen.FaceDumbRule
+            Return New FaceDumbRule(faces)
         End Function
-        Public Function [CreateRuleFaceTangent](Optional ByRef a0 As Global.NXOpen.Face = Nothing, Optional ByRef a1 As Global.NXOpen.Face() = Nothing, Optional ByRef a2 As Double = Nothing) As Global.NXOpen.FaceTangentRule
-            Return Nothing
+        Public Function [CreateRuleFaceTangent](ByVal startFace As Global.NXOpen.Face, ByVal boundaryFaces As Global.NXOpen.Face(), Optional ByVal angleTolerance As Double = 0.5) As Global.NXOpen.FaceTangentRule
+            Return New FaceTangentRule(startFace, boundaryFaces, angleTolerance)
         End Function
     End Class
 

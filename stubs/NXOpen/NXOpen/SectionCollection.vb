@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen .NET API): makes sections. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -8,8 +7,8 @@ Namespace Global.NXOpen
 
     Partial Public Class [SectionCollection]
         Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateSection](Optional ByVal a0 As Double = Nothing, Optional ByVal a1 As Double = Nothing, Optional ByVal a2 As Double = Nothing) As Global.NXOpen.Section
-            Return Nothing
+        Public Function [CreateSection](Optional ByVal chainingTolerance As Double = 0.0095, Optional ByVal distanceTolerance As Double = 0.01, Optional ByVal angleTolerance As Double = 0.5) As Global.NXOpen.Section
+            Return New Section With {.ChainingTolerance = chainingTolerance, .DistanceTolerance = distanceTolerance, .AngleTolerance = angleTolerance}
         End Function
     End Class
 
