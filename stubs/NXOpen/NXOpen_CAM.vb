@@ -154,14 +154,10 @@ Namespace Global.NXOpen.CAM
         Public Property [ToolSide] As Global.NXOpen.CAM.BoundarySet.ToolSideTypes
     End Class
 
-    Partial Public Class [CAMObject]
-        Inherits Global.NXOpen.NXObject
-    End Class
-
     Partial Public Class [CAMSession]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateCamPreferences]() As Global.NXOpen.CAM.Preferences
-            Return Nothing
+            Return New Global.NXOpen.CAM.Preferences()
         End Function
         Private _PathDisplay As Global.NXOpen.CAM.PathDisplay
         Public Property [PathDisplay] As Global.NXOpen.CAM.PathDisplay
@@ -173,73 +169,6 @@ Namespace Global.NXOpen.CAM
                 _PathDisplay = value
             End Set
         End Property
-    End Class
-
-    Partial Public Class [CAMSetup]
-        Inherits Global.NXOpen.NXObject
-        Public Sub [ApproveObjects](Optional ByRef a0 As Global.NXOpen.CAM.Operation() = Nothing)
-        End Sub
-        Public Sub [BufferObjects](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.CAMObject() = Nothing)
-        End Sub
-        Private _CAMGroupCollection As Global.NXOpen.CAM.NCGroupCollection
-        Public Property [CAMGroupCollection] As Global.NXOpen.CAM.NCGroupCollection
-            Get
-                If _CAMGroupCollection Is Nothing Then _CAMGroupCollection = New Global.NXOpen.CAM.NCGroupCollection()
-                Return _CAMGroupCollection
-            End Get
-            Set(value As Global.NXOpen.CAM.NCGroupCollection)
-                _CAMGroupCollection = value
-            End Set
-        End Property
-        Private _CAMOperationCollection As Global.NXOpen.CAM.OperationCollection
-        Public Property [CAMOperationCollection] As Global.NXOpen.CAM.OperationCollection
-            Get
-                If _CAMOperationCollection Is Nothing Then _CAMOperationCollection = New Global.NXOpen.CAM.OperationCollection()
-                Return _CAMOperationCollection
-            End Get
-            Set(value As Global.NXOpen.CAM.OperationCollection)
-                _CAMOperationCollection = value
-            End Set
-        End Property
-        Public Function [CopyObjects](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.CAMObject() = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.CAMSetup.Paste = Nothing) As Global.NXOpen.CAM.CAMObject()
-            Return Nothing
-        End Function
-        Public Function [CreateObjectNotes](Optional ByRef a0 As Global.NXOpen.CAM.Operation = Nothing) As Global.NXOpen.CAM.ObjectNotes
-            Return Nothing
-        End Function
-        Public Function [CreateOperationTransformBuilder](ByRef a0 As Object) As Global.NXOpen.CAM.OperationTransformBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateToolPathDivideBuilder](Optional ByVal a0 As Global.NXOpen.CAM.CAMObject() = Nothing) As Global.NXOpen.CAM.ToolPathDivideBuilder
-            Return Nothing
-        End Function
-        Public Function [DivideToolPaths](Optional ByVal a0 As Global.NXOpen.CAM.CAMObject() = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.ToolPathDivideBuilder = Nothing) As Global.NXOpen.NXObject
-            Return Nothing
-        End Function
-        Public Sub [GenerateToolPath](ByVal a0 As Object)
-        End Sub
-        Public Function [GetRoot](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Sub [MoveObjects](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.CAMObject() = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.CAMSetup.Paste = Nothing)
-        End Sub
-        Public Sub [OutputClsf](Optional ByRef a0 As Global.NXOpen.CAM.Operation() = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.CAMSetup.OutputUnits = Nothing)
-        End Sub
-        Public Sub [ReplayToolPath](ByRef a0 As Object)
-        End Sub
-        Public Enum [OutputUnits]
-            [Metric] = 0
-        End Enum
-        Public Enum [Paste]
-            [After] = 0
-            [Below] = 1
-        End Enum
-        Public Enum [View]
-            [Geometry] = 0
-            [MachineMethod] = 1
-            [MachineTool] = 2
-            [ProgramOrder] = 3
-        End Enum
     End Class
 
     Partial Public Class [ChamferLengthBuilder]
@@ -1208,10 +1137,6 @@ Namespace Global.NXOpen.CAM
         Public Property [Value] As Double
     End Class
 
-    Partial Public Class [FeatureGeometry]
-        Inherits Global.NXOpen.CAM.NCGroup
-    End Class
-
     Partial Public Class [FeedApproachBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [InheritanceStatus] As Boolean
@@ -1572,10 +1497,6 @@ Namespace Global.NXOpen.CAM
         Public Property [Value] As Double
     End Class
 
-    Partial Public Class [Method]
-        Inherits Global.NXOpen.CAM.NCGroup
-    End Class
-
     Partial Public Class [MillGeomBuilder]
         Inherits Global.NXOpen.Builder
         Private _PartGeometry As Global.NXOpen.CAM.PartGeometry
@@ -1764,53 +1685,6 @@ Namespace Global.NXOpen.CAM
             [ConstantDepth] = 0
             [Increment] = 1
             [StepByDepth] = 2
-        End Enum
-    End Class
-
-    Partial Public Class [NCGroup]
-        Inherits Global.NXOpen.CAM.CAMObject
-        Public Function [GetMembers]() As Global.NXOpen.CAM.CAMObject()
-            Return Nothing
-        End Function
-        Public Function [GetParent]() As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-    End Class
-
-    Partial Public Class [NCGroupCollection]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateDrillStdToolBuilder](Optional ByRef a0 As Global.NXOpen.CAM.Tool = Nothing) As Global.NXOpen.CAM.DrillStdToolBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateGeometry](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByRef a1 As String = Nothing, Optional ByRef a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [CreateMethod](Optional ByRef a0 As Global.NXOpen.CAM.Method = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [CreateMillGeomBuilder](Optional ByVal a0 As Global.NXOpen.CAM.CAMObject = Nothing) As Global.NXOpen.CAM.MillGeomBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateMillMethodBuilder](Optional ByRef a0 As Global.NXOpen.CAM.Method = Nothing) As Global.NXOpen.CAM.MillMethodBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateMillOrientGeomBuilder](ByVal a0 As Object) As Global.NXOpen.CAM.MillOrientGeomBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateMillToolBuilder](ByRef a0 As Object) As Global.NXOpen.CAM.MillToolBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateProgram](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByRef a1 As String = Nothing, Optional ByRef a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [CreateTool](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [FindObject](Optional ByVal a0 As String = Nothing) As Object
-            Return Nothing
-        End Function
-        Public Enum [UseDefaultName]
-            [False] = 0
         End Enum
     End Class
 
@@ -2117,43 +1991,10 @@ Namespace Global.NXOpen.CAM
         End Property
     End Class
 
-    Partial Public Class [Operation]
-        Inherits Global.NXOpen.CAM.CAMObject
-        Public Function [CreateToolPathEditorBuilder]() As Global.NXOpen.CAM.ToolPathEditorBuilder
-            Return Nothing
-        End Function
-        Public Function [GetParent](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Property [IsDivided] As Boolean
-    End Class
-
     Partial Public Class [OperationBuilder]
         Inherits Global.NXOpen.Builder
         Public Enum [OptimizationDistanceTypes]
             [Global] = 0
-        End Enum
-    End Class
-
-    Partial Public Class [OperationCollection]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [Create](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByRef a1 As Object = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByRef a3 As Object = Nothing, Optional ByVal a4 As String = Nothing, Optional ByVal a5 As String = Nothing, Optional ByVal a6 As Global.NXOpen.CAM.OperationCollection.UseDefaultName = Nothing, Optional ByVal a7 As String = Nothing) As Global.NXOpen.CAM.Operation
-            Return Nothing
-        End Function
-        Public Function [CreateDpmitpBuilder](Optional ByRef a0 As Global.NXOpen.CAM.Operation = Nothing) As Global.NXOpen.CAM.DPMItpBuilder
-            Return Nothing
-        End Function
-        Public Function [CreatePlanarMillingBuilder](ByRef a0 As Object) As Global.NXOpen.CAM.PlanarMillingBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateSurfaceContourBuilder](ByVal a0 As Object) As Global.NXOpen.CAM.SurfaceContourBuilder
-            Return Nothing
-        End Function
-        Public Function [FindObject](Optional ByVal a0 As String = Nothing) As Global.NXOpen.CAM.Operation
-            Return Nothing
-        End Function
-        Public Enum [UseDefaultName]
-            [False] = 0
         End Enum
     End Class
 
@@ -2187,10 +2028,6 @@ Namespace Global.NXOpen.CAM
             [Rotate] = 1
             [TwoCoordinateSystem] = 2
         End Enum
-    End Class
-
-    Partial Public Class [OrientGeometry]
-        Inherits Global.NXOpen.CAM.NCGroup
     End Class
 
     Partial Public Class [OutputUncutRegions]
@@ -2244,10 +2081,6 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [PercentToolFlatBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [Value] As Double
-    End Class
-
-    Partial Public Class [PlanarMilling]
-        Inherits Global.NXOpen.CAM.Operation
     End Class
 
     Partial Public Class [PlanarMillingBuilder]
@@ -2560,10 +2393,6 @@ Namespace Global.NXOpen.CAM
         End Enum
     End Class
 
-    Partial Public Class [SurfaceContour]
-        Inherits Global.NXOpen.CAM.Operation
-    End Class
-
     Partial Public Class [SurfaceContourBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [CleanupType] As Global.NXOpen.CAM.SurfaceContourBuilder.CleanupTypes
@@ -2846,19 +2675,6 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [TlZOffsetBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [Value] As Double
-    End Class
-
-    Partial Public Class [Tool]
-        Inherits Global.NXOpen.CAM.NCGroup
-        Public Sub [GetTypeAndSubtype](Optional ByRef a0 As Global.NXOpen.CAM.Tool.Types = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.Tool.Subtypes = Nothing)
-        End Sub
-        Public Enum [Subtypes]
-            [Mill5] = 0
-        End Enum
-        Public Enum [Types]
-            [Drill] = 0
-            [Mill] = 1
-        End Enum
     End Class
 
     Partial Public Class [ToolAxisFix]

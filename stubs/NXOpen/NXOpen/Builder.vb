@@ -13,9 +13,17 @@ Namespace Global.NXOpen
         Protected CommitResult As NXObject
         Protected ReadOnly CommittedList As New List(Of NXObject)
         Private Destroyed As Boolean
+        ''' <summary>Stand-in only: the object whose parameters the builder holds (a CAM object), Nothing for a feature builder.</summary>
+        Friend Target As NXObject
 
         ''' <summary>Stand-in only: the work of Commit; sets CommitResult and CommittedList.</summary>
         Protected Overridable Sub Build()
+            Dim cam = TryCast(Target, Global.NXOpen.CAM.CAMObject)
+            If cam IsNot Nothing Then
+                cam.BuilderCommitted(Me)
+                CommitResult = cam
+                CommittedList.Add(cam)
+            End If
         End Sub
 
         ''' <summary>Stand-in only: the part the builder works in (the part that made it, else the work part).</summary>

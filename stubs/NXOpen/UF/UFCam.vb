@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): the CAM session and the template types loaded from template parts. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,17 +6,31 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFCam]
+        ''' <summary>Stand-in only: True once the CAM session was started.</summary>
+        Public Shared Property SessionStarted As Boolean
+
         Public Sub [InitSession]()
+            SessionStarted = True
         End Sub
-        Public Sub [OptAddType](Optional ByVal a0 As String = Nothing)
+        ''' <summary>Loads the template part (the stand-in's part text) whose file name becomes a template type; a missing file throws.</summary>
+        Public Sub [OptAddType](ByVal templatePart As String)
+            Global.NXOpen.CAM.CamTemplates.Add(templatePart)
         End Sub
-        Public Sub [OptAskSubtypes](Optional ByRef a0 As String = Nothing, Optional ByVal a1 As Global.NXOpen.UF.UFCam.OptStypeCls = Nothing, Optional ByRef a2 As Integer = Nothing, Optional ByRef a3 As String() = Nothing)
+        Public Sub [OptAskTypes](ByRef count As Integer, ByRef types As String())
+            types = Global.NXOpen.CAM.CamTemplates.Types()
+            count = types.Length
         End Sub
-        Public Sub [OptAskTypes](Optional ByRef a0 As Integer = Nothing, Optional ByRef a1 As String() = Nothing)
+        Public Sub [OptAskSubtypes](ByVal type As String, ByVal cls As Global.NXOpen.UF.UFCam.OptStypeCls, ByRef count As Integer, ByRef subtypes As String())
+            subtypes = Global.NXOpen.CAM.CamTemplates.Subtypes(type, CInt(cls))
+            count = subtypes.Length
         End Sub
         Public Enum [OptStypeCls]
-            [OptStypeClsProgram] = 0
+            [OptStypeClsOper] = 0
             [PersistentGroup] = 1
+            [OptStypeClsProgram] = 2
+            [OptStypeClsMethod] = 3
+            [OptStypeClsTool] = 4
+            [OptStypeClsGeometry] = 5
         End Enum
     End Class
 

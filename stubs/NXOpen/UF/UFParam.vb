@@ -1,5 +1,4 @@
-' Stand-in for Siemens NX (NXOpen .NET API): compile surface generated from the members ArcText calls.
-' Not the real product: a plain replacement so the plug-in can be built and run without the host.
+' Stand-in for Siemens NX (NXOpen.UF): numbered CAM parameters, kept on the CAM object. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,11 +6,21 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFParam]
-        Public Sub [AskDoubleValue](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByVal a1 As Integer = Nothing, Optional ByRef a2 As Double = Nothing)
+        Private Shared Function Holder(ByVal t As Global.NXOpen.Tag) As Global.NXOpen.CAM.CAMObject
+            Dim o = TryCast(Global.NXOpen.TaggedObject.Find(t), Global.NXOpen.CAM.CAMObject)
+            If o Is Nothing Then Throw New Global.NXOpen.NXException("不是 CAM 对象: " & CInt(t))
+            Return o
+        End Function
+        Public Sub [AskDoubleValue](ByVal obj As Global.NXOpen.Tag, ByVal param As Integer, ByRef value As Double)
+            Dim v As Double
+            If Not Holder(obj).UfParams.TryGetValue(param, v) Then Throw New Global.NXOpen.NXException("参数未设置: " & param)
+            value = v
         End Sub
-        Public Sub [SetDoubleValue](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByVal a1 As Integer = Nothing, Optional ByRef a2 As Double = Nothing)
+        Public Sub [SetDoubleValue](ByVal obj As Global.NXOpen.Tag, ByVal param As Integer, ByVal value As Double)
+            Holder(obj).UfParams(param) = value
         End Sub
-        Public Sub [SetIntValue](Optional ByVal a0 As Global.NXOpen.Tag = Nothing, Optional ByVal a1 As Integer = Nothing, Optional ByVal a2 As Integer = Nothing)
+        Public Sub [SetIntValue](ByVal obj As Global.NXOpen.Tag, ByVal param As Integer, ByVal value As Integer)
+            Holder(obj).UfParams(param) = value
         End Sub
     End Class
 

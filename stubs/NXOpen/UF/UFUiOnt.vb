@@ -1,5 +1,5 @@
-' Stand-in for Siemens NX (NXOpen.UF): the operation navigator, kept as plain state (its view and selected
-' nodes). Not the real product.
+' Stand-in for Siemens NX (NXOpen.UF): the operation navigator. Its tree is the part's CAM objects (CAMSetup
+' roots and group members); the view shown and the selected nodes are plain state. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -7,12 +7,12 @@ Option Explicit On
 Namespace Global.NXOpen.UF
 
     Partial Public Class [UFUiOnt]
-        Private CurrentView As TreeMode = TreeMode.ProgramOrder
-        ''' <summary>Stand-in only: the nodes selected in the navigator (the CAM stand-in or a try sets them).</summary>
+        Private CurrentView As TreeMode = TreeMode.Order
+        ''' <summary>Stand-in only: the nodes selected in the navigator (a try or a test selects them, as a user would).</summary>
         Public Property SelectedNodes As Global.NXOpen.Tag() = New Global.NXOpen.Tag() {}
 
         Public Sub [AskSelectedNodes](ByRef count As Integer, ByRef nodes As Global.NXOpen.Tag())
-            nodes = SelectedNodes.Where(Function(t) Global.NXOpen.Utilities.NXObjectManager.Get(t) IsNot Nothing).ToArray()
+            nodes = SelectedNodes.Where(Function(t) TypeOf Global.NXOpen.TaggedObject.Find(t) Is Global.NXOpen.CAM.CAMObject).ToArray()
             count = nodes.Length
         End Sub
         Public Sub [AskView](ByRef view As TreeMode)
@@ -23,19 +23,37 @@ Namespace Global.NXOpen.UF
         End Sub
         Public Sub [Refresh]()
         End Sub
+
+        ''' <summary>Stand-in only: the navigator tree of a view as indented lines (name, then the members).</summary>
+        Public Function Tree(ByVal part As Global.NXOpen.Part, ByVal view As Global.NXOpen.CAM.CAMSetup.View) As String
+            Dim sb As New System.Text.StringBuilder
+            Dim walk As Action(Of Global.NXOpen.CAM.CAMObject, Integer) = Nothing
+            walk = Sub(o, depth)
+                       sb.AppendLine(New String(" "c, 2 * depth) & o.Name)
+                       Dim g = TryCast(o, Global.NXOpen.CAM.NCGroup)
+                       If g Is Nothing Then Return
+                       For Each m In g.GetMembers()
+                           If m.Kind = "OPERATION" AndAlso view <> g.HomeView Then Continue For
+                           walk(m, depth + 1)
+                       Next
+                   End Sub
+            walk(part.CAMSetup.GetRoot(view), 0)
+            Return sb.ToString()
+        End Function
+
         Public Enum [TreeMode]
-            [Geometry] = 0
-            [GeometryView] = 1
-            [Machine] = 2
-            [MachineMethod] = 3
-            [MachineTool] = 4
-            [MachineView] = 5
-            [Mctool] = 6
-            [Method] = 7
-            [MethodView] = 8
-            [Order] = 9
-            [OrderView] = 10
-            [ProgramOrder] = 11
+            [Order] = 0
+            [Geometry] = 1
+            [Mctool] = 2
+            [Method] = 3
+            [OrderView] = 4
+            [GeometryView] = 5
+            [MachineView] = 6
+            [MethodView] = 7
+            [ProgramOrder] = 8
+            [MachineTool] = 9
+            [MachineMethod] = 10
+            [Machine] = 11
         End Enum
     End Class
 
