@@ -24,6 +24,8 @@ Namespace Global.NXOpen.CAM
         Public ReadOnly Property GeometryTags As New List(Of Tag)
         ''' <summary>Stand-in only: the numbered parameters UF_PARAM sets (spindle speed ...).</summary>
         Public ReadOnly Property UfParams As New Dictionary(Of Integer, Double)
+        ''' <summary>Stand-in only: values a GRIP program set on the object (Depth, Clearance, FeedCut, FeedEngage, FeedRetract ...).</summary>
+        Public ReadOnly Property GripValues As New Dictionary(Of String, Double)
 
         Public Const OperationUFType As Integer = 100
         Public Const GroupUFType As Integer = 121
@@ -129,6 +131,9 @@ Namespace Global.NXOpen.CAM
             For Each kv In UfParams
                 w.WriteLine("ufparam", kv.Key, kv.Value)
             Next
+            For Each kv In GripValues
+                w.WriteLine("gripvalue", kv.Key, kv.Value)
+            Next
             For Each b In Builders.Values
                 CamParams.Write(b, b.GetType().Name, w)
             Next
@@ -140,6 +145,8 @@ Namespace Global.NXOpen.CAM
                     Kind = values(0) : TemplateType = PartText.Text(values(1)) : Subtype = PartText.Text(values(2))
                 Case "camparent"
                     ParentTags(CType([Enum].Parse(GetType(CAMSetup.View), values(0)), CAMSetup.View)) = r.ToTag(values(1))
+                Case "gripvalue"
+                    GripValues(PartText.Text(values(0))) = PartText.Number(values(1))
                 Case "ufparam"
                     UfParams(CInt(values(0))) = PartText.Number(values(1))
                 Case "camgeometry"

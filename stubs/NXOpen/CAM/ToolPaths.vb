@@ -30,11 +30,16 @@ Namespace Global.NXOpen.CAM
         ''' <summary>The cut depth below the drive geometry: the text depth, less the part stock.</summary>
         Public Function Depth(ByVal op As Operation) As Double
             Dim b = Builder(op)
-            Return op.ParamNumber(b & ".CutParameters.TextDepth.Value", 0) - op.ParamNumber(b & ".CutParameters.PartStock.Value", 0)
+            Dim d = op.ParamNumber(b & ".CutParameters.TextDepth.Value", 0) - op.ParamNumber(b & ".CutParameters.PartStock.Value", 0)
+            Dim g As Double
+            If d = 0 AndAlso op.GripValues.TryGetValue("Depth", g) Then d = g
+            Return d
         End Function
 
         Public Function Feed(ByVal op As Operation, ByVal which As String, ByVal dflt As Double) As Double
             Dim v = op.ParamNumber(Builder(op) & ".FeedsBuilder." & which & ".Value", 0)
+            Dim g As Double
+            If v <= 0 AndAlso op.GripValues.TryGetValue(which.Replace("Builder", ""), g) Then v = g
             Return If(v > 0, v, dflt)
         End Function
 
@@ -43,6 +48,7 @@ Namespace Global.NXOpen.CAM
             Dim a = Axis(op)
             Dim dep = Depth(op)
             Dim clear = 10.0
+            If op.GripValues.ContainsKey("Clearance") Then clear = op.GripValues("Clearance")
             Dim cut = Feed(op, "FeedCutBuilder", 250), eng = Feed(op, "FeedEngageBuilder", cut), ret = Feed(op, "FeedRetractBuilder", cut)
             Dim geo = op.GeometryTags.Select(Function(t) TryCast(TaggedObject.Find(t), NXObject)).Where(Function(o) o IsNot Nothing).ToList()
             Dim curves As New List(Of CurveGeom)
@@ -50,6 +56,9 @@ Namespace Global.NXOpen.CAM
                 If TypeOf o Is Curve AndAlso DirectCast(o, Curve).Geom IsNot Nothing Then curves.Add(DirectCast(o, Curve).Geom)
                 If TypeOf o Is Edge AndAlso DirectCast(o, Edge).Geom IsNot Nothing Then curves.Add(DirectCast(o, Edge).Geom)
             Next
+            Dim drilling = op.Subtype.ToUpperInvariant().Contains("DRILL")
+            Dim arcs = If(drilling, geo.OfType(Of Arc)().Where(Function(x) TypeOf x.Geom Is ArcGeom).ToList(), New List(Of Arc))
+            If drilling Then curves.Clear()
             For Each ch In SectionChain.Build(curves, 0.01)
                 Dim pts As New List(Of V3)
                 For Each c In ch.Curves
@@ -64,10 +73,12 @@ Namespace Global.NXOpen.CAM
                 Next
                 Add(op, 3, ret, pts(pts.Count - 1) + clear * a, a)
             Next
-            For Each pt In geo.OfType(Of Point)()
-                Add(op, 0, 0, pt.Pos + clear * a, a)
-                Add(op, 1, eng, pt.Pos - dep * a, a)
-                Add(op, 3, ret, pt.Pos + clear * a, a)
+            ' Points and the centres of circles: down to the depth and back (drilling).
+            Dim holes = geo.OfType(Of Point)().Select(Function(x) x.Pos).Concat(arcs.Select(Function(x) DirectCast(x.Geom, ArcGeom).Center))
+            For Each pt In holes
+                Add(op, 0, 0, pt + clear * a, a)
+                Add(op, 1, eng, pt - dep * a, a)
+                Add(op, 3, ret, pt + clear * a, a)
             Next
         End Sub
 

@@ -130,8 +130,6 @@ Namespace Global.NXOpen
         Public Function [IsCamSessionInitialized]() As Boolean
             Return CamSessionCreated
         End Function
-        Public Sub [ExecuteGrip](Optional ByVal a0 As String = Nothing, Optional ByVal a1 As Object = Nothing)
-        End Sub
     End Class
 
 End Namespace
