@@ -48,9 +48,8 @@ Public Class FormPt3_To_Cen
         Dim arcRadius2 As Double = DistOfTwoPt(brech1Point, brech2Point)
         Dim arcRadius3 As Double = DistOfTwoPt(brech2Point, startPoint)
         Dim halfLen As Double = 0.5 * (arcRadius1 + arcRadius2 + arcRadius3)
-        ' Heron's term s(s−a) for the first side only. Coincident points give s = 0; (0,0,0),
-        ' (2,0,0), (1,0,0) give s = 2 and s − 2 = 0, so either raises the warning.
-        If Math.Round(halfLen * (halfLen - arcRadius1), 9) <= 0 Then
+        ' Heron's product s(s−a)(s−b)(s−c): zero for coincident or collinear points.
+        If Math.Round(halfLen * (halfLen - arcRadius1) * (halfLen - arcRadius2) * (halfLen - arcRadius3), 9) <= 0 Then
             MsgBox("选择的三个点无法构成圆。请注意 三点不能重合也不能共线！", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "警告")
             Me.Visible = True
             Me.Enabled = True

@@ -388,7 +388,7 @@ Partial Public Class FormVentLine
                             Dim TempObj() As NXObject = Nothing
                             Dim ReStartTag As Tag() = Nothing
                             Dim ReStartIndex As Integer = -1
-                            Dim ReCut As Boolean = CreateCurveSheetByExtrusionOnlyForVentHoleAndLine(TempTheScanCurveTag, ScanCurveNum, TempFace, TempObj, -TheAirVentHoleBaseData.OffsetDist, LocalRotCenPt(0))
+                            Dim ReCut As Boolean = CreateCurveSheetByExtrusionOnlyForVentHoleAndLine(TempTheScanCurveTag, ScanCurveNum, TempFace, TempObj, -TheAirVentHoleBaseData.OffsetDist, LocalRotCenPt(2))
                             If ReCut = True Then
 
                                 CreateVentHoleProjectPoint(VentHoleTagBak, TempFace, ReStartTag, ReStartIndex)
@@ -513,7 +513,7 @@ Partial Public Class FormVentLine
 
 
                 TheAttribInfo.Title = "TheManuVentBoundaryTitle_AllIndex"
-                TheAttribInfo.StringValue = TheAirVentHoleIndex.ToString
+                TheAttribInfo.StringValue = LocalAddCurveIndex.ToString
                 airholeGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                 SetCurveAttribute_VentHole(airholeGroup)

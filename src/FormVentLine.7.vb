@@ -153,7 +153,7 @@ Partial Public Class FormVentLine
                         Dim AdjustNewCurveIndex As Integer
                         Dim TheAdjustNewCurve() As Tag = Nothing
                         AdjustNewCurveIndex = -1   ' 轮廓线的条数
-                        If CreateCurveSheetByExtrusionOnlyForVentHoleAndLine(TheAddCurve, AddCurveNum, SheetFace, RevolveObjTag, -TheAirVentLineBaseData.OffsetDist, LocalRotCenPt(0)) Then
+                        If CreateCurveSheetByExtrusionOnlyForVentHoleAndLine(TheAddCurve, AddCurveNum, SheetFace, RevolveObjTag, -TheAirVentLineBaseData.OffsetDist, LocalRotCenPt(2)) Then
                             '''根据排气线生成排气线长度不一致的线********************************************************************
                             Dim TmpCurveTag(TheAirVentLineIndex) As Tag
                             For k = 0 To TheAirVentLineIndex

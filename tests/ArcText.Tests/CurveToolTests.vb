@@ -1,0 +1,177 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports NXOpen
+Imports NXOpen.UF
+
+' The curve tools, vent features and solid text (JOBS §7, §8), through their dialogs' own handlers.
+Public Class CurveToolTests
+
+    ''' <summary>Starts the program on a new part as the host does; the forms are closed afterwards.</summary>
+    Private Shared Sub WithProgramStarted(ByVal work As Action(Of Part))
+        Dim p As Part = OpenPartAsTheHostDoes("curve_tool.prt")
+        ' The dialogs write their settings where the program reads them: they are put back afterwards.
+        Dim iniDir As String = Path.Combine(Environment.GetEnvironmentVariable("UGII_BASE_DIR"), "GALROTEC_Soft", "ArcText", "iniFile")
+        Dim kept As Dictionary(Of String, Byte()) = Directory.GetFiles(iniDir).ToDictionary(Function(f) f, Function(f) File.ReadAllBytes(f))
+        StandInDialogs.Clear()
+        RunAnswering(Sub() gate.Main())
+        Try
+            work(p)
+        Finally
+            StandInDialogs.Clear()
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                f.Dispose()
+            Next
+            For Each f As String In Directory.GetFiles(iniDir).Except(kept.Keys)
+                File.Delete(f)
+            Next
+            For Each kv In kept
+                File.WriteAllBytes(kv.Key, kv.Value)
+            Next
+        End Try
+    End Sub
+
+    Private Shared Function NewLine(ByVal x0 As Double, ByVal y0 As Double, ByVal x1 As Double, ByVal y1 As Double) As Line
+        Dim l As New UFCurve.Line With {.start_point = {x0, y0, 0}, .end_point = {x1, y1, 0}}
+        Dim t As Tag
+        gate.ufSess.Curve.CreateLine(l, t)
+        Return CType(Utilities.NXObjectManager.Get(t), Line)
+    End Function
+
+    Private Shared Function NewArc(ByVal cx As Double, ByVal cy As Double, ByVal r As Double, ByVal a0 As Double, ByVal a1 As Double) As Arc
+        Dim a As New UFCurve.Arc With {.arc_center = {cx, cy, 0}, .radius = r, .start_angle = a0, .end_angle = a1, .matrix_tag = Tag.Null}
+        Dim t As Tag
+        gate.ufSess.Curve.CreateArc(a, t)
+        Return CType(Utilities.NXObjectManager.Get(t), Arc)
+    End Function
+
+    Private Shared Sub Invoke(ByVal f As Object, ByVal handler As String)
+        f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub ThreePointCentreIsTheCentreOfTheCircleThroughThePoints()
+        WithProgramStarted(
+            Sub(p)
+                Dim f As FormPt3_To_Cen = ShowForm(New FormPt3_To_Cen)
+                ' Three points of the circle of radius 5 about (3, 4, 2).
+                StandInDialogs.QueuePoint(8, 4, 2)
+                StandInDialogs.QueuePoint(3, 9, 2)
+                StandInDialogs.QueuePoint(-2, 4, 2)
+                Assert.Empty(RunAnswering(Sub() f.BtbPickupPoint.PerformClick()))
+                Assert.Equal(3.0, Val(f.TextBox_CenX.Text), 9)
+                Assert.Equal(4.0, Val(f.TextBox_CenY.Text), 9)
+                Assert.Equal(2.0, Val(f.TextBox_CenZ.Text), 9)
+                f.BtnCreatePoint.PerformClick()
+                Dim centre As Point = p.ObjectsOf(Of Point)().Last()
+                Assert.Equal(3.0, centre.Coordinates.X, 9)
+                Assert.Equal(4.0, centre.Coordinates.Y, 9)
+                ' Three points on one line make no circle.
+                StandInDialogs.QueuePoint(0, 0, 0)
+                StandInDialogs.QueuePoint(1, 0, 0)
+                StandInDialogs.QueuePoint(2, 0, 0)
+                Assert.Single(RunAnswering(Sub() f.BtbPickupPoint.PerformClick()))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CurveLengthIsTheLengthBetweenThePickedPoints()
+        WithProgramStarted(
+            Sub(p)
+                Dim arc As Arc = NewArc(0, 0, 10, 0, Math.PI)
+                Dim f As New FormCurveLength
+                f.Show(gate.TheMainForm)
+                StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, arc)
+                Invoke(f, "LabelSelectCurve_Click")
+                Assert.Equal(10 * Math.PI, Val(f.TextBoxCurveLength.Text), 6)
+                ' From the quarter point to the end: a quarter of the circle's length.
+                StandInDialogs.QueuePoint(0, 10, 0)
+                Invoke(f, "Label_PickSpt_Click")
+                Assert.Equal(5 * Math.PI, Val(f.TextBoxCurveLength.Text), 6)
+                Assert.Equal(Val(f.TextBoxCurveLength.Text), Val(Clipboard.GetText()), 9)
+                f.Close()
+                Assert.True(gate.TheMainForm.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TireDiameterOfASizeAndItsWrongInput()
+        Dim f As TireDiaComputForm = ShowForm(New TireDiaComputForm)
+        f.TextBoxParam1.Text = "225" : f.TextBoxParam2.Text = "50" : f.TextBoxParam3.Text = "17"
+        f.BtnComput.PerformClick()
+        Assert.Equal(656.8, Val(f.TextBoxDia.Text), 9)
+        f.TextBoxParam2.Text = ""
+        Assert.Equal({"第二个数据(轮胎断面高度与宽度的比率)不正确！"}, RunAnswering(Sub() f.BtnComput.PerformClick()))
+        f.Close()
+    End Sub
+
+    Private Shared Function Ring(ByVal x As Double, ByVal y As Double) As Double
+        Return Math.Sqrt(x * x + y * y)
+    End Function
+
+    <Fact>
+    Public Sub VentHolesLieOnTheirRingsInOneGroup()
+        WithProgramStarted(
+            Sub(p)
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBox_00.Text = "400" : f.CheckBox_Hole_00.Checked = True
+                f.TextBox_01.Text = "420" : f.CheckBox_Hole_01.Checked = True
+                f.TextBoxHoleNum.Text = "6" : f.TextBoxHoleDia.Text = "3"
+                f.TextBoxZeroAngleDefine.Text = "10"
+                f.RdbSweptLine.Checked = True
+                f.CheckBoxDrawAll.Checked = True
+                Assert.Empty(RunAnswering(Sub() f.BtnNewHole.PerformClick()))
+                Dim holes As Arc() = p.ObjectsOf(Of Arc)().Where(Function(a) a.Name = "AirVentHole").ToArray()
+                Assert.Equal(12, holes.Length)
+                For Each hole As Arc In holes
+                    Assert.Equal(1.5, hole.Radius, 9)
+                    Dim r As Double = Ring(hole.CenterPoint.X, hole.CenterPoint.Y)
+                    Dim a As Double = Math.Atan2(hole.CenterPoint.Y, hole.CenterPoint.X) * 180 / Math.PI
+                    ' The second ring is turned by half a pitch.
+                    Dim offset As Double = If(Math.Abs(r - 400) < 0.000001, 10, 40)
+                    Assert.True(Math.Abs(r - 400) < 0.000001 Or Math.Abs(r - 420) < 0.000001, r.ToString)
+                    Assert.Equal(0.0, Math.IEEERemainder(a - offset, 60), 6)
+                Next
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                Assert.True(g.HasUserAttribute("TheAirVentHoleCurveGroup_ID", NXObject.AttributeType.String, -1))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VentLinesAreRadialLongAndShortLinesInOneGroup()
+        WithProgramStarted(
+            Sub(p)
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBoxLineNum.Text = "6" : f.TextBoxShortLineNum.Text = "1"
+                f.TextBoxZeroAngleLine.Text = "0"
+                f.TextBox_In_Long.Text = "240" : f.TextBox_Out_Long.Text = "360"
+                f.TextBox_In_Short.Text = "260" : f.TextBox_Out_Short.Text = "300"
+                f.Rdb_NoHole.Checked = True
+                Assert.Empty(RunAnswering(Sub() f.BtnNewVentLine.PerformClick()))
+                Dim lines As Line() = p.ObjectsOf(Of Line)().ToArray()
+                Assert.Equal(12, lines.Length)
+                For Each l As Line In lines
+                    Dim r0 As Double = Ring(l.StartPoint.X, l.StartPoint.Y), r1 As Double = Ring(l.EndPoint.X, l.EndPoint.Y)
+                    Dim a As Double = Math.Atan2(l.StartPoint.Y, l.StartPoint.X) * 180 / Math.PI
+                    Assert.Equal(a, Math.Atan2(l.EndPoint.Y, l.EndPoint.X) * 180 / Math.PI, 6)
+                    ' Long lines every 60°, a short one half way between.
+                    If Math.Abs(r0 - 240) < 0.000001 Then
+                        Assert.Equal(360.0, r1, 6)
+                        Assert.Equal(0.0, Math.IEEERemainder(a, 60), 6)
+                    Else
+                        Assert.Equal(260.0, r0, 6)
+                        Assert.Equal(300.0, r1, 6)
+                        Assert.Equal(0.0, Math.IEEERemainder(a - 30, 60), 6)
+                    End If
+                Next
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                Assert.Equal("11", g.GetUserAttribute("TheManuVentLineTitle_AllIndex", NXObject.AttributeType.String, -1).StringValue)
+                Assert.Equal("240", g.GetUserAttribute("TextBox_In_Long", NXObject.AttributeType.String, -1).StringValue)
+                f.Close()
+            End Sub)
+    End Sub
+
+End Class
