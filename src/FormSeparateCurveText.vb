@@ -81,8 +81,10 @@ Public Class FormSeparateCurveText
         TheDeleteObj = Nothing
         ' Nearest palette colour to TextColorRgb, used when keep-colour is unchecked.
         ufSess.Disp.AskClosestColor(0, TextColorRgb, 1, TheTextColor)
+        Call ReadInterFaceDate()
     End Sub
     Private Sub FormSeparateCurveText_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Call SaveInterFaceDate()
         TheMainForm.Enabled = True
         TheMainForm.Visible = True
         TheMainForm.BringToFront()

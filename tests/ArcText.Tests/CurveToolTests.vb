@@ -174,4 +174,69 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    ''' <summary>Three square "characters" 3 wide, 5 apart, along X, centred on the X axis.</summary>
+    Private Shared Function SquareCharacters() As Line()
+        Dim res As New List(Of Line)
+        For k As Integer = 0 To 2
+            Dim x0 As Double = 5 * k
+            res.Add(NewLine(x0, -1.5, x0 + 3, -1.5)) : res.Add(NewLine(x0 + 3, -1.5, x0 + 3, 1.5))
+            res.Add(NewLine(x0 + 3, 1.5, x0, 1.5)) : res.Add(NewLine(x0, 1.5, x0, -1.5))
+        Next
+        Return res.ToArray()
+    End Function
+
+    ''' <summary>Centres of the characters (each 4 lines, in order) of the lines.</summary>
+    Private Shared Function CharacterCentres(ByVal lines As IEnumerable(Of Line)) As List(Of Double())
+        Dim res As New List(Of Double())
+        Dim all As Line() = lines.ToArray()
+        For k As Integer = 0 To all.Length \ 4 - 1
+            Dim c As Double() = {0, 0, 0}
+            For j As Integer = 0 To 3
+                c(0) += all(4 * k + j).StartPoint.X / 4 : c(1) += all(4 * k + j).StartPoint.Y / 4 : c(2) += all(4 * k + j).StartPoint.Z / 4
+            Next
+            res.Add(c)
+        Next
+        Return res
+    End Function
+
+    <Fact>
+    Public Sub LineTextIsReLaidCharacterByCharacterOnItsArc()
+        WithProgramStarted(
+            Sub(p)
+                Dim chars As Line() = SquareCharacters()
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                gate.TheMainForm.TextBoxPhase.Text = "0"
+                Dim f As FormSeparateCurveText = ShowForm(New FormSeparateCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Invoke(f, "LabelSelectLineText_Click")
+                ' The reference point, the middle of the line, goes to the angle.
+                StandInDialogs.QueuePoint(6.5, 0, 0)
+                Invoke(f, "LabelSelectPoint_Click")
+                f.TextBoxRadius.Text = "100" : f.TextBoxAngle.Text = "90" : f.TextBoxStepLen.Text = "0.5"
+                f.TextBoxLineWidth.Text = "0" : f.CheckBoxUseNormalAngle.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnResetLineText.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_L"))
+                Dim laid As Line() = g.Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().ToArray()
+                Assert.Equal(12, laid.Length)
+                ' The middle character stands at 90°, its neighbours 5/100 rad either side; each keeps its size.
+                Dim angles As New List(Of Double)
+                For Each c As Double() In CharacterCentres(laid)
+                    Assert.Equal(100.0, Ring(c(0), c(1)), 6)
+                    angles.Add(Math.Atan2(c(1), c(0)))
+                Next
+                angles.Sort()
+                Assert.Equal(Math.PI / 2, angles(1), 6)
+                Assert.Equal(0.05, angles(1) - angles(0), 6)
+                Assert.Equal(0.05, angles(2) - angles(1), 6)
+                Assert.All(laid, Sub(l) Assert.Equal(3.0, Dist(l.StartPoint, l.EndPoint), 6))
+                ' The originals stay where they were.
+                Assert.Equal(-1.5, chars(0).StartPoint.Y, 9)
+                f.Close()
+            End Sub)
+    End Sub
+
+    Private Shared Function Dist(ByVal a As Point3d, ByVal b As Point3d) As Double
+        Return Math.Sqrt((a.X - b.X) ^ 2 + (a.Y - b.Y) ^ 2 + (a.Z - b.Z) ^ 2)
+    End Function
+
 End Class
