@@ -239,4 +239,48 @@ Public Class CurveToolTests
         Return Math.Sqrt((a.X - b.X) ^ 2 + (a.Y - b.Y) ^ 2 + (a.Z - b.Z) ^ 2)
     End Function
 
+    <Fact>
+    Public Sub ArcTextIsReLaidOnANewRadiusKeepingItsArcLengths()
+        WithProgramStarted(
+            Sub(p)
+                ' Three square characters 3 wide at radius 100, at 80°, 90° and 100°.
+                Dim chars As New List(Of Line)
+                For Each deg As Double In {80.0, 90.0, 100.0}
+                    Dim a As Double = deg * Math.PI / 180
+                    Dim c As Double() = {100 * Math.Cos(a), 100 * Math.Sin(a)}
+                    Dim t As Double() = {-Math.Sin(a), Math.Cos(a)}, r As Double() = {Math.Cos(a), Math.Sin(a)}
+                    Dim corner = Function(i As Double, j As Double) New Double() {c(0) + 1.5 * i * t(0) + 1.5 * j * r(0), c(1) + 1.5 * i * t(1) + 1.5 * j * r(1)}
+                    Dim q = {corner(-1, -1), corner(1, -1), corner(1, 1), corner(-1, 1)}
+                    For k As Integer = 0 To 3
+                        chars.Add(NewLine(q(k)(0), q(k)(1), q((k + 1) Mod 4)(0), q((k + 1) Mod 4)(1)))
+                    Next
+                Next
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                Dim f As FormSeparateArcCurveText = ShowForm(New FormSeparateArcCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
+                Invoke(f, "LabelSelectArcText_Click")
+                f.Rdb_SpecifyRad.Checked = True : f.TextBoxRadius.Text = "100"
+                f.RdbSpecifyNewRad.Checked = True : f.TextBoxNewRad.Text = "120"
+                f.Rdb_LocateMid.Checked = True
+                f.TextBoxStepLen.Text = "0.5" : f.TextBoxLineWidth.Text = "0" : f.TextBoxZC_Delat.Text = "0"
+                f.CheckBoxUseNormalAngle.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnResetArcText.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_A"))
+                Dim laid As Line() = g.Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().ToArray()
+                Assert.Equal(12, laid.Length)
+                Dim angles As New List(Of Double)
+                For Each c As Double() In CharacterCentres(laid)
+                    Assert.Equal(120.0, Ring(c(0), c(1)), 6)
+                    angles.Add(Math.Atan2(c(1), c(0)) * 180 / Math.PI)
+                Next
+                angles.Sort()
+                ' The middle stays; the others keep their 10° of arc at radius 100 as arc length at 120.
+                Assert.Equal(90.0, angles(1), 6)
+                Assert.Equal(10.0 * 100 / 120, angles(1) - angles(0), 6)
+                Assert.Equal(10.0 * 100 / 120, angles(2) - angles(1), 6)
+                Assert.All(laid, Sub(l) Assert.Equal(3.0, Dist(l.StartPoint, l.EndPoint), 6))
+                f.Close()
+            End Sub)
+    End Sub
+
 End Class
