@@ -840,6 +840,9 @@ Module Module_TransScaleCurve
         End If
         InSideRefCurveLen = BaseRadius
         Call ufSess.Obj.SetBlankStatus(InSideRefCurveTag, NXOpen.UF.UFConstants.UF_OBJ_BLANKED)
+        ' The walks along the reference curves start where both begin, at the base radius.
+        Call AskCurvePt(OutSideRefCurveTag, 0.0#, TheOutStartPtOnRefCurv)
+        Call AskCurvePt(InSideRefCurveTag, 0.0#, TheInStartPtOnRefCurv)
     End Sub
 
     ''' <summary>
@@ -903,6 +906,7 @@ Module Module_TransScaleCurve
         ' exit.
         If TheInPtNum >= 1 Then
             Call CreateOrEditSpline(TheInPtNum + 1, OutSideRefCurveTag, TheProjPt)
+            Call AskCurvePt(OutSideRefCurveTag, 0.0#, TheOutStartPtOnRefCurv)
             Call ufSess.Curve.AskArcLength(OutSideRefCurveTag, 0.0#, 1.0#, NXOpen.UF.ModlUnits.ModlUnitsPart, OutSideRefCurveLen)
             Call ufSess.Obj.SetBlankStatus(OutSideRefCurveTag, NXOpen.UF.UFConstants.UF_OBJ_BLANKED)
         End If
@@ -925,6 +929,7 @@ Module Module_TransScaleCurve
         Next TheRadIndex
         If TheOutPtNum >= 1 Then
             Call CreateOrEditSpline(TheOutPtNum + 1, InSideRefCurveTag, TheProjPt)
+            Call AskCurvePt(InSideRefCurveTag, 0.0#, TheInStartPtOnRefCurv)
             Call ufSess.Curve.AskArcLength(InSideRefCurveTag, 0.0#, 1.0#, NXOpen.UF.ModlUnits.ModlUnitsPart, InSideRefCurveLen)
             Call ufSess.Obj.SetBlankStatus(InSideRefCurveTag, NXOpen.UF.UFConstants.UF_OBJ_BLANKED)
         End If

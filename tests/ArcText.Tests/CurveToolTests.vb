@@ -283,4 +283,40 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CurvesFittedToTheFaceKeepTheirRadialDistancesAlongIt()
+        WithProgramStarted(
+            Sub(p)
+                ' A cone about the Z axis falling at 45°: radius 50 at Z 0, 150 at Z -100.
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                ' Two radial strokes at 90°, one outside the base radius 100 and one inside it.
+                Dim outward As Line = NewLine(0, 100, 0, 110), inward As Line = NewLine(0, 95, 0, 90)
+                Dim f As FormTransScaleCurve = ShowForm(New FormTransScaleCurve)
+                f.RdbFace.Checked = True
+                StandInDialogs.QueueSelection(Selection.Response.Ok, outward, inward)
+                f.BtnSelectCurve.PerformClick()
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                f.BtnSelectFace.PerformClick()
+                f.TextBoxBaseRadius.Text = "100" : f.TextBoxIniRadius.Text = "100" : f.TextBoxScaleFac.Text = "1" : f.TextBoxRotAngle.Text = "0"
+                f.CheckBox2D.Checked = False
+                Assert.Equal({"贴合完毕：2/2"}, RunAnswering(Sub() f.BtnOk.PerformClick()))
+                Dim fitted As Spline() = p.ObjectsOf(Of Spline)().Where(Function(s) s.Name = "ScaleCurve").ToArray()
+                Assert.Equal(2, fitted.Length)
+                ' Ends on the cone (Z = 50 - radius), as far from the base circle along the face as they were flat.
+                Dim ends As New List(Of Double)
+                For Each s As Spline In fitted
+                    For Each t As Double In {0.0, 1.0}
+                        Dim pt(2) As Double
+                        Comput.AskCurvePt(s.Tag, t, pt)
+                        Dim r As Double = Ring(pt(0), pt(1))
+                        Assert.Equal(50 - r, pt(2), 3)
+                        Assert.Equal(0.0, pt(0), 6)
+                        ends.Add(Math.Round((r - 100) * Math.Sqrt(2), 3))
+                    Next
+                Next
+                Assert.Equal({-10.0, -5.0, 0.0, 10.0}, ends.OrderBy(Function(d) d))
+                f.Close()
+            End Sub)
+    End Sub
+
 End Class
