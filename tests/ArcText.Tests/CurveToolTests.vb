@@ -319,4 +319,29 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CurveGapCheckFindsTheOpenEndsOfAChain()
+        WithProgramStarted(
+            Sub(p)
+                ' The check behind the licence check of FormCheckCurveLoop: a 10 × 10 square open by 0.5 at one
+                ' corner, and a closed triangle.
+                Dim curves As New List(Of Line) From {NewLine(0, 0, 10, 0), NewLine(10, 0, 10, 10), NewLine(10, 10, 0, 10), NewLine(0, 10, 0, 0.5),
+                                                    NewLine(20, 0, 30, 0), NewLine(30, 0, 25, 5), NewLine(25, 5, 20, 0)}
+                Dim tags As Tag() = curves.Select(Function(c) c.Tag).ToArray()
+                Dim ends(,) As Double = Nothing, last As Integer
+                UG_Curve.CheckCurveLoop(tags, tags.Length - 1, 0.9 * 0.01, ends, last)
+                Assert.Equal(1, last)
+                Dim found As New List(Of String)
+                For i As Integer = 0 To last
+                    found.Add(Math.Round(ends(i, 0), 6).ToString() & "," & Math.Round(ends(i, 1), 6).ToString())
+                Next
+                found.Sort()
+                Assert.Equal({"0,0", "0,0.5"}, found)
+                ' Closed, the chains leave no free end.
+                gate.ufSess.Curve.EditLineData(curves(3).Tag, New UFCurve.Line With {.start_point = {0, 10, 0}, .end_point = {0, 0, 0}})
+                UG_Curve.CheckCurveLoop(curves.Select(Function(c) c.Tag).ToArray(), tags.Length - 1, 0.009, ends, last)
+                Assert.Equal(-1, last)
+            End Sub)
+    End Sub
+
 End Class
