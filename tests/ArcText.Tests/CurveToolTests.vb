@@ -109,10 +109,26 @@ Public Class CurveToolTests
         Return Math.Sqrt(x * x + y * y)
     End Function
 
+    ''' <summary>A text group as drawing arc text leaves it: its radius, angle, width and height about the centre (0, 0, 0).</summary>
+    Private Shared Sub NewTextGroup(ByVal radius As Double, ByVal angle As Double, ByVal width As Double, ByVal height As Double)
+        Dim pt As Tag, g As Tag
+        gate.ufSess.Curve.CreatePoint({radius, 0, 0}, pt)
+        gate.ufSess.Group.CreateGroup({pt}, 1, g)
+        Dim grp As NXObject = Utilities.NXObjectManager.Get(g)
+        Dim values As New Dictionary(Of String, Double) From {{"TheTextTotalRadius", radius}, {"TheTextTotalAngle", angle}, {"TheTotalTextCenLen", width}, {"TotalPartHeight", height},
+            {"OriAcsX", 0}, {"OriAcsY", 0}, {"OriAcsZ", 0}, {"xVect_X", 1}, {"xVect_Y", 0}, {"xVect_Z", 0}, {"yVect_X", 0}, {"yVect_Y", 1}, {"yVect_Z", 0},
+            {"RotCenPt_X", 0}, {"RotCenPt_Y", 0}, {"RotCenPt_Z", 0}}
+        For Each kv In values
+            grp.SetUserAttribute(New NXObject.AttributeInformation With {.Title = kv.Key, .Type = NXObject.AttributeType.String, .StringValue = kv.Value.ToString()}, Update.Option.Now)
+        Next
+    End Sub
+
     <Fact>
     Public Sub VentHolesLieOnTheirRingsInOneGroup()
         WithProgramStarted(
             Sub(p)
+                ' Text 20 wide on ring 400 at 10°: the hole there is left out.
+                NewTextGroup(400, 10, 20, 10)
                 Dim f As FormVentLine = ShowForm(New FormVentLine)
                 f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
                 f.TextBox_00.Text = "400" : f.CheckBox_Hole_00.Checked = True
@@ -120,10 +136,11 @@ Public Class CurveToolTests
                 f.TextBoxHoleNum.Text = "6" : f.TextBoxHoleDia.Text = "3"
                 f.TextBoxZeroAngleDefine.Text = "10"
                 f.RdbSweptLine.Checked = True
-                f.CheckBoxDrawAll.Checked = True
+                f.TextBox_OffsetDist.Text = "2" : f.CheckBoxDrawAll.Checked = False
                 Assert.Empty(RunAnswering(Sub() f.BtnNewHole.PerformClick()))
                 Dim holes As Arc() = p.ObjectsOf(Of Arc)().Where(Function(a) a.Name = "AirVentHole").ToArray()
-                Assert.Equal(12, holes.Length)
+                Assert.Equal(11, holes.Length)
+                Assert.DoesNotContain(holes, Function(h) Math.Abs(h.CenterPoint.Y - 400 * Math.Sin(Math.PI / 18)) < 0.001)
                 For Each hole As Arc In holes
                     Assert.Equal(1.5, hole.Radius, 9)
                     Dim r As Double = Ring(hole.CenterPoint.X, hole.CenterPoint.Y)
@@ -143,8 +160,11 @@ Public Class CurveToolTests
     Public Sub VentLinesAreRadialLongAndShortLinesInOneGroup()
         WithProgramStarted(
             Sub(p)
+                ' Text 20 wide and 10 high on ring 300 at 0°: the long line there is cut around it.
+                NewTextGroup(300, 0, 20, 10)
                 Dim f As FormVentLine = ShowForm(New FormVentLine)
                 f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBox_OffsetDist.Text = "2" : f.CheckBoxNormalAngle.Checked = False
                 f.TextBoxLineNum.Text = "6" : f.TextBoxShortLineNum.Text = "1"
                 f.TextBoxZeroAngleLine.Text = "0"
                 f.TextBox_In_Long.Text = "240" : f.TextBox_Out_Long.Text = "360"
@@ -152,13 +172,15 @@ Public Class CurveToolTests
                 f.Rdb_NoHole.Checked = True
                 Assert.Empty(RunAnswering(Sub() f.BtnNewVentLine.PerformClick()))
                 Dim lines As Line() = p.ObjectsOf(Of Line)().ToArray()
-                Assert.Equal(12, lines.Length)
+                Assert.Equal(13, lines.Length)
                 For Each l As Line In lines
                     Dim r0 As Double = Ring(l.StartPoint.X, l.StartPoint.Y), r1 As Double = Ring(l.EndPoint.X, l.EndPoint.Y)
                     Dim a As Double = Math.Atan2(l.StartPoint.Y, l.StartPoint.X) * 180 / Math.PI
                     Assert.Equal(a, Math.Atan2(l.EndPoint.Y, l.EndPoint.X) * 180 / Math.PI, 6)
-                    ' Long lines every 60°, a short one half way between.
-                    If Math.Abs(r0 - 240) < 0.000001 Then
+                    ' Long lines every 60°, a short one half way between; the one at 0° stops 2 short of the text band 295 to 305.
+                    If Math.Abs(a) < 0.000001 Then
+                        Assert.True(Math.Abs(r0 - 240) + Math.Abs(r1 - 293) < 0.000001 Or Math.Abs(r0 - 307) + Math.Abs(r1 - 360) < 0.000001, r0 & " " & r1)
+                    ElseIf Math.Abs(r0 - 240) < 0.000001 Then
                         Assert.Equal(360.0, r1, 6)
                         Assert.Equal(0.0, Math.IEEERemainder(a, 60), 6)
                     Else
@@ -168,7 +190,7 @@ Public Class CurveToolTests
                     End If
                 Next
                 Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
-                Assert.Equal("11", g.GetUserAttribute("TheManuVentLineTitle_AllIndex", NXObject.AttributeType.String, -1).StringValue)
+                Assert.Equal("12", g.GetUserAttribute("TheManuVentLineTitle_AllIndex", NXObject.AttributeType.String, -1).StringValue)
                 Assert.Equal("240", g.GetUserAttribute("TextBox_In_Long", NXObject.AttributeType.String, -1).StringValue)
                 f.Close()
             End Sub)
