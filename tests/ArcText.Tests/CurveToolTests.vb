@@ -1,0 +1,369 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports NXOpen
+Imports NXOpen.UF
+
+' The curve tools, vent features and solid text (JOBS §7, §8), through their dialogs' own handlers.
+Public Class CurveToolTests
+
+    ''' <summary>Starts the program on a new part as the host does; the forms are closed afterwards.</summary>
+    Private Shared Sub WithProgramStarted(ByVal work As Action(Of Part))
+        Dim p As Part = OpenPartAsTheHostDoes("curve_tool.prt")
+        ' The dialogs write their settings where the program reads them: they are put back afterwards.
+        Dim iniDir As String = Path.Combine(Environment.GetEnvironmentVariable("UGII_BASE_DIR"), "GALROTEC_Soft", "ArcText", "iniFile")
+        Dim kept As Dictionary(Of String, Byte()) = Directory.GetFiles(iniDir).ToDictionary(Function(f) f, Function(f) File.ReadAllBytes(f))
+        StandInDialogs.Clear()
+        RunAnswering(Sub() gate.Main())
+        Try
+            work(p)
+        Finally
+            StandInDialogs.Clear()
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                f.Dispose()
+            Next
+            For Each f As String In Directory.GetFiles(iniDir).Except(kept.Keys)
+                File.Delete(f)
+            Next
+            For Each kv In kept
+                File.WriteAllBytes(kv.Key, kv.Value)
+            Next
+        End Try
+    End Sub
+
+    Private Shared Function NewLine(ByVal x0 As Double, ByVal y0 As Double, ByVal x1 As Double, ByVal y1 As Double) As Line
+        Dim l As New UFCurve.Line With {.start_point = {x0, y0, 0}, .end_point = {x1, y1, 0}}
+        Dim t As Tag
+        gate.ufSess.Curve.CreateLine(l, t)
+        Return CType(Utilities.NXObjectManager.Get(t), Line)
+    End Function
+
+    Private Shared Function NewArc(ByVal cx As Double, ByVal cy As Double, ByVal r As Double, ByVal a0 As Double, ByVal a1 As Double) As Arc
+        Dim a As New UFCurve.Arc With {.arc_center = {cx, cy, 0}, .radius = r, .start_angle = a0, .end_angle = a1, .matrix_tag = Tag.Null}
+        Dim t As Tag
+        gate.ufSess.Curve.CreateArc(a, t)
+        Return CType(Utilities.NXObjectManager.Get(t), Arc)
+    End Function
+
+    Private Shared Sub Invoke(ByVal f As Object, ByVal handler As String)
+        f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub ThreePointCentreIsTheCentreOfTheCircleThroughThePoints()
+        WithProgramStarted(
+            Sub(p)
+                Dim f As FormPt3_To_Cen = ShowForm(New FormPt3_To_Cen)
+                ' Three points of the circle of radius 5 about (3, 4, 2).
+                StandInDialogs.QueuePoint(8, 4, 2)
+                StandInDialogs.QueuePoint(3, 9, 2)
+                StandInDialogs.QueuePoint(-2, 4, 2)
+                Assert.Empty(RunAnswering(Sub() f.BtbPickupPoint.PerformClick()))
+                Assert.Equal(3.0, Val(f.TextBox_CenX.Text), 9)
+                Assert.Equal(4.0, Val(f.TextBox_CenY.Text), 9)
+                Assert.Equal(2.0, Val(f.TextBox_CenZ.Text), 9)
+                f.BtnCreatePoint.PerformClick()
+                Dim centre As Point = p.ObjectsOf(Of Point)().Last()
+                Assert.Equal(3.0, centre.Coordinates.X, 9)
+                Assert.Equal(4.0, centre.Coordinates.Y, 9)
+                ' Three points on one line make no circle.
+                StandInDialogs.QueuePoint(0, 0, 0)
+                StandInDialogs.QueuePoint(1, 0, 0)
+                StandInDialogs.QueuePoint(2, 0, 0)
+                Assert.Single(RunAnswering(Sub() f.BtbPickupPoint.PerformClick()))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CurveLengthIsTheLengthBetweenThePickedPoints()
+        WithProgramStarted(
+            Sub(p)
+                Dim arc As Arc = NewArc(0, 0, 10, 0, Math.PI)
+                Dim f As New FormCurveLength
+                f.Show(gate.TheMainForm)
+                StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, arc)
+                Invoke(f, "LabelSelectCurve_Click")
+                Assert.Equal(10 * Math.PI, Val(f.TextBoxCurveLength.Text), 6)
+                ' From the quarter point to the end: a quarter of the circle's length.
+                StandInDialogs.QueuePoint(0, 10, 0)
+                Invoke(f, "Label_PickSpt_Click")
+                Assert.Equal(5 * Math.PI, Val(f.TextBoxCurveLength.Text), 6)
+                Assert.Equal(Val(f.TextBoxCurveLength.Text), Val(Clipboard.GetText()), 9)
+                f.Close()
+                Assert.True(gate.TheMainForm.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TireDiameterOfASizeAndItsWrongInput()
+        Dim f As TireDiaComputForm = ShowForm(New TireDiaComputForm)
+        f.TextBoxParam1.Text = "225" : f.TextBoxParam2.Text = "50" : f.TextBoxParam3.Text = "17"
+        f.BtnComput.PerformClick()
+        Assert.Equal(656.8, Val(f.TextBoxDia.Text), 9)
+        f.TextBoxParam2.Text = ""
+        Assert.Equal({"第二个数据(轮胎断面高度与宽度的比率)不正确！"}, RunAnswering(Sub() f.BtnComput.PerformClick()))
+        f.Close()
+    End Sub
+
+    Private Shared Function Ring(ByVal x As Double, ByVal y As Double) As Double
+        Return Math.Sqrt(x * x + y * y)
+    End Function
+
+    ''' <summary>A text group as drawing arc text leaves it: its radius, angle, width and height about the centre (0, 0, 0).</summary>
+    Private Shared Sub NewTextGroup(ByVal radius As Double, ByVal angle As Double, ByVal width As Double, ByVal height As Double)
+        Dim pt As Tag, g As Tag
+        gate.ufSess.Curve.CreatePoint({radius, 0, 0}, pt)
+        gate.ufSess.Group.CreateGroup({pt}, 1, g)
+        Dim grp As NXObject = Utilities.NXObjectManager.Get(g)
+        Dim values As New Dictionary(Of String, Double) From {{"TheTextTotalRadius", radius}, {"TheTextTotalAngle", angle}, {"TheTotalTextCenLen", width}, {"TotalPartHeight", height},
+            {"OriAcsX", 0}, {"OriAcsY", 0}, {"OriAcsZ", 0}, {"xVect_X", 1}, {"xVect_Y", 0}, {"xVect_Z", 0}, {"yVect_X", 0}, {"yVect_Y", 1}, {"yVect_Z", 0},
+            {"RotCenPt_X", 0}, {"RotCenPt_Y", 0}, {"RotCenPt_Z", 0}}
+        For Each kv In values
+            grp.SetUserAttribute(New NXObject.AttributeInformation With {.Title = kv.Key, .Type = NXObject.AttributeType.String, .StringValue = kv.Value.ToString()}, Update.Option.Now)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub VentHolesLieOnTheirRingsInOneGroup()
+        WithProgramStarted(
+            Sub(p)
+                ' Text 20 wide on ring 400 at 10°: the hole there is left out.
+                NewTextGroup(400, 10, 20, 10)
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBox_00.Text = "400" : f.CheckBox_Hole_00.Checked = True
+                f.TextBox_01.Text = "420" : f.CheckBox_Hole_01.Checked = True
+                f.TextBoxHoleNum.Text = "6" : f.TextBoxHoleDia.Text = "3"
+                f.TextBoxZeroAngleDefine.Text = "10"
+                f.RdbSweptLine.Checked = True
+                f.TextBox_OffsetDist.Text = "2" : f.CheckBoxDrawAll.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnNewHole.PerformClick()))
+                Dim holes As Arc() = p.ObjectsOf(Of Arc)().Where(Function(a) a.Name = "AirVentHole").ToArray()
+                Assert.Equal(11, holes.Length)
+                Assert.DoesNotContain(holes, Function(h) Math.Abs(h.CenterPoint.Y - 400 * Math.Sin(Math.PI / 18)) < 0.001)
+                For Each hole As Arc In holes
+                    Assert.Equal(1.5, hole.Radius, 9)
+                    Dim r As Double = Ring(hole.CenterPoint.X, hole.CenterPoint.Y)
+                    Dim a As Double = Math.Atan2(hole.CenterPoint.Y, hole.CenterPoint.X) * 180 / Math.PI
+                    ' The second ring is turned by half a pitch.
+                    Dim offset As Double = If(Math.Abs(r - 400) < 0.000001, 10, 40)
+                    Assert.True(Math.Abs(r - 400) < 0.000001 Or Math.Abs(r - 420) < 0.000001, r.ToString)
+                    Assert.Equal(0.0, Math.IEEERemainder(a - offset, 60), 6)
+                Next
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                Assert.True(g.HasUserAttribute("TheAirVentHoleCurveGroup_ID", NXObject.AttributeType.String, -1))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VentLinesAreRadialLongAndShortLinesInOneGroup()
+        WithProgramStarted(
+            Sub(p)
+                ' Text 20 wide and 10 high on ring 300 at 0°: the long line there is cut around it.
+                NewTextGroup(300, 0, 20, 10)
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBox_OffsetDist.Text = "2" : f.CheckBoxNormalAngle.Checked = False
+                f.TextBoxLineNum.Text = "6" : f.TextBoxShortLineNum.Text = "1"
+                f.TextBoxZeroAngleLine.Text = "0"
+                f.TextBox_In_Long.Text = "240" : f.TextBox_Out_Long.Text = "360"
+                f.TextBox_In_Short.Text = "260" : f.TextBox_Out_Short.Text = "300"
+                f.Rdb_NoHole.Checked = True
+                Assert.Empty(RunAnswering(Sub() f.BtnNewVentLine.PerformClick()))
+                Dim lines As Line() = p.ObjectsOf(Of Line)().ToArray()
+                Assert.Equal(13, lines.Length)
+                For Each l As Line In lines
+                    Dim r0 As Double = Ring(l.StartPoint.X, l.StartPoint.Y), r1 As Double = Ring(l.EndPoint.X, l.EndPoint.Y)
+                    Dim a As Double = Math.Atan2(l.StartPoint.Y, l.StartPoint.X) * 180 / Math.PI
+                    Assert.Equal(a, Math.Atan2(l.EndPoint.Y, l.EndPoint.X) * 180 / Math.PI, 6)
+                    ' Long lines every 60°, a short one half way between; the one at 0° stops 2 short of the text band 295 to 305.
+                    If Math.Abs(a) < 0.000001 Then
+                        Assert.True(Math.Abs(r0 - 240) + Math.Abs(r1 - 293) < 0.000001 Or Math.Abs(r0 - 307) + Math.Abs(r1 - 360) < 0.000001, r0 & " " & r1)
+                    ElseIf Math.Abs(r0 - 240) < 0.000001 Then
+                        Assert.Equal(360.0, r1, 6)
+                        Assert.Equal(0.0, Math.IEEERemainder(a, 60), 6)
+                    Else
+                        Assert.Equal(260.0, r0, 6)
+                        Assert.Equal(300.0, r1, 6)
+                        Assert.Equal(0.0, Math.IEEERemainder(a - 30, 60), 6)
+                    End If
+                Next
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                Assert.Equal("12", g.GetUserAttribute("TheManuVentLineTitle_AllIndex", NXObject.AttributeType.String, -1).StringValue)
+                Assert.Equal("240", g.GetUserAttribute("TextBox_In_Long", NXObject.AttributeType.String, -1).StringValue)
+                f.Close()
+            End Sub)
+    End Sub
+
+    ''' <summary>Three square "characters" 3 wide, 5 apart, along X, centred on the X axis.</summary>
+    Private Shared Function SquareCharacters() As Line()
+        Dim res As New List(Of Line)
+        For k As Integer = 0 To 2
+            Dim x0 As Double = 5 * k
+            res.Add(NewLine(x0, -1.5, x0 + 3, -1.5)) : res.Add(NewLine(x0 + 3, -1.5, x0 + 3, 1.5))
+            res.Add(NewLine(x0 + 3, 1.5, x0, 1.5)) : res.Add(NewLine(x0, 1.5, x0, -1.5))
+        Next
+        Return res.ToArray()
+    End Function
+
+    ''' <summary>Centres of the characters (each 4 lines, in order) of the lines.</summary>
+    Private Shared Function CharacterCentres(ByVal lines As IEnumerable(Of Line)) As List(Of Double())
+        Dim res As New List(Of Double())
+        Dim all As Line() = lines.ToArray()
+        For k As Integer = 0 To all.Length \ 4 - 1
+            Dim c As Double() = {0, 0, 0}
+            For j As Integer = 0 To 3
+                c(0) += all(4 * k + j).StartPoint.X / 4 : c(1) += all(4 * k + j).StartPoint.Y / 4 : c(2) += all(4 * k + j).StartPoint.Z / 4
+            Next
+            res.Add(c)
+        Next
+        Return res
+    End Function
+
+    <Fact>
+    Public Sub LineTextIsReLaidCharacterByCharacterOnItsArc()
+        WithProgramStarted(
+            Sub(p)
+                Dim chars As Line() = SquareCharacters()
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                gate.TheMainForm.TextBoxPhase.Text = "0"
+                Dim f As FormSeparateCurveText = ShowForm(New FormSeparateCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Invoke(f, "LabelSelectLineText_Click")
+                ' The reference point, the middle of the line, goes to the angle.
+                StandInDialogs.QueuePoint(6.5, 0, 0)
+                Invoke(f, "LabelSelectPoint_Click")
+                f.TextBoxRadius.Text = "100" : f.TextBoxAngle.Text = "90" : f.TextBoxStepLen.Text = "0.5"
+                f.TextBoxLineWidth.Text = "0" : f.CheckBoxUseNormalAngle.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnResetLineText.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_L"))
+                Dim laid As Line() = g.Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().ToArray()
+                Assert.Equal(12, laid.Length)
+                ' The middle character stands at 90°, its neighbours 5/100 rad either side; each keeps its size.
+                Dim angles As New List(Of Double)
+                For Each c As Double() In CharacterCentres(laid)
+                    Assert.Equal(100.0, Ring(c(0), c(1)), 6)
+                    angles.Add(Math.Atan2(c(1), c(0)))
+                Next
+                angles.Sort()
+                Assert.Equal(Math.PI / 2, angles(1), 6)
+                Assert.Equal(0.05, angles(1) - angles(0), 6)
+                Assert.Equal(0.05, angles(2) - angles(1), 6)
+                Assert.All(laid, Sub(l) Assert.Equal(3.0, Dist(l.StartPoint, l.EndPoint), 6))
+                ' The originals stay where they were.
+                Assert.Equal(-1.5, chars(0).StartPoint.Y, 9)
+                f.Close()
+            End Sub)
+    End Sub
+
+    Private Shared Function Dist(ByVal a As Point3d, ByVal b As Point3d) As Double
+        Return Math.Sqrt((a.X - b.X) ^ 2 + (a.Y - b.Y) ^ 2 + (a.Z - b.Z) ^ 2)
+    End Function
+
+    <Fact>
+    Public Sub ArcTextIsReLaidOnANewRadiusKeepingItsArcLengths()
+        WithProgramStarted(
+            Sub(p)
+                ' Three square characters 3 wide at radius 100, at 80°, 90° and 100°.
+                Dim chars As New List(Of Line)
+                For Each deg As Double In {80.0, 90.0, 100.0}
+                    Dim a As Double = deg * Math.PI / 180
+                    Dim c As Double() = {100 * Math.Cos(a), 100 * Math.Sin(a)}
+                    Dim t As Double() = {-Math.Sin(a), Math.Cos(a)}, r As Double() = {Math.Cos(a), Math.Sin(a)}
+                    Dim corner = Function(i As Double, j As Double) New Double() {c(0) + 1.5 * i * t(0) + 1.5 * j * r(0), c(1) + 1.5 * i * t(1) + 1.5 * j * r(1)}
+                    Dim q = {corner(-1, -1), corner(1, -1), corner(1, 1), corner(-1, 1)}
+                    For k As Integer = 0 To 3
+                        chars.Add(NewLine(q(k)(0), q(k)(1), q((k + 1) Mod 4)(0), q((k + 1) Mod 4)(1)))
+                    Next
+                Next
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                Dim f As FormSeparateArcCurveText = ShowForm(New FormSeparateArcCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
+                Invoke(f, "LabelSelectArcText_Click")
+                f.Rdb_SpecifyRad.Checked = True : f.TextBoxRadius.Text = "100"
+                f.RdbSpecifyNewRad.Checked = True : f.TextBoxNewRad.Text = "120"
+                f.Rdb_LocateMid.Checked = True
+                f.TextBoxStepLen.Text = "0.5" : f.TextBoxLineWidth.Text = "0" : f.TextBoxZC_Delat.Text = "0"
+                f.CheckBoxUseNormalAngle.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnResetArcText.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_A"))
+                Dim laid As Line() = g.Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().ToArray()
+                Assert.Equal(12, laid.Length)
+                Dim angles As New List(Of Double)
+                For Each c As Double() In CharacterCentres(laid)
+                    Assert.Equal(120.0, Ring(c(0), c(1)), 6)
+                    angles.Add(Math.Atan2(c(1), c(0)) * 180 / Math.PI)
+                Next
+                angles.Sort()
+                ' The middle stays; the others keep their 10° of arc at radius 100 as arc length at 120.
+                Assert.Equal(90.0, angles(1), 6)
+                Assert.Equal(10.0 * 100 / 120, angles(1) - angles(0), 6)
+                Assert.Equal(10.0 * 100 / 120, angles(2) - angles(1), 6)
+                Assert.All(laid, Sub(l) Assert.Equal(3.0, Dist(l.StartPoint, l.EndPoint), 6))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CurvesFittedToTheFaceKeepTheirRadialDistancesAlongIt()
+        WithProgramStarted(
+            Sub(p)
+                ' A cone about the Z axis falling at 45°: radius 50 at Z 0, 150 at Z -100.
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                ' Two radial strokes at 90°, one outside the base radius 100 and one inside it.
+                Dim outward As Line = NewLine(0, 100, 0, 110), inward As Line = NewLine(0, 95, 0, 90)
+                Dim f As FormTransScaleCurve = ShowForm(New FormTransScaleCurve)
+                f.RdbFace.Checked = True
+                StandInDialogs.QueueSelection(Selection.Response.Ok, outward, inward)
+                f.BtnSelectCurve.PerformClick()
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                f.BtnSelectFace.PerformClick()
+                f.TextBoxBaseRadius.Text = "100" : f.TextBoxIniRadius.Text = "100" : f.TextBoxScaleFac.Text = "1" : f.TextBoxRotAngle.Text = "0"
+                f.CheckBox2D.Checked = False
+                Assert.Equal({"贴合完毕：2/2"}, RunAnswering(Sub() f.BtnOk.PerformClick()))
+                Dim fitted As Spline() = p.ObjectsOf(Of Spline)().Where(Function(s) s.Name = "ScaleCurve").ToArray()
+                Assert.Equal(2, fitted.Length)
+                ' Ends on the cone (Z = 50 - radius), as far from the base circle along the face as they were flat.
+                Dim ends As New List(Of Double)
+                For Each s As Spline In fitted
+                    For Each t As Double In {0.0, 1.0}
+                        Dim pt(2) As Double
+                        Comput.AskCurvePt(s.Tag, t, pt)
+                        Dim r As Double = Ring(pt(0), pt(1))
+                        Assert.Equal(50 - r, pt(2), 3)
+                        Assert.Equal(0.0, pt(0), 6)
+                        ends.Add(Math.Round((r - 100) * Math.Sqrt(2), 3))
+                    Next
+                Next
+                Assert.Equal({-10.0, -5.0, 0.0, 10.0}, ends.OrderBy(Function(d) d))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CurveGapCheckFindsTheOpenEndsOfAChain()
+        WithProgramStarted(
+            Sub(p)
+                ' The check behind the licence check of FormCheckCurveLoop: a 10 × 10 square open by 0.5 at one
+                ' corner, and a closed triangle.
+                Dim curves As New List(Of Line) From {NewLine(0, 0, 10, 0), NewLine(10, 0, 10, 10), NewLine(10, 10, 0, 10), NewLine(0, 10, 0, 0.5),
+                                                    NewLine(20, 0, 30, 0), NewLine(30, 0, 25, 5), NewLine(25, 5, 20, 0)}
+                Dim tags As Tag() = curves.Select(Function(c) c.Tag).ToArray()
+                Dim ends(,) As Double = Nothing, last As Integer
+                UG_Curve.CheckCurveLoop(tags, tags.Length - 1, 0.9 * 0.01, ends, last)
+                Assert.Equal(1, last)
+                Dim found As New List(Of String)
+                For i As Integer = 0 To last
+                    found.Add(Math.Round(ends(i, 0), 6).ToString() & "," & Math.Round(ends(i, 1), 6).ToString())
+                Next
+                found.Sort()
+                Assert.Equal({"0,0", "0,0.5"}, found)
+                ' Closed, the chains leave no free end.
+                gate.ufSess.Curve.EditLineData(curves(3).Tag, New UFCurve.Line With {.start_point = {0, 10, 0}, .end_point = {0, 0, 0}})
+                UG_Curve.CheckCurveLoop(curves.Select(Function(c) c.Tag).ToArray(), tags.Length - 1, 0.009, ends, last)
+                Assert.Equal(-1, last)
+            End Sub)
+    End Sub
+
+End Class
