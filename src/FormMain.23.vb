@@ -861,6 +861,29 @@ Partial Public Class FormMain
         If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).UseAutoNormalAngle = CheckBoxAutoNormalAngle.Checked
     End Sub
 
+    ' 默认: the zero point of the layout back to its default angle, 90 degrees.
+    Private Sub Label38_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label38.Click
+        TextBoxPhase.Text = "90"
+    End Sub
+
+    ' 清零: the text centre back to the WCS origin.
+    Private Sub Label14_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label14.Click
+        TextBox_X.Text = "0.0" : TextBox_Y.Text = "0.0" : TextBox_Z.Text = "0.0"
+    End Sub
+
+    ' 字体加边框 is read again when the text is drawn; the flag follows the box at once.
+    Private Sub ChBokFontBound_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChBokFontBound.CheckedChanged
+        ID_DrawFontBoundary = ChBokFontBound.Checked
+    End Sub
+
+    ' 说明 of the arc-ization options.
+    Private Sub Label3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label3.Click
+        MsgBox("字体是否圆弧化" & vbCrLf & vbCrLf & "(1)." & RdBNoARC.Text & "：每个字符整体旋转到排布位置，字形不变。" & vbCrLf & vbCrLf &
+               "(2)." & RdB_ARC_VER.Text & "：字符沿排布圆弧弯曲，水平线除外。" & vbCrLf & vbCrLf &
+               "(3)." & RdBAllARC.Text & "：字符的全部线条随排布圆弧弯曲，可另外保持斜直线、水平线不变。" & vbCrLf & vbCrLf &
+               "(4)." & RdB_ARC_HOR.Text & "：字符只沿水平方向圆弧化。", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "说明")
+    End Sub
+
 #End Region
 
 End Class
