@@ -1,6 +1,6 @@
 ' Stand-in for the NX host program: does NX's part in starting ArcText and no more. It opens a part in the
 ' NX stand-in (the stand-in's plain text part file named on the command line, else a new empty part), sets
-' UGII_BASE_DIR (default: the src/BaseDir data folder of this checkout) and TEMP, calls gate.Main as NX
+' UGII_BASE_DIR (default: a copy of this checkout's src/BaseDir data folder under the temp folder) and TEMP, calls gate.Main as NX
 ' does, runs the message loop until FormMain closes, then writes the part's objects in the same plain
 ' format to standard output and beside the part file (<name>.out<ext>).
 
@@ -18,8 +18,13 @@ Module Program
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
         AddHandler Application.ThreadException, Sub(s, e) Console.Error.WriteLine(e.Exception.ToString())
 
+        ' Unless UGII_BASE_DIR is set, the data ships from src/BaseDir into an installation folder of its own, once,
+        ' so that what the program saves there (last settings, templates) stays from one start to the next and the
+        ' checkout is left as it is.
         If String.IsNullOrEmpty(Environment.GetEnvironmentVariable("UGII_BASE_DIR")) Then
-            Environment.SetEnvironmentVariable("UGII_BASE_DIR", Path.Combine(RepoRoot(), "src", "BaseDir"))
+            Dim installed As String = Path.Combine(Path.GetTempPath(), "ArcTextNX", "BaseDir")
+            If Not Directory.Exists(installed) Then CopyFolder(Path.Combine(RepoRoot(), "src", "BaseDir"), installed)
+            Environment.SetEnvironmentVariable("UGII_BASE_DIR", installed)
         End If
         ' The code reads %temp%; on Linux the names differ by case, so all three are set.
         Dim temp As String = Environment.GetEnvironmentVariable("TEMP")
@@ -62,6 +67,16 @@ Module Program
         Console.Error.WriteLine("部件已写入: " & outPath)
         Return 0
     End Function
+
+    Public Sub CopyFolder(ByVal source As String, ByVal target As String)
+        Directory.CreateDirectory(target)
+        For Each f As String In Directory.GetFiles(source)
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
+        Next
+        For Each d As String In Directory.GetDirectories(source)
+            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
+        Next
+    End Sub
 
     ' The checkout's root: the first folder above the program that holds ArcText.sln.
     Private Function RepoRoot() As String

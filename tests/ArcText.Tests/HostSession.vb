@@ -6,19 +6,37 @@ Imports NXOpen
 ''' would have them, whichever test touched the modules first.
 ''' </summary>
 Public Module HostSession
+    ' The data folder is copied from src/BaseDir once per test run, as the host installs it, so tests that save
+    ' settings leave the checkout as it is.
+    Private copied As Boolean
+
     Public Function OpenPartAsTheHostDoes(ByVal name As String) As Part
         Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not File.Exists(Path.Combine(root.FullName, "ArcText.sln"))
             root = root.Parent
         End While
-        Dim baseDir As String = Path.Combine(root.FullName, "src", "BaseDir")
-        Environment.SetEnvironmentVariable("UGII_BASE_DIR", baseDir)
         Dim temp As String = Path.Combine(Path.GetTempPath(), "ArcTextTests")
-        Directory.CreateDirectory(temp)
+        Dim baseDir As String = Path.Combine(temp, "BaseDir")
+        If Not copied Then
+            If Directory.Exists(baseDir) Then Directory.Delete(baseDir, True)
+            CopyFolder(Path.Combine(root.FullName, "src", "BaseDir"), baseDir)
+            copied = True
+        End If
+        Environment.SetEnvironmentVariable("UGII_BASE_DIR", baseDir)
         Environment.SetEnvironmentVariable("temp", temp)
         SetDerivedPaths(baseDir)
         Return Session.GetSession().Parts.NewPart(Path.Combine(temp, name))
     End Function
+
+    Private Sub CopyFolder(ByVal source As String, ByVal target As String)
+        Directory.CreateDirectory(target)
+        For Each f As String In Directory.GetFiles(source)
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
+        Next
+        For Each d As String In Directory.GetDirectories(source)
+            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
+        Next
+    End Sub
 
     Private Sub SetDerivedPaths(ByVal baseDir As String)
         Module_NX_CAM.TheVBtoGripPathFile = baseDir & "\ValroNo\ArcText\Temp\ArcTextForNXCAM.txt"
