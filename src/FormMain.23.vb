@@ -10,6 +10,15 @@ Partial Public Class FormMain
 
 #Region "窗体的打开、关闭和激活"
 
+    Public Sub New()
+        ' The zone slots get their arrays and texts before the designer's zone check boxes, set on,
+        ' focus their zones.
+        For i As Integer = 0 To 10
+            IniTextFormatParam(i, False)
+        Next
+        InitializeComponent()
+    End Sub
+
     ''' <summary>
     ''' Puts the last session's settings (lastSet.ini, read by gate.Main) into the window, gives the
     ''' zones their colours and fonts, then opens the last source file, or the start template when
@@ -33,6 +42,13 @@ Partial Public Class FormMain
         For i As Integer = 0 To 10
             IniTextFormatParam(i, False)
         Next
+        ' The internal libraries of the part fill the two lists; they start with the placeholder that
+        ' stands for "none", so that each list always has a selection.
+        For Each LibBox As ComboBox In {ComboBox_Lib1, ComboBox_Lib2}
+            If LibBox.Items.Count = 0 Then LibBox.Items.Add("NoneName")
+            If LibBox.SelectedIndex < 0 Then LibBox.SelectedIndex = 0
+        Next
+        ReadInsideFontLib_InForm()
         TheInsertHideCharForm = New FormInsertHideChar
         ThisCpt = New Double(2) {}
         SetSourceAttributeNames()
@@ -464,9 +480,9 @@ Partial Public Class FormMain
         If Not PickPoints(True, p1, p2) Then Exit Sub
         Dim DeltaDeg As Double = AngleAboutCentre(p2) - AngleAboutCentre(p1)
         If UseAngleToOne(N) Then
-            Panel_AngleLocation.Controls("Ang" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg, 9).ToString
+            NamedControl("Ang" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg, 9).ToString
         Else
-            Panel_AngleLocation.Controls("Arc" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg * Math.PI / 180.0 * Radius_1, 9).ToString
+            NamedControl("Arc" & N.ToString & "ToOneTextBox").Text = Math.Round(DeltaDeg * Math.PI / 180.0 * Radius_1, 9).ToString
         End If
     End Sub
 
@@ -644,9 +660,9 @@ Partial Public Class FormMain
         If CurrentBox < 1 Or CurrentBox > 10 Then Exit Sub
         Dim Box As ComboBox = CType(sender, ComboBox)
         If Box Is ComboBox_Lib1 Then
-            TheTextFormatParam(CurrentBox - 1).InsideFont1Name = Box.GetItemText(Box.SelectedItem)
+            TheTextFormatParam(CurrentBox - 1).InsideFont1Name = ComboItemText(Box)
         Else
-            TheTextFormatParam(CurrentBox - 1).InsideFont2Name = Box.GetItemText(Box.SelectedItem)
+            TheTextFormatParam(CurrentBox - 1).InsideFont2Name = ComboItemText(Box)
         End If
     End Sub
 
@@ -663,7 +679,7 @@ Partial Public Class FormMain
             Me.Visible = True
             Me.BringToFront()
         End Try
-        Dim WcsTag As Tag = Tag.Null, MatrixTag As Tag = Tag.Null, NewWcs As Tag = Tag.Null
+        Dim WcsTag As Tag = NXOpen.Tag.Null, MatrixTag As Tag = NXOpen.Tag.Null, NewWcs As Tag = NXOpen.Tag.Null
         Dim Origin(2) As Double
         ufSess.Csys.AskWcs(WcsTag)
         ufSess.Csys.AskCsysInfo(WcsTag, MatrixTag, Origin)
@@ -843,6 +859,29 @@ Partial Public Class FormMain
         CheckBoxAutoAngleAccurate.Enabled = CheckBoxAutoNormalAngle.Checked
         TextBoxNormalAngle.ReadOnly = CheckBoxAutoNormalAngle.Checked
         If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).UseAutoNormalAngle = CheckBoxAutoNormalAngle.Checked
+    End Sub
+
+    ' 默认: the zero point of the layout back to its default angle, 90 degrees.
+    Private Sub Label38_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label38.Click
+        TextBoxPhase.Text = "90"
+    End Sub
+
+    ' 清零: the text centre back to the WCS origin.
+    Private Sub Label14_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label14.Click
+        TextBox_X.Text = "0.0" : TextBox_Y.Text = "0.0" : TextBox_Z.Text = "0.0"
+    End Sub
+
+    ' 字体加边框 is read again when the text is drawn; the flag follows the box at once.
+    Private Sub ChBokFontBound_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChBokFontBound.CheckedChanged
+        ID_DrawFontBoundary = ChBokFontBound.Checked
+    End Sub
+
+    ' 说明 of the arc-ization options.
+    Private Sub Label3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label3.Click
+        MsgBox("字体是否圆弧化" & vbCrLf & vbCrLf & "(1)." & RdBNoARC.Text & "：每个字符整体旋转到排布位置，字形不变。" & vbCrLf & vbCrLf &
+               "(2)." & RdB_ARC_VER.Text & "：字符沿排布圆弧弯曲，水平线除外。" & vbCrLf & vbCrLf &
+               "(3)." & RdBAllARC.Text & "：字符的全部线条随排布圆弧弯曲，可另外保持斜直线、水平线不变。" & vbCrLf & vbCrLf &
+               "(4)." & RdB_ARC_HOR.Text & "：字符只沿水平方向圆弧化。", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "说明")
     End Sub
 
 #End Region

@@ -1,0 +1,49 @@
+Imports NXOpen
+
+''' <summary>
+''' What the host program (stubs/Host) does before NX calls the plug-in: the data folder, a temp folder and a part.
+''' The module fields the plug-in derives from UGII_BASE_DIR when it is first touched are set as a fresh NX process
+''' would have them, whichever test touched the modules first.
+''' </summary>
+Public Module HostSession
+    ' The data folder is copied from src/BaseDir once per test run, as the host installs it, so tests that save
+    ' settings leave the checkout as it is.
+    Private copied As Boolean
+
+    Public Function OpenPartAsTheHostDoes(ByVal name As String) As Part
+        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not File.Exists(Path.Combine(root.FullName, "ArcText.sln"))
+            root = root.Parent
+        End While
+        Dim temp As String = Path.Combine(Path.GetTempPath(), "ArcTextTests")
+        Dim baseDir As String = Path.Combine(temp, "BaseDir")
+        If Not copied Then
+            If Directory.Exists(baseDir) Then Directory.Delete(baseDir, True)
+            CopyFolder(Path.Combine(root.FullName, "src", "BaseDir"), baseDir)
+            copied = True
+        End If
+        Environment.SetEnvironmentVariable("UGII_BASE_DIR", baseDir)
+        Environment.SetEnvironmentVariable("temp", temp)
+        SetDerivedPaths(baseDir)
+        Return Session.GetSession().Parts.NewPart(Path.Combine(temp, name))
+    End Function
+
+    Private Sub CopyFolder(ByVal source As String, ByVal target As String)
+        Directory.CreateDirectory(target)
+        For Each f As String In Directory.GetFiles(source)
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
+        Next
+        For Each d As String In Directory.GetDirectories(source)
+            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    Private Sub SetDerivedPaths(ByVal baseDir As String)
+        Module_NX_CAM.TheVBtoGripPathFile = baseDir & "\ValroNo\ArcText\Temp\ArcTextForNXCAM.txt"
+        Module_NX_CAM.TheVBtoGripPathName = baseDir & "\ValroNo\ArcText\Temp"
+        Module_NX_CAM.TheSystemTempFilePath = Module_NX_CAM.TheVBtoGripPathName
+        Module_NX_CAM.TheSystemTempPath = Module_NX_CAM.TheVBtoGripPathName
+        Module_NX_CAM.IniFilePath = Module_NX_CAM.TheVBtoGripPathName
+        Module_NX_CAM.ArcText_Temp_Dir = Module_NX_CAM.TheVBtoGripPathName
+    End Sub
+End Module
