@@ -1,9 +1,6 @@
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' The program keeps its state in modules and its windows in one list, so the tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Runs code that opens modal windows: a timer on the test thread answers them. Message boxes
 ''' are closed and their texts kept; other modal forms go to the given handler.
