@@ -88,3 +88,32 @@ Public Class LicenceTests
         Assert.Equal(0, FindExistFormByName(Caption))
     End Sub
 End Class
+
+' As a new user from the start: the copy is unregistered, so registering shows the registration form and the
+' jobs behind the checks are refused with the program's own messages.
+Public Class LicenceStartTests
+
+    <Fact>
+    Public Sub StartedCopyIsUnregisteredAndRefusesDrawingAndCurveMerging()
+        OpenPartAsTheHostDoes("licence_test.prt")
+        RunAnswering(Sub() gate.Main())
+        Try
+            Dim Main As FormMain = System.Windows.Forms.Application.OpenForms.OfType(Of FormMain)().Single()
+            RunAnswering(Sub() Main.RegToolStripMenuItem.PerformClick())
+            Dim Reg As FormReg = System.Windows.Forms.Application.OpenForms.OfType(Of FormReg)().Single()
+            Assert.Contains("还没有注册", Reg.LabelState.Text)
+            Assert.NotEqual("", Reg.TextBoxMachineNum.Text)
+
+            Dim Texts = RunAnswering(Sub() Main.BtnNX.PerformClick())
+            Assert.Contains("软件还没有注册！无法使用。建议立即注册，或者插入USB软件锁", Texts)
+            Assert.False(SerialNumberBeenPassed)
+
+            Texts = RunAnswering(Sub() UG_Curve.ChangeSplineToPolynomialCubic())
+            Assert.True(Texts.Any(Function(t) t.Contains("不能进行曲线合并")), String.Join(vbLf, Texts))
+        Finally
+            For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToArray()
+                f.Dispose()
+            Next
+        End Try
+    End Sub
+End Class
