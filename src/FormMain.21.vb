@@ -241,10 +241,16 @@ Partial Public Class FormMain
             .BlockAlignToType = BlockSideCode(LabelToLocation.Text)
             .BlockAlignSelfType = BlockSideCode(LabelArcLocation.Text)
             .BlockAlignDir = If(LabelAlignDir.Text.Contains("逆时针"), -1, 1)
-            .InsideFont1Name = ComboBox_Lib1.GetItemText(ComboBox_Lib1.SelectedItem)
-            .InsideFont2Name = ComboBox_Lib2.GetItemText(ComboBox_Lib2.SelectedItem)
+            .InsideFont1Name = ComboItemText(ComboBox_Lib1)
+            .InsideFont2Name = ComboItemText(ComboBox_Lib2)
         End With
     End Sub
+
+    ' The selected item's text; "" with nothing selected.
+    Private Shared Function ComboItemText(ByVal ThisBox As ComboBox) As String
+        If ThisBox.SelectedItem Is Nothing Then Return ""
+        Return ThisBox.GetItemText(ThisBox.SelectedItem)
+    End Function
 
     Private Shared Function RadLocationCode(ByVal ThisText As String) As Integer
         If ThisText = "底径" Then Return -1
@@ -295,10 +301,11 @@ Partial Public Class FormMain
         For k As Integer = 2 To 10
             Dim Shown As Boolean = (k = ThisZone)
             Dim UseAngle As Boolean = UseAngleToOne(k)
-            Dim LbAngle As Label = CType(Panel_AngleLocation.Controls("Lb_Angle" & k.ToString), Label)
-            Dim LbIdPt As Label = CType(Panel_AngleLocation.Controls("Lb_IdPt" & k.ToString), Label)
-            Dim AngBox As TextBox = CType(Panel_AngleLocation.Controls("Ang" & k.ToString & "ToOneTextBox"), TextBox)
-            Dim ArcBox As TextBox = CType(Panel_AngleLocation.Controls("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim LbAngle As Label = CType(NamedControl("Lb_Angle" & k.ToString), Label)
+            Dim LbIdPt As Label = CType(NamedControl("Lb_IdPt" & k.ToString), Label)
+            Dim AngBox As TextBox = CType(NamedControl("Ang" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim ArcBox As TextBox = CType(NamedControl("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            If LbAngle Is Nothing Or LbIdPt Is Nothing Or AngBox Is Nothing Or ArcBox Is Nothing Then Continue For
             If Shown Then
                 LbAngle.Location = Lb_Angle2.Location
                 LbIdPt.Location = Lb_IdPt2.Location
@@ -312,6 +319,13 @@ Partial Public Class FormMain
             ArcBox.Visible = Shown And Not UseAngle
         Next
     End Sub
+
+    ' A panel control by its name (the zone-numbered ones); Nothing while the designer has not put
+    ' it on the form yet.
+    Private Function NamedControl(ByVal ThisName As String) As Control
+        Dim Found() As Control = Controls.Find(ThisName, True)
+        Return If(Found.Length > 0, Found(0), Nothing)
+    End Function
 
     Private Function UseAngleToOne(ByVal ThisZone As Integer) As Boolean
         Return CBool(GetType(Comput).GetField("Use" & ThisZone.ToString & "AngleToOne").GetValue(Nothing))
@@ -330,12 +344,20 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub IniTextFormatParam(ByVal ThisIndex As Integer, ByVal ResetLists As Boolean)
         With TheTextFormatParam(ThisIndex)
-            If .FontLibName Is Nothing Then .FontLibName = New String() {"", ""}
-            If .FontFacHor Is Nothing Then .FontFacHor = New String() {"1", "1"}
-            If .TheCharHeight Is Nothing Then .TheCharHeight = New String() {"10", "10"}
-            If .TheCharDist Is Nothing Then .TheCharDist = New String() {"1", "1"}
-            If .TheLineDist Is Nothing Then .TheLineDist = New Double() {1, 1}
-            If .LineWidth Is Nothing Then .LineWidth = New Double() {0, 0}
+            ' gate.Main gives the pairs their slots; empty slots get the values GetValueFromTxt falls back to.
+            If .FontLibName Is Nothing Then ReDim .FontLibName(1)
+            If .FontFacHor Is Nothing Then ReDim .FontFacHor(1)
+            If .TheCharHeight Is Nothing Then ReDim .TheCharHeight(1)
+            If .TheCharDist Is Nothing Then ReDim .TheCharDist(1)
+            If .TheLineDist Is Nothing Then ReDim .TheLineDist(1)
+            If .LineWidth Is Nothing Then ReDim .LineWidth(1)
+            For k As Integer = 0 To 1
+                If .FontLibName(k) Is Nothing Then .FontLibName(k) = ""
+                If String.IsNullOrEmpty(.FontFacHor(k)) Then .FontFacHor(k) = "1"
+                If String.IsNullOrEmpty(.TheCharHeight(k)) Then .TheCharHeight(k) = "10"
+                If String.IsNullOrEmpty(.TheCharDist(k)) Then .TheCharDist(k) = "1"
+            Next
+            If .TheLineDist(0) = 0 Then .TheLineDist(0) = 1
             If .TextOri Is Nothing Then .TextOri = "单字整体旋转"
             If .TextRadius Is Nothing Then .TextRadius = "235"
             If .DelatRadiusStr Is Nothing Then .DelatRadiusStr = "0"
@@ -580,24 +602,26 @@ Partial Public Class FormMain
             TheTextFormatParam(Z).VerAlign = Key & "/" & Value
             TheTextFormatParam(Z).ThisHorDefValue = Value
         ElseIf Section.StartsWith("*一类字：") Or Section.StartsWith("*二类字：") Then
+            ' An empty value keeps the zone's fallback value (IniTextFormatParam).
             Dim Cls As Integer = If(Section.StartsWith("*一类字"), 0, 1)
-            If Key = "字高" Then TheTextFormatParam(Z).TheCharHeight(Cls) = Value
-            If Key = "字间距" Then TheTextFormatParam(Z).TheCharDist(Cls) = Value
+            If Key = "字高" And Value.Trim <> "" Then TheTextFormatParam(Z).TheCharHeight(Cls) = Value
+            If Key = "字间距" And Value.Trim <> "" Then TheTextFormatParam(Z).TheCharDist(Cls) = Value
         ElseIf Section.StartsWith("*字体宽度系数") Then
-            If Key = "宽度系数1" Then TheTextFormatParam(Z).FontFacHor(0) = Value
-            If Key = "宽度系数2" Then TheTextFormatParam(Z).FontFacHor(1) = Value
+            If Key = "宽度系数1" And Value.Trim <> "" Then TheTextFormatParam(Z).FontFacHor(0) = Value
+            If Key = "宽度系数2" And Value.Trim <> "" Then TheTextFormatParam(Z).FontFacHor(1) = Value
         ElseIf Section.StartsWith("*线条宽度") Then
             If Key = "线宽1" Then TheTextFormatParam(Z).LineWidth(0) = Val(Value)
             If Key = "线宽2" Then TheTextFormatParam(Z).LineWidth(1) = Val(Value)
         ElseIf Section.StartsWith("*空格与行间距") Then
-            If Key.StartsWith("行间距-") Then
-                ' Label_012 reads "行间距-1", "行间距-2" or "行间距-0" for modes 1, 2 and 3.
-                Select Case Key
-                    Case "行间距-1" : TheTextFormatParam(Z).TheLineDist(0) = 1
-                    Case "行间距-2" : TheTextFormatParam(Z).TheLineDist(0) = 2
+            If Key.StartsWith("行间距") Then
+                ' The key is Label_012's caption: "行间距-1" (or the designer's "行间距1"), "行间距-2"
+                ' or "行间距-0" for modes 1, 2 and 3.
+                Select Case Key.Substring(Key.Length - 1)
+                    Case "1" : TheTextFormatParam(Z).TheLineDist(0) = 1
+                    Case "2" : TheTextFormatParam(Z).TheLineDist(0) = 2
                     Case Else : TheTextFormatParam(Z).TheLineDist(0) = 3
                 End Select
-                TheTextFormatParam(Z).TheLineDistStr = Value
+                If Value.Trim <> "" Then TheTextFormatParam(Z).TheLineDistStr = Value
             ElseIf Key = "默认空格" Or Key = "定义空格" Then
                 TheTextFormatParam(Z).SpaceWidth = Key & "/" & Value
             End If
@@ -623,7 +647,7 @@ Partial Public Class FormMain
                     TheTextFormatParam(Z).BlockOffsetStructDstStr = Value
                     TheTextFormatParam(Z).BlockOffsetStructDst = GetValueFromExpression(Value, 0.0)
                 Case "CHK_HZK_L"
-                    CType(GroupBox_Local_HZK.Controls("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
+                    CType(NamedControl("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
                 Case "HZK_LRAD_L" : GetType(Comput).GetField("Radius_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case "HZK_ANGLE_L" : GetType(Comput).GetField("Angle_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case Else
@@ -711,9 +735,9 @@ Partial Public Class FormMain
                 TheLinkExpressToNX = If(Value = "", New String() {}, Value.Split("|"c))
             Case Else
                 If Key Like "Angle#ToOne" Or Key Like "Angle##ToOne" Then
-                    Panel_AngleLocation.Controls("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
+                    NamedControl("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "Arc#ToOne" Or Key Like "Arc##ToOne" Then
-                    Panel_AngleLocation.Controls("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
+                    NamedControl("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "HzkBottom*_#" Then
                     Dim Arr() As Double = CType(GetType(Comput).GetField(Key.Substring(0, Key.Length - 2)).GetValue(Nothing), Double())
                     Arr(CInt(Key.Substring(Key.Length - 1))) = CDbl(Value)
@@ -1229,10 +1253,10 @@ Partial Public Class FormMain
         If ugCurve Is Nothing Then Exit Sub
         For i As Integer = 0 To Math.Min(ugCurveNum, ugCurve.Length - 1)
             Try
-                If ugCurve(i) <> Tag.Null AndAlso ufSess.Obj.AskStatus(ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(ugCurve(i))
+                If ugCurve(i) <> NXOpen.Tag.Null AndAlso ufSess.Obj.AskStatus(ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(ugCurve(i))
             Catch ex As Exception
             End Try
-            ugCurve(i) = Tag.Null
+            ugCurve(i) = NXOpen.Tag.Null
         Next
         ugCurveNum = -1
     End Sub
@@ -1273,11 +1297,11 @@ Partial Public Class FormMain
     ''' </summary>
     Private Function ArcTextGroupsInPart() As List(Of Group)
         Dim Groups As New List(Of Group)
-        Dim ThisTag As Tag = Tag.Null
+        Dim ThisTag As Tag = NXOpen.Tag.Null
         Dim ObjType, ObjSubType As Integer
         Do
             ufSess.Obj.CycleObjsInPart(gate.TheWorkPart.Tag, UFConstants.UF_group_type, ThisTag)
-            If ThisTag = Tag.Null Then Exit Do
+            If ThisTag = NXOpen.Tag.Null Then Exit Do
             ufSess.Obj.AskTypeAndSubtype(ThisTag, ObjType, ObjSubType)
             If ObjType <> UFConstants.UF_group_type Then Continue Do
             Dim ThisGroup As Group = CType(NXObjectManager.Get(ThisTag), Group)
@@ -1375,14 +1399,14 @@ Partial Public Class FormMain
         ThisFileCount = 0
         Try
             SetSourceAttributeNames()
-            Dim FirstCurve As Tag = Tag.Null
+            Dim FirstCurve As Tag = NXOpen.Tag.Null
             If ThisGroup.HasUserAttribute("ArcTextMelbetoFirstCurveHandleStr", NXObject.AttributeType.String, -1) Then
                 ReadOneHandleStringInfo_From_NXObject(ThisGroup, FirstCurve, "ArcTextMelbetoFirstCurveHandleStr")
             End If
             Dim Members() As Tag = Nothing
             Dim MemberCount As Integer = 0
             ufSess.Group.AskGroupData(ThisGroup.Tag, Members, MemberCount)
-            If FirstCurve = Tag.Null AndAlso Members IsNot Nothing Then
+            If FirstCurve = NXOpen.Tag.Null AndAlso Members IsNot Nothing Then
                 For Each m As Tag In Members
                     Dim Obj As NXObject = TryCast(NXObjectManager.Get(m), NXObject)
                     If Obj IsNot Nothing AndAlso Obj.HasUserAttribute(RtBox1BaseNum, NXObject.AttributeType.Integer, -1) Then
@@ -1391,7 +1415,7 @@ Partial Public Class FormMain
                     End If
                 Next
             End If
-            If FirstCurve = Tag.Null Then Exit Sub
+            If FirstCurve = NXOpen.Tag.Null Then Exit Sub
 
             Dim TempBase As String = TheSystemTempPath & "\ArcTextGroupSource"
             ThisFileCount = ReadSourceFromTextCurve(FirstCurve, TempBase)
@@ -1438,20 +1462,20 @@ Partial Public Class FormMain
     Public Sub PickTextCurveBlock(ByVal ThisUpdateNow As Boolean)
         SetSourceAttributeNames()
         Dim ThisName As String = ""
-        Dim FirstCurve As Tag = Tag.Null, CenterArc As Tag = Tag.Null, CenterLine As Tag = Tag.Null
+        Dim FirstCurve As Tag = NXOpen.Tag.Null, CenterArc As Tag = NXOpen.Tag.Null, CenterLine As Tag = NXOpen.Tag.Null
         Try
             Me.Visible = False
             If Not gate.SelectObjectTagAndAskName(ThisName, FirstCurve, CenterArc, CenterLine, RtBox1BaseNum) Then Exit Sub
             Dim Members() As Tag = Nothing
             Dim MemberCount As Integer = 0
-            Dim GroupTag As Tag = Tag.Null
-            If FirstCurve <> Tag.Null Then ufSess.Group.AskGroupOfTag(FirstCurve, GroupTag)
-            Dim ThisGroup As Group = If(GroupTag <> Tag.Null, TryCast(NXObjectManager.Get(GroupTag), Group), Nothing)
+            Dim GroupTag As Tag = NXOpen.Tag.Null
+            If FirstCurve <> NXOpen.Tag.Null Then ufSess.Group.AskGroupOfTag(FirstCurve, GroupTag)
+            Dim ThisGroup As Group = If(GroupTag <> NXOpen.Tag.Null, TryCast(NXObjectManager.Get(GroupTag), Group), Nothing)
             Dim Failed As Boolean = True
             Dim FileCount As Integer = 0
             If ThisGroup IsNot Nothing Then
                 GetArcTextInformationAndOpenIt(True, True, True, ThisGroup, FileCount, Failed)
-            ElseIf FirstCurve <> Tag.Null Then
+            ElseIf FirstCurve <> NXOpen.Tag.Null Then
                 Dim TempBase As String = TheSystemTempPath & "\ArcTextGroupSource"
                 If ReadSourceFromTextCurve(FirstCurve, TempBase) > 0 Then
                     ReadSourceFile(TempBase & ".rtf")
@@ -1478,7 +1502,7 @@ Partial Public Class FormMain
     Private Sub GetLinkedArcDataToUse()
         If TheLinkedArcIndex < 0 Then Exit Sub
         Dim ArcTag As Tag = TheLinkedArcTagForPart1(0)
-        If ArcTag = Tag.Null OrElse ufSess.Obj.AskStatus(ArcTag) <> UFConstants.UF_OBJ_ALIVE Then Exit Sub
+        If ArcTag = NXOpen.Tag.Null OrElse ufSess.Obj.AskStatus(ArcTag) <> UFConstants.UF_OBJ_ALIVE Then Exit Sub
         Dim Center(2) As Double
         Dim StartAngle, EndAngle, ArcRadius As Double
         GetArcDateToWCS(ArcTag, Center, StartAngle, EndAngle, ArcRadius)
@@ -1606,7 +1630,7 @@ Partial Public Class FormMain
     ''' </summary>
     Public Sub RotateViewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RotateViewToolStripButton.Click
         Try
-            Dim WcsTag As Tag = Tag.Null, MatrixTag As Tag = Tag.Null
+            Dim WcsTag As Tag = NXOpen.Tag.Null, MatrixTag As Tag = NXOpen.Tag.Null
             Dim Origin(2) As Double, Values(8) As Double
             ufSess.Csys.AskWcs(WcsTag)
             ufSess.Csys.AskCsysInfo(WcsTag, MatrixTag, Origin)

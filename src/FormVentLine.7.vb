@@ -153,7 +153,7 @@ Partial Public Class FormVentLine
                         Dim AdjustNewCurveIndex As Integer
                         Dim TheAdjustNewCurve() As Tag = Nothing
                         AdjustNewCurveIndex = -1   ' 轮廓线的条数
-                        If CreateCurveSheetByExtrusionOnlyForVentHoleAndLine(TheAddCurve, AddCurveNum, SheetFace, RevolveObjTag, -TheAirVentLineBaseData.OffsetDist, LocalRotCenPt(0)) Then
+                        If CreateCurveSheetByExtrusionOnlyForVentHoleAndLine(TheAddCurve, AddCurveNum, SheetFace, RevolveObjTag, -TheAirVentLineBaseData.OffsetDist, LocalRotCenPt(2)) Then
                             '''根据排气线生成排气线长度不一致的线********************************************************************
                             Dim TmpCurveTag(TheAirVentLineIndex) As Tag
                             For k = 0 To TheAirVentLineIndex
@@ -176,7 +176,7 @@ Partial Public Class FormVentLine
                                     ufSess.Obj.SetColor(TheAirVentLineTag(k), TheVentLineColor)
                                     ufSess.Obj.SetName(TheAirVentLineTag(k), "AirVentLine")
                                     ufSess.Obj.SetLayer(TheAirVentLineTag(k), ObjLayer)
-                                    TheAttribInfo.Title = "MyCurveMainTitle_ByNornetec"
+                                    TheAttribInfo.Title = "MyCurveMainTitle_ByTelvizo1990"
                                     TheAttribInfo.StringValue = "TheManuVentLineTitle"
                                     Dim TheNeedDelObj As NXObject = NXObjectManager.Get(TheAirVentLineTag(k))
                                     TheNeedDelObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
