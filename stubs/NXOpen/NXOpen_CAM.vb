@@ -1526,7 +1526,20 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [MillOrientGeomBuilder]
         Inherits Global.NXOpen.Builder
+        Private _Mcs As Global.NXOpen.CartesianCoordinateSystem
+        ''' <summary>The machine coordinate system; at first the absolute one, as NX's new MCS has.</summary>
         Public Property [Mcs] As Global.NXOpen.CartesianCoordinateSystem
+            Get
+                If _Mcs Is Nothing Then
+                    _Mcs = New Global.NXOpen.CartesianCoordinateSystem()
+                    BuilderPart().AddObject(_Mcs)
+                End If
+                Return _Mcs
+            End Get
+            Set(value As Global.NXOpen.CartesianCoordinateSystem)
+                _Mcs = value
+            End Set
+        End Property
     End Class
 
     Partial Public Class [MillToolBuilder]

@@ -83,6 +83,7 @@ Namespace Global.NXOpen.CAM
                 Builders(GetType(T)) = b
             End If
             b.Target = Me
+            b.Destroyed = False
             Return DirectCast(b, T)
         End Function
 

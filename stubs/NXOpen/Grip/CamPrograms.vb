@@ -40,12 +40,13 @@ Namespace Global.NXOpen.Grip
         ''' <summary>Feeds and distances of NXCAMSetup.txt onto the operation.</summary>
         Private Sub SetValues(ByVal op As CAMObject, ByVal s As String())
             op.GripValues("Clearance") = SetupNum(s, 31)
-            op.GripValues("FeedEngage") = SetupNum(s, 34)
-            op.GripValues("FeedRetract") = SetupNum(s, 35)
-            op.GripValues("FeedCut") = SetupNum(s, 36)
-            op.GripValues("FeedFirstCut") = SetupNum(s, 58)
-            op.GripValues("FeedStepover") = SetupNum(s, 59)
-            op.GripValues("ToolDiameter") = SetupNum(s, 7)
+            Dim feeds As FeedsBuilder = If(TypeOf op Is PlanarMilling, CType(op.BuilderOf(Of PlanarMillingBuilder)().FeedsBuilder, FeedsBuilder), op.BuilderOf(Of SurfaceContourBuilder)().FeedsBuilder)
+            ' A feed of 0 or less leaves the template's feed (NX keeps the inherited one).
+            If SetupNum(s, 34) > 0 Then feeds.FeedEngageBuilder.Value = SetupNum(s, 34)
+            If SetupNum(s, 35) > 0 Then feeds.FeedRetractBuilder.Value = SetupNum(s, 35)
+            If SetupNum(s, 36) > 0 Then feeds.FeedCutBuilder.Value = SetupNum(s, 36)
+            If SetupNum(s, 58) > 0 Then feeds.FeedFirstCutBuilder.Value = SetupNum(s, 58)
+            If SetupNum(s, 59) > 0 Then feeds.FeedStepoverBuilder.Value = SetupNum(s, 59)
         End Sub
 
         ''' <summary>The template type of the boundary kind in line 4 (loaded from the template folder when not yet).</summary>

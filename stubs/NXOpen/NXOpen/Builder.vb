@@ -12,7 +12,7 @@ Namespace Global.NXOpen
         ''' <summary>Stand-in only: what the last Commit made: the object Commit returns, and the committed objects.</summary>
         Protected CommitResult As NXObject
         Protected ReadOnly CommittedList As New List(Of NXObject)
-        Private Destroyed As Boolean
+        Friend Destroyed As Boolean
         ''' <summary>Stand-in only: the object whose parameters the builder holds (a CAM object), Nothing for a feature builder.</summary>
         Friend Target As NXObject
 
