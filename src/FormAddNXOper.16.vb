@@ -465,14 +465,20 @@ Partial Public Class FormAddNXOper
         TheWorkPart.CAMSetup.OutputClsf(TheOperationArray, "CLSF_STANDARD", ClsFile, CAMSetup.OutputUnits.Metric)
         If Not File.Exists(ClsFile) Then Exit Sub
 
-        ' 每个操作的深度信息写在刀轨之前，每段刀轨结束后加上显示标记。
+        ' 每个操作的深度信息写在刀轨之前，每段刀轨结束后加上显示标记。没有深度信息的操作按零深度显示。
         Using ShowWriter As New StreamWriter(ShowFile, False, System.Text.Encoding.Default)
-            For i As Integer = 0 To TheOperationInformationIndex
-                With TheOperationInformation(i)
-                    If .PathName <> "" Then
-                        ShowWriter.WriteLine("LetterDepthInfo/" & .PathName & "/" & .LetterDepth.ToString & "/" & .LetterLayerDepth.ToString & "/" & .LetterNormalOffset.ToString)
+            Dim WrittenNames As New HashSet(Of String)
+            For Each ThisOperation As Operation In TheOperations
+                If Not WrittenNames.Add(ThisOperation.Name) Then Continue For
+                Dim LetterDepth As Double = 0, LetterLayerDepth As Double = 0.01, LetterNormalOffset As Double = 0
+                For i As Integer = 0 To TheOperationInformationIndex
+                    If TheOperationInformation(i).PathName = ThisOperation.Name Then
+                        LetterDepth = TheOperationInformation(i).LetterDepth
+                        LetterLayerDepth = TheOperationInformation(i).LetterLayerDepth
+                        LetterNormalOffset = TheOperationInformation(i).LetterNormalOffset
                     End If
-                End With
+                Next
+                ShowWriter.WriteLine("LetterDepthInfo/" & ThisOperation.Name & "/" & LetterDepth.ToString & "/" & LetterLayerDepth.ToString & "/" & LetterNormalOffset.ToString)
             Next
             Using ClsReader As New StreamReader(ClsFile, System.Text.Encoding.Default)
                 While Not ClsReader.EndOfStream
@@ -830,8 +836,8 @@ Partial Public Class FormAddNXOper
     Private Sub CheckBoxUseCutterLib_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxUseCutterLib.CheckedChanged
         If CheckBoxUseCutterLib.Checked Then
             If File.Exists(TheReadCutterLibTxtFile) Then ReadCutLibFromTxtFile(TheReadCutterLibTxtFile)
+            ' 没有读到刀具库时取消勾选，与 Load 中的处理相同；可用【读入刀具库】指定文件。
             If TheReadCutterLibIndex < 0 Then
-                MsgBox("没有读到刀具库：" & TheReadCutterLibTxtFile, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
                 CheckBoxUseCutterLib.Checked = False
                 Exit Sub
             End If
@@ -861,7 +867,7 @@ Partial Public Class FormAddNXOper
         ufSess.UiOnt.AskSelectedNodes(SelectedNum, SelectedTag)
         If SelectedNum < 1 Then
             MsgBox("没有选中任何程序组或者操作！", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
-            ThisTag = Tag.Null
+            ThisTag = NXOpen.Tag.Null
             Return ""
         End If
         ThisTag = SelectedTag(0)
@@ -947,9 +953,9 @@ Partial Public Class FormAddNXOper
             TheTextLinkCurveGroupIndex = -1
             For Each ThisCurve As NXObject In SelectedArr
                 If ThisCurve.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) = False Then Continue For
-                Dim ThisGroupTag As Tag = Tag.Null
+                Dim ThisGroupTag As Tag = NXOpen.Tag.Null
                 ufSess.Group.AskGroupOfTag(ThisCurve.Tag, ThisGroupTag)
-                If ThisGroupTag = Tag.Null Then Continue For
+                If ThisGroupTag = NXOpen.Tag.Null Then Continue For
                 Dim ThisGroupName As String = ""
                 ufSess.Obj.AskName(ThisGroupTag, ThisGroupName)
                 Dim ThisTitle As String = ThisCurve.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1).StringValue

@@ -301,10 +301,11 @@ Partial Public Class FormMain
         For k As Integer = 2 To 10
             Dim Shown As Boolean = (k = ThisZone)
             Dim UseAngle As Boolean = UseAngleToOne(k)
-            Dim LbAngle As Label = CType(Panel_AngleLocation.Controls("Lb_Angle" & k.ToString), Label)
-            Dim LbIdPt As Label = CType(Panel_AngleLocation.Controls("Lb_IdPt" & k.ToString), Label)
-            Dim AngBox As TextBox = CType(Panel_AngleLocation.Controls("Ang" & k.ToString & "ToOneTextBox"), TextBox)
-            Dim ArcBox As TextBox = CType(Panel_AngleLocation.Controls("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim LbAngle As Label = CType(NamedControl("Lb_Angle" & k.ToString), Label)
+            Dim LbIdPt As Label = CType(NamedControl("Lb_IdPt" & k.ToString), Label)
+            Dim AngBox As TextBox = CType(NamedControl("Ang" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim ArcBox As TextBox = CType(NamedControl("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            If LbAngle Is Nothing Or LbIdPt Is Nothing Or AngBox Is Nothing Or ArcBox Is Nothing Then Continue For
             If Shown Then
                 LbAngle.Location = Lb_Angle2.Location
                 LbIdPt.Location = Lb_IdPt2.Location
@@ -318,6 +319,13 @@ Partial Public Class FormMain
             ArcBox.Visible = Shown And Not UseAngle
         Next
     End Sub
+
+    ' A panel control by its name (the zone-numbered ones); Nothing while the designer has not put
+    ' it on the form yet.
+    Private Function NamedControl(ByVal ThisName As String) As Control
+        Dim Found() As Control = Controls.Find(ThisName, True)
+        Return If(Found.Length > 0, Found(0), Nothing)
+    End Function
 
     Private Function UseAngleToOne(ByVal ThisZone As Integer) As Boolean
         Return CBool(GetType(Comput).GetField("Use" & ThisZone.ToString & "AngleToOne").GetValue(Nothing))
@@ -637,7 +645,7 @@ Partial Public Class FormMain
                     TheTextFormatParam(Z).BlockOffsetStructDstStr = Value
                     TheTextFormatParam(Z).BlockOffsetStructDst = GetValueFromExpression(Value, 0.0)
                 Case "CHK_HZK_L"
-                    CType(GroupBox_Local_HZK.Controls("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
+                    CType(NamedControl("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
                 Case "HZK_LRAD_L" : GetType(Comput).GetField("Radius_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case "HZK_ANGLE_L" : GetType(Comput).GetField("Angle_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case Else
@@ -725,9 +733,9 @@ Partial Public Class FormMain
                 TheLinkExpressToNX = If(Value = "", New String() {}, Value.Split("|"c))
             Case Else
                 If Key Like "Angle#ToOne" Or Key Like "Angle##ToOne" Then
-                    Panel_AngleLocation.Controls("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
+                    NamedControl("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "Arc#ToOne" Or Key Like "Arc##ToOne" Then
-                    Panel_AngleLocation.Controls("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
+                    NamedControl("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "HzkBottom*_#" Then
                     Dim Arr() As Double = CType(GetType(Comput).GetField(Key.Substring(0, Key.Length - 2)).GetValue(Nothing), Double())
                     Arr(CInt(Key.Substring(Key.Length - 1))) = CDbl(Value)
@@ -1243,10 +1251,10 @@ Partial Public Class FormMain
         If ugCurve Is Nothing Then Exit Sub
         For i As Integer = 0 To Math.Min(ugCurveNum, ugCurve.Length - 1)
             Try
-                If ugCurve(i) <> Tag.Null AndAlso ufSess.Obj.AskStatus(ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(ugCurve(i))
+                If ugCurve(i) <> NXOpen.Tag.Null AndAlso ufSess.Obj.AskStatus(ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(ugCurve(i))
             Catch ex As Exception
             End Try
-            ugCurve(i) = Tag.Null
+            ugCurve(i) = NXOpen.Tag.Null
         Next
         ugCurveNum = -1
     End Sub
@@ -1287,11 +1295,11 @@ Partial Public Class FormMain
     ''' </summary>
     Private Function ArcTextGroupsInPart() As List(Of Group)
         Dim Groups As New List(Of Group)
-        Dim ThisTag As Tag = Tag.Null
+        Dim ThisTag As Tag = NXOpen.Tag.Null
         Dim ObjType, ObjSubType As Integer
         Do
             ufSess.Obj.CycleObjsInPart(gate.TheWorkPart.Tag, UFConstants.UF_group_type, ThisTag)
-            If ThisTag = Tag.Null Then Exit Do
+            If ThisTag = NXOpen.Tag.Null Then Exit Do
             ufSess.Obj.AskTypeAndSubtype(ThisTag, ObjType, ObjSubType)
             If ObjType <> UFConstants.UF_group_type Then Continue Do
             Dim ThisGroup As Group = CType(NXObjectManager.Get(ThisTag), Group)
@@ -1389,14 +1397,14 @@ Partial Public Class FormMain
         ThisFileCount = 0
         Try
             SetSourceAttributeNames()
-            Dim FirstCurve As Tag = Tag.Null
+            Dim FirstCurve As Tag = NXOpen.Tag.Null
             If ThisGroup.HasUserAttribute("ArcTextMelbetoFirstCurveHandleStr", NXObject.AttributeType.String, -1) Then
                 ReadOneHandleStringInfo_From_NXObject(ThisGroup, FirstCurve, "ArcTextMelbetoFirstCurveHandleStr")
             End If
             Dim Members() As Tag = Nothing
             Dim MemberCount As Integer = 0
             ufSess.Group.AskGroupData(ThisGroup.Tag, Members, MemberCount)
-            If FirstCurve = Tag.Null AndAlso Members IsNot Nothing Then
+            If FirstCurve = NXOpen.Tag.Null AndAlso Members IsNot Nothing Then
                 For Each m As Tag In Members
                     Dim Obj As NXObject = TryCast(NXObjectManager.Get(m), NXObject)
                     If Obj IsNot Nothing AndAlso Obj.HasUserAttribute(RtBox1BaseNum, NXObject.AttributeType.Integer, -1) Then
@@ -1405,7 +1413,7 @@ Partial Public Class FormMain
                     End If
                 Next
             End If
-            If FirstCurve = Tag.Null Then Exit Sub
+            If FirstCurve = NXOpen.Tag.Null Then Exit Sub
 
             Dim TempBase As String = TheSystemTempPath & "\ArcTextGroupSource"
             ThisFileCount = ReadSourceFromTextCurve(FirstCurve, TempBase)
@@ -1452,20 +1460,20 @@ Partial Public Class FormMain
     Public Sub PickTextCurveBlock(ByVal ThisUpdateNow As Boolean)
         SetSourceAttributeNames()
         Dim ThisName As String = ""
-        Dim FirstCurve As Tag = Tag.Null, CenterArc As Tag = Tag.Null, CenterLine As Tag = Tag.Null
+        Dim FirstCurve As Tag = NXOpen.Tag.Null, CenterArc As Tag = NXOpen.Tag.Null, CenterLine As Tag = NXOpen.Tag.Null
         Try
             Me.Visible = False
             If Not gate.SelectObjectTagAndAskName(ThisName, FirstCurve, CenterArc, CenterLine, RtBox1BaseNum) Then Exit Sub
             Dim Members() As Tag = Nothing
             Dim MemberCount As Integer = 0
-            Dim GroupTag As Tag = Tag.Null
-            If FirstCurve <> Tag.Null Then ufSess.Group.AskGroupOfTag(FirstCurve, GroupTag)
-            Dim ThisGroup As Group = If(GroupTag <> Tag.Null, TryCast(NXObjectManager.Get(GroupTag), Group), Nothing)
+            Dim GroupTag As Tag = NXOpen.Tag.Null
+            If FirstCurve <> NXOpen.Tag.Null Then ufSess.Group.AskGroupOfTag(FirstCurve, GroupTag)
+            Dim ThisGroup As Group = If(GroupTag <> NXOpen.Tag.Null, TryCast(NXObjectManager.Get(GroupTag), Group), Nothing)
             Dim Failed As Boolean = True
             Dim FileCount As Integer = 0
             If ThisGroup IsNot Nothing Then
                 GetArcTextInformationAndOpenIt(True, True, True, ThisGroup, FileCount, Failed)
-            ElseIf FirstCurve <> Tag.Null Then
+            ElseIf FirstCurve <> NXOpen.Tag.Null Then
                 Dim TempBase As String = TheSystemTempPath & "\ArcTextGroupSource"
                 If ReadSourceFromTextCurve(FirstCurve, TempBase) > 0 Then
                     ReadSourceFile(TempBase & ".rtf")
@@ -1492,7 +1500,7 @@ Partial Public Class FormMain
     Private Sub GetLinkedArcDataToUse()
         If TheLinkedArcIndex < 0 Then Exit Sub
         Dim ArcTag As Tag = TheLinkedArcTagForPart1(0)
-        If ArcTag = Tag.Null OrElse ufSess.Obj.AskStatus(ArcTag) <> UFConstants.UF_OBJ_ALIVE Then Exit Sub
+        If ArcTag = NXOpen.Tag.Null OrElse ufSess.Obj.AskStatus(ArcTag) <> UFConstants.UF_OBJ_ALIVE Then Exit Sub
         Dim Center(2) As Double
         Dim StartAngle, EndAngle, ArcRadius As Double
         GetArcDateToWCS(ArcTag, Center, StartAngle, EndAngle, ArcRadius)
@@ -1620,7 +1628,7 @@ Partial Public Class FormMain
     ''' </summary>
     Public Sub RotateViewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RotateViewToolStripButton.Click
         Try
-            Dim WcsTag As Tag = Tag.Null, MatrixTag As Tag = Tag.Null
+            Dim WcsTag As Tag = NXOpen.Tag.Null, MatrixTag As Tag = NXOpen.Tag.Null
             Dim Origin(2) As Double, Values(8) As Double
             ufSess.Csys.AskWcs(WcsTag)
             ufSess.Csys.AskCsysInfo(WcsTag, MatrixTag, Origin)

@@ -81,8 +81,10 @@ Public Class FormSeparateCurveText
         TheDeleteObj = Nothing
         ' Nearest palette colour to TextColorRgb, used when keep-colour is unchecked.
         ufSess.Disp.AskClosestColor(0, TextColorRgb, 1, TheTextColor)
+        Call ReadInterFaceDate()
     End Sub
     Private Sub FormSeparateCurveText_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Call SaveInterFaceDate()
         TheMainForm.Enabled = True
         TheMainForm.Visible = True
         TheMainForm.BringToFront()
@@ -452,7 +454,7 @@ Public Class FormSeparateCurveText
                             LayerLabel = CInt(AllColor(TheDispProp.color.ToString).ToString)
                             AllRedColorNum(LayerLabel) += 1
                             '文字颜色存储完毕 开始设置属性
-                            TheAttribInfo.Title = "Melbeto1968Char_CenPt_AxisVect"
+                            TheAttribInfo.Title = "SelbelixChar_CenPt_AxisVect"
                             ' Value format: character index, then centre x_y_z rounded to 10
                             ' places, then axis x_y_z rounded to 8 places, all joined by
                             ' underscores. The centre and axis come from GetCharCenXVect and
