@@ -244,12 +244,6 @@ Namespace Global.NXOpen.Features
         Public Property [MaximumDegree] As Integer
     End Class
 
-    Partial Public Class [CurveList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Curve = Nothing, Optional ByRef a1 As Global.NXOpen.View = Nothing, Optional ByRef a2 As Global.NXOpen.Point3d = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [CutLineAngle]
         Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
@@ -455,12 +449,6 @@ Namespace Global.NXOpen.Features
         End Sub
     End Class
 
-    Partial Public Class [FaceToProjectTo]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.ScCollector = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [Faces]
         Inherits Global.NXOpen.TaggedObject
         Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
@@ -470,12 +458,6 @@ Namespace Global.NXOpen.Features
     Partial Public Class [FeatureOptions]
         Inherits Global.NXOpen.TaggedObject
         Public Property [BodyType] As Global.NXOpen.GeometricUtilities.FeatureOptions.BodyStyle
-    End Class
-
-    Partial Public Class [FirstBoundingObject]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](ByVal a0 As Object)
-        End Sub
     End Class
 
     Partial Public Class [FirstOffset]
@@ -685,18 +667,6 @@ Namespace Global.NXOpen.Features
         Public Enum [UVOrientationType]
             [Area] = 0
         End Enum
-    End Class
-
-    Partial Public Class [ObjectToMoveObject]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.NXObject() = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [Objects]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](ByVal a0 As Object)
-        End Sub
     End Class
 
     Partial Public Class [Offset]
@@ -1159,12 +1129,6 @@ Namespace Global.NXOpen.Features
             End Set
         End Property
         Public Property [ScalingOption] As Global.NXOpen.GeometricUtilities.ScalingMethodBuilder.ScalingOptions
-    End Class
-
-    Partial Public Class [SecondBoundingObject]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Section = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [SecondOffset]
