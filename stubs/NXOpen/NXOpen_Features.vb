@@ -1415,8 +1415,6 @@ Namespace Global.NXOpen.Features
         End Property
         Public Property [Script] As Global.NXOpen.Features.TextBuilder.ScriptOptions
         Public Property [SectionPlane] As Global.NXOpen.Plane
-        Public Sub [SelectFont](Optional ByVal a0 As String = Nothing, Optional ByVal a1 As Global.NXOpen.Features.TextBuilder.ScriptOptions = Nothing)
-        End Sub
         Public Property [TextString] As String
         Public Property [Type] As Global.NXOpen.Features.TextBuilder.Types
         Public Enum [FontStyleOptions]

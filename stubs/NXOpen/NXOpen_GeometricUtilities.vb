@@ -138,6 +138,14 @@ Namespace Global.NXOpen.GeometricUtilities
         Inherits Global.NXOpen.Builder
         Public Enum [AnchorLocationType]
             [MidCenter] = 0
+            [TopLeft] = 1
+            [TopCenter] = 2
+            [TopRight] = 3
+            [MidLeft] = 4
+            [MidRight] = 5
+            [BottomLeft] = 6
+            [BottomCenter] = 7
+            [BottomRight] = 8
         End Enum
     End Class
 
