@@ -25,7 +25,14 @@ Namespace Global.NXOpen.Grip
             {"ArcText_NC_S", AddressOf CamPrograms.ArcTextNCSingle},
             {"arctext_manu", AddressOf CamPrograms.ArcTextManual},
             {"drill_Point", AddressOf CamPrograms.DrillPoint},
-            {"drill_hzk", AddressOf CamPrograms.DrillHzk}}
+            {"drill_hzk", AddressOf CamPrograms.DrillHzk},
+            {"Fillet3", AddressOf CurvePrograms.Fillet3},
+            {"creatalsfontforvb", AddressOf CurvePrograms.AlsFont},
+            {"createfontdataforvb_a", AddressOf CurvePrograms.FontData},
+            {"createfontdataforvb_b", AddressOf CurvePrograms.FontData},
+            {"createfontdataforvb_c", AddressOf CurvePrograms.FontData},
+            {"createfontdataforvb_d", AddressOf CurvePrograms.FontData},
+            {"Creat_Tool", AddressOf CurvePrograms.CreateTools}}
 
         ''' <summary>Runs the replacement of the program the path names; throws as NX does when there is none.</summary>
         Public Sub Run(ByVal program As String, ByVal args As Object)
