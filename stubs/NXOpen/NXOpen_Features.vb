@@ -251,9 +251,6 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [DatumPlaneBuilder]
         Inherits Global.NXOpen.Features.FeatureBuilder
-        Public Function [GetPlane]() As Global.NXOpen.Plane
-            Return Nothing
-        End Function
         Public Property [ResizeDuringUpdate] As Boolean
     End Class
 
@@ -417,12 +414,6 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [FaceCollector]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [FacePlaneTool]
         Inherits Global.NXOpen.TaggedObject
         Private _ToolFaces As Global.NXOpen.Features.ToolFaces
@@ -446,12 +437,6 @@ Namespace Global.NXOpen.Features
     Partial Public Class [FaceSets]
         Inherits Global.NXOpen.TaggedObject
         Public Sub [Append](Optional ByRef a0 As Global.NXOpen.GeometricUtilities.FaceSetOffset = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [Faces]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
         End Sub
     End Class
 
@@ -1166,12 +1151,6 @@ Namespace Global.NXOpen.Features
         Public Property [RightHandSide] As String
     End Class
 
-    Partial Public Class [StationaryReference]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [StudioSplineBuilderEx]
         Inherits Global.NXOpen.Features.FeatureBuilder
         Private _ConstraintManager As Global.NXOpen.Features.ConstraintManager
@@ -1259,9 +1238,6 @@ Namespace Global.NXOpen.Features
                 _FirstOffset = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
         Private _Guide As Global.NXOpen.Features.Guide
         Public Property [Guide] As Global.NXOpen.Features.Guide
             Get
@@ -1381,12 +1357,6 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [Targets]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Body = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [TextBuilder]
         Inherits Global.NXOpen.Features.FeatureBuilder
         Public Property [CanJoinCurves] As Boolean
@@ -1463,9 +1433,6 @@ Namespace Global.NXOpen.Features
                 _FirstOffset = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.Features.Thicken
-            Return Nothing
-        End Function
         Public Property [RemoveGashes] As Boolean
         Private _SecondOffset As Global.NXOpen.Features.SecondOffset
         Public Property [SecondOffset] As Global.NXOpen.Features.SecondOffset
@@ -1534,9 +1501,6 @@ Namespace Global.NXOpen.Features
                 _BooleanTool = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
         Public Property [TargetBodyCollector] As Global.NXOpen.ScCollector
         Public Property [Tolerance] As Double
     End Class
