@@ -174,9 +174,6 @@ Namespace Global.NXOpen.Features
                 _BooleanRegionSelect = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.Features.BooleanFeature
-            Return Nothing
-        End Function
         Public Property [Operation] As Global.NXOpen.Features.Feature.BooleanType
         Private _Targets As Global.NXOpen.Features.Targets
         Public Property [Targets] As Global.NXOpen.Features.Targets
@@ -227,15 +224,6 @@ Namespace Global.NXOpen.Features
     Partial Public Class [CenterControlTrimFlat]
         Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
-    End Class
-
-    Partial Public Class [ConstraintManager]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Features.GeometricConstraintData = Nothing)
-        End Sub
-        Public Function [CreateGeometricConstraintData]() As Global.NXOpen.Features.GeometricConstraintData
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [CurveFitMethod]
@@ -431,12 +419,6 @@ Namespace Global.NXOpen.Features
     Partial Public Class [FaceSetAngleExpressionList]
         Inherits Global.NXOpen.TaggedObject
         Public Sub [Clear](Optional ByVal a0 As Global.NXOpen.ObjectList.DeleteOption = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [FaceSets]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.GeometricUtilities.FaceSetOffset = Nothing)
         End Sub
     End Class
 
@@ -801,9 +783,6 @@ Namespace Global.NXOpen.Features
                 _FaceSets = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.Features.OffsetSurface
-            Return Nothing
-        End Function
         Public Property [MaximumExcludedObjects] As Integer
         Public Property [OutputOption] As Global.NXOpen.Features.OffsetSurfaceBuilder.OutputOptionType
         Public Property [PartialOption] As Boolean
@@ -1294,16 +1273,6 @@ Namespace Global.NXOpen.Features
         End Property
         Public Property [G0Tolerance] As Double
         Public Property [G1Tolerance] As Double
-        Private _GetFeature As Global.NXOpen.Features.Swept
-        Public Property [GetFeature] As Global.NXOpen.Features.Swept
-            Get
-                If _GetFeature Is Nothing Then _GetFeature = New Global.NXOpen.Features.Swept()
-                Return _GetFeature
-            End Get
-            Set(value As Global.NXOpen.Features.Swept)
-                _GetFeature = value
-            End Set
-        End Property
         Private _GuideList As Global.NXOpen.Features.GuideList
         Public Property [GuideList] As Global.NXOpen.Features.GuideList
             Get

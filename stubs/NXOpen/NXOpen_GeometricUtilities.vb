@@ -85,8 +85,11 @@ Namespace Global.NXOpen.GeometricUtilities
 
     Partial Public Class [FaceSetOffsetCollection]
         Inherits Global.NXOpen.TaggedObject
+        ''' <summary>Stand-in: a face set with its offset and collector.</summary>
         Public Function [CreateFaceSet](Optional ByVal a0 As String = Nothing, Optional ByRef a1 As Global.NXOpen.ScCollector = Nothing, Optional ByVal a2 As Boolean = Nothing, Optional ByVal a3 As Integer = Nothing) As Global.NXOpen.GeometricUtilities.FaceSetOffset
-            Return Nothing
+            Dim fs As New Global.NXOpen.GeometricUtilities.FaceSetOffset With {.FaceCollector = a1, .ItemFlipFlag = a2}
+            fs.Offset.RightHandSide = a0
+            Return fs
         End Function
     End Class
 
