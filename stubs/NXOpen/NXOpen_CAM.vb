@@ -69,40 +69,9 @@ Namespace Global.NXOpen.CAM
         Public Property [StepoverType] As Global.NXOpen.CAM.StepoverBuilder.StepoverTypes
     End Class
 
-    Partial Public Class [BoundaryList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.CAM.BoundarySetPlanarMill
-            Return Nothing
-        End Function
-    End Class
-
-    Partial Public Class [BoundaryMemberList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [FindItem](Optional ByRef a0 As Integer = Nothing) As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
-    End Class
-
     Partial Public Class [BoundaryMemberSetPlanarMill]
         Inherits Global.NXOpen.TaggedObject
         Public Property [ToolPosition] As Integer
-    End Class
-
-    Partial Public Class [BoundaryPlanarMill]
-        Inherits Global.NXOpen.TaggedObject
-        Private _BoundaryList As Global.NXOpen.CAM.BoundarySetList
-        Public Property [BoundaryList] As Global.NXOpen.CAM.BoundarySetList
-            Get
-                If _BoundaryList Is Nothing Then _BoundaryList = New Global.NXOpen.CAM.BoundarySetList()
-                Return _BoundaryList
-            End Get
-            Set(value As Global.NXOpen.CAM.BoundarySetList)
-                _BoundaryList = value
-            End Set
-        End Property
-        Public Function [CreateBoundarySetPlanarMill]() As Global.NXOpen.CAM.BoundarySetPlanarMill
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [BoundarySet]
@@ -121,15 +90,6 @@ Namespace Global.NXOpen.CAM
             [Outside] = 2
             [OutsideOrRight] = 3
         End Enum
-    End Class
-
-    Partial Public Class [BoundarySetList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.BoundarySetPlanarMill = Nothing)
-        End Sub
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [BoundarySetPlanarMill]
@@ -790,7 +750,7 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [DmcurveBuilder]
         Inherits Global.NXOpen.Builder
         Public Function [CreateDpmcvDriveCurve](Optional ByRef a0 As Global.NXOpen.Section = Nothing) As Global.NXOpen.CAM.DriveChainItemBuilder
-            Return Nothing
+            Return New Global.NXOpen.CAM.DriveChainItemBuilder With {.Section = a0}
         End Function
         Private _DpmcvDriveCurves As Global.NXOpen.CAM.DpmcvDriveCurves
         Public Property [DpmcvDriveCurves] As Global.NXOpen.CAM.DpmcvDriveCurves
@@ -828,14 +788,6 @@ Namespace Global.NXOpen.CAM
             [NumberOfSegments] = 1
             [Tolerance] = 2
         End Enum
-    End Class
-
-    Partial Public Class [DpmcvDriveCurves]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.DriveChainItemBuilder = Nothing)
-        End Sub
-        Public Sub [Clear](Optional ByVal a0 As Integer = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [DpmcvNumSegsBuilder]
@@ -987,10 +939,6 @@ Namespace Global.NXOpen.CAM
                 _TlPointAngBuilder = value
             End Set
         End Property
-    End Class
-
-    Partial Public Class [DriveChainItemBuilder]
-        Inherits Global.NXOpen.Builder
     End Class
 
     Partial Public Class [EndOfPath]
@@ -1349,15 +1297,6 @@ Namespace Global.NXOpen.CAM
         Public Property [Value] As Double
     End Class
 
-    Partial Public Class [FlowCurveList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.Section
-            Return Nothing
-        End Function
-        Public Sub [Swap](Optional ByVal a0 As Integer = Nothing, Optional ByVal a1 As Integer = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [Geometry]
         Inherits Global.NXOpen.TaggedObject
         Public Property [FloorPlane] As Global.NXOpen.Plane
@@ -1388,30 +1327,6 @@ Namespace Global.NXOpen.CAM
         End Property
     End Class
 
-    Partial Public Class [GeometrySetList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.GeometrySet = Nothing)
-        End Sub
-        Public Sub [Clear]()
-        End Sub
-        Public Sub [Erase](Optional ByVal a0 As Integer = Nothing, Optional ByVal a1 As Global.NXOpen.ObjectList.DeleteOption = Nothing)
-        End Sub
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
-        Private _GetContents As Global.NXOpen.CAM.GetContents
-        Public Property [GetContents] As Global.NXOpen.CAM.GetContents
-            Get
-                If _GetContents Is Nothing Then _GetContents = New Global.NXOpen.CAM.GetContents()
-                Return _GetContents
-            End Get
-            Set(value As Global.NXOpen.CAM.GetContents)
-                _GetContents = value
-            End Set
-        End Property
-        Public Property [Length] As Integer
-    End Class
-
     Partial Public Class [GetContents]
         Inherits Global.NXOpen.TaggedObject
         Public Property [Length] As Integer
@@ -1438,7 +1353,7 @@ Namespace Global.NXOpen.CAM
         Inherits Global.NXOpen.TaggedObject
         Public Property [ApplyLeadTilt] As Boolean
         Public Function [GetPoint](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.Point
-            Return Nothing
+            Return Nothing ' the stand-in keeps no interpolation points
         End Function
         Public Sub [Insert](Optional ByRef a0 As Integer = Nothing, Optional ByRef a1 As Global.NXOpen.Point = Nothing, Optional ByRef a2 As Global.NXOpen.ModelingView = Nothing, Optional ByRef a3 As Global.NXOpen.Direction = Nothing)
         End Sub
@@ -2063,7 +1978,7 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [PartGeometry]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateGeometrySet]() As Global.NXOpen.CAM.GeometrySet
-            Return Nothing
+            Return New Global.NXOpen.CAM.GeometrySet()
         End Function
         Private _GeometryList As Global.NXOpen.CAM.GeometrySetList
         Public Property [GeometryList] As Global.NXOpen.CAM.GeometrySetList
@@ -2956,17 +2871,13 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [Ude]
         Inherits Global.NXOpen.TaggedObject
+        Friend ReadOnly Parameters As New Dictionary(Of String, Global.NXOpen.CAM.UdeParameter)
+        Public Property Name As String = ""
         Public Function [GetParameter](Optional ByVal a0 As String = Nothing) As Global.NXOpen.CAM.UdeParameter
-            Return Nothing
+            Dim p As Global.NXOpen.CAM.UdeParameter = Nothing
+            If Not Parameters.TryGetValue(If(a0, ""), p) Then p = New Global.NXOpen.CAM.UdeParameter() : Parameters(If(a0, "")) = p
+            Return p
         End Function
-    End Class
-
-    Partial Public Class [UdeList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.Ude() = Nothing)
-        End Sub
-        Public Sub [Clear]()
-        End Sub
     End Class
 
     Partial Public Class [UdeParameter]
@@ -2978,7 +2889,7 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [UdeSet]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateUdeByName](Optional ByVal a0 As String = Nothing) As Global.NXOpen.CAM.Ude
-            Return Nothing
+            Return New Global.NXOpen.CAM.Ude With {.Name = a0}
         End Function
         Private _UdeList As Global.NXOpen.CAM.UdeList
         Public Property [UdeList] As Global.NXOpen.CAM.UdeList

@@ -20,6 +20,9 @@ Namespace Global.NXOpen.CAM
                 res.AddRange(t.GetFields(Flags).Where(Function(f) Not f.IsInitOnly OrElse f.FieldType.IsGenericType))
                 t = t.BaseType
             End While
+            ' The collector every tagged object can hold (geometry sets and boundaries keep their geometry there).
+            Dim sc = GetType(TaggedObject).GetField("_ScCollector", Flags)
+            If sc IsNot Nothing Then res.Add(sc)
             Return res
         End Function
 

@@ -1,0 +1,125 @@
+' Stand-in for Siemens NX CAM: the lists inside the operation builders (drive curves, boundaries, geometry sets,
+' user defined events); they keep their items so the parameters and geometry can be read back. Not the real product.
+
+Option Strict Off
+Option Explicit On
+
+Namespace Global.NXOpen.CAM
+
+    ''' <summary>Stand-in only: the base of the builders' lists.</summary>
+    Public Class CamItemList
+        Inherits Global.NXOpen.TaggedObject
+        Friend ReadOnly Items As New List(Of Object)
+        Protected Function ItemAt(ByVal i As Integer) As Object
+            If i < 0 OrElse i >= Items.Count Then Throw New NXException("列表序号超出范围: " & i)
+            Return Items(i)
+        End Function
+    End Class
+
+    Partial Public Class [DriveChainItemBuilder]
+        Inherits Global.NXOpen.Builder
+        ''' <summary>The section of the drive chain.</summary>
+        Public Property Section As Global.NXOpen.Section
+    End Class
+
+    Partial Public Class [DpmcvDriveCurves]
+        Inherits CamItemList
+        Public Sub [Append](ByVal item As DriveChainItemBuilder)
+            If item IsNot Nothing Then Items.Add(item)
+        End Sub
+        Public Sub [Clear](Optional ByVal deleteOption As Integer = 0)
+            Items.Clear()
+        End Sub
+    End Class
+
+    Partial Public Class [BoundaryList]
+        Inherits CamItemList
+        Public Function [FindItem](ByVal index As Integer) As BoundarySetPlanarMill
+            Return DirectCast(ItemAt(index), BoundarySetPlanarMill)
+        End Function
+    End Class
+
+    Partial Public Class [BoundaryMemberList]
+        Inherits CamItemList
+        Public Function [FindItem](ByVal index As Integer) As TaggedObject
+            Return DirectCast(ItemAt(index), TaggedObject)
+        End Function
+    End Class
+
+    Partial Public Class [BoundaryPlanarMill]
+        Inherits Global.NXOpen.TaggedObject
+        Private _BoundaryList As New BoundarySetList()
+        Public ReadOnly Property [BoundaryList] As BoundarySetList
+            Get
+                Return _BoundaryList
+            End Get
+        End Property
+        Public Function [CreateBoundarySetPlanarMill]() As BoundarySetPlanarMill
+            Return New BoundarySetPlanarMill()
+        End Function
+    End Class
+
+    Partial Public Class [BoundarySetList]
+        Inherits CamItemList
+        Public Sub [Append](ByVal item As BoundarySetPlanarMill)
+            If item IsNot Nothing Then Items.Add(item)
+        End Sub
+        Public Function [FindItem](ByVal index As Integer) As BoundarySetPlanarMill
+            Return DirectCast(ItemAt(index), BoundarySetPlanarMill)
+        End Function
+        Public ReadOnly Property Length As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class [FlowCurveList]
+        Inherits CamItemList
+        Public Function [FindItem](ByVal index As Integer) As Global.NXOpen.Section
+            Return DirectCast(ItemAt(index), Global.NXOpen.Section)
+        End Function
+        Public Sub [Swap](ByVal a As Integer, ByVal b As Integer)
+            Dim t = Items(a) : Items(a) = Items(b) : Items(b) = t
+        End Sub
+    End Class
+
+    Partial Public Class [GeometrySetList]
+        Inherits CamItemList
+        Public Sub [Append](ByVal item As GeometrySet)
+            If item IsNot Nothing Then Items.Add(item)
+        End Sub
+        Public Sub [Clear]()
+            Items.Clear()
+        End Sub
+        Public Sub [Erase](ByVal index As Integer, Optional ByVal deleteOption As Global.NXOpen.ObjectList.DeleteOption = Nothing)
+            If index >= 0 AndAlso index < Items.Count Then Items.RemoveAt(index)
+        End Sub
+        Public Function [FindItem](ByVal index As Integer) As GeometrySet
+            Return DirectCast(ItemAt(index), GeometrySet)
+        End Function
+        Private _GetContents As GetContents
+        Public ReadOnly Property [GetContents] As GetContents
+            Get
+                If _GetContents Is Nothing Then _GetContents = New GetContents()
+                Return _GetContents
+            End Get
+        End Property
+        Public ReadOnly Property [Length] As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class [UdeList]
+        Inherits CamItemList
+        Public Sub [Append](ByVal udes As Ude())
+            If udes IsNot Nothing Then Items.AddRange(udes.Where(Function(u) u IsNot Nothing))
+        End Sub
+        Public Sub [Clear]()
+            Items.Clear()
+        End Sub
+    End Class
+
+End Namespace
