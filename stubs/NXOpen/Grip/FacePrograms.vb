@@ -12,7 +12,7 @@ Namespace Global.NXOpen.Grip
 
     Friend Module FacePrograms
 
-        ''' <summary>The faces the caller named in FaceNameForNormalLine.txt (a body named there gives its faces); all faces of the part when the file is missing.</summary>
+        ''' <summary>The faces the caller named in FaceNameForNormalLine.txt (a body named there gives its faces); all faces of the part when the file is missing or names none that is left.</summary>
         Private Function NamedFaces() As List(Of Face)
             Dim res As New List(Of Face)
             If IO.File.Exists(ExFile("FaceNameForNormalLine.txt")) Then
@@ -22,9 +22,9 @@ Namespace Global.NXOpen.Grip
                         If TypeOf o Is Body Then res.AddRange(DirectCast(o, Body).GetFaces())
                     Next
                 Next
-            Else
-                res.AddRange(WorkPart().ObjectsOf(Of Face)())
             End If
+            ' No file, or names of faces that are gone: every face of the part.
+            If res.Count = 0 Then res.AddRange(WorkPart().ObjectsOf(Of Face)())
             If res.Count = 0 Then Throw New NXException("没有找到要投影的曲面")
             Return res
         End Function
