@@ -85,8 +85,11 @@ Namespace Global.NXOpen.GeometricUtilities
 
     Partial Public Class [FaceSetOffsetCollection]
         Inherits Global.NXOpen.TaggedObject
+        ''' <summary>Stand-in: a face set with its offset and collector.</summary>
         Public Function [CreateFaceSet](Optional ByVal a0 As String = Nothing, Optional ByRef a1 As Global.NXOpen.ScCollector = Nothing, Optional ByVal a2 As Boolean = Nothing, Optional ByVal a3 As Integer = Nothing) As Global.NXOpen.GeometricUtilities.FaceSetOffset
-            Return Nothing
+            Dim fs As New Global.NXOpen.GeometricUtilities.FaceSetOffset With {.FaceCollector = a1, .ItemFlipFlag = a2}
+            fs.Offset.RightHandSide = a0
+            Return fs
         End Function
     End Class
 
@@ -138,6 +141,14 @@ Namespace Global.NXOpen.GeometricUtilities
         Inherits Global.NXOpen.Builder
         Public Enum [AnchorLocationType]
             [MidCenter] = 0
+            [TopLeft] = 1
+            [TopCenter] = 2
+            [TopRight] = 3
+            [MidLeft] = 4
+            [MidRight] = 5
+            [BottomLeft] = 6
+            [BottomCenter] = 7
+            [BottomRight] = 8
         End Enum
     End Class
 
