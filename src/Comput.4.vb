@@ -32,6 +32,11 @@ Partial Module Comput
                 TheTextFormatParam(Q).OtherFillCurveTag2(w) = 0
             Next
         Next
+        ' The spline point buffer that the curve builders fill up to TheSplinePointNumBound.
+        ReDim Spline_pt_Slope(TheSplinePointNumBound)
+        For i As Integer = 0 To TheSplinePointNumBound
+            ReDim Spline_pt_Slope(i).point(2), Spline_pt_Slope(i).slope(2)
+        Next
         Dim VBtoGripPath As String = ""
         ' The file is overwritten on every start and always holds the path with a trailing
         ' backslash.
