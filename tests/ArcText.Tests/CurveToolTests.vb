@@ -266,20 +266,10 @@ Public Class CurveToolTests
         WithProgramStarted(
             Sub(p)
                 ' Three square characters 3 wide at radius 100, at 80°, 90° and 100°.
-                Dim chars As New List(Of Line)
-                For Each deg As Double In {80.0, 90.0, 100.0}
-                    Dim a As Double = deg * Math.PI / 180
-                    Dim c As Double() = {100 * Math.Cos(a), 100 * Math.Sin(a)}
-                    Dim t As Double() = {-Math.Sin(a), Math.Cos(a)}, r As Double() = {Math.Cos(a), Math.Sin(a)}
-                    Dim corner = Function(i As Double, j As Double) New Double() {c(0) + 1.5 * i * t(0) + 1.5 * j * r(0), c(1) + 1.5 * i * t(1) + 1.5 * j * r(1)}
-                    Dim q = {corner(-1, -1), corner(1, -1), corner(1, 1), corner(-1, 1)}
-                    For k As Integer = 0 To 3
-                        chars.Add(NewLine(q(k)(0), q(k)(1), q((k + 1) Mod 4)(0), q((k + 1) Mod 4)(1)))
-                    Next
-                Next
+                Dim chars As Line() = ArcSquareCharacters(80, 90, 100)
                 gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
                 Dim f As FormSeparateArcCurveText = ShowForm(New FormSeparateArcCurveText)
-                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
                 Invoke(f, "LabelSelectArcText_Click")
                 f.Rdb_SpecifyRad.Checked = True : f.TextBoxRadius.Text = "100"
                 f.RdbSpecifyNewRad.Checked = True : f.TextBoxNewRad.Text = "120"
@@ -363,6 +353,47 @@ Public Class CurveToolTests
                 gate.ufSess.Curve.EditLineData(curves(3).Tag, New UFCurve.Line With {.start_point = {0, 10, 0}, .end_point = {0, 0, 0}})
                 UG_Curve.CheckCurveLoop(curves.Select(Function(c) c.Tag).ToArray(), tags.Length - 1, 0.009, ends, last)
                 Assert.Equal(-1, last)
+            End Sub)
+    End Sub
+
+    ''' <summary>Square characters 3 wide at radius 100, at the angles given (degrees).</summary>
+    Private Shared Function ArcSquareCharacters(ByVal ParamArray degrees As Double()) As Line()
+        Dim chars As New List(Of Line)
+        For Each deg As Double In degrees
+            Dim a As Double = deg * Math.PI / 180
+            Dim c As Double() = {100 * Math.Cos(a), 100 * Math.Sin(a)}
+            Dim t As Double() = {-Math.Sin(a), Math.Cos(a)}, r As Double() = {Math.Cos(a), Math.Sin(a)}
+            Dim corner = Function(i As Double, j As Double) New Double() {c(0) + 1.5 * i * t(0) + 1.5 * j * r(0), c(1) + 1.5 * i * t(1) + 1.5 * j * r(1)}
+            Dim q = {corner(-1, -1), corner(1, -1), corner(1, 1), corner(-1, 1)}
+            For k As Integer = 0 To 3
+                chars.Add(NewLine(q(k)(0), q(k)(1), q((k + 1) Mod 4)(0), q((k + 1) Mod 4)(1)))
+            Next
+        Next
+        Return chars.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ArcTextIsTurnedIntoLineText()
+        WithProgramStarted(
+            Sub(p)
+                Dim chars As Line() = ArcSquareCharacters(80, 90, 100)
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                Dim f As FormSeparateArcCurveText = ShowForm(New FormSeparateArcCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Invoke(f, "LabelSelectArcText_Click")
+                f.Rdb_SpecifyRad.Checked = True : f.TextBoxRadius.Text = "100"
+                f.TextBoxStepLen.Text = "0.5" : f.TextBoxLineWidth.Text = "0" : f.TextBoxZC_Delat.Text = "0"
+                f.CheckBoxUseNormalAngle.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnArcTextToLine.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_A"))
+                Dim laid As Line() = g.Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().Where(Function(l) l.Name = "" AndAlso Math.Abs(Dist(l.StartPoint, l.EndPoint) - 3) < 0.000001).ToArray()
+                Assert.Equal(12, laid.Length)
+                ' On the line of the first character, as far apart as they were along the arc.
+                Dim xs As Double() = CharacterCentres(laid).Select(Function(c) c(0)).OrderBy(Function(x) x).ToArray()
+                Assert.All(CharacterCentres(laid), Sub(c) Assert.Equal(100 * Math.Sin(80 * Math.PI / 180), c(1), 6))
+                Assert.Equal(100 * 10 * Math.PI / 180, xs(1) - xs(0), 6)
+                Assert.Equal(100 * 10 * Math.PI / 180, xs(2) - xs(1), 6)
+                f.Close()
             End Sub)
     End Sub
 
