@@ -191,7 +191,24 @@ Namespace Global.NXOpen.Geom
                 If p.HasValue AndAlso prevP.HasValue Then
                     Refine(proj, prevT, prevP.Value, t, p.Value, tol, cur, 0)
                 ElseIf p.HasValue Then
-                    cur = New List(Of V3) : runs.Add(cur)
+                    ' Onto the faces between the samples: the stretch starts where they begin.
+                    Dim e = EdgeOf(proj, t, prevT)
+                    cur = New List(Of V3) From {e.Item2} : runs.Add(cur)
+                    Refine(proj, e.Item1, e.Item2, t, p.Value, tol, cur, 0)
+                ElseIf prevP.HasValue Then
+                    ' Off them: it ends where they end.
+                    Dim e = EdgeOf(proj, prevT, t)
+                    Refine(proj, prevT, prevP.Value, e.Item1, e.Item2, tol, cur, 0)
+                    cur.Add(e.Item2)
+                Else
+                    ' The faces may still be met between two samples off them.
+                    Dim th = HitBetween(proj, prevT, t, 0)
+                    If th.HasValue Then
+                        Dim a = EdgeOf(proj, th.Value, prevT), b = EdgeOf(proj, th.Value, t)
+                        cur = New List(Of V3) From {a.Item2} : runs.Add(cur)
+                        Refine(proj, a.Item1, a.Item2, b.Item1, b.Item2, tol, cur, 0)
+                        cur.Add(b.Item2)
+                    End If
                 End If
                 If p.HasValue Then cur.Add(p.Value)
                 prevT = t : prevP = p
@@ -212,6 +229,24 @@ Namespace Global.NXOpen.Geom
                 End If
             Next
             Return res
+        End Function
+        ''' <summary>Between a parameter that lands on the faces (tIn) and one that does not: the last that lands, and its image.</summary>
+        Private Function EdgeOf(proj As Func(Of Double, V3?), tIn As Double, tOut As Double) As Tuple(Of Double, V3)
+            Dim pIn = proj(tIn).Value
+            For k = 1 To 50
+                Dim tm = 0.5 * (tIn + tOut)
+                Dim pm = proj(tm)
+                If pm.HasValue Then tIn = tm : pIn = pm.Value Else tOut = tm
+            Next
+            Return Tuple.Create(tIn, pIn)
+        End Function
+        ''' <summary>A parameter between ta and tb, both off the faces, that lands on them; Nothing when none is found.</summary>
+        Private Function HitBetween(proj As Func(Of Double, V3?), ta As Double, tb As Double, depth As Integer) As Double?
+            If depth > 5 Then Return Nothing
+            Dim tm = 0.5 * (ta + tb)
+            If proj(tm).HasValue Then Return tm
+            Dim h = HitBetween(proj, ta, tm, depth + 1)
+            Return If(h.HasValue, h, HitBetween(proj, tm, tb, depth + 1))
         End Function
         Private Sub Refine(proj As Func(Of Double, V3?), ta As Double, pa As V3, tb As Double, pb As V3, tol As Double, outp As List(Of V3), depth As Integer)
             If depth > 12 Then Return
