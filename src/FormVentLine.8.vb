@@ -46,7 +46,7 @@ Partial Public Class FormVentLine
                         Exit Sub
                     End If
                     ' The base name is the group name without "_Group".
-                    TheVentHoleCurveBaseName = nXObject_2.Name.Replace("_Group", "")
+                    TheVentLineCurveBaseName = nXObject_2.Name.Replace("_Group", "")
                     GetCurveAttribute_VentLine(nXObject_2)
                     ' These are reset before the query so that a failing AskGroupData, whose
                     ' exception is swallowed below, leaves no stale tags from the previously
@@ -77,7 +77,7 @@ Partial Public Class FormVentLine
                             SetObjectHighLight(TheAirVentLineTag, TheAirVentLineIndex, CurveKeepHighLight)
                             Exit Sub
                         End If
-                        TheVentHoleCurveBaseName = nXObject_2.Name.Replace("_Group", "")
+                        TheVentLineCurveBaseName = nXObject_2.Name.Replace("_Group", "")
                         GetCurveAttribute_VentLine(nXObject_2)
                         TheAirVentLineIndex = -1
                         TheAirVentLineTag = Nothing

@@ -397,4 +397,29 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub VentLinesPickedAgainAreUpdatedInTheirGroup()
+        WithProgramStarted(
+            Sub(p)
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBoxLineNum.Text = "6" : f.TextBoxShortLineNum.Text = "0" : f.Rdb_NoHole.Checked = True
+                Assert.Empty(RunAnswering(Sub() f.BtnNewVentLine.PerformClick()))
+                Dim first As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                f.Close()
+                ' Opened again, the set is picked, given 4 lines and updated.
+                f = ShowForm(New FormVentLine)
+                StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, first)
+                Invoke(f, "BtnSelectLine_Click")
+                Assert.Equal("6", f.TextBoxLineNum.Text)
+                f.TextBoxLineNum.Text = "4"
+                Assert.Empty(RunAnswering(Sub() f.BtnUpdVentLine.PerformClick()))
+                f.Close()
+                Assert.Equal(4, p.ObjectsOf(Of Line)().Count(Function(l) l.Name = "AirVentLine"))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                Assert.Equal(first.Name, g.Name)
+                Assert.Equal(4, g.Members().Length)
+            End Sub)
+    End Sub
+
 End Class
