@@ -8,7 +8,7 @@ Namespace Global.NXOpen.Layer
     Partial Public Class [LayerManager]
         Inherits Global.NXOpen.TaggedObject
 
-        ' Numbers as UF_LAYER_*: 0 work, 1 active (selectable), 2 reference (visible only), 3 inactive (hidden).
+        ' Numbers as NXOpen.Layer.State: 0 work, 1 selectable, 2 visible only, 3 hidden (UF_LAYER_* numbers are one higher).
         Public Const WorkState As Integer = 0
         Public Const ActiveState As Integer = 1
         Private _WorkLayer As Integer = 1

@@ -422,4 +422,38 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LineTextPickedAgainIsReLaidWithItsSettings()
+        WithProgramStarted(
+            Sub(p)
+                Dim chars As Line() = SquareCharacters()
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                gate.TheMainForm.TextBoxPhase.Text = "0"
+                Dim f As FormSeparateCurveText = ShowForm(New FormSeparateCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Invoke(f, "LabelSelectLineText_Click")
+                StandInDialogs.QueuePoint(6.5, 0, 0)
+                Invoke(f, "LabelSelectPoint_Click")
+                f.TextBoxRadius.Text = "100" : f.TextBoxAngle.Text = "90" : f.TextBoxStepLen.Text = "0.5" : f.TextBoxLineWidth.Text = "0"
+                f.CheckBoxUseNormalAngle.Checked = False
+                Assert.Empty(RunAnswering(Sub() f.BtnResetLineText.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_L"))
+                f.Close()
+                ' Opened again, the laid text is picked, its settings come back, and it is laid on radius 150.
+                f = ShowForm(New FormSeparateCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, g)
+                Assert.Empty(RunAnswering(Sub() Invoke(f, "LabelSelectExistSeparationText_Click")))
+                Assert.Equal("100", f.TextBoxRadius.Text)
+                Assert.Equal("90", f.TextBoxAngle.Text)
+                f.TextBoxRadius.Text = "150"
+                Assert.Empty(RunAnswering(Sub() f.BtnResetLineText.PerformClick()))
+                Dim laid As Line() = p.ObjectsOf(Of Group)().Single(Function(x) x.Name = g.Name).Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().ToArray()
+                Assert.Equal(12, laid.Length)
+                Assert.All(CharacterCentres(laid), Sub(c) Assert.Equal(150.0, Ring(c(0), c(1)), 6))
+                ' The characters of the first lay-out are gone; the originals stay.
+                Assert.Equal(24, p.ObjectsOf(Of Line)().Count())
+                f.Close()
+            End Sub)
+    End Sub
+
 End Class

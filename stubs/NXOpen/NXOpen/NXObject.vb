@@ -199,8 +199,8 @@ Namespace Global.NXOpen
         End Structure
         Public Enum [AttributeType]
             [Any] = 0
-            [Integer] = 1
-            [String] = 2
+            [Integer] = 3
+            [String] = 5
         End Enum
         Partial Public Class [UserAttribute]
             Public Property [Title] As String
