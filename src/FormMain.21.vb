@@ -301,10 +301,11 @@ Partial Public Class FormMain
         For k As Integer = 2 To 10
             Dim Shown As Boolean = (k = ThisZone)
             Dim UseAngle As Boolean = UseAngleToOne(k)
-            Dim LbAngle As Label = CType(Panel_AngleLocation.Controls("Lb_Angle" & k.ToString), Label)
-            Dim LbIdPt As Label = CType(Panel_AngleLocation.Controls("Lb_IdPt" & k.ToString), Label)
-            Dim AngBox As TextBox = CType(Panel_AngleLocation.Controls("Ang" & k.ToString & "ToOneTextBox"), TextBox)
-            Dim ArcBox As TextBox = CType(Panel_AngleLocation.Controls("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim LbAngle As Label = CType(NamedControl("Lb_Angle" & k.ToString), Label)
+            Dim LbIdPt As Label = CType(NamedControl("Lb_IdPt" & k.ToString), Label)
+            Dim AngBox As TextBox = CType(NamedControl("Ang" & k.ToString & "ToOneTextBox"), TextBox)
+            Dim ArcBox As TextBox = CType(NamedControl("Arc" & k.ToString & "ToOneTextBox"), TextBox)
+            If LbAngle Is Nothing Or LbIdPt Is Nothing Or AngBox Is Nothing Or ArcBox Is Nothing Then Continue For
             If Shown Then
                 LbAngle.Location = Lb_Angle2.Location
                 LbIdPt.Location = Lb_IdPt2.Location
@@ -318,6 +319,13 @@ Partial Public Class FormMain
             ArcBox.Visible = Shown And Not UseAngle
         Next
     End Sub
+
+    ' A panel control by its name (the zone-numbered ones); Nothing while the designer has not put
+    ' it on the form yet.
+    Private Function NamedControl(ByVal ThisName As String) As Control
+        Dim Found() As Control = Controls.Find(ThisName, True)
+        Return If(Found.Length > 0, Found(0), Nothing)
+    End Function
 
     Private Function UseAngleToOne(ByVal ThisZone As Integer) As Boolean
         Return CBool(GetType(Comput).GetField("Use" & ThisZone.ToString & "AngleToOne").GetValue(Nothing))
@@ -594,24 +602,26 @@ Partial Public Class FormMain
             TheTextFormatParam(Z).VerAlign = Key & "/" & Value
             TheTextFormatParam(Z).ThisHorDefValue = Value
         ElseIf Section.StartsWith("*一类字：") Or Section.StartsWith("*二类字：") Then
+            ' An empty value keeps the zone's fallback value (IniTextFormatParam).
             Dim Cls As Integer = If(Section.StartsWith("*一类字"), 0, 1)
-            If Key = "字高" Then TheTextFormatParam(Z).TheCharHeight(Cls) = Value
-            If Key = "字间距" Then TheTextFormatParam(Z).TheCharDist(Cls) = Value
+            If Key = "字高" And Value.Trim <> "" Then TheTextFormatParam(Z).TheCharHeight(Cls) = Value
+            If Key = "字间距" And Value.Trim <> "" Then TheTextFormatParam(Z).TheCharDist(Cls) = Value
         ElseIf Section.StartsWith("*字体宽度系数") Then
-            If Key = "宽度系数1" Then TheTextFormatParam(Z).FontFacHor(0) = Value
-            If Key = "宽度系数2" Then TheTextFormatParam(Z).FontFacHor(1) = Value
+            If Key = "宽度系数1" And Value.Trim <> "" Then TheTextFormatParam(Z).FontFacHor(0) = Value
+            If Key = "宽度系数2" And Value.Trim <> "" Then TheTextFormatParam(Z).FontFacHor(1) = Value
         ElseIf Section.StartsWith("*线条宽度") Then
             If Key = "线宽1" Then TheTextFormatParam(Z).LineWidth(0) = Val(Value)
             If Key = "线宽2" Then TheTextFormatParam(Z).LineWidth(1) = Val(Value)
         ElseIf Section.StartsWith("*空格与行间距") Then
-            If Key.StartsWith("行间距-") Then
-                ' Label_012 reads "行间距-1", "行间距-2" or "行间距-0" for modes 1, 2 and 3.
-                Select Case Key
-                    Case "行间距-1" : TheTextFormatParam(Z).TheLineDist(0) = 1
-                    Case "行间距-2" : TheTextFormatParam(Z).TheLineDist(0) = 2
+            If Key.StartsWith("行间距") Then
+                ' The key is Label_012's caption: "行间距-1" (or the designer's "行间距1"), "行间距-2"
+                ' or "行间距-0" for modes 1, 2 and 3.
+                Select Case Key.Substring(Key.Length - 1)
+                    Case "1" : TheTextFormatParam(Z).TheLineDist(0) = 1
+                    Case "2" : TheTextFormatParam(Z).TheLineDist(0) = 2
                     Case Else : TheTextFormatParam(Z).TheLineDist(0) = 3
                 End Select
-                TheTextFormatParam(Z).TheLineDistStr = Value
+                If Value.Trim <> "" Then TheTextFormatParam(Z).TheLineDistStr = Value
             ElseIf Key = "默认空格" Or Key = "定义空格" Then
                 TheTextFormatParam(Z).SpaceWidth = Key & "/" & Value
             End If
@@ -637,7 +647,7 @@ Partial Public Class FormMain
                     TheTextFormatParam(Z).BlockOffsetStructDstStr = Value
                     TheTextFormatParam(Z).BlockOffsetStructDst = GetValueFromExpression(Value, 0.0)
                 Case "CHK_HZK_L"
-                    CType(GroupBox_Local_HZK.Controls("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
+                    CType(NamedControl("Chk_LocalHZK_" & N.ToString), CheckBox).Checked = Value.ToLower.Contains("true")
                 Case "HZK_LRAD_L" : GetType(Comput).GetField("Radius_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case "HZK_ANGLE_L" : GetType(Comput).GetField("Angle_" & N.ToString).SetValue(Nothing, CDbl(Value))
                 Case Else
@@ -725,9 +735,9 @@ Partial Public Class FormMain
                 TheLinkExpressToNX = If(Value = "", New String() {}, Value.Split("|"c))
             Case Else
                 If Key Like "Angle#ToOne" Or Key Like "Angle##ToOne" Then
-                    Panel_AngleLocation.Controls("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
+                    NamedControl("Ang" & Key.Substring(5, Key.Length - 10) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "Arc#ToOne" Or Key Like "Arc##ToOne" Then
-                    Panel_AngleLocation.Controls("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
+                    NamedControl("Arc" & Key.Substring(3, Key.Length - 8) & "ToOneTextBox").Text = Value
                 ElseIf Key Like "HzkBottom*_#" Then
                     Dim Arr() As Double = CType(GetType(Comput).GetField(Key.Substring(0, Key.Length - 2)).GetValue(Nothing), Double())
                     Arr(CInt(Key.Substring(Key.Length - 1))) = CDbl(Value)

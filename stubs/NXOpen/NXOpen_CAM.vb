@@ -69,40 +69,9 @@ Namespace Global.NXOpen.CAM
         Public Property [StepoverType] As Global.NXOpen.CAM.StepoverBuilder.StepoverTypes
     End Class
 
-    Partial Public Class [BoundaryList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.CAM.BoundarySetPlanarMill
-            Return Nothing
-        End Function
-    End Class
-
-    Partial Public Class [BoundaryMemberList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [FindItem](Optional ByRef a0 As Integer = Nothing) As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
-    End Class
-
     Partial Public Class [BoundaryMemberSetPlanarMill]
         Inherits Global.NXOpen.TaggedObject
         Public Property [ToolPosition] As Integer
-    End Class
-
-    Partial Public Class [BoundaryPlanarMill]
-        Inherits Global.NXOpen.TaggedObject
-        Private _BoundaryList As Global.NXOpen.CAM.BoundarySetList
-        Public Property [BoundaryList] As Global.NXOpen.CAM.BoundarySetList
-            Get
-                If _BoundaryList Is Nothing Then _BoundaryList = New Global.NXOpen.CAM.BoundarySetList()
-                Return _BoundaryList
-            End Get
-            Set(value As Global.NXOpen.CAM.BoundarySetList)
-                _BoundaryList = value
-            End Set
-        End Property
-        Public Function [CreateBoundarySetPlanarMill]() As Global.NXOpen.CAM.BoundarySetPlanarMill
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [BoundarySet]
@@ -121,15 +90,6 @@ Namespace Global.NXOpen.CAM
             [Outside] = 2
             [OutsideOrRight] = 3
         End Enum
-    End Class
-
-    Partial Public Class [BoundarySetList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.BoundarySetPlanarMill = Nothing)
-        End Sub
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
     End Class
 
     Partial Public Class [BoundarySetPlanarMill]
@@ -154,14 +114,10 @@ Namespace Global.NXOpen.CAM
         Public Property [ToolSide] As Global.NXOpen.CAM.BoundarySet.ToolSideTypes
     End Class
 
-    Partial Public Class [CAMObject]
-        Inherits Global.NXOpen.NXObject
-    End Class
-
     Partial Public Class [CAMSession]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateCamPreferences]() As Global.NXOpen.CAM.Preferences
-            Return Nothing
+            Return New Global.NXOpen.CAM.Preferences()
         End Function
         Private _PathDisplay As Global.NXOpen.CAM.PathDisplay
         Public Property [PathDisplay] As Global.NXOpen.CAM.PathDisplay
@@ -173,73 +129,6 @@ Namespace Global.NXOpen.CAM
                 _PathDisplay = value
             End Set
         End Property
-    End Class
-
-    Partial Public Class [CAMSetup]
-        Inherits Global.NXOpen.NXObject
-        Public Sub [ApproveObjects](Optional ByRef a0 As Global.NXOpen.CAM.Operation() = Nothing)
-        End Sub
-        Public Sub [BufferObjects](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.CAMObject() = Nothing)
-        End Sub
-        Private _CAMGroupCollection As Global.NXOpen.CAM.NCGroupCollection
-        Public Property [CAMGroupCollection] As Global.NXOpen.CAM.NCGroupCollection
-            Get
-                If _CAMGroupCollection Is Nothing Then _CAMGroupCollection = New Global.NXOpen.CAM.NCGroupCollection()
-                Return _CAMGroupCollection
-            End Get
-            Set(value As Global.NXOpen.CAM.NCGroupCollection)
-                _CAMGroupCollection = value
-            End Set
-        End Property
-        Private _CAMOperationCollection As Global.NXOpen.CAM.OperationCollection
-        Public Property [CAMOperationCollection] As Global.NXOpen.CAM.OperationCollection
-            Get
-                If _CAMOperationCollection Is Nothing Then _CAMOperationCollection = New Global.NXOpen.CAM.OperationCollection()
-                Return _CAMOperationCollection
-            End Get
-            Set(value As Global.NXOpen.CAM.OperationCollection)
-                _CAMOperationCollection = value
-            End Set
-        End Property
-        Public Function [CopyObjects](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.CAMObject() = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.CAMSetup.Paste = Nothing) As Global.NXOpen.CAM.CAMObject()
-            Return Nothing
-        End Function
-        Public Function [CreateObjectNotes](Optional ByRef a0 As Global.NXOpen.CAM.Operation = Nothing) As Global.NXOpen.CAM.ObjectNotes
-            Return Nothing
-        End Function
-        Public Function [CreateOperationTransformBuilder](ByRef a0 As Object) As Global.NXOpen.CAM.OperationTransformBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateToolPathDivideBuilder](Optional ByVal a0 As Global.NXOpen.CAM.CAMObject() = Nothing) As Global.NXOpen.CAM.ToolPathDivideBuilder
-            Return Nothing
-        End Function
-        Public Function [DivideToolPaths](Optional ByVal a0 As Global.NXOpen.CAM.CAMObject() = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.ToolPathDivideBuilder = Nothing) As Global.NXOpen.NXObject
-            Return Nothing
-        End Function
-        Public Sub [GenerateToolPath](ByVal a0 As Object)
-        End Sub
-        Public Function [GetRoot](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Sub [MoveObjects](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.CAMObject() = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.CAMSetup.Paste = Nothing)
-        End Sub
-        Public Sub [OutputClsf](Optional ByRef a0 As Global.NXOpen.CAM.Operation() = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.CAMSetup.OutputUnits = Nothing)
-        End Sub
-        Public Sub [ReplayToolPath](ByRef a0 As Object)
-        End Sub
-        Public Enum [OutputUnits]
-            [Metric] = 0
-        End Enum
-        Public Enum [Paste]
-            [After] = 0
-            [Below] = 1
-        End Enum
-        Public Enum [View]
-            [Geometry] = 0
-            [MachineMethod] = 1
-            [MachineTool] = 2
-            [ProgramOrder] = 3
-        End Enum
     End Class
 
     Partial Public Class [ChamferLengthBuilder]
@@ -861,7 +750,7 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [DmcurveBuilder]
         Inherits Global.NXOpen.Builder
         Public Function [CreateDpmcvDriveCurve](Optional ByRef a0 As Global.NXOpen.Section = Nothing) As Global.NXOpen.CAM.DriveChainItemBuilder
-            Return Nothing
+            Return New Global.NXOpen.CAM.DriveChainItemBuilder With {.Section = a0}
         End Function
         Private _DpmcvDriveCurves As Global.NXOpen.CAM.DpmcvDriveCurves
         Public Property [DpmcvDriveCurves] As Global.NXOpen.CAM.DpmcvDriveCurves
@@ -899,14 +788,6 @@ Namespace Global.NXOpen.CAM
             [NumberOfSegments] = 1
             [Tolerance] = 2
         End Enum
-    End Class
-
-    Partial Public Class [DpmcvDriveCurves]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.DriveChainItemBuilder = Nothing)
-        End Sub
-        Public Sub [Clear](Optional ByVal a0 As Integer = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [DpmcvNumSegsBuilder]
@@ -1060,10 +941,6 @@ Namespace Global.NXOpen.CAM
         End Property
     End Class
 
-    Partial Public Class [DriveChainItemBuilder]
-        Inherits Global.NXOpen.Builder
-    End Class
-
     Partial Public Class [EndOfPath]
         Inherits Global.NXOpen.TaggedObject
         Public Property [PostEvent] As Boolean
@@ -1206,10 +1083,6 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [ExtendBeforeArc]
         Inherits Global.NXOpen.TaggedObject
         Public Property [Value] As Double
-    End Class
-
-    Partial Public Class [FeatureGeometry]
-        Inherits Global.NXOpen.CAM.NCGroup
     End Class
 
     Partial Public Class [FeedApproachBuilder]
@@ -1424,15 +1297,6 @@ Namespace Global.NXOpen.CAM
         Public Property [Value] As Double
     End Class
 
-    Partial Public Class [FlowCurveList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.Section
-            Return Nothing
-        End Function
-        Public Sub [Swap](Optional ByVal a0 As Integer = Nothing, Optional ByVal a1 As Integer = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [Geometry]
         Inherits Global.NXOpen.TaggedObject
         Public Property [FloorPlane] As Global.NXOpen.Plane
@@ -1463,30 +1327,6 @@ Namespace Global.NXOpen.CAM
         End Property
     End Class
 
-    Partial Public Class [GeometrySetList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.GeometrySet = Nothing)
-        End Sub
-        Public Sub [Clear]()
-        End Sub
-        Public Sub [Erase](Optional ByVal a0 As Integer = Nothing, Optional ByVal a1 As Global.NXOpen.ObjectList.DeleteOption = Nothing)
-        End Sub
-        Public Function [FindItem](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
-        Private _GetContents As Global.NXOpen.CAM.GetContents
-        Public Property [GetContents] As Global.NXOpen.CAM.GetContents
-            Get
-                If _GetContents Is Nothing Then _GetContents = New Global.NXOpen.CAM.GetContents()
-                Return _GetContents
-            End Get
-            Set(value As Global.NXOpen.CAM.GetContents)
-                _GetContents = value
-            End Set
-        End Property
-        Public Property [Length] As Integer
-    End Class
-
     Partial Public Class [GetContents]
         Inherits Global.NXOpen.TaggedObject
         Public Property [Length] As Integer
@@ -1513,7 +1353,7 @@ Namespace Global.NXOpen.CAM
         Inherits Global.NXOpen.TaggedObject
         Public Property [ApplyLeadTilt] As Boolean
         Public Function [GetPoint](Optional ByVal a0 As Integer = Nothing) As Global.NXOpen.Point
-            Return Nothing
+            Return Nothing ' the stand-in keeps no interpolation points
         End Function
         Public Sub [Insert](Optional ByRef a0 As Integer = Nothing, Optional ByRef a1 As Global.NXOpen.Point = Nothing, Optional ByRef a2 As Global.NXOpen.ModelingView = Nothing, Optional ByRef a3 As Global.NXOpen.Direction = Nothing)
         End Sub
@@ -1572,10 +1412,6 @@ Namespace Global.NXOpen.CAM
         Public Property [Value] As Double
     End Class
 
-    Partial Public Class [Method]
-        Inherits Global.NXOpen.CAM.NCGroup
-    End Class
-
     Partial Public Class [MillGeomBuilder]
         Inherits Global.NXOpen.Builder
         Private _PartGeometry As Global.NXOpen.CAM.PartGeometry
@@ -1605,7 +1441,20 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [MillOrientGeomBuilder]
         Inherits Global.NXOpen.Builder
+        Private _Mcs As Global.NXOpen.CartesianCoordinateSystem
+        ''' <summary>The machine coordinate system; at first the absolute one, as NX's new MCS has.</summary>
         Public Property [Mcs] As Global.NXOpen.CartesianCoordinateSystem
+            Get
+                If _Mcs Is Nothing Then
+                    _Mcs = New Global.NXOpen.CartesianCoordinateSystem()
+                    BuilderPart().AddObject(_Mcs)
+                End If
+                Return _Mcs
+            End Get
+            Set(value As Global.NXOpen.CartesianCoordinateSystem)
+                _Mcs = value
+            End Set
+        End Property
     End Class
 
     Partial Public Class [MillToolBuilder]
@@ -1764,53 +1613,6 @@ Namespace Global.NXOpen.CAM
             [ConstantDepth] = 0
             [Increment] = 1
             [StepByDepth] = 2
-        End Enum
-    End Class
-
-    Partial Public Class [NCGroup]
-        Inherits Global.NXOpen.CAM.CAMObject
-        Public Function [GetMembers]() As Global.NXOpen.CAM.CAMObject()
-            Return Nothing
-        End Function
-        Public Function [GetParent]() As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-    End Class
-
-    Partial Public Class [NCGroupCollection]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [CreateDrillStdToolBuilder](Optional ByRef a0 As Global.NXOpen.CAM.Tool = Nothing) As Global.NXOpen.CAM.DrillStdToolBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateGeometry](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByRef a1 As String = Nothing, Optional ByRef a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [CreateMethod](Optional ByRef a0 As Global.NXOpen.CAM.Method = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [CreateMillGeomBuilder](Optional ByVal a0 As Global.NXOpen.CAM.CAMObject = Nothing) As Global.NXOpen.CAM.MillGeomBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateMillMethodBuilder](Optional ByRef a0 As Global.NXOpen.CAM.Method = Nothing) As Global.NXOpen.CAM.MillMethodBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateMillOrientGeomBuilder](ByVal a0 As Object) As Global.NXOpen.CAM.MillOrientGeomBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateMillToolBuilder](ByRef a0 As Object) As Global.NXOpen.CAM.MillToolBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateProgram](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByRef a1 As String = Nothing, Optional ByRef a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [CreateTool](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByVal a1 As String = Nothing, Optional ByVal a2 As String = Nothing, Optional ByVal a3 As Global.NXOpen.CAM.NCGroupCollection.UseDefaultName = Nothing, Optional ByRef a4 As String = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Function [FindObject](Optional ByVal a0 As String = Nothing) As Object
-            Return Nothing
-        End Function
-        Public Enum [UseDefaultName]
-            [False] = 0
         End Enum
     End Class
 
@@ -2117,43 +1919,10 @@ Namespace Global.NXOpen.CAM
         End Property
     End Class
 
-    Partial Public Class [Operation]
-        Inherits Global.NXOpen.CAM.CAMObject
-        Public Function [CreateToolPathEditorBuilder]() As Global.NXOpen.CAM.ToolPathEditorBuilder
-            Return Nothing
-        End Function
-        Public Function [GetParent](Optional ByVal a0 As Global.NXOpen.CAM.CAMSetup.View = Nothing) As Global.NXOpen.CAM.NCGroup
-            Return Nothing
-        End Function
-        Public Property [IsDivided] As Boolean
-    End Class
-
     Partial Public Class [OperationBuilder]
         Inherits Global.NXOpen.Builder
         Public Enum [OptimizationDistanceTypes]
             [Global] = 0
-        End Enum
-    End Class
-
-    Partial Public Class [OperationCollection]
-        Inherits Global.NXOpen.TaggedObject
-        Public Function [Create](Optional ByRef a0 As Global.NXOpen.CAM.NCGroup = Nothing, Optional ByRef a1 As Object = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByRef a3 As Object = Nothing, Optional ByVal a4 As String = Nothing, Optional ByVal a5 As String = Nothing, Optional ByVal a6 As Global.NXOpen.CAM.OperationCollection.UseDefaultName = Nothing, Optional ByVal a7 As String = Nothing) As Global.NXOpen.CAM.Operation
-            Return Nothing
-        End Function
-        Public Function [CreateDpmitpBuilder](Optional ByRef a0 As Global.NXOpen.CAM.Operation = Nothing) As Global.NXOpen.CAM.DPMItpBuilder
-            Return Nothing
-        End Function
-        Public Function [CreatePlanarMillingBuilder](ByRef a0 As Object) As Global.NXOpen.CAM.PlanarMillingBuilder
-            Return Nothing
-        End Function
-        Public Function [CreateSurfaceContourBuilder](ByVal a0 As Object) As Global.NXOpen.CAM.SurfaceContourBuilder
-            Return Nothing
-        End Function
-        Public Function [FindObject](Optional ByVal a0 As String = Nothing) As Global.NXOpen.CAM.Operation
-            Return Nothing
-        End Function
-        Public Enum [UseDefaultName]
-            [False] = 0
         End Enum
     End Class
 
@@ -2189,10 +1958,6 @@ Namespace Global.NXOpen.CAM
         End Enum
     End Class
 
-    Partial Public Class [OrientGeometry]
-        Inherits Global.NXOpen.CAM.NCGroup
-    End Class
-
     Partial Public Class [OutputUncutRegions]
         Inherits Global.NXOpen.TaggedObject
         Public Property [OverlapDistance] As Double
@@ -2213,7 +1978,7 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [PartGeometry]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateGeometrySet]() As Global.NXOpen.CAM.GeometrySet
-            Return Nothing
+            Return New Global.NXOpen.CAM.GeometrySet()
         End Function
         Private _GeometryList As Global.NXOpen.CAM.GeometrySetList
         Public Property [GeometryList] As Global.NXOpen.CAM.GeometrySetList
@@ -2244,10 +2009,6 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [PercentToolFlatBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [Value] As Double
-    End Class
-
-    Partial Public Class [PlanarMilling]
-        Inherits Global.NXOpen.CAM.Operation
     End Class
 
     Partial Public Class [PlanarMillingBuilder]
@@ -2560,10 +2321,6 @@ Namespace Global.NXOpen.CAM
         End Enum
     End Class
 
-    Partial Public Class [SurfaceContour]
-        Inherits Global.NXOpen.CAM.Operation
-    End Class
-
     Partial Public Class [SurfaceContourBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [CleanupType] As Global.NXOpen.CAM.SurfaceContourBuilder.CleanupTypes
@@ -2848,19 +2605,6 @@ Namespace Global.NXOpen.CAM
         Public Property [Value] As Double
     End Class
 
-    Partial Public Class [Tool]
-        Inherits Global.NXOpen.CAM.NCGroup
-        Public Sub [GetTypeAndSubtype](Optional ByRef a0 As Global.NXOpen.CAM.Tool.Types = Nothing, Optional ByRef a1 As Global.NXOpen.CAM.Tool.Subtypes = Nothing)
-        End Sub
-        Public Enum [Subtypes]
-            [Mill5] = 0
-        End Enum
-        Public Enum [Types]
-            [Drill] = 0
-            [Mill] = 1
-        End Enum
-    End Class
-
     Partial Public Class [ToolAxisFix]
         Inherits Global.NXOpen.TaggedObject
         Public Property [ToolAxisType] As Global.NXOpen.CAM.ToolAxisFixed.Types
@@ -3127,17 +2871,13 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [Ude]
         Inherits Global.NXOpen.TaggedObject
+        Friend ReadOnly Parameters As New Dictionary(Of String, Global.NXOpen.CAM.UdeParameter)
+        Public Property Name As String = ""
         Public Function [GetParameter](Optional ByVal a0 As String = Nothing) As Global.NXOpen.CAM.UdeParameter
-            Return Nothing
+            Dim p As Global.NXOpen.CAM.UdeParameter = Nothing
+            If Not Parameters.TryGetValue(If(a0, ""), p) Then p = New Global.NXOpen.CAM.UdeParameter() : Parameters(If(a0, "")) = p
+            Return p
         End Function
-    End Class
-
-    Partial Public Class [UdeList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.CAM.Ude() = Nothing)
-        End Sub
-        Public Sub [Clear]()
-        End Sub
     End Class
 
     Partial Public Class [UdeParameter]
@@ -3149,7 +2889,7 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [UdeSet]
         Inherits Global.NXOpen.TaggedObject
         Public Function [CreateUdeByName](Optional ByVal a0 As String = Nothing) As Global.NXOpen.CAM.Ude
-            Return Nothing
+            Return New Global.NXOpen.CAM.Ude With {.Name = a0}
         End Function
         Private _UdeList As Global.NXOpen.CAM.UdeList
         Public Property [UdeList] As Global.NXOpen.CAM.UdeList
