@@ -221,10 +221,10 @@ Partial Public Class FormMain
     ''' Picks curves of the part (the main window steps aside meanwhile). False when nothing was
     ''' picked.
     ''' </summary>
-    Private Function PickCurves(ByVal ThisPrompt As String, ByRef ThisCurves() As Tag) As Boolean
+    Private Function PickCurves(ByVal ThisPrompt As String, ByRef ThisCurves() As Tag, Optional ByVal OnlySplines As Boolean = False) As Boolean
         Dim Mask(0) As Selection.MaskTriple
         Mask(0).Type = Selection.SelectType.Curve
-        Mask(0).Subtype = Selection.SelectSubtype.All
+        Mask(0).Subtype = If(OnlySplines, Selection.SelectSubtype.SplineCurve, Selection.SelectSubtype.All)
         Mask(0).SolidBodySubtype = 0
         ThisCurves = Nothing
         Try
@@ -269,14 +269,14 @@ Partial Public Class FormMain
         End Try
     End Sub
 
-    ' 偏置轮廓: each picked curve is offset by the amount asked for (the panel's outline offset first).
+    ' 偏置轮廓: each picked outline spline is offset by the amount asked for (the panel's outline offset first).
     Private Sub OffsetCurveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OffsetCurveToolStripMenuItem.Click
         ClearWorkShopSpace()
         Dim ValueStr As String = InputBox("请输入偏置量", "偏置轮廓", TextBoxProfileOffset.Text)
         Dim OffsetValue As Double = Val(ValueStr)
         If OffsetValue = 0 Then Exit Sub
         Dim Curves() As Tag = Nothing
-        If Not PickCurves("选择要偏置的轮廓曲线", Curves) Then Exit Sub
+        If Not PickCurves("选择要偏置的轮廓曲线", Curves, True) Then Exit Sub
         Try
             For Each c As Tag In Curves
                 Dim OutCurve As Tag = NXOpen.Tag.Null
@@ -362,19 +362,12 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub SmoothSplineToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SmoothSplineToolStripMenuItem.Click, EditCurveToolStripButton.Click
         ClearWorkShopSpace()
-        Dim Mask(0) As Selection.MaskTriple
-        Mask(0).Type = Selection.SelectType.Curve
-        Mask(0).Subtype = Selection.SelectSubtype.SplineCurve
         Dim Splines() As Tag = Nothing
+        If Not PickCurves("选择要光顺的样条曲线", Splines, True) Then Exit Sub
         Try
-            Me.Visible = False
-            If Not SelectNXObjectsTag("选择要光顺的样条曲线", False, Mask, Splines) OrElse Splines Is Nothing OrElse Splines.Length = 0 Then Exit Sub
             SmoothSpline(Splines, Splines.Length - 1, SmoothSplineDistTol, SmoothSplineAngleTol, SmoothSplineSegmentNum, SmoothSplineSegmentLen, SmoothSpLineMaxDegree)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
-        Finally
-            Me.Visible = True
-            Me.BringToFront()
         End Try
     End Sub
 
@@ -682,8 +675,7 @@ Partial Public Class FormMain
         Next
         Dim ToDelete As New List(Of String)
         For Each f As String In Directory.GetFiles(SourceDir)
-            Dim Stamp As String = Path.GetFileName(f)
-            Stamp = Stamp.Substring(0, Stamp.IndexOf("."c) + If(Stamp.IndexOf("."c) < 0, Stamp.Length + 1, 0))
+            Dim Stamp As String = Path.GetFileName(f).Split("."c)(0)
             If Not GroupNames.Exists(Function(n) n.StartsWith(Stamp, StringComparison.OrdinalIgnoreCase)) Then ToDelete.Add(f)
         Next
         If ToDelete.Count = 0 Then
