@@ -38,6 +38,8 @@ Partial Public Class FormMain
             If ZoneColor(N, 2).IsEmpty Then SetZoneColor(N, 2, LabelColor2.BackColor)
             If ZoneFont(N, 1) Is Nothing Then SetZoneFont(N, 1, ZoneBox(N).Font)
             If ZoneFont(N, 2) Is Nothing Then SetZoneFont(N, 2, ZoneBox(N).Font)
+            ' Typed text is class 1: it takes the box's colour (before any text is loaded, which keeps its own).
+            ZoneBox(N).ForeColor = ZoneColor(N, 1)
         Next
         For i As Integer = 0 To 10
             IniTextFormatParam(i, False)

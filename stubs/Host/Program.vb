@@ -68,14 +68,11 @@ Module Program
         Return 0
     End Function
 
+    ' cp keeps the data folder as it is: inifile is a link to iniFile, one folder as on Windows, where the code
+    ' names it in both spellings (Mono's path mapping would put a copied file under whichever spelling it meets).
     Public Sub CopyFolder(ByVal source As String, ByVal target As String)
-        Directory.CreateDirectory(target)
-        For Each f As String In Directory.GetFiles(source)
-            File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
-        Next
-        For Each d As String In Directory.GetDirectories(source)
-            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
-        Next
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
+        Diagnostics.Process.Start("cp", "-a """ & source & """ """ & target & """").WaitForExit()
     End Sub
 
     ' The checkout's root: the first folder above the program that holds ArcText.sln.

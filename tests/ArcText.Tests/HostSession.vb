@@ -28,14 +28,10 @@ Public Module HostSession
         Return Session.GetSession().Parts.NewPart(Path.Combine(temp, name))
     End Function
 
+    ' As the host copies it: inifile stays a link to iniFile.
     Private Sub CopyFolder(ByVal source As String, ByVal target As String)
-        Directory.CreateDirectory(target)
-        For Each f As String In Directory.GetFiles(source)
-            File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
-        Next
-        For Each d As String In Directory.GetDirectories(source)
-            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
-        Next
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
+        Diagnostics.Process.Start("cp", "-a """ & source & """ """ & target & """").WaitForExit()
     End Sub
 
     Private Sub SetDerivedPaths(ByVal baseDir As String)
