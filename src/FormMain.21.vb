@@ -375,12 +375,12 @@ Partial Public Class FormMain
             If .WidthToFillStr Is Nothing Then .WidthToFillStr = "0"
             If .WidthToParamFillCurveHandleStr Is Nothing Then .WidthToParamFillCurveHandleStr = "NoneCurveParam"
             If .BlockOffsetStructDstStr Is Nothing Then .BlockOffsetStructDstStr = "0"
-            If .OutLineCharShow1 Is Nothing Then .OutLineCharShow1 = ""
-            If .OutLineCharShow2 Is Nothing Then .OutLineCharShow2 = ""
-            If .CharFillLineShow1 Is Nothing Then .CharFillLineShow1 = ""
-            If .CharFillLineShow2 Is Nothing Then .CharFillLineShow2 = ""
-            If .CharFontLibWidthName1 Is Nothing Then .CharFontLibWidthName1 = ""
-            If .CharFontLibWidthName2 Is Nothing Then .CharFontLibWidthName2 = ""
+            If .OutLineCharShow1 Is Nothing Then .OutLineCharShow1 = "A"
+            If .OutLineCharShow2 Is Nothing Then .OutLineCharShow2 = "A"
+            If .CharFillLineShow1 Is Nothing Then .CharFillLineShow1 = "A"
+            If .CharFillLineShow2 Is Nothing Then .CharFillLineShow2 = "A"
+            If .CharFontLibWidthName1 Is Nothing Then .CharFontLibWidthName1 = "A"
+            If .CharFontLibWidthName2 Is Nothing Then .CharFontLibWidthName2 = "A"
             If ResetLists OrElse .OutLineExtensionSingleValue1 Is Nothing Then
                 ReDim .OutLineExtensionSingleValue1(65535)
                 ReDim .OutLineExtensionSingleValue2(65535)
@@ -765,14 +765,14 @@ Partial Public Class FormMain
             Name = Name.Substring(4)
         End If
         If HzkKeyToField.ContainsKey(Name) Then Name = HzkKeyToField(Name)
-        Dim Boxed As Object = ThisHzk
+        Dim Boxed As ValueType = ThisHzk
         If Not SetFieldFromText(Boxed, GetType(HZK_Struct), Name, Value) Then Return False
         ThisHzk = CType(Boxed, HZK_Struct)
         Return True
     End Function
 
     Private Sub SetZoneFieldFromText(ByVal Z As Integer, ByVal Key As String, ByVal Value As String)
-        Dim Boxed As Object = TheTextFormatParam(Z)
+        Dim Boxed As ValueType = TheTextFormatParam(Z)
         If SetFieldFromText(Boxed, GetType(TextParamFormat), Key, Value) Then TheTextFormatParam(Z) = CType(Boxed, TextParamFormat)
     End Sub
 
@@ -788,7 +788,7 @@ Partial Public Class FormMain
     ''' read in the current culture, as ToString wrote them; False when there is no such field or the
     ''' text does not fit its type.
     ''' </summary>
-    Private Shared Function SetFieldFromText(ByVal Target As Object, ByVal ThisType As Type, ByVal Name As String, ByVal Value As String) As Boolean
+    Private Shared Function SetFieldFromText(ByVal Target As ValueType, ByVal ThisType As Type, ByVal Name As String, ByVal Value As String) As Boolean
         Dim f As FieldInfo = ThisType.GetField(Name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
         If f Is Nothing OrElse f.IsLiteral OrElse f.IsInitOnly OrElse f.FieldType.IsArray Then Return False
         If f.IsStatic <> (Target Is Nothing) Then Return False
@@ -1126,16 +1126,19 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' 设置隐形字体(所有分区): the colour that marks hidden characters, for all zones.
+    ''' 设置隐形字体(所有分区): the font and colour that mark hidden characters, for all zones.
     ''' </summary>
     Private Sub SetHideFontChar()
-        ColorDialog1.Color = If(RTBHideCharColor.IsEmpty, LabelColorHide.BackColor, RTBHideCharColor)
-        If ColorDialog1.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
-        If ColorDialog1.Color.ToArgb = RTBoxMainColor1.ToArgb Or ColorDialog1.Color.ToArgb = RTBoxMainColor2.ToArgb Then
+        FontDialog1.ShowColor = True
+        FontDialog1.Font = RTBHideCharFont
+        FontDialog1.Color = If(RTBHideCharColor.IsEmpty, LabelColorHide.BackColor, RTBHideCharColor)
+        If FontDialog1.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        If FontDialog1.Color.ToArgb = RTBoxMainColor1.ToArgb Or FontDialog1.Color.ToArgb = RTBoxMainColor2.ToArgb Then
             MsgBox("隐形字的颜色不能与一类字、二类字的颜色相同！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "提示")
             Exit Sub
         End If
-        RTBHideCharColor = ColorDialog1.Color
+        RTBHideCharColor = FontDialog1.Color
+        RTBHideCharFont = FontDialog1.Font
         LabelColorHide.BackColor = RTBHideCharColor
         For N As Integer = 1 To 10
             ChangeHideCharColor(ZoneBox(N))

@@ -33,6 +33,8 @@ Partial Public Class FormMain
         RtBox10BackColor = SystemColors.Window
         ' The class colours and fonts start as the panel's colour labels and the boxes' font show.
         If RTBHideCharColor.IsEmpty Then RTBHideCharColor = LabelColorHide.BackColor
+        If RTBHideCharFont Is Nothing Then RTBHideCharFont = RtBox1.Font
+        If RTBHideCharFont Is Nothing Then RTBHideCharFont = RtBox1.Font
         For N As Integer = 1 To 10
             If ZoneColor(N, 1).IsEmpty Then SetZoneColor(N, 1, LabelColor1.BackColor)
             If ZoneColor(N, 2).IsEmpty Then SetZoneColor(N, 2, LabelColor2.BackColor)
