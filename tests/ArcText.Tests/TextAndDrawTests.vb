@@ -56,6 +56,23 @@ Public Class TextAndDrawTests
         Return Groups.OrderByDescending(Function(g) g.Item2).Select(Function(g) g.Item3).ToList()
     End Function
 
+    ' A modal dialog of type T, filled in by Fill (which presses its buttons).
+    Private Shared Function Answer(Of T As Form)(ByVal Fill As Action(Of T)) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If Not TypeOf f Is T Then Return False
+                   Fill(CType(f, T))
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal Name As String) As T
+        Return CType(f.Controls.Find(Name, True)(0), T)
+    End Function
+
+    Private Shared Sub Press(ByVal f As Control, ByVal Name As String)
+        Ctl(Of Button)(f, Name).PerformClick()
+    End Sub
+
     ' A character turned as a whole onto the arc is symmetric about the radius through its centre: the
     ' centre angle, its width across and its span along that radius.
     Private Shared Function OnRadius(ByVal Pts As List(Of Double())) As Double()
@@ -118,6 +135,121 @@ Public Class TextAndDrawTests
             Assert.Equal(2.0, Chars(i + 1).Min(Function(p) p(0)) - Chars(i).Max(Function(p) p(0)), 3)
         Next
         Assert.Equal(0.0, Chars(0).Min(Function(p) p(0)) + Chars(2).Max(Function(p) p(0)), 3)
+    End Sub
+
+    <Fact>
+    Public Sub ReplaceAllChangesEveryMatchOfTheCurrentZone()
+        Main.RtBox2_GotFocus(Nothing, Nothing)
+        Main.RtBox2.Text = "AB CAB ab"
+        Main.FindToolStripMenuItem.PerformClick()
+        Dim Finder As FindForm = Application.OpenForms.OfType(Of FindForm)().Single()
+        Ctl(Of TextBox)(Finder, "Text1").Text = "ab"
+        Ctl(Of TextBox)(Finder, "Text2").Text = "X"
+        Dim Texts = RunAnswering(Sub() Press(Finder, "Btn5"))
+        Assert.Equal("X CX X", Main.RtBox2.Text)
+        Assert.Contains("查找工作进行完毕。要重新查找，请按<查找>或<重新查找>。", Texts)
+    End Sub
+
+    <Fact>
+    Public Sub CaseChangeTurnsTheSelectionToCapitals()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "tyre abc"
+        Main.RtBox1.Select(0, 4)
+        RunAnswering(Sub() Main.CapitalToolStripMenuItem.PerformClick(),
+                     Answer(Of CharForm)(Sub(f)
+                                             Ctl(Of RadioButton)(f, "Opt_0").Checked = True
+                                             Press(f, "BtnOk")
+                                         End Sub))
+        Assert.Equal("TYRE abc", Main.RtBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub HiddenCharacterLeavesItsWidthInTheDrawnTextAndIsDeletedAgain()
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Line.Checked = True
+        Main.TextBoxD1.Text = "2"
+        Main.RtBox1.Select(2, 0)
+        RunAnswering(Sub() Main.InsertHideCharToolStripMenuItem.PerformClick(),
+                     Answer(Of FormInsertHideChar)(Sub(f)
+                                                       Ctl(Of TextBox)(f, "TextBoxShow").Text = "#"
+                                                       Ctl(Of TextBox)(f, "TextBoxHideWidth").Text = "6"
+                                                       Press(f, "BtnInsert")
+                                                       Press(f, "BtnCancel")
+                                                   End Sub))
+        Assert.Equal("TY#RE", Main.RtBox1.Text)
+        Draw()
+        ' The hidden character draws nothing; its width stands between Y and R with the spacing.
+        Dim Chars = Characters(Function(p) -p(0))
+        Assert.Equal(4, Chars.Count)
+        Assert.Equal(2.0, Chars(1).Min(Function(p) p(0)) - Chars(0).Max(Function(p) p(0)), 3)
+        Assert.Equal(8.0, Chars(2).Min(Function(p) p(0)) - Chars(1).Max(Function(p) p(0)), 3)
+        Main.DelHideCharToolStripMenuItem.PerformClick()
+        Assert.Equal("TYRE", Main.RtBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SecondClassCharactersAreDrawnAtTheirOwnHeight()
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRES"
+        Main.RdB_Line.Checked = True
+        Main.TextBoxRadius.Text = "150"
+        Main.TextBoxH1.Text = "8"
+        ' 二类字 for Y and R, 5 high, standing on the bottom of the first class.
+        Main.RtBox1.Select(1, 2)
+        Main.RdBFont2.PerformClick()
+        Main.TextBoxH2.Text = "5"
+        Draw()
+        Dim Heights = Characters(Function(p) -p(0)).Select(Function(c) {c.Min(Function(p) p(1)), c.Max(Function(p) p(1))}).ToList()
+        Assert.Equal(5, Heights.Count)
+        For i As Integer = 0 To 4
+            Assert.Equal(146.0, Heights(i)(0), 2)
+            Assert.Equal(If(i = 1 Or i = 2, 151.0, 154.0), Heights(i)(1), 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TextColourSetInThePrecisionAndColourDialogIsTheDrawnCurvesColour()
+        RunAnswering(Sub() Main.DataSetupToolStripMenuItem.PerformClick(),
+                     Answer(Of FormSetUp)(Sub(f)
+                                              f.RdbUseFontLibColor.Checked = True
+                                              Ctl(Of CheckBox)(f, "CheckBoxCustomColor").Checked = True
+                                              f.TextBoxColor_R.Text = "0"
+                                              f.TextBoxColor_G.Text = "255"
+                                              f.TextBoxColor_B.Text = "0"
+                                              Press(f, "BtnOk")
+                                          End Sub))
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Draw()
+        Dim Green As Integer
+        Uf.Disp.AskClosestColor(0, {0.0, 1.0, 0.0}, 1, Green)
+        Dim Text = ThePart.ObjectsOf(Of Curve)().Where(Function(c) Not c.Name.Contains("CENTER")).ToList()
+        Assert.NotEmpty(Text)
+        Assert.All(Text, Sub(c) Assert.Equal(Green, c.Color))
+    End Sub
+
+    <Fact>
+    Public Sub ReversedZoneReadsBackwardsAfterTheWarningIsAccepted()
+        Main.RtBox3_GotFocus(Nothing, Nothing)
+        Main.RtBox3.Text = "AB12"
+        ' The warning's Yes button.
+        Dim Yes As New Timer With {.Interval = 100}
+        AddHandler Yes.Tick, Sub()
+                                 For Each b In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name.Contains("MessageBox")).SelectMany(Function(f) f.Controls.OfType(Of Button)()).ToArray()
+                                     If b.Text = "Yes" Then b.PerformClick()
+                                 Next
+                             End Sub
+        Yes.Start()
+        Try
+            Main.RevToolStripMenuItem.PerformClick()
+        Finally
+            Yes.Dispose()
+        End Try
+        Assert.Equal("21BA", Main.RtBox3.Text)
     End Sub
 
 End Class
