@@ -839,6 +839,8 @@ Partial Public Class FormMain
     ' 沿半径方向平移.
     Private Sub Label28_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label28.Click
         Dim ThisForm As New FormMoveAlongRadial
+        ' Each step clears the block's own radial height.
+        ThisForm.LocalTextBlockWidth = TotalPartHeight
         ThisForm.Show(Me)
         NXOpenUI.FormUtilities.ReparentForm(ThisForm)
     End Sub

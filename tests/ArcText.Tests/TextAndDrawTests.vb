@@ -43,9 +43,9 @@ Public Class TextAndDrawTests
     End Function
 
     ' The characters: curves whose spans along Key overlap belong to one; in reading order (Key falling).
-    Private Function Characters(ByVal Key As Func(Of Double(), Double)) As List(Of List(Of Double()))
+    Private Function Characters(ByVal Key As Func(Of Double(), Double), Optional ByVal Keep As Func(Of Double(), Boolean) = Nothing) As List(Of List(Of Double()))
         Dim Groups As New List(Of Tuple(Of Double, Double, List(Of Double())))
-        For Each c As Double()() In TextCurvePoints()
+        For Each c As Double()() In TextCurvePoints().Where(Function(x) Keep Is Nothing OrElse x.All(Keep))
             Dim Lo As Double = c.Min(Key), Hi As Double = c.Max(Key), Pts As New List(Of Double())(c)
             For Each g In Groups.Where(Function(x) x.Item1 <= Hi + 0.000001 AndAlso x.Item2 >= Lo - 0.000001).ToList()
                 Lo = Math.Min(Lo, g.Item1) : Hi = Math.Max(Hi, g.Item2) : Pts.AddRange(g.Item3)
@@ -71,6 +71,13 @@ Public Class TextAndDrawTests
 
     Private Shared Sub Press(ByVal f As Control, ByVal Name As String)
         Ctl(Of Button)(f, Name).PerformClick()
+    End Sub
+
+    ' Yes in the program's question box.
+    Private Shared Sub ClickYes()
+        For Each b In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name.Contains("MessageBox")).SelectMany(Function(f) f.Controls.OfType(Of Button)()).ToArray()
+            If b.Text = "Yes" Then b.PerformClick()
+        Next
     End Sub
 
     ' A character turned as a whole onto the arc is symmetric about the radius through its centre: the
@@ -237,19 +244,99 @@ Public Class TextAndDrawTests
         Main.RtBox3_GotFocus(Nothing, Nothing)
         Main.RtBox3.Text = "AB12"
         ' The warning's Yes button.
-        Dim Yes As New Timer With {.Interval = 100}
-        AddHandler Yes.Tick, Sub()
-                                 For Each b In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name.Contains("MessageBox")).SelectMany(Function(f) f.Controls.OfType(Of Button)()).ToArray()
-                                     If b.Text = "Yes" Then b.PerformClick()
-                                 Next
-                             End Sub
-        Yes.Start()
-        Try
+        Using Yes As New Timer With {.Interval = 100}
+            AddHandler Yes.Tick, Sub() ClickYes()
+            Yes.Start()
             Main.RevToolStripMenuItem.PerformClick()
-        Finally
-            Yes.Dispose()
-        End Try
+        End Using
         Assert.Equal("21BA", Main.RtBox3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SecondZoneStandsAtItsArcOffsetToTheFirst()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Main.RtBox2_GotFocus(Nothing, Nothing)
+        Main.RtBox2.Text = "KEY"
+        Main.TextBoxRadius.Text = "200"
+        ' 10 along the arc of zone 1 (radius 235), clockwise.
+        Main.Arc2ToOneTextBox.Text = "10"
+        Draw()
+        Dim Zone2 = Characters(Function(p) Math.Atan2(p(1), p(0)), Function(p) p(0) ^ 2 + p(1) ^ 2 < 215 ^ 2).Select(AddressOf OnRadius).ToList()
+        Assert.Equal(3, Zone2.Count)
+        Dim First As Double = Zone2(0)(0) + Zone2(0)(1) / 2 / 195, Last As Double = Zone2(2)(0) - Zone2(2)(1) / 2 / 195
+        Assert.Equal(90.0 - 10 / 235 * 180 / Math.PI, (First + Last) / 2 * 180 / Math.PI, 2)
+    End Sub
+
+    <Fact>
+    Public Sub NormalAngleCompressesTheCharactersAlongTheRadius()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Main.TextBoxNormalAngle.Text = "60"
+        Draw()
+        ' 10 high on a face at 60 degrees to the plane: 5 in the plane, still centred on 235.
+        For Each c In Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius)
+            Assert.Equal(232.5, c(2), 2)
+            Assert.Equal(237.5, c(3), 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RedrawReplacesTheBlocksCurvesAndDeleteRemovesThem()
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Draw()
+        Dim Before As Integer = TextCurvePoints().Count
+        Main.TextBoxRadius.Text = "150"
+        Draw()
+        Assert.Equal(Before, TextCurvePoints().Count)
+        For Each c In Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius)
+            Assert.Equal(145.0, c(2), 2)
+            Assert.Equal(155.0, c(3), 2)
+        Next
+        ' 删除文字: the block is picked and the deletion confirmed.
+        Dim Block As Group = ThePart.ObjectsOf(Of Group)().Last()
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Block)
+        Using Yes As New Timer With {.Interval = 100}
+            AddHandler Yes.Tick, Sub() ClickYes()
+            Yes.Start()
+            Main.DeleteToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Empty(ThePart.ObjectsOf(Of Curve)())
+    End Sub
+
+    <Fact>
+    Public Sub MovingAlongTheRadiusShiftsTheCentreByTheStepAndTheBlockHeight()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Draw()
+        Main.TextBox_TotalAngle.Text = "0"
+        Main.Label28.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.Label28, {EventArgs.Empty})
+        Dim Mover As FormMoveAlongRadial = Application.OpenForms.OfType(Of FormMoveAlongRadial)().Single()
+        Ctl(Of TextBox)(Mover, "TextBoxFirstDist").Text = "20"
+        Ctl(Of TextBox)(Mover, "TextBoxDelat").Text = "3"
+        ' The move redraws at once: behind the licence check on this copy.
+        RunAnswering(Sub() Press(Mover, "BtnApply"))
+        ' Along the zero angle, 90 degrees: 20 + 3 + the block's height, 10.
+        Assert.Equal(0.0, Val(Main.TextBox_X.Text), 9)
+        Assert.Equal(33.0, Val(Main.TextBox_Y.Text), 9)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsTheHelpText()
+        Dim Shown As Integer = -1
+        Dim Texts = RunAnswering(Sub() Main.SubHelpToolStripMenuItem.PerformClick(),
+                                 Answer(Of HelpForm)(Sub(f)
+                                                         Shown = f.RichTextBox.TextLength
+                                                         f.Close()
+                                                     End Sub))
+        Assert.Empty(Texts)
+        Assert.True(Shown > 0)
     End Sub
 
 End Class
