@@ -213,8 +213,9 @@ Module CreatFontOnline
                         End If
                         For p = 0 To ThePathIterator.SubpathCount - 1
                             ThePathIterator.NextSubpath(StartIndex, EndIndex, IsClosed)
+                            endIndex1 = StartIndex
                             Do
-                                ThePathIterator.NextPathType(PathType, startIndex1, endIndex1)
+                                NextPathTypeRun(ThePath.PathTypes, EndIndex, PathType, startIndex1, endIndex1)
                                 Dim GmpType As Drawing2D.PathPointType = CType(PathType, Drawing2D.PathPointType)
                                 Select Case GmpType
                                     Case Drawing2D.PathPointType.Line

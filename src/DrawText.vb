@@ -56,6 +56,20 @@ Module DrawText
         Next
     End Sub
 
+    ''' <summary>
+    ''' The run of one point type that follows RunEnd in a subpath ending at SubEnd, as
+    ''' GraphicsPathIterator.NextPathType gives it with Windows GDI+: a run starts at the last point
+    ''' of the run before it. (libgdiplus, under Mono, loses the line run that follows a Bezier run.)
+    ''' </summary>
+    Public Sub NextPathTypeRun(ByVal ThisTypes() As Byte, ByVal SubEnd As Integer, ByRef RunType As Byte, ByRef RunStart As Integer, ByRef RunEnd As Integer)
+        RunStart = RunEnd
+        RunType = ThisTypes(RunStart + 1) And CByte(PathPointType.PathTypeMask)
+        RunEnd = RunStart + 1
+        While RunEnd < SubEnd AndAlso (ThisTypes(RunEnd + 1) And CByte(PathPointType.PathTypeMask)) = RunType
+            RunEnd += 1
+        End While
+    End Sub
+
     Public Sub GetLineData_UGNX(ThisLineTag() As Tag, ByVal ThisLineIndex As Integer)
         Dim LineIndex As Integer
         Dim pnt1(2) As Double, pnt2(2) As Double
@@ -223,9 +237,10 @@ Module DrawText
                             Dim PointPt1(1), PointPt2(1) As Double
                             MyPathIter.NextSubpath(beginIndex, endIndex, BeEndSubPath)
                             Dim typeStartIndex, typeEndIndex As Integer
+                            typeEndIndex = beginIndex
                             Do
                                 Dim pointType As Byte
-                                MyPathIter.NextPathType(pointType, typeStartIndex, typeEndIndex)
+                                NextPathTypeRun(ThePath.PathTypes, endIndex, pointType, typeStartIndex, typeEndIndex)
                                 Select Case CType(pointType, PathPointType)
                                     Case PathPointType.Line
                                         CreateLinearPath(typeStartIndex, typeEndIndex)
