@@ -63,6 +63,9 @@ Module DrawText
     ''' </summary>
     Public Sub NextPathTypeRun(ByVal ThisTypes() As Byte, ByVal SubEnd As Integer, ByRef RunType As Byte, ByRef RunStart As Integer, ByRef RunEnd As Integer)
         RunStart = RunEnd
+        RunType = CByte(PathPointType.Start)
+        ' A subpath of a single point has no run.
+        If RunStart >= SubEnd Then Exit Sub
         RunType = ThisTypes(RunStart + 1) And CByte(PathPointType.PathTypeMask)
         RunEnd = RunStart + 1
         While RunEnd < SubEnd AndAlso (ThisTypes(RunEnd + 1) And CByte(PathPointType.PathTypeMask)) = RunType
