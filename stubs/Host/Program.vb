@@ -69,6 +69,12 @@ Module Program
     End Function
 
     Public Sub CopyFolder(ByVal source As String, ByVal target As String)
+        ' Under MONO_IOMAP a new file can land in the folder whose name differs only by case (iniFile, inifile).
+        If Path.DirectorySeparatorChar = "/"c Then
+            Directory.CreateDirectory(target)
+            System.Diagnostics.Process.Start("cp", "-R """ & source & "/."" """ & target & """").WaitForExit()
+            Return
+        End If
         Directory.CreateDirectory(target)
         For Each f As String In Directory.GetFiles(source)
             File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
