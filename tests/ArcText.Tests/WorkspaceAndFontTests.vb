@@ -178,4 +178,58 @@ Public Class WorkspaceAndFontTests
             Next
         End Try
     End Sub
+    ''' <summary>Types Text into zone 1 as characters of class 1 (一类字), in the zone's Windows font.</summary>
+    Private Sub TypeClass1(ByVal Text As String)
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = Text
+        Main.RtBox1.SelectAll()
+        Main.RdBFont1_Click(Nothing, Nothing)
+    End Sub
+
+    Private Shared Function RtfText(ByVal FileName As String) As String
+        Using Box As New RichTextBox
+            Box.LoadFile(FileName, RichTextBoxStreamType.RichText)
+            Return Box.Text.TrimEnd()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub BatchExportWritesOneSourceFilePerTextBlock()
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        TypeClass1("AB")
+        Draw()
+        TypeClass1("CD")
+        RunAnswering(Sub() Main.CopyArcTextUseByOtherModel())
+        Dim Blocks() As Group = ThePart.ObjectsOf(Of Group)()
+        Assert.Equal(2, Blocks.Length)
+
+        Dim Browser As FolderBrowserDialog = Main.FolderBrowserDialog1
+        RunAnswering(Sub() Main.ExportSourceToolStripMenuItem.PerformClick(),
+                     Function(f)
+                         If Field(Of Form)(Browser, GetType(FolderBrowserDialog), "form") IsNot f OrElse Not f.Visible Then Return False
+                         GetType(FolderBrowserDialog).GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Browser, Dir)
+                         f.DialogResult = DialogResult.OK
+                         Return True
+                     End Function)
+        Dim Sources() As String = Directory.GetFiles(Dir, "*.rtf")
+        Assert.Equal(Blocks.Select(Function(g) g.Name & ".rtf").OrderBy(Function(n) n), Sources.Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n))
+        Assert.Equal({"AB", "CD"}, Sources.Select(AddressOf RtfText).OrderBy(Function(t) t))
+        Assert.True(Sources.All(Function(f) File.Exists(Path.ChangeExtension(f, ".txt"))))
+    End Sub
+
+    <Fact>
+    Public Sub LinkedDrawSavesItsSourceBesideThePart()
+        Comput.AutoSaveSourceFile = True
+        Try
+            Main.LinkTextToolStripMenuItem.PerformClick()
+            TypeClass1("XY")
+            Draw()
+            Dim Stamp As String = ThePart.ObjectsOf(Of Group)().Single().Name.Substring(0, 14)
+            Dim Source As String = Path.Combine(Path.GetDirectoryName(ThePart.FullPath), "源文件", Stamp & ".rtf")
+            Assert.Equal("XY", RtfText(Source))
+            Assert.Contains("*主文件：", File.ReadAllText(Path.ChangeExtension(Source, ".txt")))
+        Finally
+            Comput.AutoSaveSourceFile = False
+        End Try
+    End Sub
 End Class
