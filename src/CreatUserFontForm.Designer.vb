@@ -24,7 +24,6 @@ Partial Class CreatUserFontForm
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.RtBox_Low = New System.Windows.Forms.RichTextBox()
-        Me.BtnFont = New System.Windows.Forms.Button()
         Me.BtnStart = New System.Windows.Forms.Button()
         Me.BtnClose = New System.Windows.Forms.Button()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
@@ -36,7 +35,7 @@ Partial Class CreatUserFontForm
         Me.Label1.Location = New System.Drawing.Point(8, 8)
         Me.Label1.Name = "Label1"
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "待创建字符："
+        Me.Label1.Text = "待创建字符（逐个选择每个字符的曲线和中心线）："
         '
         'RtBox_Low
         '
@@ -46,16 +45,6 @@ Partial Class CreatUserFontForm
         Me.RtBox_Low.Size = New System.Drawing.Size(408, 196)
         Me.RtBox_Low.TabIndex = 1
         Me.RtBox_Low.Text = ""
-        '
-        'BtnFont
-        '
-        Me.BtnFont.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.BtnFont.Location = New System.Drawing.Point(8, 230)
-        Me.BtnFont.Name = "BtnFont"
-        Me.BtnFont.Size = New System.Drawing.Size(72, 24)
-        Me.BtnFont.TabIndex = 2
-        Me.BtnFont.Text = "字体"
-        Me.BtnFont.UseVisualStyleBackColor = True
         '
         'BtnStart
         '
@@ -86,7 +75,6 @@ Partial Class CreatUserFontForm
         Me.ClientSize = New System.Drawing.Size(424, 262)
         Me.Controls.Add(Me.BtnClose)
         Me.Controls.Add(Me.BtnStart)
-        Me.Controls.Add(Me.BtnFont)
         Me.Controls.Add(Me.RtBox_Low)
         Me.Controls.Add(Me.Label1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -104,7 +92,6 @@ Partial Class CreatUserFontForm
 
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents RtBox_Low As System.Windows.Forms.RichTextBox
-    Friend WithEvents BtnFont As System.Windows.Forms.Button
     Friend WithEvents BtnStart As System.Windows.Forms.Button
     Friend WithEvents BtnClose As System.Windows.Forms.Button
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog

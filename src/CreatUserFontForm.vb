@@ -1,11 +1,15 @@
 Imports System.IO
+Imports NXOpen
+Imports NXOpen.UF
 
 ''' <summary>
-''' 创建自定义字库: RtBox_Low holds the characters still to be made (the queue). 开始创建 takes them
-''' one at a time from its front, turns each glyph of its Windows font into curve data with
-''' CreatFontOnline.StartCreatFontOnline and writes it to the chosen .flb (DrawText.SaveFontData).
-''' FormCreateFontShow shows the finished, current and waiting characters, and characters appended
-''' there join the end of the queue while it runs.
+''' 创建外部自定义字库: RtBox_Low holds the characters still to be made (the queue). 开始创建 takes them
+''' one at a time from its front; for each the user picks its curves in NX (lines, arcs, splines,
+''' points) and then its centre line, whose length is the character's width and whose middle is its
+''' origin, as in the libraries kept in the part. FormCreateFontShow shows the finished, current and
+''' waiting characters, and characters appended there join the end of the queue while it runs. A
+''' cancelled pick ends the run; the characters made so far go to the chosen .flb through
+''' ModuleCreateInsideLib.WriteOutSideFontLib.
 ''' </summary>
 Public Class CreatUserFontForm
     Private Sub CreatUserFontForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -14,18 +18,6 @@ Public Class CreatUserFontForm
 
     Private Sub CreatUserFontForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If CreatFontOnline.TheCreatUserFontForm Is Me Then CreatFontOnline.TheCreatUserFontForm = Nothing
-    End Sub
-
-    Private Sub BtnFont_Click(sender As Object, e As EventArgs) Handles BtnFont.Click
-        Using ThisFontDialog As New FontDialog
-            ThisFontDialog.Font = RtBox_Low.Font
-            If ThisFontDialog.ShowDialog(Me) = DialogResult.OK Then
-                RtBox_Low.Font = ThisFontDialog.Font
-                RtBox_Low.SelectAll()
-                RtBox_Low.SelectionFont = ThisFontDialog.Font
-                RtBox_Low.SelectionLength = 0
-            End If
-        End Using
     End Sub
 
     Private Sub BtnStart_Click(sender As Object, e As EventArgs) Handles BtnStart.Click
@@ -40,64 +32,64 @@ Public Class CreatUserFontForm
         SaveFileDialog1.FileName = Path.GetFileName(DrawText.FontLibrary)
         If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         If CreatFontToFile(SaveFileDialog1.FileName) Then
-            MsgBox("转换完毕！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "提示")
+            MsgBox("创建完毕！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "提示")
         End If
     End Sub
 
-    ''' <summary>Empties the queue into ThisFileName (a new file), one character at a time.</summary>
+    ''' <summary>Empties the queue, one character at a time, and writes the characters picked into ThisFileName.</summary>
     Public Function CreatFontToFile(ByVal ThisFileName As String) As Boolean
-        Dim UnitFont(65535) As UnitFontFormat
-        Dim DoneChar As New HashSet(Of Char)
-        Dim OneCharBox As New RichTextBox
+        Dim CharCurve(65535) As InsideCharCurveStruct
+        Dim CurveMask(3) As Selection.MaskTriple
+        CurveMask(0).Type = UFConstants.UF_line_type
+        CurveMask(1).Type = UFConstants.UF_circle_type
+        CurveMask(2).Type = UFConstants.UF_spline_type
+        CurveMask(3).Type = UFConstants.UF_point_type
+        Dim LineMask(0) As Selection.MaskTriple
+        LineMask(0).Type = UFConstants.UF_line_type
+        Dim Done As Integer = 0
         Dim ShowForm As New FormCreateFontShow
-        Dim ThisColor As Color = Color.Black
         BtnStart.Enabled = False
         ShowForm.TextBox2.Text = ""
         ShowForm.Show(Me)
         Try
-            DrawText.FontLibrary = ThisFileName
-            DrawText.TheWriter = New StreamWriter(ThisFileName, False, System.Text.Encoding.Default)
             Do While RtBox_Low.Text.Length > 0
-                RtBox_Low.Select(0, 1)
                 Dim ThisChar As Char = RtBox_Low.Text.Chars(0)
-                Dim ThisFont As Font = If(RtBox_Low.SelectionFont, RtBox_Low.Font)
                 ShowForm.Label1.Text = ThisChar
-                ShowForm.TextBox1.Text = If(RtBox_Low.Text.Length >= 2, RtBox_Low.Text.Substring(1), "")
+                ShowForm.TextBox1.Text = RtBox_Low.Text.Substring(1)
                 Application.DoEvents()
-                If ThisChar <> " "c AndAlso DoneChar.Add(ThisChar) Then
-                    OneCharBox.Text = ThisChar
-                    OneCharBox.SelectAll()
-                    OneCharBox.SelectionFont = ThisFont
-                    OneCharBox.SelectionColor = ThisColor
-                    UnitFont(AscW(ThisChar)).BeInput = False
-                    ' The colour is read back, so it compares equal to what the box reports.
-                    CreatFontOnline.StartCreatFontOnline(UnitFont, OneCharBox, OneCharBox.SelectionColor, False)
-                    If UnitFont(AscW(ThisChar)).BeInput Then
-                        DrawText.TheWriter.WriteLine("\" & ThisChar)
-                        DrawText.TheWriter.WriteLine(UnitFont(AscW(ThisChar)).UnitWith)
-                        DrawText.LineNum = UnitFont(AscW(ThisChar)).NumLine - 1
-                        DrawText.SplineNum = UnitFont(AscW(ThisChar)).NumSpline - 1
-                        DrawText.SaveFontData(True)
-                        DrawText.TheWriter.WriteLine("$" & ThisChar)
-                    End If
+                If ThisChar <> " "c AndAlso CharCurve(AscW(ThisChar)).CenterLineTag = NXOpen.Tag.Null Then
+                    Dim Picked() As NXObject = Nothing
+                    Dim CenterLine As TaggedObject = Nothing
+                    If Not SelectNXObjects("请选择字符“" & ThisChar & "”的曲线", False, CurveMask, Picked) Then Exit Do
+                    If SelectSingleObj("选择中心线", "请选择字符“" & ThisChar & "”的中心线（长度为字宽，中点为字符中心）", False, LineMask, CenterLine) <> Selection.Response.ObjectSelected Then Exit Do
+                    With CharCurve(AscW(ThisChar))
+                        .CharName = ThisChar
+                        .CenterLineTag = CenterLine.Tag
+                        Dim Others() As NXObject = Picked.Where(Function(o) o.Tag <> CenterLine.Tag).ToArray()
+                        .PointTag = Others.OfType(Of NXOpen.Point)().Select(Function(o) o.Tag).ToArray()
+                        .PointIndex = .PointTag.Length - 1
+                        .LineTag = Others.OfType(Of NXOpen.Line)().Select(Function(o) o.Tag).ToArray()
+                        .LineIndex = .LineTag.Length - 1
+                        .ArcTag = Others.OfType(Of NXOpen.Arc)().Select(Function(o) o.Tag).ToArray()
+                        .ArcIndex = .ArcTag.Length - 1
+                        .SplineTag = Others.OfType(Of NXOpen.Spline)().Select(Function(o) o.Tag).ToArray()
+                        .SplineIndex = .SplineTag.Length - 1
+                    End With
+                    Done += 1
                 End If
                 ShowForm.TextBox2.Text &= ThisChar
                 RtBox_Low.Select(0, 1)
                 RtBox_Low.SelectedText = ""
             Loop
-            ' The space glyph: its width is that of SpaceCharDefaultWidthBy in the last font used.
-            DrawText.TheWriter.WriteLine("\ ")
-            DrawText.TheWriter.WriteLine(Math.Round(UnitFont(AscW(SpaceCharDefaultWidthBy)).UnitWith, 15))
-            DrawText.TheWriter.WriteLine("$ ")
             ShowForm.Label1.Text = ""
-            ShowForm.TextBox1.Text = ""
+            If Done = 0 Then Return False
+            ' The space gets the width of SpaceCharDefaultWidthBy when that character was made.
+            WriteOutSideFontLib(ThisFileName, True, 6.5, SpaceCharDefaultWidthBy, CharCurve)
+            DrawText.FontLibrary = ThisFileName
             CreatFontToFile = True
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
-            If DrawText.TheWriter IsNot Nothing Then DrawText.TheWriter.Close()
-            DrawText.TheWriter = Nothing
-            OneCharBox.Dispose()
             If Not ShowForm.IsDisposed Then ShowForm.Close()
             BtnStart.Enabled = True
         End Try

@@ -152,7 +152,7 @@ Public Class FormArcToLine
                 If LabelHorLine.BorderStyle = BorderStyle.Fixed3D Then  '如果指定了字体水平的参考线的话，就要指定字体水平方向参考线。
                     CloseShowMessageDialog = False
                     If ShowTempMessageBoolean And (Not ThreadShowHasBeenStartID) Then ShowTempMessage("请选择展开的字符中的水平参考线")
-                    If SelectHorReferLine() <> 5 Then
+                    If SelectHorReferLine() < Selection.Response.ObjectSelected Then
                         Return False
                     End If
                 End If
@@ -958,7 +958,7 @@ Public Class FormArcToLine
             Me.Enabled = False
             Me.Visible = False
             ' Exit Sub inside Try still runs Finally, so the dialog is restored after a cancel.
-            If SelectSingleObj(title, message, includeFeatures, mask_triple, selectObject) <> 5 Then Exit Sub
+            If SelectSingleObj(title, message, includeFeatures, mask_triple, selectObject) < Selection.Response.ObjectSelected Then Exit Sub
             SelectedArc = selectObject
             TextBoxR.Text = (SelectedArc.Radius).ToString
             thisPp(0) = SelectedArc.CenterPoint.X
@@ -1039,10 +1039,10 @@ Public Class FormArcToLine
         mask_triple(0).Subtype = 4
         mask_triple(0).SolidBodySubtype = 0
         Try
-            ' Returns 2 until a pick succeeds. Callers treat only 5 as a successful pick.
+            ' Returns 2 until a pick succeeds. A pick answers ObjectSelected or ObjectSelectedByName.
             SelectHorReferLine = 2
             SelectHorReferLine = SelectSingleObj(title, message, includeFeatures, mask_triple, selectObject)
-            If SelectHorReferLine <> 5 Then Exit Function
+            If SelectHorReferLine < Selection.Response.ObjectSelected Then Exit Function
             ' Parameters 0 and 1 are the line's end points. They are mapped to WCS to match the
             ' coordinate text boxes.
             AskCurvePt(selectObject.Tag, 0.0, Pt0)

@@ -27,6 +27,8 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Back to the plain arc-text mode the next start expects.
+        If Not Main.IsDisposed Then Main.ArcTextToolStripMenuItem.PerformClick()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             f.Dispose()
         Next
@@ -231,5 +233,124 @@ Public Class WorkspaceAndFontTests
         Finally
             Comput.AutoSaveSourceFile = False
         End Try
+    End Sub
+    ''' <summary>Opens a modal dialog of type T the way Open does and works in it while it is shown; it is closed after.</summary>
+    Private Shared Sub WithModal(Of T As Form)(ByVal Open As Action, ByVal Work As Action(Of T))
+        Dim Failure As Exception = Nothing
+        Dim Done As Boolean = False
+        RunAnswering(Open, Function(f)
+                               Dim Dialog As T = TryCast(f, T)
+                               If Dialog Is Nothing OrElse Not Dialog.Visible OrElse Done Then Return False
+                               Done = True
+                               Try
+                                   Work(Dialog)
+                               Catch ex As Exception
+                                   Failure = ex
+                               End Try
+                               If Not Dialog.IsDisposed Then Dialog.Close()
+                               Return True
+                           End Function)
+        Assert.True(Done, GetType(T).Name & " was not shown")
+        If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
+    End Sub
+
+    <Fact>
+    Public Sub WindowsFontConvertedToALibraryHoldsTheGlyphOutlines()
+        Dim Flb As String = Path.Combine(Dir, "converted.flb")
+        Main.MakeLibToolStripMenuItem.PerformClick()
+        Dim Maker As MakeFontForm = DrawText.TheMakeForm
+        Maker.RichTextBox1.Text = "AHo"
+        Dim Shown = RunAnswering(Sub() Maker.MenuItem6.PerformClick(), Answer(Maker.SaveFileDialog1, Flb))
+        Assert.Equal({"转换完毕！"}, Shown)
+
+        Dim Glyphs(65535) As Comput.UnitFontFormat
+        Dim Ready As Boolean
+        ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
+        Assert.True(Ready)
+        Assert.True(Glyphs(AscW(" "c)).BeInput)
+        ' "A" is all straight segments, "o" all curves; "H" is 10 high, from -5 to 5, as every glyph is scaled by it.
+        Assert.Equal(0, Glyphs(AscW("A"c)).NumSpline)
+        Assert.True(Glyphs(AscW("A"c)).NumLine >= 8)
+        Assert.Equal(0, Glyphs(AscW("o"c)).NumLine)
+        Assert.True(Glyphs(AscW("o"c)).NumSpline >= 4)
+        Dim H As Comput.UnitFontFormat = Glyphs(AscW("H"c))
+        Dim Ys = Enumerable.Range(1, H.NumLine).SelectMany(Function(i) {H.LineObj(i).sPt_y, H.LineObj(i).ePt_y}).ToArray()
+        Assert.Equal(5.0, Ys.Max(), 6)
+        Assert.Equal(-5.0, Ys.Min(), 6)
+        Maker.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LibraryViewerListsTheCharactersOfTheOpenedLibrary()
+        WithModal(Of CheckFontLibForm)(Sub() Main.ChkLibToolStripMenuItem.PerformClick(),
+            Sub(Viewer)
+                RunAnswering(Sub() Viewer.OpenToolStripMenuItem.PerformClick(), Answer(Viewer.OpenFileDialog1, MyFontFlb.Replace("\", "/")))
+                Assert.Equal("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz ", Viewer.TextBox1.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MergedLibrariesKeepBothSetsAndTheLaterCharacterWins()
+        Dim Base As String = Path.Combine(Dir, "base.flb"), Added As String = Path.Combine(Dir, "added.flb"), Merged As String = Path.Combine(Dir, "base_New.flb")
+        File.Copy(MyFontFlb.Replace("\", "/"), Base)
+        File.WriteAllLines(Added, {"\A", "5", "0,0,1,1", "$A", "\#", "6", "0,0,2,2", "$#"})
+        WithModal(Of FormJoinFontLib)(Sub() Main.CombFontFileToolStripMenuItem.PerformClick(),
+            Sub(Joiner)
+                RunAnswering(Sub() Invoke(Joiner, "LabelIniLibBroswer_Click", Nothing, EventArgs.Empty), Answer(Joiner.OpenFileDialog1, Base))
+                RunAnswering(Sub() Invoke(Joiner, "LabelNewLibBroswer_Click", Nothing, EventArgs.Empty), Answer(Joiner.OpenFileDialog1, Added))
+                RunAnswering(Sub() Joiner.BtnJoin.PerformClick(), Answer(Joiner.SaveFileDialog1, Merged))
+            End Sub)
+        Dim Lines() As String = File.ReadAllLines(Merged)
+        Dim Chars As String = String.Concat(Lines.Where(Function(l) l.StartsWith("\")).Select(Function(l) l.Substring(1)))
+        Assert.Equal("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz #", Chars)
+        Dim A As Integer = Array.IndexOf(Lines, "\A")
+        Assert.Equal({"\A", "5", "0,0,1,1", "$A"}, Lines.Skip(A).Take(4))
+        Assert.Equal(File.ReadAllLines(Base).SkipWhile(Function(l) l <> "\B").TakeWhile(Function(l) l <> "$B"), Lines.SkipWhile(Function(l) l <> "\B").TakeWhile(Function(l) l <> "$B"))
+    End Sub
+
+    <Fact>
+    Public Sub LibraryMovedToABackupFolderIsFoundThroughTheLibraryPaths()
+        Dim Backup As String = Path.Combine(Dir, "backup")
+        Directory.CreateDirectory(Backup)
+        File.Copy(MyFontFlb.Replace("\", "/"), Path.Combine(Backup, "moved.flb"))
+        WithModal(Of FormFontPath)(Sub() Main.FontPathStripMenuItem.PerformClick(),
+            Sub(Paths)
+                Paths.TextBox1.Text = Backup
+                Paths.BtnOK.PerformClick()
+            End Sub)
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RdbOutFont1.Checked = True
+        RunAnswering(Sub() Main.ReadFontLib1(Path.Combine(Dir, "gone", "moved.flb")))
+        Assert.Equal(Backup & "\moved.flb", Main.TextBoxLib1.Text)
+        Assert.True(Comput.MyCharPart1_1(AscW("Q"c)).BeInput)
+    End Sub
+
+    <Fact>
+    Public Sub ArcTextFlattenedIntoAStraightLineOfTheSameCurves()
+        Main.RtBox1.Text = "AB"
+        Main.RdbOutFont1.Checked = True
+        RunAnswering(Sub() Invoke(Main, "Label_FA_Click", Nothing, EventArgs.Empty), Answer(Main.OpenFileDialog1, MyFontFlb.Replace("\", "/")))
+        Draw()
+        Dim Glyph() As Curve = ThePart.ObjectsOf(Of Curve)().Where(Function(c) c.Name = "").ToArray()
+        Main.ArcToLineToolStripMenuItem.PerformClick()
+        Dim Flatten As FormArcToLine = Application.OpenForms.OfType(Of FormArcToLine)().Single()
+        ' The text was laid out on the circle of radius 235 about the origin, with its middle on the Y axis.
+        Flatten.RdbChange.Checked = True
+        Flatten.TextBoxCpt_X.Text = "0" : Flatten.TextBoxCpt_Y.Text = "0" : Flatten.TextBoxCpt_Z.Text = "0"
+        Flatten.TextBoxR.Text = "235"
+        Flatten.TextBox_FontX.Text = "0" : Flatten.TextBox_FontY.Text = "235" : Flatten.TextBox_FontZ.Text = "0"
+        StandInDialogs.Clear()
+        StandInDialogs.QueuePoint(-20, 300, 0)
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Glyph)
+        RunAnswering(Sub() Flatten.BtnSelectArcText.PerformClick())
+
+        Dim Made() As Curve = ThePart.ObjectsOf(Of Curve)().Except(Glyph).Where(Function(c) c.Name = "").ToArray()
+        Assert.Equal(Glyph.Length, Made.Length)
+        ' Straight: the 10 high letters stand between y 295 and 305 about the start point's height.
+        For Each c As Curve In Made
+            Dim Ys As IEnumerable(Of Double) = If(TypeOf c Is Line, {CType(c, Line).StartPoint.Y, CType(c, Line).EndPoint.Y}, CType(c, Spline).ThruPoints.Select(Function(q) q.point(1)))
+            Assert.All(Ys, Sub(y) Assert.InRange(y, 294.9, 305.1))
+        Next
+        Flatten.Close()
     End Sub
 End Class
