@@ -353,4 +353,59 @@ Public Class WorkspaceAndFontTests
         Next
         Flatten.Close()
     End Sub
+    Private Shared Function NewLine(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As NXObject
+        Dim Coords As New NXOpen.UF.UFCurve.Line With {.start_point = {x1, y1, 0}, .end_point = {x2, y2, 0}}
+        Dim T As Tag
+        gate.ufSess.Curve.CreateLine(Coords, T)
+        Return NXOpen.Utilities.NXObjectManager.Get(T)
+    End Function
+
+    <Fact>
+    Public Sub LibraryCreatedFromNXCurvesHoldsTheCharactersPickedAboutTheirCentreLines()
+        ' A "J" drawn at (100, 50): its stem, its hook (a spline) and its centre line, 6 long.
+        Dim Stem As NXObject = NewLine(101, 55, 101, 47)
+        Dim Hook(2) As NXOpen.UF.UFCurve.PtSlopeCrvatr
+        Dim HookPts As Double()() = {New Double() {101, 47, 0}, New Double() {100, 45, 0}, New Double() {98, 47, 0}}
+        For i As Integer = 0 To 2
+            Hook(i).point = HookPts(i) : Hook(i).slope = {0, 0, 0} : Hook(i).slope_type = -1 : Hook(i).crvatr = {0, 0, 0} : Hook(i).crvatr_type = -1
+        Next
+        Dim HookTag As Tag
+        gate.ufSess.Curve.CreateSplineThruPts(2, 0, 3, Hook, Nothing, 1, HookTag)
+        Dim Centre As NXObject = NewLine(97, 50, 103, 50)
+        Dim Flb As String = Path.Combine(Dir, "picked.flb")
+
+        Invoke(Main, "Label_New1_Click", Nothing, EventArgs.Empty)
+        Dim Creator As CreatUserFontForm = Application.OpenForms.OfType(Of CreatUserFontForm)().Single()
+        Creator.RtBox_Low.Text = "J"
+        StandInDialogs.Clear()
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Stem, NXOpen.Utilities.NXObjectManager.Get(HookTag), Centre)
+        StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Centre)
+        Dim Shown = RunAnswering(Sub() Creator.BtnStart.PerformClick(), Answer(Creator.SaveFileDialog1, Flb))
+        Assert.Equal({"创建完毕！"}, Shown)
+        Assert.Equal("", Creator.RtBox_Low.Text)
+
+        Dim Glyphs(65535) As Comput.UnitFontFormat
+        Dim Ready As Boolean
+        ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
+        Dim J As Comput.UnitFontFormat = Glyphs(AscW("J"c))
+        Assert.True(J.BeInput And Glyphs(32).BeInput)
+        Assert.Equal(6.0, J.UnitWith, 6)
+        Assert.Equal(1, J.NumLine)
+        Assert.Equal({1.0, 5.0, 1.0, -3.0}, {J.LineObj(1).sPt_x, J.LineObj(1).sPt_y, J.LineObj(1).ePt_x, J.LineObj(1).ePt_y}, New DoubleTolerance)
+        Assert.True(J.NumSpline >= 1)
+        Dim Last As Comput.SplineFormat = J.SplineObj(J.NumSpline)
+        Assert.Equal({1.0, -3.0}, {J.SplineObj(1).xPt(1), J.SplineObj(1).yPt(1)}, New DoubleTolerance)
+        Assert.Equal({-2.0, -3.0}, {Last.xPt(Last.NumPoint), Last.yPt(Last.NumPoint)}, New DoubleTolerance)
+        Creator.Close()
+    End Sub
+
+    Private Class DoubleTolerance
+        Implements IEqualityComparer(Of Double)
+        Public Overloads Function Equals(ByVal a As Double, ByVal b As Double) As Boolean Implements IEqualityComparer(Of Double).Equals
+            Return Math.Abs(a - b) < 0.000001
+        End Function
+        Public Overloads Function GetHashCode(ByVal a As Double) As Integer Implements IEqualityComparer(Of Double).GetHashCode
+            Return 0
+        End Function
+    End Class
 End Class
