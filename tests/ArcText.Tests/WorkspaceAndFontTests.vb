@@ -360,25 +360,31 @@ Public Class WorkspaceAndFontTests
         Return NXOpen.Utilities.NXObjectManager.Get(T)
     End Function
 
-    <Fact>
-    Public Sub LibraryCreatedFromNXCurvesHoldsTheCharactersPickedAboutTheirCentreLines()
-        ' A "J" drawn at (100, 50): its stem, its hook (a spline) and its centre line, 6 long.
-        Dim Stem As NXObject = NewLine(101, 55, 101, 47)
-        Dim Hook(2) As NXOpen.UF.UFCurve.PtSlopeCrvatr
-        Dim HookPts As Double()() = {New Double() {101, 47, 0}, New Double() {100, 45, 0}, New Double() {98, 47, 0}}
+    ''' <summary>A "J" drawn at (100, 50): its stem, its hook (a spline) and its centre line, 6 long.</summary>
+    Private Shared Sub NewJ(ByRef Stem As NXObject, ByRef Hook As NXObject, ByRef Centre As NXObject)
+        Stem = NewLine(101, 55, 101, 47)
+        Dim Pts(2) As NXOpen.UF.UFCurve.PtSlopeCrvatr
+        Dim Xy As Double()() = {New Double() {101, 47, 0}, New Double() {100, 45, 0}, New Double() {98, 47, 0}}
         For i As Integer = 0 To 2
-            Hook(i).point = HookPts(i) : Hook(i).slope = {0, 0, 0} : Hook(i).slope_type = -1 : Hook(i).crvatr = {0, 0, 0} : Hook(i).crvatr_type = -1
+            Pts(i).point = Xy(i) : Pts(i).slope = {0, 0, 0} : Pts(i).slope_type = -1 : Pts(i).crvatr = {0, 0, 0} : Pts(i).crvatr_type = -1
         Next
         Dim HookTag As Tag
-        gate.ufSess.Curve.CreateSplineThruPts(2, 0, 3, Hook, Nothing, 1, HookTag)
-        Dim Centre As NXObject = NewLine(97, 50, 103, 50)
+        gate.ufSess.Curve.CreateSplineThruPts(2, 0, 3, Pts, Nothing, 1, HookTag)
+        Hook = NXOpen.Utilities.NXObjectManager.Get(HookTag)
+        Centre = NewLine(97, 50, 103, 50)
+    End Sub
+
+    <Fact>
+    Public Sub LibraryCreatedFromNXCurvesHoldsTheCharactersPickedAboutTheirCentreLines()
+        Dim Stem As NXObject = Nothing, Hook As NXObject = Nothing, Centre As NXObject = Nothing
+        NewJ(Stem, Hook, Centre)
         Dim Flb As String = Path.Combine(Dir, "picked.flb")
 
         Invoke(Main, "Label_New1_Click", Nothing, EventArgs.Empty)
         Dim Creator As CreatUserFontForm = Application.OpenForms.OfType(Of CreatUserFontForm)().Single()
         Creator.RtBox_Low.Text = "J"
         StandInDialogs.Clear()
-        StandInDialogs.QueueSelection(Selection.Response.Ok, Stem, NXOpen.Utilities.NXObjectManager.Get(HookTag), Centre)
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Stem, Hook, Centre)
         StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Centre)
         Dim Shown = RunAnswering(Sub() Creator.BtnStart.PerformClick(), Answer(Creator.SaveFileDialog1, Flb))
         Assert.Equal({"创建完毕！"}, Shown)
@@ -408,4 +414,51 @@ Public Class WorkspaceAndFontTests
             Return 0
         End Function
     End Class
+    Private Shared Sub SetText(ByVal Obj As NXObject, ByVal Title As String, ByVal Value As String)
+        Obj.SetUserAttribute(New NXObject.AttributeInformation With {.Title = Title, .Type = NXObject.AttributeType.String, .StringValue = Value}, Update.Option.Now)
+    End Sub
+
+    Private Shared Function HandleOf(ByVal Obj As NXObject) As String
+        Dim H As String = ""
+        gate.ufSess.Tag.AskHandleFromTag(Obj.Tag, H)
+        Return H
+    End Function
+
+    <Fact>
+    Public Sub DrawWithALibraryKeptInThePartDrawsItsCharacters()
+        ' The part holds library "PartLib" with one character, "J", in the attributes its reader looks for.
+        Dim Stem As NXObject = Nothing, Hook As NXObject = Nothing, Centre As NXObject = Nothing
+        NewJ(Stem, Hook, Centre)
+        SetText(ThePart, "InsideFontLibIndex", "0")
+        SetText(ThePart, "InsideFontLibName_0", "PartLib")
+        SetText(ThePart, "PartLib_CenLineIndex", "0")
+        SetText(ThePart, "PartLib_CenHndl_0", HandleOf(Centre))
+        SetText(Centre, "CharName", "J")
+        SetText(Centre, "FontLibName", "PartLib")
+        For Each Kind In {New With {.Name = "Line", .Curve = Stem}, New With {.Name = "Spline", .Curve = Hook}}
+            SetText(Centre, Kind.Name & "HandleIndex", "0")
+            SetText(Centre, Kind.Name & "CurveHandleIndex", "0")
+            SetText(Centre, Kind.Name & "CurveHandle_0", HandleOf(Kind.Curve))
+        Next
+        Dim Before() As Curve = ThePart.ObjectsOf(Of Curve)()
+
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "J"
+        Main.RdbInFont1.Checked = True
+        StandInDialogs.Clear()
+        StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Centre)
+        Invoke(Main, "LabelPickInsideLib1_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("PartLib", Main.ComboBox_Lib1.GetItemText(Main.ComboBox_Lib1.SelectedItem))
+        Draw()
+
+        Dim Glyph() As Curve = ThePart.ObjectsOf(Of Curve)().Except(Before).Where(Function(c) c.Name = "").ToArray()
+        Dim Lines As Integer, Splines As Integer
+        CountGlyph(ModuleCreateInsideLib.TheInsideTempFontLibFileName, "J"c, Lines, Splines)
+        Assert.Equal(1, Lines)
+        Assert.True(Splines >= 1)
+        Assert.Equal(Lines, Glyph.OfType(Of Line)().Count())
+        Assert.Equal(Splines, Glyph.OfType(Of Spline)().Count())
+        Dim Radius As Func(Of Point3d, Double) = Function(p) Math.Sqrt(p.X * p.X + p.Y * p.Y)
+        Assert.All(Glyph.OfType(Of Line)(), Sub(l) Assert.InRange(Radius(l.StartPoint), 225.0, 245.0))
+    End Sub
 End Class
