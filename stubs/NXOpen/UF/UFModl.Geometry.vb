@@ -263,8 +263,9 @@ Namespace Global.NXOpen.UF
         Public Sub [AskDistanceTolerance](ByRef tolerance As Double)
             tolerance = WorkPart().DistanceTolerance
         End Sub
+        ''' <summary>A tolerance that is not positive is refused; the old one stays.</summary>
         Public Sub [SetDistanceTolerance](ByRef tolerance As Double)
-            If tolerance <= 0 Then Throw New GeomException("距离公差无效")
+            If tolerance <= 0 Then Return
             WorkPart().DistanceTolerance = tolerance
         End Sub
         ''' <summary>Angle tolerance in degrees.</summary>
@@ -272,7 +273,7 @@ Namespace Global.NXOpen.UF
             tolerance = WorkPart().AngleTolerance
         End Sub
         Public Sub [SetAngleTolerance](ByRef tolerance As Double)
-            If tolerance <= 0 Then Throw New GeomException("角度公差无效")
+            If tolerance <= 0 Then Return
             WorkPart().AngleTolerance = tolerance
         End Sub
     End Class
