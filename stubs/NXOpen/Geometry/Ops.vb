@@ -127,7 +127,7 @@ Namespace Global.NXOpen.Geom
         ''' A point carried onto the faces: along dir (both ways, the nearest hit) or, when dir is Nothing,
         ''' to the nearest foot on any face. Nothing when no face is reached.
         ''' </summary>
-        Public Function ProjectPoint(p As V3, faces As IList(Of SurfaceGeom), dir As V3?, ByRef seedFace As Integer, ByRef seedU As Double, ByRef seedV As Double) As V3?
+        Public Function ProjectPoint(p As V3, faces As IList(Of SurfaceGeom), dir As V3?, ByRef seedFace As Integer, ByRef seedU As Double, ByRef seedV As Double, Optional oneWay As Boolean = False) As V3?
             Dim best As V3? = Nothing, bestD = Double.MaxValue
             Dim bf = -1, bu = 0.0, bv = 0.0
             For k = 0 To faces.Count - 1
@@ -135,6 +135,8 @@ Namespace Global.NXOpen.Geom
                 If dir.HasValue Then
                     Dim hs = If(k = seedFace, f.LineHits(p, dir.Value, seedU, seedV), f.LineHits(p, dir.Value))
                     For Each h In hs
+                        ' One way only: images along the vector, not against it.
+                        If oneWay AndAlso h.Z < -0.000001 Then Continue For
                         If Math.Abs(h.Z) < bestD Then bestD = Math.Abs(h.Z) : best = f.Point(h.X, h.Y) : bf = k : bu = h.X : bv = h.Y
                     Next
                 Else
@@ -152,7 +154,7 @@ Namespace Global.NXOpen.Geom
         ''' On a single plane along a vector the projection is the exact affine image; elsewhere a cubic
         ''' spline through points that follow the projection within tol.
         ''' </summary>
-        Public Function ProjectCurve(c As CurveGeom, faces As IList(Of SurfaceGeom), dir As V3?, tol As Double) As List(Of CurveGeom)
+        Public Function ProjectCurve(c As CurveGeom, faces As IList(Of SurfaceGeom), dir As V3?, tol As Double, Optional oneWay As Boolean = False) As List(Of CurveGeom)
             If tol <= 0 Then tol = 0.001
             Dim res As New List(Of CurveGeom)
             If faces.Count = 1 AndAlso TypeOf faces(0) Is PlaneSurf AndAlso faces(0).Loops.Count = 0 Then
@@ -173,12 +175,18 @@ Namespace Global.NXOpen.Geom
                         Dim l = pl.F.ToLocal(img.Point(t))
                         If Not pl.Contains(l.X, l.Y) Then all = False : Exit For
                     Next
+                    ' One way only: no point may have to travel against the vector.
+                    If oneWay Then
+                        For Each t In c.SampleParams(0, 0, 0, 4)
+                            If (pl.F.Origin - c.Point(t)).Dot(n) / den < -0.000001 Then all = False : Exit For
+                        Next
+                    End If
                     If all Then res.Add(img) : Return res
                 End If
             End If
             ' General case: adaptive samples of the projected curve.
             Dim sf = -1, su = 0.0, sv = 0.0
-            Dim proj As Func(Of Double, V3?) = Function(t) ProjectPoint(c.Point(t), faces, dir, sf, su, sv)
+            Dim proj As Func(Of Double, V3?) = Function(t) ProjectPoint(c.Point(t), faces, dir, sf, su, sv, oneWay)
             Dim runs As New List(Of List(Of V3))
             Dim cur As List(Of V3) = Nothing
             Dim ts = c.SampleParams(tol, 0.1, 0, 4)

@@ -388,12 +388,10 @@ Namespace Global.NXOpen.UF
                 If TypeOf o Is Global.NXOpen.Point Then
                     Dim sf = -1, su = 0.0, sv = 0.0
                     Dim src = DirectCast(o, Global.NXOpen.Point).Pos
-                    Dim q = Ops.ProjectPoint(src, surfs, dir, sf, su, sv)
-                    ' One way only: the image must lie along the vector, not against it.
-                    If q.HasValue AndAlso dir.HasValue AndAlso pd.multiplicity = 1 AndAlso (q.Value - src).Dot(dir.Value) < -tol Then q = Nothing
+                    Dim q = Ops.ProjectPoint(src, surfs, dir, sf, su, sv, pd.multiplicity = 1)
                     If q.HasValue Then made.Add(AddToWork(New Global.NXOpen.Point With {.Pos = q.Value}).Tag)
                 Else
-                    For Each g In Ops.ProjectCurve(CurveOf(curves(i)), surfs, dir, tol)
+                    For Each g In Ops.ProjectCurve(CurveOf(curves(i)), surfs, dir, tol, pd.multiplicity = 1)
                         made.Add(AddToWork(NewCurve(g)).Tag)
                     Next
                 End If
