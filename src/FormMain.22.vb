@@ -221,10 +221,10 @@ Partial Public Class FormMain
     ''' Picks curves of the part (the main window steps aside meanwhile). False when nothing was
     ''' picked.
     ''' </summary>
-    Private Function PickCurves(ByVal ThisPrompt As String, ByRef ThisCurves() As Tag) As Boolean
+    Private Function PickCurves(ByVal ThisPrompt As String, ByRef ThisCurves() As Tag, Optional ByVal OnlySplines As Boolean = False) As Boolean
         Dim Mask(0) As Selection.MaskTriple
         Mask(0).Type = Selection.SelectType.Curve
-        Mask(0).Subtype = Selection.SelectSubtype.All
+        Mask(0).Subtype = If(OnlySplines, Selection.SelectSubtype.SplineCurve, Selection.SelectSubtype.All)
         Mask(0).SolidBodySubtype = 0
         ThisCurves = Nothing
         Try
@@ -269,19 +269,32 @@ Partial Public Class FormMain
         End Try
     End Sub
 
-    ' 偏置轮廓: each picked curve is offset by the amount asked for (the panel's outline offset first).
+    ' 偏置轮廓: each picked outline spline is offset by the amount asked for (the panel's outline offset first).
     Private Sub OffsetCurveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OffsetCurveToolStripMenuItem.Click
         ClearWorkShopSpace()
         Dim ValueStr As String = InputBox("请输入偏置量", "偏置轮廓", TextBoxProfileOffset.Text)
         Dim OffsetValue As Double = Val(ValueStr)
         If OffsetValue = 0 Then Exit Sub
         Dim Curves() As Tag = Nothing
-        If Not PickCurves("选择要偏置的轮廓曲线", Curves) Then Exit Sub
+        If Not PickCurves("选择要偏置的轮廓曲线", Curves, True) Then Exit Sub
         Try
             For Each c As Tag In Curves
                 Dim OutCurve As Tag = NXOpen.Tag.Null
                 OnlySimplyOffsetCurve(c, OffsetValue, TheTextFormatParam(CurrentBox - 1).RoughOffset1, OutCurve)
             Next
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
+        End Try
+    End Sub
+
+    ' 创建垂直拉伸实体文字 (linked text): the picked text curves extruded along the WCS Z axis.
+    Private Sub ExtrodeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExtrodeToolStripMenuItem.Click
+        ClearWorkShopSpace()
+        Dim Curves() As Tag = Nothing
+        If Not PickCurves("选择要拉伸的文字曲线", Curves) Then Exit Sub
+        Try
+            Dim Extruded As Features.Extrude = Nothing
+            CreateExtrudeCurve(Curves, Curves.Length - 1, Extruded)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
         End Try
@@ -349,19 +362,12 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub SmoothSplineToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SmoothSplineToolStripMenuItem.Click, EditCurveToolStripButton.Click
         ClearWorkShopSpace()
-        Dim Mask(0) As Selection.MaskTriple
-        Mask(0).Type = Selection.SelectType.Curve
-        Mask(0).Subtype = Selection.SelectSubtype.SplineCurve
         Dim Splines() As Tag = Nothing
+        If Not PickCurves("选择要光顺的样条曲线", Splines, True) Then Exit Sub
         Try
-            Me.Visible = False
-            If Not SelectNXObjectsTag("选择要光顺的样条曲线", False, Mask, Splines) OrElse Splines Is Nothing OrElse Splines.Length = 0 Then Exit Sub
             SmoothSpline(Splines, Splines.Length - 1, SmoothSplineDistTol, SmoothSplineAngleTol, SmoothSplineSegmentNum, SmoothSplineSegmentLen, SmoothSpLineMaxDegree)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
-        Finally
-            Me.Visible = True
-            Me.BringToFront()
         End Try
     End Sub
 
@@ -669,8 +675,7 @@ Partial Public Class FormMain
         Next
         Dim ToDelete As New List(Of String)
         For Each f As String In Directory.GetFiles(SourceDir)
-            Dim Stamp As String = Path.GetFileName(f)
-            Stamp = Stamp.Substring(0, Stamp.IndexOf("."c) + If(Stamp.IndexOf("."c) < 0, Stamp.Length + 1, 0))
+            Dim Stamp As String = Path.GetFileName(f).Split("."c)(0)
             If Not GroupNames.Exists(Function(n) n.StartsWith(Stamp, StringComparison.OrdinalIgnoreCase)) Then ToDelete.Add(f)
         Next
         If ToDelete.Count = 0 Then
@@ -706,6 +711,7 @@ Partial Public Class FormMain
         Me.LinkTextToolStripMenuItem.Checked = True
         ModelBlock = 0
         Me.CreateNXOperToolStripButton.Enabled = True
+        Me.ExtrodeToolStripMenuItem.Enabled = True
     End Sub
 
     ' The view items of the 查看 menu are the twins of the tool bar's and the panel's.
@@ -794,7 +800,7 @@ Partial Public Class FormMain
         LeftRight_ToolStripMenuItem.Checked = Not LeftRightViewClose
     End Sub
 
-    Private Sub MenuStrip_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MenuStrip.MouseEnter, ToolStrip.MouseEnter
+    Private Sub MenuStrip_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MenuStrip.MouseEnter, ToolStrip.MouseEnter, InquiryToolStripMenuItem.Click
         ShowBarStates()
     End Sub
 
@@ -1121,7 +1127,7 @@ Partial Public Class FormMain
         Left_Right_ToolStripMenuItem.Checked = Not LeftRightViewClose
     End Sub
 
-    Private Sub BtnsGroupToolStripMenuItem_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnsGroupToolStripMenuItem.MouseEnter
+    Private Sub BtnsGroupToolStripMenuItem_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnsGroupToolStripMenuItem.MouseEnter, BtnsGroupToolStripMenuItem.Click
         SetUpdateItemsState()
     End Sub
 
