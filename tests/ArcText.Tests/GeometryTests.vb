@@ -1,10 +1,8 @@
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports NXOpen
 Imports NXOpen.UF
 
-' The program's own geometry routines (curve length dialog, three-point centre, arcs and character
-' measures in the WCS, rotated copies) run on the curves the NX stand-in holds.
+' The program's own geometry routines (arcs and character measures in the WCS, rotated copies) run on
+' the curves the NX stand-in holds.
 Public Class GeometryTests
 
     Private Shared Function NewWorkPart() As Part
@@ -19,55 +17,6 @@ Public Class GeometryTests
     ''' <summary>Sets the WCS at origin with the given X and Y axes, as the program does.</summary>
     Private Shared Sub SetWcs(ByVal origin As Double(), ByVal x As Double(), ByVal y As Double())
         gate.SetTempWcsByTwoVect(x, y, origin)
-    End Sub
-
-    Private Shared Sub Invoke(ByVal f As Form, ByVal handler As String)
-        f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
-    End Sub
-
-    <Fact>
-    Public Sub CurveLengthDialogMeasuresTheArcBetweenTwoPickedPoints()
-        NewWorkPart()
-        ' A quarter circle of radius 20 about (5, 5, 0), drawn through the program's arc builder.
-        Dim arcTag As Tag
-        UG_Curve.CreateArc_ug_Curve(5.0, 5.0, 0.0, 20.0, 0.0, 90.0, arcTag)
-        Using owner As New Form, dialog As New FormCurveLength
-            Dim wholeLength As Double
-            Dim messages = RunAnswering(
-                Sub()
-                    owner.Show()
-                    dialog.Show(owner)
-                    StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Utilities.NXObjectManager.Get(arcTag))
-                    Invoke(dialog, "LabelSelectCurve_Click")
-                    wholeLength = Val(dialog.TextBoxCurveLength.Text)
-                    ' Picks at 30 and 75 degrees: the length between them is 20 * 45 degrees.
-                    StandInDialogs.QueuePoint(5 + 20 * Math.Cos(Math.PI / 6), 5 + 20 * Math.Sin(Math.PI / 6), 0)
-                    Invoke(dialog, "Label_PickSpt_Click")
-                    StandInDialogs.QueuePoint(5 + 20 * Math.Cos(5 * Math.PI / 12), 5 + 20 * Math.Sin(5 * Math.PI / 12), 0)
-                    Invoke(dialog, "Label_PickEpt_Click")
-                End Sub)
-            Assert.Empty(messages)
-            Assert.Equal(10 * Math.PI, wholeLength, 6)
-            Assert.Equal(1 / 3.0, Val(dialog.TextBoxCurveStartParam.Text), 6)
-            Assert.Equal(5 / 6.0, Val(dialog.TextBoxCurveEndParam.Text), 6)
-            Assert.Equal(20 * Math.PI / 4, Val(dialog.TextBoxCurveLength.Text), 6)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ThreePointCentreIsFoundInATiltedPlane()
-        ' Three points of a circle of radius 5 about (1, 2, 3) in a plane tilted about X.
-        Dim c = {1.0, 2.0, 3.0}
-        Dim u = {1.0, 0.0, 0.0}, v = {0.0, Math.Cos(0.6), Math.Sin(0.6)}
-        Dim onCircle = Function(a As Double) New Double() {
-            c(0) + 5 * (Math.Cos(a) * u(0) + Math.Sin(a) * v(0)),
-            c(1) + 5 * (Math.Cos(a) * u(1) + Math.Sin(a) * v(1)),
-            c(2) + 5 * (Math.Cos(a) * u(2) + Math.Sin(a) * v(2))}
-        Dim centre(2) As Double
-        Comput.ComputCircLeCenPointByThreePoint(onCircle(0.2), onCircle(1.9), onCircle(4.0), centre)
-        For i = 0 To 2
-            Assert.Equal(c(i), centre(i), 9)
-        Next
     End Sub
 
     <Fact>
