@@ -11,8 +11,21 @@ Namespace Global.NXOpen.UF
         ''' <summary>Stand-in only: the nodes selected in the navigator (a try or a test selects them, as a user would).</summary>
         Public Property SelectedNodes As Global.NXOpen.Tag() = New Global.NXOpen.Tag() {}
 
+        ''' <summary>
+        ''' The nodes selected in the navigator. With none set, the plain selection dialog lists the work part's CAM
+        ''' objects for the user to select in (a queued selection answers it in a try or a test).
+        ''' </summary>
         Public Sub [AskSelectedNodes](ByRef count As Integer, ByRef nodes As Global.NXOpen.Tag())
             nodes = SelectedNodes.Where(Function(t) TypeOf Global.NXOpen.TaggedObject.Find(t) Is Global.NXOpen.CAM.CAMObject).ToArray()
+            If nodes.Length = 0 Then
+                Dim p = Global.NXOpen.Session.GetSession().Parts.Work
+                If p IsNot Nothing Then
+                    Dim a = Global.NXOpen.StandInDialogs.AskSelection("工序导航器", "选择工序导航器中的节点", p.ObjectsOf(Of Global.NXOpen.CAM.CAMObject)(), True)
+                    If a.Response <> Global.NXOpen.Selection.Response.Cancel AndAlso a.Response <> Global.NXOpen.Selection.Response.Back AndAlso a.Objects IsNot Nothing Then
+                        nodes = a.Objects.OfType(Of Global.NXOpen.CAM.CAMObject)().Select(Function(o) o.Tag).ToArray()
+                    End If
+                End If
+            End If
             count = nodes.Length
         End Sub
         Public Sub [AskView](ByRef view As TreeMode)
