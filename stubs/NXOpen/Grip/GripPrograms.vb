@@ -42,14 +42,18 @@ Namespace Global.NXOpen.Grip
             p(args)
         End Sub
 
-        ''' <summary>The exchange folder: the first line of ArcTextForNXCAM.txt, else that file's folder.</summary>
+        ''' <summary>The exchange folder: the first line of ArcTextForNXCAM.txt (a folder of this installation), else that file's folder.</summary>
         Public Function ExchangeFolder() As String
             Dim baseDir = If(Environment.GetEnvironmentVariable("UGII_BASE_DIR"), "")
             Dim dflt = Local(baseDir & "\ValroNo\ArcText\Temp")
             Dim f = Path.Combine(dflt, "ArcTextForNXCAM.txt")
             If File.Exists(f) Then
                 Dim l = File.ReadAllLines(f, Encoding.Default).FirstOrDefault()
-                If Not String.IsNullOrWhiteSpace(l) Then Return Local(l.Trim().TrimEnd("\"c))
+                ' A folder of this installation (under UGII_BASE_DIR) that is there; else the file's own folder.
+                If Not String.IsNullOrWhiteSpace(l) Then
+                    Dim named = Local(l.Trim().TrimEnd("\"c))
+                    If Directory.Exists(named) AndAlso baseDir <> "" AndAlso Path.GetFullPath(named).StartsWith(Path.GetFullPath(Local(baseDir)), StringComparison.Ordinal) Then Return named
+                End If
             End If
             Return dflt
         End Function
