@@ -444,8 +444,10 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [GetFeature]
         Inherits Global.NXOpen.TaggedObject
+        ''' <summary>Stand-in: the objects the committed feature made.</summary>
+        Friend Entities As Global.NXOpen.NXObject() = New Global.NXOpen.NXObject() {}
         Public Function [GetEntities]() As Global.NXOpen.NXObject()
-            Return Nothing
+            Return Entities.Where(Function(o) Not o.IsDeleted).ToArray()
         End Function
     End Class
 
@@ -487,7 +489,7 @@ Namespace Global.NXOpen.Features
         End Property
         Public Property [DistanceTolerance] As Double
         Public Function [GetFeature]() As Global.NXOpen.Features.GetFeature
-            Return Nothing
+            Return New Global.NXOpen.Features.GetFeature With {.Entities = CommittedList.ToArray()}
         End Function
         Public Property [OutputCurveType] As Global.NXOpen.Features.JoinCurvesBuilder.OutputCurve
         Private _Section As Global.NXOpen.Section
