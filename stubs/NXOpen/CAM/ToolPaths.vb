@@ -48,7 +48,7 @@ Namespace Global.NXOpen.CAM
             Dim a = Axis(op)
             Dim dep = Depth(op)
             Dim clear = 10.0
-            If op.GripValues.ContainsKey("Clearance") Then clear = op.GripValues("Clearance")
+            If op.GripValues.ContainsKey("Clearance") AndAlso op.GripValues("Clearance") > 0 Then clear = op.GripValues("Clearance")
             Dim cut = Feed(op, "FeedCutBuilder", 250), eng = Feed(op, "FeedEngageBuilder", cut), ret = Feed(op, "FeedRetractBuilder", cut)
             Dim geo = op.GeometryTags.Select(Function(t) TryCast(TaggedObject.Find(t), NXObject)).Where(Function(o) o IsNot Nothing).ToList()
             Dim curves As New List(Of CurveGeom)

@@ -39,7 +39,7 @@ Namespace Global.NXOpen.Grip
 
         ''' <summary>Feeds and distances of NXCAMSetup.txt onto the operation.</summary>
         Private Sub SetValues(ByVal op As CAMObject, ByVal s As String())
-            op.GripValues("Clearance") = SetupNum(s, 31)
+            If SetupNum(s, 31) > 0 Then op.GripValues("Clearance") = SetupNum(s, 31)
             Dim feeds As FeedsBuilder = If(TypeOf op Is PlanarMilling, CType(op.BuilderOf(Of PlanarMillingBuilder)().FeedsBuilder, FeedsBuilder), op.BuilderOf(Of SurfaceContourBuilder)().FeedsBuilder)
             ' A feed of 0 or less leaves the template's feed (NX keeps the inherited one).
             If SetupNum(s, 34) > 0 Then feeds.FeedEngageBuilder.Value = SetupNum(s, 34)
