@@ -17,6 +17,8 @@ Namespace Global.NXOpen.Features
         ''' <summary>Stand-in only: the bodies and the other objects (curves, points, planes) the feature made.</summary>
         Public ReadOnly Property BodyTags As New List(Of Tag)
         Public ReadOnly Property EntityTags As New List(Of Tag)
+        ''' <summary>Stand-in only: False once the parameters were removed (the feature stays as the record of what it made).</summary>
+        Public Property HasParameters As Boolean = True
 
         Protected Friend Overrides ReadOnly Property UFType As Integer
             Get
@@ -64,6 +66,7 @@ Namespace Global.NXOpen.Features
             w.WriteLine("feature", FeatureType)
             If BodyTags.Count > 0 Then w.WriteLine("featbodies", BodyTags.ToArray())
             If EntityTags.Count > 0 Then w.WriteLine("featobjects", EntityTags.ToArray())
+            If Not HasParameters Then w.WriteLine("featparms", 0)
         End Sub
 
         Protected Friend Overrides Function ReadGeometry(ByVal key As String, ByVal values As String(), ByVal r As PartTextReader) As Boolean
@@ -71,6 +74,7 @@ Namespace Global.NXOpen.Features
                 Case "feature" : FeatureType = PartText.Text(values(0))
                 Case "featbodies" : BodyTags.Clear() : BodyTags.AddRange(values.Select(Function(v) r.ToTag(v)))
                 Case "featobjects" : EntityTags.Clear() : EntityTags.AddRange(values.Select(Function(v) r.ToTag(v)))
+                Case "featparms" : HasParameters = values(0) <> "0"
                 Case Else : Return False
             End Select
             Return True

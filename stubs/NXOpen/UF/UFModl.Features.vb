@@ -86,7 +86,7 @@ Namespace Global.NXOpen.UF
             count = 0
         End Sub
 
-        ''' <summary>Removes the parameters of the bodies: the features that made them become one unparameterised feature each.</summary>
+        ''' <summary>Removes the parameters of the bodies: the features that made them stay as their unparameterised record.</summary>
         Public Sub [DeleteBodyParms](ByVal bodies As Global.NXOpen.Tag())
             DeleteObjectParms(bodies)
         End Sub
@@ -94,13 +94,10 @@ Namespace Global.NXOpen.UF
             If objects Is Nothing Then Return
             Dim p = WorkPart()
             For Each t In objects
-                Dim b = TryCast(Global.NXOpen.TaggedObject.Find(t), Body)
-                If b Is Nothing Then Continue For
-                For Each f In p.ObjectsOf(Of Feature)().Where(Function(x) x.BodyTags.Contains(t)).ToList()
-                    f.BodyTags.Remove(t)
-                    If f.BodyTags.Count = 0 AndAlso f.EntityTags.Count = 0 Then f.Unparameterize()
+                If Not TypeOf Global.NXOpen.TaggedObject.Find(t) Is Body Then Continue For
+                For Each f In p.ObjectsOf(Of Feature)().Where(Function(x) x.BodyTags.Contains(t))
+                    f.HasParameters = False
                 Next
-                NewFeature("UNPARAMETERIZED_FEATURE", {b}, Nothing)
             Next
         End Sub
 
