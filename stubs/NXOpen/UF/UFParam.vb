@@ -12,8 +12,9 @@ Namespace Global.NXOpen.UF
             Return o
         End Function
         Public Sub [AskDoubleValue](ByVal obj As Global.NXOpen.Tag, ByVal param As Integer, ByRef value As Double)
+            ' A parameter never set answers 0, the stand-in's inherited default.
             Dim v As Double
-            If Not Holder(obj).UfParams.TryGetValue(param, v) Then Throw New Global.NXOpen.NXException("参数未设置: " & param)
+            Holder(obj).UfParams.TryGetValue(param, v)
             value = v
         End Sub
         Public Sub [SetDoubleValue](ByVal obj As Global.NXOpen.Tag, ByVal param As Integer, ByVal value As Double)
