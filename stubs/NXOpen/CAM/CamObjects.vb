@@ -44,11 +44,12 @@ Namespace Global.NXOpen.CAM
                             Case "VARIABLE-CONTOUR" : Return 211
                             Case "PLANAR_MILL" : Return 110
                             Case "PLANAR_PROFILE" : Return 111
-                            Case "DRILLING" : Return 260
+                            Case "DRILLING", "SPOT_DRILLING" : Return 450
                             Case Else : Return 100
                         End Select
                     Case "PROGRAM" : Return 160
-                    Case "GEOMETRY" : Return 161
+                    ' A workpiece (part geometry) is 10; an MCS, which names no part geometry, 30.
+                    Case "GEOMETRY" : Return If(TypeOf Me Is FeatureGeometry, 10, 30)
                     Case "TOOL" : Return 162
                     Case Else : Return 163
                 End Select
