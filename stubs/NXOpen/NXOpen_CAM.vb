@@ -1304,7 +1304,13 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [GeometrySet]
         Inherits Global.NXOpen.TaggedObject
-        Public Property [GetItems] As Global.NXOpen.TaggedObject()
+        ''' <summary>Stand-in: the objects the set's collector selects.</summary>
+        Public Shadows ReadOnly Property [GetItems] As Global.NXOpen.TaggedObject()
+            Get
+                If _ScCollector Is Nothing Then Return New Global.NXOpen.TaggedObject() {}
+                Return _ScCollector.GetObjects()
+            End Get
+        End Property
         Private _ScCollector As Global.NXOpen.ScCollector
         Public Property [ScCollector] As Global.NXOpen.ScCollector
             Get

@@ -98,11 +98,10 @@ Namespace Global.NXOpen.CAM
         Public Function [FindItem](ByVal index As Integer) As GeometrySet
             Return DirectCast(ItemAt(index), GeometrySet)
         End Function
-        Private _GetContents As GetContents
+        ''' <summary>The list's contents (their count).</summary>
         Public ReadOnly Property [GetContents] As GetContents
             Get
-                If _GetContents Is Nothing Then _GetContents = New GetContents()
-                Return _GetContents
+                Return New GetContents With {.Length = Items.Count}
             End Get
         End Property
         Public ReadOnly Property [Length] As Integer
