@@ -1942,8 +1942,6 @@ Namespace Global.NXOpen.CAM
         Public Property [DeltaZc] As Double
         Public Property [MotionType] As Global.NXOpen.CAM.OperationTransformBuilder.Motion
         Public Property [MoveCopyInstance] As Global.NXOpen.CAM.OperationTransformBuilder.Result
-        Public Sub [RemoveTransformation]()
-        End Sub
         Public Property [RepositionFromCsys] As Global.NXOpen.CartesianCoordinateSystem
         Public Property [RepositionToCsys] As Global.NXOpen.CartesianCoordinateSystem
         Public Property [TransformType] As Global.NXOpen.CAM.OperationTransformBuilder.Transform

@@ -285,6 +285,8 @@ Namespace Global.NXOpen.CAM
         ''' <summary>Stand-in only: the generated tool path, one move per entry.</summary>
         Friend ReadOnly Path As New List(Of ToolPathMove)
         Public Property [IsDivided] As Boolean
+        ''' <summary>Stand-in only: where the operation's path is moved to (operation transforms), applied to the path it makes.</summary>
+        Public Property Placement As New Xf
 
         Public Function [GetParent](ByVal view As Global.NXOpen.CAM.CAMSetup.View) As Global.NXOpen.CAM.NCGroup
             Return ParentIn(view)
@@ -302,9 +304,17 @@ Namespace Global.NXOpen.CAM
 
         Protected Friend Overrides Sub WriteGeometry(ByVal w As PartTextWriter)
             MyBase.WriteGeometry(w)
+            If Placement.A.Where(Function(v, i) v <> If(i Mod 4 = 0, 1, 0)).Any() OrElse Placement.T.Length() > 0 Then
+                w.WriteLine("camplacement", Placement.A, Placement.T.ToArr())
+            End If
             If Path.Count > 0 Then w.WriteLine("campath", Path.Count, Path.SelectMany(Function(m) New Double() {m.Kind, m.Feed, m.P.X, m.P.Y, m.P.Z, m.A.X, m.A.Y, m.A.Z}).ToArray())
         End Sub
         Protected Friend Overrides Function ReadGeometry(ByVal key As String, ByVal values As String(), ByVal r As PartTextReader) As Boolean
+            If key = "camplacement" Then
+                Dim d = PartText.Numbers(values, 0, 12)
+                Placement = New Xf With {.A = d.Take(9).ToArray(), .T = New V3(d(9), d(10), d(11))}
+                Return True
+            End If
             If key = "campath" Then
                 Path.Clear()
                 Dim n = CInt(values(0))

@@ -144,7 +144,7 @@ Namespace Global.NXOpen.CAM
             Return New ObjectNotes()
         End Function
         Public Function [CreateOperationTransformBuilder](ByVal objects As Object) As Global.NXOpen.CAM.OperationTransformBuilder
-            Return New OperationTransformBuilder() With {.OwnerPart = ThePart()}
+            Return New OperationTransformBuilder() With {.OwnerPart = ThePart(), .Operations = OperationsOf(objects)}
         End Function
         Public Function [CreateToolPathDivideBuilder](ByVal objects As Global.NXOpen.CAM.CAMObject()) As Global.NXOpen.CAM.ToolPathDivideBuilder
             Return New ToolPathDivideBuilder() With {.OwnerPart = ThePart()}

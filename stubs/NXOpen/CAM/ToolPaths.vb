@@ -83,7 +83,7 @@ Namespace Global.NXOpen.CAM
         End Sub
 
         Private Sub Add(ByVal op As Operation, ByVal kind As Integer, ByVal feed As Double, ByVal p As V3, ByVal a As V3)
-            op.Path.Add(New ToolPathMove With {.Kind = kind, .Feed = feed, .P = p, .A = a})
+            op.Path.Add(New ToolPathMove With {.Kind = kind, .Feed = feed, .P = op.Placement.Apply(p), .A = op.Placement.ApplyVec(a).Unit()})
         End Sub
 
         Private Function N(ByVal d As Double) As String
