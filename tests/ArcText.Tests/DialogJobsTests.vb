@@ -77,44 +77,45 @@ Public Class DialogJobsTests
         End Using
     End Sub
 
-    <Fact(Skip:="the fill's sheet needs the NX stand-in's extrusion (ExtrudeBuilder), which is still a compile surface")>
+    <Fact>
     Public Sub ParallelLineFillKeepsItsAngleAndSpacingForEditing()
-        NewWorkPart()
-        ' A closed square, 10 × 10, as the boundary.
-        Dim corners As Double()() = {New Double() {0, 0, 0}, New Double() {10, 0, 0}, New Double() {10, 10, 0}, New Double() {0, 10, 0}}
-        Dim square As New List(Of TaggedObject)
-        For i As Integer = 0 To 3
-            Dim l As New UFCurve.Line With {.start_point = corners(i), .end_point = corners((i + 1) Mod 4)}
-            Dim t As Tag
-            gate.ufSess.Curve.CreateLine(l, t)
-            square.Add(Utilities.NXObjectManager.Get(t))
-        Next
-        UG_Curve.TheTextFillCenterLineIndex = -1
-        UG_Curve.TheFillBoundaryIndex = -1
-        UG_Curve.TheFillCurveBaseName = ""
-        Dim fillCurve As NXObject
-        Using fill As New FormCharFillCurve
-            StandInDialogs.QueueSelection(Selection.Response.Ok, square.ToArray())
-            Invoke(fill, "BtnSelectCurve_Click")
-            Find(Of RadioButton)(fill, "RdBLine").Checked = True
-            Find(Of RadioButton)(fill, "RdbLineText").Checked = True
-            Find(Of TextBox)(fill, "TextBox_Angle").Text = "30"
-            Find(Of TextBox)(fill, "TextBox_UnitDist").Text = "1.5"
-            Dim shown As List(Of String) = RunAnswering(Sub() fill.BtnOk_Click(Nothing, EventArgs.Empty))
-            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
-            Assert.True(fill.ThisOutProjCurveNum >= 0)
-            fillCurve = fill.ThisOutProjCurve(0)
-        End Using
-        Using edit As New FormCharFillCurve
-            StandInDialogs.QueueSelection(Selection.Response.Ok, fillCurve)
-            Invoke(edit, "BtnUpdate_Click")
-            Assert.True(Find(Of RadioButton)(edit, "RdBLine").Checked)
-            Assert.True(Find(Of RadioButton)(edit, "RdbLineText").Checked)
-            Assert.Equal("30", Find(Of TextBox)(edit, "TextBox_Angle").Text)
-            Assert.Equal("1.5", Find(Of TextBox)(edit, "TextBox_UnitDist").Text)
-            Assert.Equal(30.0, Comput.TheFillLineAngle)
-            Assert.Equal(3, UG_Curve.TheFillBoundaryIndex)
-        End Using
+        WithProgramStarted(Nothing, Sub(p)
+            ' A closed square, 10 × 10, as the boundary.
+            Dim corners As Double()() = {New Double() {0, 0, 0}, New Double() {10, 0, 0}, New Double() {10, 10, 0}, New Double() {0, 10, 0}}
+            Dim square As New List(Of TaggedObject)
+            For i As Integer = 0 To 3
+                Dim l As New UFCurve.Line With {.start_point = corners(i), .end_point = corners((i + 1) Mod 4)}
+                Dim t As Tag
+                gate.ufSess.Curve.CreateLine(l, t)
+                square.Add(Utilities.NXObjectManager.Get(t))
+            Next
+            UG_Curve.TheTextFillCenterLineIndex = -1
+            UG_Curve.TheFillBoundaryIndex = -1
+            UG_Curve.TheFillCurveBaseName = ""
+            Dim fillCurve As NXObject
+            Using fill As New FormCharFillCurve
+                StandInDialogs.QueueSelection(Selection.Response.Ok, square.ToArray())
+                Invoke(fill, "BtnSelectCurve_Click")
+                Find(Of RadioButton)(fill, "RdBLine").Checked = True
+                Find(Of RadioButton)(fill, "RdbLineText").Checked = True
+                Find(Of TextBox)(fill, "TextBox_Angle").Text = "30"
+                Find(Of TextBox)(fill, "TextBox_UnitDist").Text = "1.5"
+                Dim shown As List(Of String) = RunAnswering(Sub() fill.BtnOk_Click(Nothing, EventArgs.Empty))
+                Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+                Assert.True(fill.ThisOutProjCurveNum >= 0)
+                fillCurve = fill.ThisOutProjCurve(0)
+            End Using
+            Using edit As New FormCharFillCurve
+                StandInDialogs.QueueSelection(Selection.Response.Ok, fillCurve)
+                Invoke(edit, "BtnUpdate_Click")
+                Assert.True(Find(Of RadioButton)(edit, "RdBLine").Checked)
+                Assert.True(Find(Of RadioButton)(edit, "RdbLineText").Checked)
+                Assert.Equal("30", Find(Of TextBox)(edit, "TextBox_Angle").Text)
+                Assert.Equal("1.5", Find(Of TextBox)(edit, "TextBox_UnitDist").Text)
+                Assert.Equal(30.0, Comput.TheFillLineAngle)
+                Assert.Equal(3, UG_Curve.TheFillBoundaryIndex)
+            End Using
+                               End Sub)
     End Sub
 
     ''' <summary>
