@@ -1304,7 +1304,13 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [GeometrySet]
         Inherits Global.NXOpen.TaggedObject
-        Public Property [GetItems] As Global.NXOpen.TaggedObject()
+        ''' <summary>Stand-in: the objects the set's collector selects.</summary>
+        Public Shadows ReadOnly Property [GetItems] As Global.NXOpen.TaggedObject()
+            Get
+                If _ScCollector Is Nothing Then Return New Global.NXOpen.TaggedObject() {}
+                Return _ScCollector.GetObjects()
+            End Get
+        End Property
         Private _ScCollector As Global.NXOpen.ScCollector
         Public Property [ScCollector] As Global.NXOpen.ScCollector
             Get
@@ -1936,8 +1942,6 @@ Namespace Global.NXOpen.CAM
         Public Property [DeltaZc] As Double
         Public Property [MotionType] As Global.NXOpen.CAM.OperationTransformBuilder.Motion
         Public Property [MoveCopyInstance] As Global.NXOpen.CAM.OperationTransformBuilder.Result
-        Public Sub [RemoveTransformation]()
-        End Sub
         Public Property [RepositionFromCsys] As Global.NXOpen.CartesianCoordinateSystem
         Public Property [RepositionToCsys] As Global.NXOpen.CartesianCoordinateSystem
         Public Property [TransformType] As Global.NXOpen.CAM.OperationTransformBuilder.Transform
