@@ -456,4 +456,247 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LineTextIsReLaidOntoTheFace()
+        WithProgramStarted(
+            Sub(p)
+                ' A cone about the Z axis falling at 45°: radius 50 at Z 0, 150 at Z -100.
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                Dim chars As Line() = SquareCharacters()
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                gate.TheMainForm.TextBoxPhase.Text = "0"
+                Dim f As FormSeparateCurveText = ShowForm(New FormSeparateCurveText)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Invoke(f, "LabelSelectLineText_Click")
+                StandInDialogs.QueuePoint(6.5, 0, 0)
+                Invoke(f, "LabelSelectPoint_Click")
+                f.TextBoxRadius.Text = "100" : f.TextBoxAngle.Text = "90" : f.TextBoxStepLen.Text = "0.5"
+                f.TextBoxLineWidth.Text = "0"
+                Assert.Empty(RunAnswering(Sub() f.BtnRepositionLineText.PerformClick()))
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Separate_L"))
+                Dim laid As Line() = g.Members().Select(Function(t) Utilities.NXObjectManager.Get(t)).OfType(Of Line)().Where(Function(l) l.Name = "").ToArray()
+                Assert.Equal(12, laid.Length)
+                For Each c As Double() In CharacterCentres(laid)
+                    ' Each character's centre is on the cone: Z = 50 - radius.
+                    Assert.Equal(50 - Ring(c(0), c(1)), c(2), 6)
+                    Assert.Equal(100.0, Ring(c(0), c(1)), 3)
+                Next
+                ' Each character lies in the cone's tangent plane at its centre: its edges are square to the normal there.
+                Dim centres As List(Of Double()) = CharacterCentres(laid)
+                For i As Integer = 0 To laid.Length - 1
+                    Dim c As Double() = centres(i \ 4)
+                    Dim r As Double = Ring(c(0), c(1))
+                    Dim n As Double() = {c(0) / r, c(1) / r, 1}
+                    Dim l As Line = laid(i)
+                    Dim d As Double() = {l.EndPoint.X - l.StartPoint.X, l.EndPoint.Y - l.StartPoint.Y, l.EndPoint.Z - l.StartPoint.Z}
+                    Assert.Equal(0.0, (n(0) * d(0) + n(1) * d(1) + n(2) * d(2)) / 3, 6)
+                Next
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NormalToolAxesRunAlongTheFaceNormals()
+        WithProgramStarted(
+            Sub(p)
+                ' A cone about the Z axis falling at 45°: radius 50 at Z 0, 150 at Z -100.
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                Invoke(gate.TheMainForm, "LabelPickupTopFace_Click")
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                Dim f As FormCreateTireFaceNormalLine = ShowForm(New FormCreateTireFaceNormalLine)
+                f.TextBoxToolAxisLen.Text = "20"
+                ' Two points over the face, then the pick is ended.
+                StandInDialogs.QueuePoint(100, 0, 0)
+                StandInDialogs.QueuePoint(0, -80, 0)
+                StandInDialogs.QueueCancel()
+                Assert.Empty(RunAnswering(Sub() f.BtnCreateToolAxis.PerformClick()))
+                Dim axes As Line() = p.ObjectsOf(Of Line)().ToArray()
+                Assert.Equal(2, axes.Length)
+                For Each l As Line In axes
+                    Dim r As Double = Ring(l.StartPoint.X, l.StartPoint.Y)
+                    ' On the cone, 20 long, along its normal (1/√2 out, 1/√2 up).
+                    Assert.Equal(50 - r, l.StartPoint.Z, 6)
+                    Assert.Equal(20.0, Dist(l.StartPoint, l.EndPoint), 6)
+                    Assert.Equal(20 / Math.Sqrt(2), l.EndPoint.Z - l.StartPoint.Z, 6)
+                    Assert.Equal(r + 20 / Math.Sqrt(2), Ring(l.EndPoint.X, l.EndPoint.Y), 6)
+                Next
+                Assert.Equal({80.0, 100.0}, axes.Select(Function(l) Math.Round(Ring(l.StartPoint.X, l.StartPoint.Y), 6)).OrderBy(Function(r) r))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VentHolesKeepOutOfTheirBoundaries()
+        WithProgramStarted(
+            Sub(p)
+                ' A closed square 20 × 20 about the place of the hole on ring 400 at 10°.
+                Dim c As Double() = {400 * Math.Cos(Math.PI / 18), 400 * Math.Sin(Math.PI / 18)}
+                Dim square As Line() = {NewLine(c(0) - 10, c(1) - 10, c(0) + 10, c(1) - 10), NewLine(c(0) + 10, c(1) - 10, c(0) + 10, c(1) + 10),
+                                        NewLine(c(0) + 10, c(1) + 10, c(0) - 10, c(1) + 10), NewLine(c(0) - 10, c(1) + 10, c(0) - 10, c(1) - 10)}
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBox_00.Text = "400" : f.CheckBox_Hole_00.Checked = True
+                For Each box As CheckBox In {f.CheckBox_Hole_01, f.CheckBox_Hole_02, f.CheckBox_Hole_03} : box.Checked = False : Next
+                f.TextBoxHoleNum.Text = "6" : f.TextBoxHoleDia.Text = "3" : f.TextBoxZeroAngleDefine.Text = "10"
+                f.TextBox_OffsetDist.Text = "2" : f.CheckBoxDrawAll.Checked = True
+                StandInDialogs.QueueSelection(Selection.Response.Ok, square)
+                Invoke(f, "BtnAddCurveBoundary_Click")
+                Assert.Empty(RunAnswering(Sub() f.BtnNewHole.PerformClick()))
+                Dim holes As Arc() = p.ObjectsOf(Of Arc)().Where(Function(a) a.Name = "AirVentHole").ToArray()
+                Assert.Equal(5, holes.Length)
+                Assert.All(holes, Sub(h) Assert.Equal(400.0, Ring(h.CenterPoint.X, h.CenterPoint.Y), 6))
+                Assert.DoesNotContain(holes, Function(h) Math.Abs(h.CenterPoint.Y - c(1)) < 0.001)
+                Dim g As Group = p.ObjectsOf(Of Group)().Single(Function(x) x.Name.EndsWith("_Group"))
+                Assert.Equal("3", g.GetUserAttribute("TheManuVentBoundaryTitle_AllIndex", NXObject.AttributeType.String, -1).StringValue)
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VentLinesStopAtTheirBoundaries()
+        WithProgramStarted(
+            Sub(p)
+                ' A closed square 40 × 40 across the long line at 0°, from radius 280 to 320.
+                Dim square As Line() = {NewLine(280, -20, 320, -20), NewLine(320, -20, 320, 20), NewLine(320, 20, 280, 20), NewLine(280, 20, 280, -20)}
+                Dim f As FormVentLine = ShowForm(New FormVentLine)
+                f.TextBox_X.Text = "0" : f.TextBox_Y.Text = "0" : f.TextBox_Z.Text = "0"
+                f.TextBox_OffsetDist.Text = "2" : f.CheckBoxNormalAngle.Checked = False
+                f.TextBoxLineNum.Text = "6" : f.TextBoxShortLineNum.Text = "0" : f.TextBoxZeroAngleLine.Text = "0"
+                f.TextBox_In_Long.Text = "240" : f.TextBox_Out_Long.Text = "360"
+                f.Rdb_NoHole.Checked = True : f.TextBoxHoleDia.Text = "2"
+                StandInDialogs.QueueSelection(Selection.Response.Ok, square)
+                Invoke(f, "BtnAddCurveBoundary_Click")
+                Assert.Empty(RunAnswering(Sub() f.BtnNewVentLine.PerformClick()))
+                ' The line at 0° is cut where it meets the square; the others run whole.
+                Dim lines As Line() = p.ObjectsOf(Of Line)().Where(Function(l) l.Name = "AirVentLine").ToArray()
+                Assert.Equal(7, lines.Length)
+                Dim cut As Double()() = lines.Where(Function(l) Math.Abs(l.StartPoint.Y) < 0.000001 AndAlso l.StartPoint.X > 0).Select(Function(l) {Math.Min(l.StartPoint.X, l.EndPoint.X), Math.Max(l.StartPoint.X, l.EndPoint.X)}).OrderBy(Function(r) r(0)).ToArray()
+                Assert.Equal(2, cut.Length)
+                Assert.Equal({240.0, 280.0}, cut(0).Select(Function(x) Math.Round(x, 6)))
+                Assert.Equal({320.0, 360.0}, cut(1).Select(Function(x) Math.Round(x, 6)))
+                f.Close()
+            End Sub)
+    End Sub
+
+    Private Shared Function NewSpline(ByVal ParamArray xy As Double()) As Spline
+        Dim n As Integer = xy.Length \ 2
+        Dim pts(n - 1) As UFCurve.PtSlopeCrvatr
+        For i As Integer = 0 To n - 1
+            pts(i).point = {xy(2 * i), xy(2 * i + 1), 0}
+            pts(i).slope_type = 0 : pts(i).crvatr_type = 0
+        Next
+        Dim t As Tag
+        gate.ufSess.Curve.CreateSplineThruPts(3, 0, n, pts, Nothing, 0, t)
+        Return CType(Utilities.NXObjectManager.Get(t), Spline)
+    End Function
+
+    <Fact>
+    Public Sub ExplodedSplineBecomesLinesAndArcs()
+        WithProgramStarted(
+            Sub(p)
+                Dim pts As New List(Of Double)
+                For k As Integer = 0 To 8
+                    pts.Add(50 * Math.Cos(k * Math.PI / 16)) : pts.Add(50 * Math.Sin(k * Math.PI / 16))
+                Next
+                Dim s As Spline = NewSpline(pts.ToArray())
+                StandInDialogs.QueueSelection(Selection.Response.Ok, s)
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "SmplyToolStripMenuItem_Click")))
+                Dim arcs As Arc() = p.ObjectsOf(Of Arc)().ToArray()
+                Assert.NotEmpty(arcs)
+                Assert.All(arcs, Sub(a) Assert.Equal(50.0, a.Radius, 2))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EnvelopeOutlineSurroundsThePickedCurves()
+        WithProgramStarted(
+            Sub(p)
+                Dim chars As Line() = SquareCharacters()
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "OutOffsetLineToolStripMenuItem_Click")))
+                ' A closed outline the envelope offset outside the characters' hull (0..13 × -1.5..1.5).
+                Dim outline As Spline = p.ObjectsOf(Of Spline)().Single()
+                Dim pts As New List(Of Double())
+                For k As Integer = 0 To 200
+                    Dim pt(2) As Double
+                    Comput.AskCurvePt(outline.Tag, k / 200, pt)
+                    pts.Add(pt)
+                Next
+                Dim d As Double = gate.TheEnvelopeOffsetValue
+                Assert.Equal(0.0, Math.Abs(pts(0)(0) - pts(200)(0)) + Math.Abs(pts(0)(1) - pts(200)(1)), 6)
+                Assert.Equal(-d, pts.Min(Function(q) q(0)), 2)
+                Assert.Equal(13 + d, pts.Max(Function(q) q(0)), 2)
+                Assert.Equal(-1.5 - d, pts.Min(Function(q) q(1)), 2)
+                Assert.Equal(1.5 + d, pts.Max(Function(q) q(1)), 2)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PointInfoGivesRadiusAndAngle()
+        WithProgramStarted(
+            Sub(p)
+                StandInDialogs.QueuePoint(30, 40, 5)
+                Dim shown = RunAnswering(Sub() Invoke(gate.TheMainForm, "PointInfoToolStripMenuItem_Click"))
+                Assert.Single(shown)
+                Assert.Contains("半径 = 50", shown(0))
+                Assert.Contains("角度 = " & Math.Round(Math.Atan2(40, 30) * 180 / Math.PI, 6).ToString(), shown(0))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShortCurvesAreDeleted()
+        WithProgramStarted(
+            Sub(p)
+                Dim a As Line = NewLine(0, 0, 10, 0), b As Line = NewLine(0, 0, 0.001, 0)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, a, b)
+                Dim shown = RunAnswering(Sub() Invoke(gate.TheMainForm, "DeleteShortCurveToolStripMenuItem_Click"))
+                Assert.Single(shown)
+                Assert.Single(p.ObjectsOf(Of Line)())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ResetArcKeepsTheArc()
+        WithProgramStarted(
+            Sub(p)
+                Dim a As Arc = NewArc(5, 5, 20, 0, 1)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, a)
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "ReCreateCircleToolStripMenuItem_Click")))
+                Assert.Equal(20.0, a.Radius, 9)
+                Assert.Equal(5.0, a.CenterPoint.X, 9)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SolidTextStandsOnTheFaceAlongItsNormal()
+        WithProgramStarted(
+            Sub(p)
+                ' The cone falling at 45° is the tyre face; two square characters at radius 100, 85° and 95°.
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                Invoke(gate.TheMainForm, "LabelPickupTopFace_Click")
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                Dim chars As Line() = ArcSquareCharacters(85, 95)
+                Dim f As FormManuFill3DCreate = ShowForm(New FormManuFill3DCreate)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                Invoke(f, "LabelSelectArcText_Click")
+                f.RdbTextAndClosedProfile.Checked = True : f.Rdb_MixedNormal.Checked = True
+                f.TextBoxCloseSolidHeigth.Text = "1.0" : f.TextBoxCloseSolidTaper.Text = "0"
+                ' The unregistered copy nags three times and goes on.
+                Assert.Equal(3, RunAnswering(Sub() f.BtnUpdateSolidText.PerformClick()).Where(Function(s) s.StartsWith("软件还没有注册")).Count())
+                Dim bodies As Body() = p.ObjectsOf(Of Body)().Where(Function(b) b IsNot cone AndAlso Not b.IsSheetBody).ToArray()
+                Assert.Equal(2, bodies.Length)
+                For Each b As Body In bodies
+                    ' Four side edges run along the cone's normal under the character, (radial, up) / √2.
+                    Dim lines = b.GetEdges().Select(Function(e) TryCast(e.Geom, NXOpen.Geom.LineGeom)).Where(Function(l) l IsNot Nothing).ToArray()
+                    Dim cx As Double = lines.Average(Function(l) l.P0.X), cy As Double = lines.Average(Function(l) l.P0.Y)
+                    Dim r As Double = Ring(cx, cy)
+                    Dim n As New NXOpen.Geom.V3(cx / r / Math.Sqrt(2), cy / r / Math.Sqrt(2), 1 / Math.Sqrt(2))
+                    Assert.Equal(4, lines.Count(Function(l) Math.Abs((l.P1 - l.P0).Unit().Dot(n)) > 0.999))
+                Next
+                f.Close()
+            End Sub)
+    End Sub
+
 End Class
