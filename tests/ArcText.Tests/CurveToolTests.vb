@@ -699,4 +699,19 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SmoothedSplineTakesThePlaceOfThePickedOne()
+        WithProgramStarted(
+            Sub(p)
+                Dim s As Spline = NewSpline(0, 0, 10, 1, 20, -1, 30, 1, 40, 0)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, s)
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "SmoothSplineToolStripMenuItem_Click")))
+                Dim smooth As Spline = p.ObjectsOf(Of Spline)().Single()
+                Assert.NotSame(s, smooth)
+                Dim a(2), b(2), m(2) As Double
+                Comput.AskCurvePt(smooth.Tag, 0, a) : Comput.AskCurvePt(smooth.Tag, 1, b) : Comput.AskCurvePt(smooth.Tag, 0.5, m)
+                Assert.Equal({0.0, 0.0, 40.0, 0.0, 20.0, -1.0}, {a(0), a(1), b(0), b(1), m(0), m(1)}.Select(Function(v) Math.Round(v, 3)))
+            End Sub)
+    End Sub
+
 End Class
