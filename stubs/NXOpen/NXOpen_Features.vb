@@ -174,9 +174,6 @@ Namespace Global.NXOpen.Features
                 _BooleanRegionSelect = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.Features.BooleanFeature
-            Return Nothing
-        End Function
         Public Property [Operation] As Global.NXOpen.Features.Feature.BooleanType
         Private _Targets As Global.NXOpen.Features.Targets
         Public Property [Targets] As Global.NXOpen.Features.Targets
@@ -229,25 +226,10 @@ Namespace Global.NXOpen.Features
         Public Property [RightHandSide] As String
     End Class
 
-    Partial Public Class [ConstraintManager]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Features.GeometricConstraintData = Nothing)
-        End Sub
-        Public Function [CreateGeometricConstraintData]() As Global.NXOpen.Features.GeometricConstraintData
-            Return Nothing
-        End Function
-    End Class
-
     Partial Public Class [CurveFitMethod]
         Inherits Global.NXOpen.TaggedObject
         Public Property [FitOption] As Global.NXOpen.GeometricUtilities.CurveFitOptions.FitMethod
         Public Property [MaximumDegree] As Integer
-    End Class
-
-    Partial Public Class [CurveList]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Curve = Nothing, Optional ByRef a1 As Global.NXOpen.View = Nothing, Optional ByRef a2 As Global.NXOpen.Point3d = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [CutLineAngle]
@@ -257,9 +239,6 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [DatumPlaneBuilder]
         Inherits Global.NXOpen.Features.FeatureBuilder
-        Public Function [GetPlane]() As Global.NXOpen.Plane
-            Return Nothing
-        End Function
         Public Property [ResizeDuringUpdate] As Boolean
     End Class
 
@@ -423,12 +402,6 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [FaceCollector]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [FacePlaneTool]
         Inherits Global.NXOpen.TaggedObject
         Private _ToolFaces As Global.NXOpen.Features.ToolFaces
@@ -449,33 +422,9 @@ Namespace Global.NXOpen.Features
         End Sub
     End Class
 
-    Partial Public Class [FaceSets]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.GeometricUtilities.FaceSetOffset = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [FaceToProjectTo]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.ScCollector = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [Faces]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [FeatureOptions]
         Inherits Global.NXOpen.TaggedObject
         Public Property [BodyType] As Global.NXOpen.GeometricUtilities.FeatureOptions.BodyStyle
-    End Class
-
-    Partial Public Class [FirstBoundingObject]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](ByVal a0 As Object)
-        End Sub
     End Class
 
     Partial Public Class [FirstOffset]
@@ -495,8 +444,10 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [GetFeature]
         Inherits Global.NXOpen.TaggedObject
+        ''' <summary>Stand-in: the objects the committed feature made.</summary>
+        Friend Entities As Global.NXOpen.NXObject() = New Global.NXOpen.NXObject() {}
         Public Function [GetEntities]() As Global.NXOpen.NXObject()
-            Return Nothing
+            Return Entities.Where(Function(o) Not o.IsDeleted).ToArray()
         End Function
     End Class
 
@@ -538,7 +489,7 @@ Namespace Global.NXOpen.Features
         End Property
         Public Property [DistanceTolerance] As Double
         Public Function [GetFeature]() As Global.NXOpen.Features.GetFeature
-            Return Nothing
+            Return New Global.NXOpen.Features.GetFeature With {.Entities = CommittedList.ToArray()}
         End Function
         Public Property [OutputCurveType] As Global.NXOpen.Features.JoinCurvesBuilder.OutputCurve
         Private _Section As Global.NXOpen.Section
@@ -685,18 +636,6 @@ Namespace Global.NXOpen.Features
         Public Enum [UVOrientationType]
             [Area] = 0
         End Enum
-    End Class
-
-    Partial Public Class [ObjectToMoveObject]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.NXObject() = Nothing)
-        End Sub
-    End Class
-
-    Partial Public Class [Objects]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](ByVal a0 As Object)
-        End Sub
     End Class
 
     Partial Public Class [Offset]
@@ -846,9 +785,6 @@ Namespace Global.NXOpen.Features
                 _FaceSets = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.Features.OffsetSurface
-            Return Nothing
-        End Function
         Public Property [MaximumExcludedObjects] As Integer
         Public Property [OutputOption] As Global.NXOpen.Features.OffsetSurfaceBuilder.OutputOptionType
         Public Property [PartialOption] As Boolean
@@ -1161,12 +1097,6 @@ Namespace Global.NXOpen.Features
         Public Property [ScalingOption] As Global.NXOpen.GeometricUtilities.ScalingMethodBuilder.ScalingOptions
     End Class
 
-    Partial Public Class [SecondBoundingObject]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Section = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [SecondOffset]
         Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
@@ -1200,12 +1130,6 @@ Namespace Global.NXOpen.Features
     Partial Public Class [StartValue]
         Inherits Global.NXOpen.TaggedObject
         Public Property [RightHandSide] As String
-    End Class
-
-    Partial Public Class [StationaryReference]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [ReplaceRules](Optional ByRef a0 As Global.NXOpen.SelectionIntentRule() = Nothing, Optional ByVal a1 As Boolean = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [StudioSplineBuilderEx]
@@ -1295,9 +1219,6 @@ Namespace Global.NXOpen.Features
                 _FirstOffset = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
         Private _Guide As Global.NXOpen.Features.Guide
         Public Property [Guide] As Global.NXOpen.Features.Guide
             Get
@@ -1354,16 +1275,6 @@ Namespace Global.NXOpen.Features
         End Property
         Public Property [G0Tolerance] As Double
         Public Property [G1Tolerance] As Double
-        Private _GetFeature As Global.NXOpen.Features.Swept
-        Public Property [GetFeature] As Global.NXOpen.Features.Swept
-            Get
-                If _GetFeature Is Nothing Then _GetFeature = New Global.NXOpen.Features.Swept()
-                Return _GetFeature
-            End Get
-            Set(value As Global.NXOpen.Features.Swept)
-                _GetFeature = value
-            End Set
-        End Property
         Private _GuideList As Global.NXOpen.Features.GuideList
         Public Property [GuideList] As Global.NXOpen.Features.GuideList
             Get
@@ -1417,12 +1328,6 @@ Namespace Global.NXOpen.Features
         End Property
     End Class
 
-    Partial Public Class [Targets]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [Add](Optional ByRef a0 As Global.NXOpen.Body = Nothing)
-        End Sub
-    End Class
-
     Partial Public Class [TextBuilder]
         Inherits Global.NXOpen.Features.FeatureBuilder
         Public Property [CanJoinCurves] As Boolean
@@ -1451,8 +1356,6 @@ Namespace Global.NXOpen.Features
         End Property
         Public Property [Script] As Global.NXOpen.Features.TextBuilder.ScriptOptions
         Public Property [SectionPlane] As Global.NXOpen.Plane
-        Public Sub [SelectFont](Optional ByVal a0 As String = Nothing, Optional ByVal a1 As Global.NXOpen.Features.TextBuilder.ScriptOptions = Nothing)
-        End Sub
         Public Property [TextString] As String
         Public Property [Type] As Global.NXOpen.Features.TextBuilder.Types
         Public Enum [FontStyleOptions]
@@ -1501,9 +1404,6 @@ Namespace Global.NXOpen.Features
                 _FirstOffset = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.Features.Thicken
-            Return Nothing
-        End Function
         Public Property [RemoveGashes] As Boolean
         Private _SecondOffset As Global.NXOpen.Features.SecondOffset
         Public Property [SecondOffset] As Global.NXOpen.Features.SecondOffset
@@ -1572,9 +1472,6 @@ Namespace Global.NXOpen.Features
                 _BooleanTool = value
             End Set
         End Property
-        Public Function [GetFeature]() As Global.NXOpen.TaggedObject
-            Return Nothing
-        End Function
         Public Property [TargetBodyCollector] As Global.NXOpen.ScCollector
         Public Property [Tolerance] As Double
     End Class
