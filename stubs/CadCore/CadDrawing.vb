@@ -53,10 +53,48 @@ Namespace CadStandIn
             End Set
         End Property
 
-        Public Property Color As Integer = 256
-        Public Property LinetypeScale As Double = 1
-        Public Property Lineweight As Integer = -1
-        Public Property ScaleFactor As Double = 1
+        Private _color As Integer = 256, _ltscale As Double = 1, _lweight As Integer = -1, _scale As Double = 1
+
+        ' Every property set is written at once, as the layer and linetype are.
+        Public Property Color As Integer
+            Get
+                Return _color
+            End Get
+            Set(value As Integer)
+                _color = value
+                Drawing?.Changed()
+            End Set
+        End Property
+
+        Public Property LinetypeScale As Double
+            Get
+                Return _ltscale
+            End Get
+            Set(value As Double)
+                _ltscale = value
+                Drawing?.Changed()
+            End Set
+        End Property
+
+        Public Property Lineweight As Integer
+            Get
+                Return _lweight
+            End Get
+            Set(value As Integer)
+                _lweight = value
+                Drawing?.Changed()
+            End Set
+        End Property
+
+        Public Property ScaleFactor As Double
+            Get
+                Return _scale
+            End Get
+            Set(value As Double)
+                _scale = value
+                Drawing?.Changed()
+            End Set
+        End Property
 
         Public Sub Delete()
             Drawing?.Remove(Me)
