@@ -52,6 +52,10 @@ Partial Module Module_CreatCurve
 
         The_Top_Hzk_Arc = CType(NXObjectManager.Get(HzkOutlineCurves(0)), NXObject)
         SaveHzkAttributeToHzkTopArc(The_Top_Hzk_Arc, HZK_Now)
+        ' The block's centre line, which the HZK drawing dialog reads back from the top arc.
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterRadius, ThisRadius.ToString)
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterAngle, HZK_Now.CenterAngle.ToString)
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkWidthValue, HZK_Now.Width.ToString)
         SetHzkCenterValue(HzkOutlineCurves(0))
 
         If Draw_Bot_Hole AndAlso HZK_Now.HzkToLine = False AndAlso Comput.DrawTextReallyNow Then

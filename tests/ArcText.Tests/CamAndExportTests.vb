@@ -82,4 +82,41 @@ Public Class CamAndExportTests
             CloseForms()
         End Try
     End Sub
+
+    Private Shared Function Dbg(f As Form) As Boolean
+        IO.File.AppendAllText("/tmp/scratch/forms.txt", "FORM " & f.GetType().FullName & " " & f.Text & vbLf)
+        f.Close()
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub ScratchHzk()
+        Dim main As FormMain = StartOnNewPart("hzk_drawing_test.prt")
+        Try
+            Dim face As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -5), New Geom.V3(0, 0, 1)), 1000)).GetFaces()(0)
+            StandInDialogs.QueueSelection(Selection.Response.Ok, face)
+            CallPrivate(main, "LabelPickupTopFace_Click", Nothing, EventArgs.Empty)
+            main.RtBox1.Text = "AB"
+            main.Chk_HZK.Checked = True
+            Dim shown = RunAnswering(Sub() CallPrivate(main, "TakeOutOfBtnNX_Click"), AddressOf Dbg)
+            Console.WriteLine(String.Join(vbLf, shown))
+            Dim top As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().First(Function(c) c.HasUserAttribute("HzkCenterRadius", NXObject.AttributeType.String, -1))
+            Dim dlg As New Form_HZK_DesignForACAD
+            shown = RunAnswering(Sub() ShowForm(dlg), AddressOf Dbg)
+            Console.WriteLine(String.Join(vbLf, shown))
+            StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, top)
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectTopArc_Click", Nothing, EventArgs.Empty), AddressOf Dbg)
+            Console.WriteLine(String.Join(vbLf, shown))
+            For Each r As DataGridViewRow In dlg.DataGridView.Rows
+                Console.WriteLine(String.Join(" | ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) If(c.Value Is Nothing, "", c.Value.ToString))))
+            Next
+            Comput.ExportToZWCAD_AutoCAD = 1
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnAcad_Click", Nothing, EventArgs.Empty), AddressOf Dbg)
+            Console.WriteLine(String.Join(vbLf, shown))
+            shown = RunAnswering(Sub() CallPrivate(dlg, "LabelHzkExcel_Click", Nothing, EventArgs.Empty), AddressOf Dbg)
+            Console.WriteLine(String.Join(vbLf, shown))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
 End Class

@@ -45,5 +45,15 @@ Public Module HostSession
         Module_NX_CAM.TheSystemTempPath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.IniFilePath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.ArcText_Temp_Dir = Module_NX_CAM.TheVBtoGripPathName
+        ' The other paths the modules build from UGII_BASE_DIR when first touched (the data files of the HZK,
+        ' Excel and CAM dialogs) are put under this base folder too.
+        gate.The_UGII_BASE_DIR_Path = baseDir
+        For Each m As Type In {GetType(Comput), GetType(DrawText), GetType(Module_NX_CAM)}
+            For Each f In m.GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public).Where(Function(x) x.FieldType Is GetType(String))
+                Dim v As String = CStr(f.GetValue(Nothing))
+                Dim at As Integer = If(v Is Nothing, -1, Math.Max(v.IndexOf("\GALROTEC_Soft"), v.IndexOf("\ValroNo")))
+                If at >= 0 Then f.SetValue(Nothing, baseDir & v.Substring(at))
+            Next
+        Next
     End Sub
 End Module
