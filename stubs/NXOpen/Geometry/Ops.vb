@@ -127,7 +127,7 @@ Namespace Global.NXOpen.Geom
         ''' A point carried onto the faces: along dir (both ways, the nearest hit) or, when dir is Nothing,
         ''' to the nearest foot on any face. Nothing when no face is reached.
         ''' </summary>
-        Public Function ProjectPoint(p As V3, faces As IList(Of SurfaceGeom), dir As V3?, ByRef seedFace As Integer, ByRef seedU As Double, ByRef seedV As Double) As V3?
+        Public Function ProjectPoint(p As V3, faces As IList(Of SurfaceGeom), dir As V3?, ByRef seedFace As Integer, ByRef seedU As Double, ByRef seedV As Double, Optional oneWay As Boolean = False) As V3?
             Dim best As V3? = Nothing, bestD = Double.MaxValue
             Dim bf = -1, bu = 0.0, bv = 0.0
             For k = 0 To faces.Count - 1
@@ -135,6 +135,8 @@ Namespace Global.NXOpen.Geom
                 If dir.HasValue Then
                     Dim hs = If(k = seedFace, f.LineHits(p, dir.Value, seedU, seedV), f.LineHits(p, dir.Value))
                     For Each h In hs
+                        ' One way only: images along the vector, not against it.
+                        If oneWay AndAlso h.Z < -0.000001 Then Continue For
                         If Math.Abs(h.Z) < bestD Then bestD = Math.Abs(h.Z) : best = f.Point(h.X, h.Y) : bf = k : bu = h.X : bv = h.Y
                     Next
                 Else
@@ -152,7 +154,7 @@ Namespace Global.NXOpen.Geom
         ''' On a single plane along a vector the projection is the exact affine image; elsewhere a cubic
         ''' spline through points that follow the projection within tol.
         ''' </summary>
-        Public Function ProjectCurve(c As CurveGeom, faces As IList(Of SurfaceGeom), dir As V3?, tol As Double) As List(Of CurveGeom)
+        Public Function ProjectCurve(c As CurveGeom, faces As IList(Of SurfaceGeom), dir As V3?, tol As Double, Optional oneWay As Boolean = False) As List(Of CurveGeom)
             If tol <= 0 Then tol = 0.001
             Dim res As New List(Of CurveGeom)
             If faces.Count = 1 AndAlso TypeOf faces(0) Is PlaneSurf AndAlso faces(0).Loops.Count = 0 Then
@@ -173,12 +175,18 @@ Namespace Global.NXOpen.Geom
                         Dim l = pl.F.ToLocal(img.Point(t))
                         If Not pl.Contains(l.X, l.Y) Then all = False : Exit For
                     Next
+                    ' One way only: no point may have to travel against the vector.
+                    If oneWay Then
+                        For Each t In c.SampleParams(0, 0, 0, 4)
+                            If (pl.F.Origin - c.Point(t)).Dot(n) / den < -0.000001 Then all = False : Exit For
+                        Next
+                    End If
                     If all Then res.Add(img) : Return res
                 End If
             End If
             ' General case: adaptive samples of the projected curve.
             Dim sf = -1, su = 0.0, sv = 0.0
-            Dim proj As Func(Of Double, V3?) = Function(t) ProjectPoint(c.Point(t), faces, dir, sf, su, sv)
+            Dim proj As Func(Of Double, V3?) = Function(t) ProjectPoint(c.Point(t), faces, dir, sf, su, sv, oneWay)
             Dim runs As New List(Of List(Of V3))
             Dim cur As List(Of V3) = Nothing
             Dim ts = c.SampleParams(tol, 0.1, 0, 4)
@@ -191,7 +199,24 @@ Namespace Global.NXOpen.Geom
                 If p.HasValue AndAlso prevP.HasValue Then
                     Refine(proj, prevT, prevP.Value, t, p.Value, tol, cur, 0)
                 ElseIf p.HasValue Then
-                    cur = New List(Of V3) : runs.Add(cur)
+                    ' Onto the faces between the samples: the stretch starts where they begin.
+                    Dim e = EdgeOf(proj, t, prevT)
+                    cur = New List(Of V3) From {e.Item2} : runs.Add(cur)
+                    Refine(proj, e.Item1, e.Item2, t, p.Value, tol, cur, 0)
+                ElseIf prevP.HasValue Then
+                    ' Off them: it ends where they end.
+                    Dim e = EdgeOf(proj, prevT, t)
+                    Refine(proj, prevT, prevP.Value, e.Item1, e.Item2, tol, cur, 0)
+                    cur.Add(e.Item2)
+                Else
+                    ' The faces may still be met between two samples off them.
+                    Dim th = HitBetween(proj, prevT, t, 0)
+                    If th.HasValue Then
+                        Dim a = EdgeOf(proj, th.Value, prevT), b = EdgeOf(proj, th.Value, t)
+                        cur = New List(Of V3) From {a.Item2} : runs.Add(cur)
+                        Refine(proj, a.Item1, a.Item2, b.Item1, b.Item2, tol, cur, 0)
+                        cur.Add(b.Item2)
+                    End If
                 End If
                 If p.HasValue Then cur.Add(p.Value)
                 prevT = t : prevP = p
@@ -212,6 +237,24 @@ Namespace Global.NXOpen.Geom
                 End If
             Next
             Return res
+        End Function
+        ''' <summary>Between a parameter that lands on the faces (tIn) and one that does not: the last that lands, and its image.</summary>
+        Private Function EdgeOf(proj As Func(Of Double, V3?), tIn As Double, tOut As Double) As Tuple(Of Double, V3)
+            Dim pIn = proj(tIn).Value
+            For k = 1 To 50
+                Dim tm = 0.5 * (tIn + tOut)
+                Dim pm = proj(tm)
+                If pm.HasValue Then tIn = tm : pIn = pm.Value Else tOut = tm
+            Next
+            Return Tuple.Create(tIn, pIn)
+        End Function
+        ''' <summary>A parameter between ta and tb, both off the faces, that lands on them; Nothing when none is found.</summary>
+        Private Function HitBetween(proj As Func(Of Double, V3?), ta As Double, tb As Double, depth As Integer) As Double?
+            If depth > 5 Then Return Nothing
+            Dim tm = 0.5 * (ta + tb)
+            If proj(tm).HasValue Then Return tm
+            Dim h = HitBetween(proj, ta, tm, depth + 1)
+            Return If(h.HasValue, h, HitBetween(proj, tm, tb, depth + 1))
         End Function
         Private Sub Refine(proj As Func(Of Double, V3?), ta As Double, pa As V3, tb As Double, pb As V3, tol As Double, outp As List(Of V3), depth As Integer)
             If depth > 12 Then Return
