@@ -175,7 +175,8 @@ Partial Public Class Form_HZK_DesignForACAD
         TempAreaHeight = (Val(ExcelSheetWork.Range(ExcelSheetWork.Cells(1, 5), ExcelSheetWork.Cells(End_Row_Draw, Table_Columm_Temp)).Height.ToString)) - (2 * CellMargin)
 
         Dim MyImage As Image
-        MyImage = Image.FromFile(ThisPictureFile)
+        ' Read through a stream: Mono's image loader takes the path as it stands, backslashes and all.
+        MyImage = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(ThisPictureFile)))
         TempPictureWidth = MyImage.Width
         TempPictureHeight = MyImage.Height
 

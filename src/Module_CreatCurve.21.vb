@@ -56,6 +56,7 @@ Partial Module Module_CreatCurve
         SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterRadius, ThisRadius.ToString)
         SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterAngle, HZK_Now.CenterAngle.ToString)
         SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkWidthValue, HZK_Now.Width.ToString)
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, "TheHzk_Perimeter", OutlineLoopLength(HzkOutlineCurves).ToString)
         SetHzkCenterValue(HzkOutlineCurves(0))
 
         If Draw_Bot_Hole AndAlso HZK_Now.HzkToLine = False AndAlso Comput.DrawTextReallyNow Then
@@ -63,6 +64,33 @@ Partial Module Module_CreatCurve
             DrawHzkBottomHole(cPt, HZK_Now.CenterAngle - HalfAngle, HZK_Now.CenterAngle + HalfAngle, ThisRadius, HZK_Now)
         End If
     End Sub
+
+    ''' <summary>
+    ''' The block's perimeter: the length of the closed loop of outline curves that holds the first
+    ''' one (the offset boundaries are loops of their own).
+    ''' </summary>
+    Private Function OutlineLoopLength(ByVal Curves As List(Of Tag)) As Double
+        Dim Ends As New Dictionary(Of Tag, Double())
+        For Each c As Tag In Curves
+            Dim Ps(2), Pe(2), t(2), n(2), b(2), r As Double
+            gate.ufSess.Modl.AskCurveProps(c, 0, Ps, t, n, b, r, r)
+            gate.ufSess.Modl.AskCurveProps(c, 1, Pe, t, n, b, r, r)
+            Ends(c) = {Ps(0), Ps(1), Ps(2), Pe(0), Pe(1), Pe(2)}
+        Next
+        Dim Touch = Function(a() As Double, b() As Double) (From i In {0, 3} From j In {0, 3} Where Math.Abs(a(i) - b(j)) + Math.Abs(a(i + 1) - b(j + 1)) + Math.Abs(a(i + 2) - b(j + 2)) < 0.001).Any()
+        Dim Loop1 As New List(Of Tag) From {Curves(0)}
+        Dim k As Integer = 0
+        While k < Loop1.Count
+            Loop1.AddRange(Curves.Where(Function(c) Not Loop1.Contains(c) AndAlso Touch(Ends(c), Ends(Loop1(k)))).ToList())
+            k += 1
+        End While
+        Dim Total As Double = 0, Len As Double
+        For Each c As Tag In Loop1
+            gate.ufSess.Curve.AskArcLength(c, 0, 1, ModlUnits.ModlUnitsPart, Len)
+            Total += Len
+        Next
+        Return Total
+    End Function
 
     ' The real counterparts of the two preview calls, used while HzkOutlineToCreate is set.
     Private Sub CreateHzkOutlineArc(ByVal sPt_Wcs() As Double, ByVal mPt_Wcs() As Double, ByVal ePt_Wcs() As Double)

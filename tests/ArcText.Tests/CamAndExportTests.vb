@@ -83,38 +83,73 @@ Public Class CamAndExportTests
         End Try
     End Sub
 
-    Private Shared Function Dbg(f As Form) As Boolean
-        IO.File.AppendAllText("/tmp/scratch/forms.txt", "FORM " & f.GetType().FullName & " " & f.Text & vbLf)
+    ' Starts the program with a plane tyre side face picked and draws text with its HZK block, as 绘制 does once the
+    ' licence check has passed; gives the block's top arc, which carries the block data.
+    Private Shared Function DrawHzkBlock(ByVal name As String, ByRef main As FormMain) As Curve
+        main = StartOnNewPart(name)
+        Dim face As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -5), New Geom.V3(0, 0, 1)), 1000)).GetFaces()(0)
+        StandInDialogs.QueueSelection(Selection.Response.Ok, face)
+        CallPrivate(main, "LabelPickupTopFace_Click", Nothing, EventArgs.Empty)
+        main.TextBoxRadius.Text = "300"
+        main.RtBox1.Text = "AB"
+        main.Chk_HZK.Checked = True
+        Dim theMain As FormMain = main
+        RunAnswering(Sub() CallPrivate(theMain, "TakeOutOfBtnNX_Click"), Function(f) f.Modal AndAlso TypeOf f Is CheckFontLibForm AndAlso f.Visible.Equals(True) AndAlso CloseForm(f))
+        Return gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.HasUserAttribute("DranoTix_HzkName", NXObject.AttributeType.String, -1))
+    End Function
+
+    Private Shared Function CloseForm(ByVal f As Form) As Boolean
         f.Close()
         Return True
     End Function
 
     <Fact>
-    Public Sub ScratchHzk()
-        Dim main As FormMain = StartOnNewPart("hzk_drawing_test.prt")
+    Public Sub HzkDrawingDialogWritesItsBlocksToTheDrawingAndItsTableWithTheConfiguredColumnsToTheWorkbook()
+        Dim main As FormMain = Nothing
+        Dim top As Curve = DrawHzkBlock("hzk_drawing_test.prt", main)
         Try
-            Dim face As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -5), New Geom.V3(0, 0, 1)), 1000)).GetFaces()(0)
-            StandInDialogs.QueueSelection(Selection.Response.Ok, face)
-            CallPrivate(main, "LabelPickupTopFace_Click", Nothing, EventArgs.Empty)
-            main.RtBox1.Text = "AB"
-            main.Chk_HZK.Checked = True
-            Dim shown = RunAnswering(Sub() CallPrivate(main, "TakeOutOfBtnNX_Click"), AddressOf Dbg)
-            Console.WriteLine(String.Join(vbLf, shown))
-            Dim top As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().First(Function(c) c.HasUserAttribute("HzkCenterRadius", NXObject.AttributeType.String, -1))
-            Dim dlg As New Form_HZK_DesignForACAD
-            shown = RunAnswering(Sub() ShowForm(dlg), AddressOf Dbg)
-            Console.WriteLine(String.Join(vbLf, shown))
+            Dim dlg As Form_HZK_DesignForACAD = ShowForm(New Form_HZK_DesignForACAD)
             StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, top)
-            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectTopArc_Click", Nothing, EventArgs.Empty), AddressOf Dbg)
-            Console.WriteLine(String.Join(vbLf, shown))
-            For Each r As DataGridViewRow In dlg.DataGridView.Rows
-                Console.WriteLine(String.Join(" | ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) If(c.Value Is Nothing, "", c.Value.ToString))))
-            Next
+            Dim shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectTopArc_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Assert.Equal("活字块", dlg.DataGridView.Rows(0).Cells(0).Value)
+            Assert.Equal("300.00", dlg.DataGridView.Rows(0).Cells(1).Value)
+
+            ' 输出活字块图纸 to AutoCAD: the sheet block, then a line of texts per block.
             Comput.ExportToZWCAD_AutoCAD = 1
-            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnAcad_Click", Nothing, EventArgs.Empty), AddressOf Dbg)
-            Console.WriteLine(String.Join(vbLf, shown))
-            shown = RunAnswering(Sub() CallPrivate(dlg, "LabelHzkExcel_Click", Nothing, EventArgs.Empty), AddressOf Dbg)
-            Console.WriteLine(String.Join(vbLf, shown))
+            Comput.AcadStart_ID = False
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnAcad_Click", Nothing, EventArgs.Empty))
+            Assert.DoesNotContain(shown, Function(m) m.Contains("关闭"))
+            Dim drawing() As String = DrawingLines("AutoCAD")
+            Dim sheet As Integer = File.ReadAllLines(Path.Combine(gate.The_UGII_BASE_DIR_Path, "GALROTEC_Soft", "ArcText", "HzkBlank.dwg")).Count(Function(l) l.Contains(" handle="))
+            Assert.Equal(sheet, drawing.Count(Function(l) l.Contains(" handle=") AndAlso Not l.StartsWith("TEXT ")))
+            Assert.Contains(drawing, Function(l) l.StartsWith("TEXT ") AndAlso l.Contains("text=""活字块"""))
+
+            ' FormExcelOutSet (配置): the area column is switched off and kept as the HZK layout.
+            Dim configured As Boolean = False
+            RunAnswering(Sub() CallPrivate(dlg, "Label4_Click_1", Nothing, EventArgs.Empty),
+                         Function(f)
+                             Dim setup = TryCast(f, FormExcelOutSet)
+                             If setup Is Nothing OrElse configured Then Return False
+                             configured = True
+                             ' Run from the dialog's own message loop, where the confirmations are answered.
+                             setup.BeginInvoke(Sub()
+                                                   setup.ListViewExcelItem.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "面积").Checked = False
+                                                   CallPrivate(setup, "LabelOutForHzk_Click", Nothing, EventArgs.Empty)
+                                                   setup.BtnOk.PerformClick()
+                                               End Sub)
+                             Return True
+                         End Function)
+            Dim before As Integer = If(Directory.Exists(Path.Combine(Path.GetTempPath(), "Excel")), Directory.GetFiles(Path.Combine(Path.GetTempPath(), "Excel")).Length, 0)
+            shown = RunAnswering(Sub() CallPrivate(dlg, "LabelHzkExcel_Click", Nothing, EventArgs.Empty))
+            Dim book As String = New DirectoryInfo(Path.Combine(Path.GetTempPath(), "Excel")).GetFiles("Book*.csv").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
+            Dim rows = File.ReadAllLines(book).Select(Function(l) l.Split(","c).Select(Function(c) c.Trim(""""c)).ToArray()).ToArray()
+            Dim header() As String = rows.Single(Function(r) r(0) = "活块名称")
+            Assert.DoesNotContain("面积", header)
+            Assert.Contains("中心半径", header)
+            Dim blocks = rows.Where(Function(r) r(0) = "活字块").ToArray()
+            Assert.Single(blocks)
+            Assert.Equal("300.00", blocks(0)(Array.IndexOf(header, "中心半径")))
         Finally
             CloseForms()
         End Try
