@@ -403,6 +403,8 @@ Partial Module Module_NX_CAM
                             ReDim Preserve CamDriveCurveObjStruct(WholeTempCurveNum)
                         End If
 
+                        ' Only the circles collected are handed on, as everywhere else the list is deleted.
+                        ReDim Preserve TheDeleteObj(TheDeleteIndex)
                         gate.TheSess.UpdateManager.AddObjectsToDeleteList(TheDeleteObj)
                         gate.TheSess.UpdateManager.DoUpdate(theMarkOfPath)
                     End If

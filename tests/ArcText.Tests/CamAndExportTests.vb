@@ -154,4 +154,69 @@ Public Class CamAndExportTests
             CloseForms()
         End Try
     End Sub
+
+    Private Shared Function Line(ByVal x0 As Double, ByVal y0 As Double, ByVal x1 As Double, ByVal y1 As Double) As Tag
+        Dim t As Tag
+        gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {x0, y0, 0}, .end_point = {x1, y1, 0}}, t)
+        Return t
+    End Function
+
+    Private Shared Function Objects(ByVal tags As IEnumerable(Of Tag)) As TaggedObject()
+        Return tags.Select(Function(t) CType(Utilities.NXObjectManager.Get(t), TaggedObject)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub EngravingDialogMakesTheOperationInTheGroupsChosenWithTheTextAsDriveAndTheDepthAndFeedEntered()
+        Dim main As FormMain = StartOnNewPart("engrave_dialog_test.prt")
+        Try
+            ' 进入加工模块, then a program, an MCS and an end mill in the part.
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim prog As CAM.NCGroup = setup.CAMGroupCollection.CreateProgram(setup.GetRoot(CAM.CAMSetup.View.ProgramOrder), "mill_planar", "PROGRAM", CAM.NCGroupCollection.UseDefaultName.False, "ENGRAVE")
+            Dim mcs As CAM.NCGroup = Module_NX_CAM.CreateMcsGroup(setup.GetRoot(CAM.CAMSetup.View.Geometry), "MCS_TEXT")
+            Module_NX_CAM.CreateMillTool_5_Param("EM1", setup.GetRoot(CAM.CAMSetup.View.MachineTool), 1.0, 0.0, 0.0, 50.0, 10.0, 0.0, 1, 2, 1, 1, 0.0)
+            Dim tool As CAM.NCGroup = setup.CAMGroupCollection.FindObject("EM1")
+            ' Two single-line characters on radius 300, named as the text drawing names them.
+            UG_Curve.ObjName = "T"
+            Dim charA As Tag() = {Line(0, 300, 2, 305), Line(2, 305, 4, 300)}
+            Dim charB As Tag() = {Line(6, 300, 6, 305), Line(6, 305, 9, 302.5)}
+            UG_Curve.SetCurveAttribute(charA(0), 0, "A") : UG_Curve.SetCurveAttribute(charA(1), 1, "A")
+            UG_Curve.SetCurveAttribute(charB(0), 0, "B") : UG_Curve.SetCurveAttribute(charB(1), 1, "B")
+
+            ' 创建NX刻字操作: the groups picked in the Operation Navigator, the text as open boundary.
+            Dim dlg As FormAddNXOper = ShowForm(New FormAddNXOper)
+            For Each pick In {Tuple.Create(dlg.RdbProg, prog), Tuple.Create(dlg.RdbMcs, mcs), Tuple.Create(dlg.RdbTool, tool)}
+                gate.ufSess.UiOnt.SelectedNodes = {pick.Item2.Tag}
+                pick.Item1.PerformClick()
+            Next
+            gate.ufSess.UiOnt.SelectedNodes = {}
+            Assert.Equal({"ENGRAVE", "MCS_TEXT", "EM1"}, {dlg.TextBoxProg.Text, dlg.TextBoxMcs.Text, dlg.TextBoxTool.Text})
+            dlg.RdbOpen.Checked = True
+            StandInDialogs.QueueSelection(Selection.Response.Ok, Objects(charA.Concat(charB)))
+            Dim shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectOpenCurve_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            dlg.TextBox_Oper.Text = "P001"
+            dlg.TextBoxDepth.Text = "0.3"
+            dlg.CheckBoxAddNormalDepth.Checked = True
+            ' The feed on the custom cut parameters (展开 >>>, FormMoreCutParm).
+            CallPrivate(dlg, "Label_ShowMore_Click", Nothing, EventArgs.Empty)
+            CType(GetType(FormAddNXOper).GetField("ThisMoreCutForm", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), FormMoreCutParm).TextBoxCutFedrat.Text = "300"
+
+            ' 创建, behind its licence check: the two advice prompts of an open boundary are answered 继续.
+            StandInDialogs.QueueMessageButton(1)
+            StandInDialogs.QueueMessageButton(1)
+            shown = RunAnswering(Sub() dlg.BtnOk2_Sub_Again_Sub(), Function(f) TypeOf f Is FormShowWrap)
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Dim op As CAM.Operation = setup.CAMOperationCollection.FindObject("P001_1")
+            Assert.Same(prog, op.GetParent(CAM.CAMSetup.View.ProgramOrder))
+            Assert.Same(mcs, op.GetParent(CAM.CAMSetup.View.Geometry))
+            Assert.Same(tool, op.GetParent(CAM.CAMSetup.View.MachineTool))
+            Assert.Equal(charA.Concat(charB).OrderBy(Function(t) t), op.GeometryTags.OrderBy(Function(t) t))
+            Assert.Equal(0.3, op.ParamNumber("SurfaceContourBuilder.CutParameters.TextDepth.Value", 0), 6)
+            Assert.Equal(300.0, op.ParamNumber("SurfaceContourBuilder.FeedsBuilder.FeedCutBuilder.Value", 0))
+            Assert.Contains("name P001_1", PartText.ToText(gate.TheWorkPart))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
 End Class
