@@ -461,4 +461,54 @@ Public Class WorkspaceAndFontTests
         Dim Radius As Func(Of Point3d, Double) = Function(p) Math.Sqrt(p.X * p.X + p.Y * p.Y)
         Assert.All(Glyph.OfType(Of Line)(), Sub(l) Assert.InRange(Radius(l.StartPoint), 225.0, 245.0))
     End Sub
+    ''' <summary>Saves the workspace, its zone 1 holding Text, as FileName through 文件›保存工作空间.</summary>
+    Private Sub SaveWorkspace(ByVal Text As String, ByVal FileName As String)
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = Text
+        RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), Answer(Main.SaveFileDialog1, FileName))
+    End Sub
+
+    <Fact>
+    Public Sub BatchImportOpensTheChosenSourceAndItsDrawIsRefusedOnThisCopy()
+        Dim One As String = Path.Combine(Dir, "one.rtf"), Two As String = Path.Combine(Dir, "two.rtf")
+        SaveWorkspace("AB", One)
+        SaveWorkspace("CD", Two)
+        RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
+        Dim Shown = RunAnswering(Sub() Main.DrawSourceFileToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, """one.rtf"" ""two.rtf"""))
+        Assert.Equal("AB", Main.RtBox1.Text.TrimEnd())
+        Assert.Equal(One, gate.TheMainSourcePath)
+        Assert.Single(Shown.Where(Function(m) m.Contains("软件还没有注册")))
+        Assert.Empty(ThePart.ObjectsOf(Of Curve)())
+    End Sub
+
+    <Fact>
+    Public Sub RtfFileImportedBecomesTheTextOfTheCurrentZone()
+        Dim Rtf As String = Path.Combine(Dir, "outside.rtf")
+        Using Box As New RichTextBox With {.Text = "RTF3"}
+            Box.SaveFile(Rtf, RichTextBoxStreamType.RichText)
+        End Using
+        Main.RtBox3_GotFocus(Nothing, Nothing)
+        RunAnswering(Sub() Main.ImportsRtfToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Rtf))
+        Assert.Equal("RTF3", Main.RtBox3.Text.TrimEnd())
+        Assert.Equal("", Main.RtBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CleaningRemovesOnlyTheSourcesOfTextBlocksNoLongerInThePart()
+        Comput.AutoSaveSourceFile = True
+        Try
+            Main.LinkTextToolStripMenuItem.PerformClick()
+            TypeClass1("XY")
+            Draw()
+        Finally
+            Comput.AutoSaveSourceFile = False
+        End Try
+        Dim Sources As String = Path.Combine(Path.GetDirectoryName(ThePart.FullPath), "源文件")
+        Dim Kept As String = Path.Combine(Sources, ThePart.ObjectsOf(Of Group)().Single().Name.Substring(0, 14) & ".rtf")
+        Dim Orphan As String = Path.Combine(Sources, "19990101000000.rtf")
+        File.WriteAllText(Orphan, "")
+        RunChoosing(Sub() Main.CleanSourcefileToolStripMenuItem.PerformClick(), "Yes")
+        Assert.False(File.Exists(Orphan))
+        Assert.True(File.Exists(Kept))
+    End Sub
 End Class
