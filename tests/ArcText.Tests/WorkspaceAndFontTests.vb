@@ -309,20 +309,28 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     <Fact>
-    Public Sub LibraryMovedToABackupFolderIsFoundThroughTheLibraryPaths()
+    Public Sub LibraryMovedToABackupFolderIsFoundThroughTheLibraryPathsAndCopiedBesideThePart()
         Dim Backup As String = Path.Combine(Dir, "backup")
         Directory.CreateDirectory(Backup)
         File.Copy(MyFontFlb.Replace("\", "/"), Path.Combine(Backup, "moved.flb"))
-        WithModal(Of FormFontPath)(Sub() Main.FontPathStripMenuItem.PerformClick(),
-            Sub(Paths)
-                Paths.TextBox1.Text = Backup
-                Paths.BtnOK.PerformClick()
-            End Sub)
-        Main.RtBox1_GotFocus(Nothing, Nothing)
-        Main.RdbOutFont1.Checked = True
-        RunAnswering(Sub() Main.ReadFontLib1(Path.Combine(Dir, "gone", "moved.flb")))
-        Assert.Equal(Backup & "\moved.flb", Main.TextBoxLib1.Text)
-        Assert.True(Comput.MyCharPart1_1(AscW("Q"c)).BeInput)
+        Dim KeptPath As String = Comput.FontPathForSearch(0)
+        Try
+            WithModal(Of FormFontPath)(Sub() Main.FontPathStripMenuItem.PerformClick(),
+                Sub(Paths)
+                    Paths.TextBox1.Text = Backup
+                    Paths.CheckBox_CreateLocalFontLib.Checked = True
+                    Paths.BtnOK.PerformClick()
+                End Sub)
+            Main.RtBox1_GotFocus(Nothing, Nothing)
+            Main.RdbOutFont1.Checked = True
+            RunAnswering(Sub() Main.ReadFontLib1(Path.Combine(Dir, "gone", "moved.flb")))
+            Assert.Equal(Backup & "\moved.flb", Main.TextBoxLib1.Text)
+            Assert.True(Comput.MyCharPart1_1(AscW("Q"c)).BeInput)
+            Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(ThePart.FullPath), "ttsFont", "moved.flb")))
+        Finally
+            Comput.FontPathForSearch(0) = KeptPath
+            Comput.CopyFontLibToLocal = False
+        End Try
     End Sub
 
     <Fact>
