@@ -60,8 +60,8 @@ Public Class CreatUserFontForm
                 If ThisChar <> " "c AndAlso CharCurve(AscW(ThisChar)).CenterLineTag = NXOpen.Tag.Null Then
                     Dim Picked() As NXObject = Nothing
                     Dim CenterLine As TaggedObject = Nothing
-                    If Not SelectNXObjects("请选择字符“" & ThisChar & "”的曲线", False, CurveMask, Picked) Then Exit Do
-                    If SelectSingleObj("选择中心线", "请选择字符“" & ThisChar & "”的中心线（长度为字宽，中点为字符中心）", False, LineMask, CenterLine) <> Selection.Response.ObjectSelected Then Exit Do
+                    If Not SelectNXObjects("请选择字符「" & ThisChar & "」的曲线", False, CurveMask, Picked) Then Exit Do
+                    If SelectSingleObj("选择中心线", "请选择字符「" & ThisChar & "」的中心线（长度为字宽，中点为字符中心）", False, LineMask, CenterLine) <> Selection.Response.ObjectSelected Then Exit Do
                     With CharCurve(AscW(ThisChar))
                         .CharName = ThisChar
                         .CenterLineTag = CenterLine.Tag

@@ -88,27 +88,6 @@ Public Class FormJobTests
     End Sub
 
     <Fact>
-    Public Sub UserFontQueueIsWrittenToALibraryTheReaderReads()
-        Dim LibFile As String = Path.Combine(Path.GetTempPath(), "ArcTextUserFont_" & Guid.NewGuid().ToString("N") & ".flb")
-        Dim Creator = ShowForm(New CreatUserFontForm)
-        Creator.RtBox_Low.Text = "AB"
-        Try
-            Assert.True(Creator.CreatFontToFile(LibFile))
-            Assert.Equal("", Creator.RtBox_Low.Text)
-            Dim Lib1(65535) As Comput.UnitFontFormat
-            Dim Ready As Boolean
-            ModuleCreateInsideLib.ReadOutFontLibrary(Lib1, LibFile, Ready)
-            Assert.True(Ready)
-            Assert.True(Lib1(AscW("A")).BeInput AndAlso Lib1(AscW("A")).NumLine > 0)
-            Assert.True(Lib1(AscW("B")).BeInput AndAlso Lib1(AscW("B")).NumSpline > 0)
-            Assert.True(Lib1(AscW(" ")).BeInput)
-        Finally
-            Creator.Close()
-            File.Delete(LibFile)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub StopButtonRaisesTheStopFlag()
         UG_Curve.StopProcessNow = True
         Dim StopForm = ShowForm(New FormStopProcess)

@@ -51,6 +51,8 @@ Public Module HostSession
         Module_NX_CAM.TheSystemTempPath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.IniFilePath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.ArcText_Temp_Dir = Module_NX_CAM.TheVBtoGripPathName
+        ModuleCreateInsideLib.TheInsideFontLibFilePath = Module_NX_CAM.TheVBtoGripPathName
+        ModuleCreateInsideLib.TheInsideTempFontLibFileName = Module_NX_CAM.TheVBtoGripPathName & "\InsideTempFontOnline.flb"
         ' The other paths the modules build from UGII_BASE_DIR when first touched (the data files of the HZK,
         ' Excel and CAM dialogs) are put under this base folder too.
         gate.The_UGII_BASE_DIR_Path = baseDir
