@@ -592,6 +592,7 @@ Partial Public Class FormHZK_PlanMill
         Try
             Dim MillName As String = "EM" & MainDia.ToString()
             CreateMillTool_5_Param(MillName, ToolRoot, MainDia, 0, 0, 75, 50, 0, 0, 2, 0, 0, 0)
+            TextBoxTool_R.Text = MillName
             TextBoxTool_Clear.Text = MillName
             TextBoxTool_F.Text = MillName
             TextBoxTool_MillFloor.Text = MillName

@@ -14,6 +14,33 @@ Partial Public Class FormHZK_PlanMill
     ''' failed check stops the run, and operations already created stay in the part.
     ''' </summary>
     Private Sub BtnGreateOper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGreateOper.Click
+        ' Val takes the leading number of the text and gives 0 when there is none. Rounding to
+        ' 3 decimals keeps the comparison with LocalBottomStock below from tripping on tiny
+        ' differences.
+        Dim LocalbackFaceStock As Double = Math.Round(Val(TextBoxSideMoldBackStock.Text), 3)
+        ' A negative back stock is rejected before any CAM object is touched.
+        If LocalbackFaceStock < 0.0 Then
+            MessageBox.Show("侧模后背余量不能小于0", "余量不能是负数", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
+            Exit Sub
+        End If
+        ' This only warns. LocalBottomStock holds the stock the back MCS was last built with,
+        ' and the run continues with the new value.
+        If LocalbackFaceStock <> LocalBottomStock Then
+            MessageBox.Show("注意！侧模后背余量发生了变化，必须更改后背加工坐标系的位置！", "侧模后背余量发生了变化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
+        End If
+        ' Without a passed serial number, the date check decides. When it fails, the run stops
+        ' before any WCS change or CAM object.
+        If Not SerialNumberBeenPassed AndAlso Not LicenceDateControl() Then
+            MessageBox.Show("试用到期，软件没有注册！只能作为试用版使用，不能进行CAM编程。请联系作者 author@vendor.example", "软件需要注册", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
+            Exit Sub
+        End If
+        CreateCavityOperations()
+    End Sub
+
+    ''' <summary>
+    ''' What 创建操作 builds once its checks (back stock and licence) have passed.
+    ''' </summary>
+    Private Sub CreateCavityOperations()
         Dim LocalCutterDia As Double
         Dim TheMaxLength As Double
         Dim m_nc00 As Double
@@ -38,9 +65,6 @@ Partial Public Class FormHZK_PlanMill
         Dim LocalSubPrgOnce_BC As Boolean = CheckBoxCreateSubProgram.Checked
         Dim TempMaxLen As Double
         Dim LocalToolDia_Hole As Double = 0.0
-        ' Val takes the leading number of the text and gives 0 when there is none. Rounding to
-        ' 3 decimals keeps the comparison with LocalBottomStock below from tripping on tiny
-        ' differences.
         Dim LocalbackFaceStock As Double = Math.Round(Val(TextBoxSideMoldBackStock.Text), 3)
         Dim LocalToolDia As Double
         Dim DrillPtArcObjTemp() As NXObject
@@ -48,22 +72,6 @@ Partial Public Class FormHZK_PlanMill
         Dim LocalProgGroup_BC As NCGroup
         Dim LocalPrgNewName_BC As String
 
-        ' A negative back stock is rejected before any CAM object is touched.
-        If LocalbackFaceStock < 0.0 Then
-            MessageBox.Show("侧模后背余量不能小于0", "余量不能是负数", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
-            Exit Sub
-        End If
-        ' This only warns. LocalBottomStock holds the stock the back MCS was last built with,
-        ' and the run continues with the new value.
-        If LocalbackFaceStock <> LocalBottomStock Then
-            MessageBox.Show("注意！侧模后背余量发生了变化，必须更改后背加工坐标系的位置！", "侧模后背余量发生了变化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
-        End If
-        ' Without a passed serial number, the date check decides. When it fails, the run stops
-        ' before any WCS change or CAM object.
-        If Not SerialNumberBeenPassed AndAlso Not LicenceDateControl() Then
-            MessageBox.Show("试用到期，软件没有注册！只能作为试用版使用，不能进行CAM编程。请联系作者 author@vendor.example", "软件需要注册", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
-            Exit Sub
-        End If
         ' Both diameters are raised to at least 2.0 and written back to the text boxes,
         ' because later checks read them again with Val. Empty text reads as 0 and becomes
         ' 2.0.

@@ -51,6 +51,8 @@ Partial Module Module_CreatCurve
         If ThisCurveCount = 0 Then Exit Sub
 
         The_Top_Hzk_Arc = CType(NXObjectManager.Get(HzkOutlineCurves(0)), NXObject)
+        ' The side offset the block is drawn with, which the cavity section and the block milling read back.
+        HZK_Now.OffsetSideDistUsed = HZK_Now.OffsetSideDistance
         SaveHzkAttributeToHzkTopArc(The_Top_Hzk_Arc, HZK_Now)
         ' The block's centre line, which the HZK drawing dialog reads back from the top arc.
         SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterRadius, ThisRadius.ToString)

@@ -23,6 +23,8 @@ Partial Module Module_CreatCurve
                         If TopArc.HasUserAttribute("DranoTix_HzkHoleDepth", NXObject.AttributeType.String, -1) Then ThisHzk.HoleTipDepth = Val(TopArc.GetUserAttribute("DranoTix_HzkHoleDepth", NXObject.AttributeType.String, -1).StringValue)
                         If TopArc.HasUserAttribute("DranoTix_HzkThreadDepth", NXObject.AttributeType.String, -1) Then ThisHzk.HoleThreadDepth = Val(TopArc.GetUserAttribute("DranoTix_HzkThreadDepth", NXObject.AttributeType.String, -1).StringValue)
                         If TopArc.HasUserAttribute("DranoTix_OffsetSideDistUsed", NXObject.AttributeType.String, -1) Then ThisHzk.OffsetSideDistUsed = Val(TopArc.GetUserAttribute("DranoTix_OffsetSideDistUsed", NXObject.AttributeType.String, -1).StringValue)
+                        If TopArc.HasUserAttribute("DranoTix_HzkBottomHoleDia", NXObject.AttributeType.String, -1) Then ThisHzk.HoleDia = Val(TopArc.GetUserAttribute("DranoTix_HzkBottomHoleDia", NXObject.AttributeType.String, -1).StringValue)
+                        If TopArc.HasUserAttribute("DranoTix_HzkBottomSinkHoleDia", NXObject.AttributeType.String, -1) Then ThisHzk.HoleSinkDia = Val(TopArc.GetUserAttribute("DranoTix_HzkBottomSinkHoleDia", NXObject.AttributeType.String, -1).StringValue)
                         If TopArc.HasUserAttribute("DranoTix_ArcLengthOfCenLine", NXObject.AttributeType.String, -1) Then ThisHzk.Final_ArcLengthOfCenLine = Val(TopArc.GetUserAttribute("DranoTix_ArcLengthOfCenLine", NXObject.AttributeType.String, -1).StringValue)
                     End If
                 Next

@@ -93,6 +93,12 @@ Public Class CamAndExportTests
         main.TextBoxRadius.Text = "300"
         main.RtBox1.Text = "AB"
         main.Chk_HZK.Checked = True
+        ' 活字块设计 (FormHZK on the whole text): the block's name and width, kept by OK.
+        main.Label41_Click(Nothing, EventArgs.Empty)
+        Dim design As FormHZK = Application.OpenForms.OfType(Of FormHZK)().Single()
+        design.TextBox_HzkName.Text = "HZK01"
+        design.TextBox_Width.Text = "20"
+        design.BtnOk.PerformClick()
         Dim theMain As FormMain = main
         RunAnswering(Sub() CallPrivate(theMain, "TakeOutOfBtnNX_Click"), Function(f) f.Modal AndAlso TypeOf f Is CheckFontLibForm AndAlso f.Visible.Equals(True) AndAlso CloseForm(f))
         Return gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.HasUserAttribute("DranoTix_HzkName", NXObject.AttributeType.String, -1))
@@ -112,7 +118,7 @@ Public Class CamAndExportTests
             StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, top)
             Dim shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectTopArc_Click", Nothing, EventArgs.Empty))
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
-            Assert.Equal("活字块", dlg.DataGridView.Rows(0).Cells(0).Value)
+            Assert.Equal("HZK01", dlg.DataGridView.Rows(0).Cells(0).Value)
             Assert.Equal("300.00", dlg.DataGridView.Rows(0).Cells(1).Value)
 
             ' 输出活字块图纸 to AutoCAD: the sheet block, then a line of texts per block.
@@ -123,7 +129,7 @@ Public Class CamAndExportTests
             Dim drawing() As String = DrawingLines("AutoCAD")
             Dim sheet As Integer = File.ReadAllLines(Path.Combine(gate.The_UGII_BASE_DIR_Path, "GALROTEC_Soft", "ArcText", "HzkBlank.dwg")).Count(Function(l) l.Contains(" handle="))
             Assert.Equal(sheet, drawing.Count(Function(l) l.Contains(" handle=") AndAlso Not l.StartsWith("TEXT ")))
-            Assert.Contains(drawing, Function(l) l.StartsWith("TEXT ") AndAlso l.Contains("text=""活字块"""))
+            Assert.Contains(drawing, Function(l) l.StartsWith("TEXT ") AndAlso l.Contains("text=""HZK01"""))
 
             ' FormExcelOutSet (配置): the area column is switched off and kept as the HZK layout.
             Dim configured As Boolean = False
@@ -147,7 +153,7 @@ Public Class CamAndExportTests
             Dim header() As String = rows.Single(Function(r) r(0) = "活块名称")
             Assert.DoesNotContain("面积", header)
             Assert.Contains("中心半径", header)
-            Dim blocks = rows.Where(Function(r) r(0) = "活字块").ToArray()
+            Dim blocks = rows.Where(Function(r) r(0) = "HZK01").ToArray()
             Assert.Single(blocks)
             Assert.Equal("300.00", blocks(0)(Array.IndexOf(header, "中心半径")))
         Finally
@@ -215,6 +221,54 @@ Public Class CamAndExportTests
             Assert.Equal(0.3, op.ParamNumber("SurfaceContourBuilder.CutParameters.TextDepth.Value", 0), 6)
             Assert.Equal(300.0, op.ParamNumber("SurfaceContourBuilder.FeedsBuilder.FeedCutBuilder.Value", 0))
             Assert.Contains("name P001_1", PartText.ToText(gate.TheWorkPart))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CavityDialogMakesTheSectionThePlanarMillAndTheDrillOperationsWithItsTools()
+        Dim main As FormMain = Nothing
+        Dim top As Curve = DrawHzkBlock("cavity_test.prt", main)
+        Try
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim bottom As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -60), New Geom.V3(0, 0, -1)), 1000)).GetFaces()(0)
+            ' 创建活字槽铣操作: the side mould's bottom face, the block outline, its bottom hole, the default tools.
+            Dim dlg As FormHZK_PlanMill = ShowForm(New FormHZK_PlanMill)
+            StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, bottom)
+            CallPrivate(dlg, "BtnSelectBotFace_Click", Nothing, EventArgs.Empty)
+            Dim outline = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray()
+            StandInDialogs.QueueSelection(Selection.Response.Ok, outline)
+            CallPrivate(dlg, "BtnSelectCurveOutside_Click", Nothing, EventArgs.Empty)
+            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name = "_HOLE_0")
+            StandInDialogs.QueueSelection(Selection.Response.Ok, hole)
+            CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty)
+            dlg.CheckBox_Hole.Checked = True
+            dlg.CheckBoxPreDrill.Checked = True
+            dlg.TextBoxBaseToolDia.Text = "6"
+            CallPrivate(dlg, "BtnCreateToolByLib_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"EM6", "DRL6A118", "DRL10A118"}, {dlg.TextBoxTool_R.Text, dlg.TextBoxTool_PreDrill.Text, dlg.TextBoxTool_Hole.Text})
+
+            ' 创建操作, behind its licence check; the program's advice on tool sizes is answered by closing it.
+            dlg.TextBoxOperName.Text = "HW_HZK"
+            Dim shown = RunAnswering(Sub() CallPrivate(dlg, "CreateCavityOperations"))
+            Assert.DoesNotContain(shown, Function(m) m.Contains("直线长度为零") OrElse m.Contains("请重新指定"))
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim prog As CAM.NCGroup = setup.CAMGroupCollection.FindObject("HW_HZK")
+            Dim Op = Function(name As String) CType(setup.CAMOperationCollection.FindObject(name), CAM.Operation)
+            ' The pre-drill at the cavity, the planar mills of the cavity with the main cutter, the hole drilling.
+            Assert.Same(prog, Op("HW_HZK_Y").GetParent(CAM.CAMSetup.View.ProgramOrder))
+            Assert.Equal("DRL6A118", Op("HW_HZK_Y").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            For Each name As String In {"HW_HZK_K", "HW_HZK_Q", "HW_HZK_C", "HW_HZK_D"}
+                Assert.IsType(Of CAM.PlanarMilling)(Op(name))
+                Assert.Same(prog, Op(name).GetParent(CAM.CAMSetup.View.ProgramOrder))
+                Assert.Equal("EM6", Op(name).GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Next
+            Dim drill As CAM.Operation = Op("HW_HZK_DC_0")
+            Assert.Equal("DRL10A118", drill.GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Assert.Equal({hole.Tag}, drill.GeometryTags.ToArray())
+            ' The cavity's radial section is drawn beside it.
+            Assert.True(CInt(GetType(FormHZK_PlanMill).GetField("LocalSectionIndex", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)) >= 0)
         Finally
             CloseForms()
         End Try
