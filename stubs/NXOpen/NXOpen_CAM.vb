@@ -276,7 +276,9 @@ Namespace Global.NXOpen.CAM
                 _GeometryList = value
             End Set
         End Property
+        ''' <summary>Starts the geometry list with its first, empty set, where the code finds it by FindItem(0).</summary>
         Public Sub [InitializeData](Optional ByVal a0 As Boolean = Nothing)
+            If GeometryList.Length = 0 Then GeometryList.Append(New Global.NXOpen.CAM.GeometrySet())
         End Sub
     End Class
 
@@ -1994,7 +1996,9 @@ Namespace Global.NXOpen.CAM
                 _GeometryList = value
             End Set
         End Property
+        ''' <summary>Starts the geometry list with its first, empty set, where the code finds it by FindItem(0).</summary>
         Public Sub [InitializeData](Optional ByVal a0 As Boolean = Nothing)
+            If GeometryList.Length = 0 Then GeometryList.Append(New Global.NXOpen.CAM.GeometrySet())
         End Sub
     End Class
 

@@ -90,13 +90,16 @@ Public Class CamAndExportTests
         Dim face As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -5), New Geom.V3(0, 0, 1)), 1000)).GetFaces()(0)
         StandInDialogs.QueueSelection(Selection.Response.Ok, face)
         CallPrivate(main, "LabelPickupTopFace_Click", Nothing, EventArgs.Empty)
+        ' 关联文字: the drawn text and its block are kept in a group of their own.
+        CallPrivate(main, "LinkTextToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         main.TextBoxRadius.Text = "300"
         main.RtBox1.Text = "AB"
         main.Chk_HZK.Checked = True
-        ' 活字块设计 (FormHZK on the whole text): the block's name and width, kept by OK.
+        ' 活字块设计 (FormHZK on the whole text): the block's name and its own width (not sized to the text), kept by OK.
         main.Label41_Click(Nothing, EventArgs.Empty)
         Dim design As FormHZK = Application.OpenForms.OfType(Of FormHZK)().Single()
         design.TextBox_HzkName.Text = "HZK01"
+        design.CheckBox_AutoHZK.Checked = False
         design.TextBox_Width.Text = "20"
         design.BtnOk.PerformClick()
         Dim theMain As FormMain = main
@@ -156,6 +159,8 @@ Public Class CamAndExportTests
             Dim blocks = rows.Where(Function(r) r(0) = "HZK01").ToArray()
             Assert.Single(blocks)
             Assert.Equal("300.00", blocks(0)(Array.IndexOf(header, "中心半径")))
+            ' The width designed in FormHZK.
+            Assert.Equal("20.00", blocks(0)(Array.IndexOf(header, "活块宽度")))
         Finally
             CloseForms()
         End Try
@@ -240,7 +245,7 @@ Public Class CamAndExportTests
             Dim outline = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray()
             StandInDialogs.QueueSelection(Selection.Response.Ok, outline)
             CallPrivate(dlg, "BtnSelectCurveOutside_Click", Nothing, EventArgs.Empty)
-            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name = "_HOLE_0")
+            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0"))
             StandInDialogs.QueueSelection(Selection.Response.Ok, hole)
             CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty)
             dlg.CheckBox_Hole.Checked = True
@@ -269,6 +274,49 @@ Public Class CamAndExportTests
             Assert.Equal({hole.Tag}, drill.GeometryTags.ToArray())
             ' The cavity's radial section is drawn beside it.
             Assert.True(CInt(GetType(FormHZK_PlanMill).GetField("LocalSectionIndex", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)) >= 0)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BlockMillingDialogMakesTheBlockSolidAndItsMillingAndDrillingOperations()
+        Dim main As FormMain = Nothing
+        Dim top As Curve = DrawHzkBlock("block_mill_test.prt", main)
+        Try
+            Dim bottom As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -60), New Geom.V3(0, 0, -1)), 1000)).GetFaces()(0)
+            StandInDialogs.QueueSelection(Selection.Response.Ok, bottom)
+            CallPrivate(main, "LabelPickupBottomFace_Click", Nothing, EventArgs.Empty)
+            ' 进入加工模块, then 创建铣活字块操作: the block outline, its hole, the default cutters.
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim shown = RunAnswering(Sub() CallPrivate(main, "MillHzkToolStripMenuItem_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Dim dlg As FormCreateSolid_Hzk_And_Operation = Application.OpenForms.OfType(Of FormCreateSolid_Hzk_And_Operation)().Single()
+            StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray())
+            CallPrivate(dlg, "BtnSelectCurve_Click", Nothing, EventArgs.Empty)
+            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0"))
+            StandInDialogs.QueueSelection(Selection.Response.Ok, hole)
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            dlg.TextBoxMainToolDia.Text = "6"
+            CallPrivate(dlg, "LabelDefaultCutter_Click", Nothing, EventArgs.Empty)
+            dlg.TextBoxHzkName.Text = "HW"
+
+            ' 创建操作: the block's solids first, then its program group of operations.
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnCreateOperation_Click", Nothing, EventArgs.Empty))
+            Assert.True(gate.TheWorkPart.ObjectsOf(Of Body)().Count(Function(b) Not b.IsSheetBody) > 0)
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim group As CAM.NCGroup = setup.CAMGroupCollection.FindObject("HW")
+            Dim Op = Function(name As String) CType(setup.CAMOperationCollection.FindObject(name), CAM.Operation)
+            ' The side roughing contour cuts the block's solid with the main cutter.
+            Assert.Same(group, Op("HW_K1").GetParent(CAM.CAMSetup.View.ProgramOrder))
+            Assert.Equal("EM6", Op("HW_K1").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Assert.NotEmpty(Op("HW_K1").GeometryTags)
+            ' Drilling, chamfering and tapping at the block's hole, the tap sized from the hole.
+            Assert.Equal({hole.Tag}, Op("HW_ZK").GeometryTags.ToArray())
+            Assert.Equal("DRL10A118", Op("HW_ZK").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Assert.Equal({hole.Tag}, Op("HW_GS").GeometryTags.ToArray())
+            Assert.Equal("TAP_M12X1.75", Op("HW_GS").GetParent(CAM.CAMSetup.View.MachineTool).Name)
         Finally
             CloseForms()
         End Try
