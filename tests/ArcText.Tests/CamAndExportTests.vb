@@ -294,8 +294,7 @@ Public Class CamAndExportTests
             Dim dlg As FormCreateSolid_Hzk_And_Operation = Application.OpenForms.OfType(Of FormCreateSolid_Hzk_And_Operation)().Single()
             StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray())
             CallPrivate(dlg, "BtnSelectCurve_Click", Nothing, EventArgs.Empty)
-            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0"))
-            StandInDialogs.QueueSelection(Selection.Response.Ok, hole)
+            StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0")))
             shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty))
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
             dlg.TextBoxMainToolDia.Text = "6"
@@ -312,10 +311,14 @@ Public Class CamAndExportTests
             Assert.Same(group, Op("HW_K1").GetParent(CAM.CAMSetup.View.ProgramOrder))
             Assert.Equal("EM6", Op("HW_K1").GetParent(CAM.CAMSetup.View.MachineTool).Name)
             Assert.NotEmpty(Op("HW_K1").GeometryTags)
-            ' Drilling, chamfering and tapping at the block's hole, the tap sized from the hole.
-            Assert.Equal({hole.Tag}, Op("HW_ZK").GeometryTags.ToArray())
+            ' Drilling, chamfering and tapping at the block's holes (one picked gives all of its block), the tap
+            ' sized from the hole.
+            Dim holes = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) AndAlso
+                                                                          c.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1).StringValue = "HZK_HOLE_0").Select(Function(c) c.Tag).OrderBy(Function(t) t).ToArray()
+            Assert.Equal(2, holes.Length)
+            Assert.Equal(holes, Op("HW_ZK").GeometryTags.OrderBy(Function(t) t).ToArray())
             Assert.Equal("DRL10A118", Op("HW_ZK").GetParent(CAM.CAMSetup.View.MachineTool).Name)
-            Assert.Equal({hole.Tag}, Op("HW_GS").GeometryTags.ToArray())
+            Assert.Equal(holes, Op("HW_GS").GeometryTags.OrderBy(Function(t) t).ToArray())
             Assert.Equal("TAP_M12X1.75", Op("HW_GS").GetParent(CAM.CAMSetup.View.MachineTool).Name)
         Finally
             CloseForms()
