@@ -57,6 +57,7 @@ Public Class CamAndExportTests
             Comput.BreakSplineForAcad = False
             For Each product As String In {"AutoCAD", "ZWCAD"}
                 Comput.ExportToZWCAD_AutoCAD = If(product = "AutoCAD", 1, 0)
+                Comput.AcadStart_ID = False : Comput.ZWCADStart_ID = False ' a new drawing
                 StandInDialogs.QueueSelection(Selection.Response.Ok, picked)
                 ' 输出所选曲线 for AutoCAD, 成组输出 for ZWCAD.
                 Dim shown = RunAnswering(Sub() CallPrivate(main, If(product = "AutoCAD", "AcadOutToolStripMenuItem_Click", "GroupCurveToAcadToolStripMenuItem_Click"), Nothing, EventArgs.Empty))
@@ -320,6 +321,61 @@ Public Class CamAndExportTests
             Assert.Equal("DRL10A118", Op("HW_ZK").GetParent(CAM.CAMSetup.View.MachineTool).Name)
             Assert.Equal(holes, Op("HW_GS").GeometryTags.OrderBy(Function(t) t).ToArray())
             Assert.Equal("TAP_M12X1.75", Op("HW_GS").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToolDialogFromTheMenuPutsTheEndMillInThePartWithItsDiameter()
+        Dim main As FormMain = StartOnNewPart("tool_dialog_test.prt")
+        Try
+            ' 加工›创建刀具 (in the CAM module): an end mill of diameter 8, named by the dialog.
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim named As String = Nothing
+            Dim shown = RunAnswering(Sub() CallPrivate(main, "CreateCutterToolStripMenuItem_Click", Nothing, EventArgs.Empty),
+                                     Function(f)
+                                         Dim dlg = TryCast(f, FormSelectDalbezoMillTool)
+                                         If dlg Is Nothing OrElse named IsNot Nothing Then Return False
+                                         dlg.TabControlToolCreate.SelectedIndex = 0
+                                         dlg.CheckBox_AutoToolName.Checked = True
+                                         dlg.TextBoxMill_ToolDia.Text = "8"
+                                         named = dlg.TextBoxToolName.Text
+                                         dlg.BtnCreateTool.PerformClick()
+                                         Return True
+                                     End Function)
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Assert.Equal("EM8", named)
+            Dim tool As CAM.NCGroup = gate.TheWorkPart.CAMSetup.CAMGroupCollection.FindObject("EM8")
+            Assert.Same(gate.TheWorkPart.CAMSetup.GetRoot(CAM.CAMSetup.View.MachineTool), tool.GetParent())
+            Assert.Equal(8.0, tool.ParamNumber("MillToolBuilder.TlDiameterBuilder.Value", 0))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProgramGroupIsCreatedInsideTheProgramSelectedInTheNavigator()
+        Dim main As FormMain = StartOnNewPart("program_group_test.prt")
+        Try
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim parent As CAM.NCGroup = setup.CAMGroupCollection.CreateProgram(setup.GetRoot(CAM.CAMSetup.View.ProgramOrder), "mill_planar", "PROGRAM", CAM.NCGroupCollection.UseDefaultName.False, "SIDE")
+            ' 创建程序组 from the engraving dialog, inside the program picked in the navigator.
+            Dim dlg As FormAddNXOper = ShowForm(New FormAddNXOper)
+            CallPrivate(dlg, "LabelCreateProg_Click", Nothing, EventArgs.Empty)
+            Dim create As FormCreateProgGroup = Application.OpenForms.OfType(Of FormCreateProgGroup)().Single()
+            create.TextBoxNewProgNcGroupName.Text = "SIDE_TEXT"
+            gate.ufSess.UiOnt.SelectedNodes = {parent.Tag}
+            Dim shown = RunAnswering(Sub() create.BtnCreateInside.PerformClick())
+            gate.ufSess.UiOnt.SelectedNodes = {}
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Dim made As CAM.NCGroup = setup.CAMGroupCollection.FindObject("SIDE_TEXT")
+            Assert.Same(parent, made.GetParent())
+            Assert.Contains(made, parent.GetMembers())
+            ' The same name again is refused with the program's message.
+            shown = RunAnswering(Sub() create.BtnCreateInside.PerformClick())
+            Assert.Equal({"同名程序组或程序已经存在！"}, shown)
         Finally
             CloseForms()
         End Try
