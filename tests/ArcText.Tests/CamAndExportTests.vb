@@ -21,9 +21,7 @@ Public Class CamAndExportTests
     End Function
 
     Private Shared Sub CloseForms()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            f.Dispose()
-        Next
+        CloseProgram()
     End Sub
 
     ' The entity lines of a stand-in drawing, keyed by kind.

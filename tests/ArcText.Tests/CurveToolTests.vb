@@ -17,10 +17,7 @@ Public Class CurveToolTests
         Try
             work(p)
         Finally
-            StandInDialogs.Clear()
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                f.Dispose()
-            Next
+            CloseProgram()
             For Each f As String In Directory.GetFiles(iniDir).Except(kept.Keys)
                 File.Delete(f)
             Next

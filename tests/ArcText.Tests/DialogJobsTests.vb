@@ -131,9 +131,7 @@ Public Class DialogJobsTests
             work(p)
         Finally
             If kept IsNot Nothing Then IO.File.WriteAllBytes(file, kept)
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                f.Dispose()
-            Next
+            CloseProgram()
         End Try
     End Sub
 

@@ -10,12 +10,15 @@ Public Module HostSession
     ' settings leave the checkout as it is.
     Private copied As Boolean
 
+    ''' <summary>The temp folder of this test run, one per process so that runs side by side keep apart.</summary>
+    Public ReadOnly TempFolder As String = Path.Combine(Path.GetTempPath(), "ArcTextTests-" & Process.GetCurrentProcess().Id)
+
     Public Function OpenPartAsTheHostDoes(ByVal name As String) As Part
         Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not File.Exists(Path.Combine(root.FullName, "ArcText.sln"))
             root = root.Parent
         End While
-        Dim temp As String = Path.Combine(Path.GetTempPath(), "ArcTextTests")
+        Dim temp As String = TempFolder
         Dim baseDir As String = Path.Combine(temp, "BaseDir")
         If Not copied Then
             If Directory.Exists(baseDir) Then Directory.Delete(baseDir, True)
@@ -27,6 +30,22 @@ Public Module HostSession
         SetDerivedPaths(baseDir)
         Return Session.GetSession().Parts.NewPart(Path.Combine(temp, name))
     End Function
+
+    ''' <summary>
+    ''' Ends the program as the user does: every open window is closed, so the forms' closing handlers reset what
+    ''' they hold for the next start; the message boxes closing asks are answered, and what stays open is disposed.
+    ''' </summary>
+    Public Sub CloseProgram()
+        StandInDialogs.Clear()
+        RunAnswering(Sub()
+                         For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Reverse().ToArray()
+                             If Not f.IsDisposed Then f.Close()
+                         Next
+                     End Sub)
+        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToArray()
+            f.Dispose()
+        Next
+    End Sub
 
     Private Sub CopyFolder(ByVal source As String, ByVal target As String)
         ' Under MONO_IOMAP a new file can land in the folder whose name differs only by case (iniFile, inifile).

@@ -111,9 +111,7 @@ Public Class LicenceStartTests
             Texts = RunAnswering(Sub() UG_Curve.ChangeSplineToPolynomialCubic())
             Assert.True(Texts.Any(Function(t) t.Contains("不能进行曲线合并")), String.Join(vbLf, Texts))
         Finally
-            For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToArray()
-                f.Dispose()
-            Next
+            CloseProgram()
         End Try
     End Sub
 End Class

@@ -20,10 +20,7 @@ Public Class MenuJobTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        StandInDialogs.Clear()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            f.Dispose()
-        Next
+        CloseProgram()
     End Sub
 
     Private Function Line(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As TaggedObject
@@ -194,7 +191,7 @@ Public Class MenuJobTests
 
     <Fact>
     Public Sub CompositeFileBringsTheWorkspaceBack()
-        Dim Target As String = Path.Combine(Path.GetTempPath(), "ArcTextTests", "menu_whole.gz")
+        Dim Target As String = Path.Combine(HostSession.TempFolder, "menu_whole.gz")
         If File.Exists(Target) Then File.Delete(Target)
         If Directory.Exists(Path.ChangeExtension(Target, Nothing)) Then Directory.Delete(Path.ChangeExtension(Target, Nothing), True)
         ' The file dialogs are answered with the composite file's path.

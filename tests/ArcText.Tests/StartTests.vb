@@ -21,9 +21,7 @@ Public Class StartTests
                 Assert.StartsWith(name & "=", value)
             Next
         Finally
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                f.Dispose()
-            Next
+            CloseProgram()
         End Try
     End Sub
 

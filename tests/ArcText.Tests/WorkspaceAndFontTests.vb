@@ -11,7 +11,7 @@ Public Class WorkspaceAndFontTests
 
     Private ReadOnly ThePart As Part
     Private ReadOnly Main As FormMain
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "ArcTextTests", "vfont_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Dir As String = Path.Combine(HostSession.TempFolder, "vfont_" & Guid.NewGuid().ToString("N"))
 
     Shared Sub New()
         ' As the host program: an exception in a window's message handling (Mono's rich text boxes throw while
@@ -27,9 +27,7 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            f.Dispose()
-        Next
+        CloseProgram()
     End Sub
 
     Private Shared Sub Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object())
