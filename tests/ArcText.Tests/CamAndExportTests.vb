@@ -93,6 +93,10 @@ Public Class CamAndExportTests
         CallPrivate(main, "LinkTextToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         main.TextBoxRadius.Text = "300"
         main.RtBox1.Text = "AB"
+        ' Only zone 1 holds text (a start may bring back the text of the last session).
+        For Each zone As RichTextBox In {main.RtBox2, main.RtBox3, main.RtBox4, main.RtBox5, main.RtBox6, main.RtBox7, main.RtBox8, main.RtBox9, main.RtBox10}
+            zone.Clear()
+        Next
         main.Chk_HZK.Checked = True
         ' 活字块设计 (FormHZK on the whole text): the block's name and its own width (not sized to the text), kept by OK.
         main.Label41_Click(Nothing, EventArgs.Empty)
@@ -102,8 +106,10 @@ Public Class CamAndExportTests
         design.TextBox_Width.Text = "20"
         design.BtnOk.PerformClick()
         Dim theMain As FormMain = main
-        RunAnswering(Sub() CallPrivate(theMain, "TakeOutOfBtnNX_Click"), Function(f) f.Modal AndAlso TypeOf f Is CheckFontLibForm AndAlso f.Visible.Equals(True) AndAlso CloseForm(f))
-        Return gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.HasUserAttribute("DranoTix_HzkName", NXObject.AttributeType.String, -1))
+        Dim shown = RunAnswering(Sub() CallPrivate(theMain, "TakeOutOfBtnNX_Click"), Function(f) f.Modal AndAlso TypeOf f Is CheckFontLibForm AndAlso f.Visible.Equals(True) AndAlso CloseForm(f))
+        Dim tops = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.HasUserAttribute("DranoTix_HzkName", NXObject.AttributeType.String, -1)).ToArray()
+        Assert.True(tops.Length = 1, String.Join(vbLf, shown) & " / " & String.Join(",", Comput.HZK_Data_All.ArcArrayNum, Comput.HZK_Data_All.VirtualHzk, Comput.HZK_Data_All.Type, Comput.DrawTextToArc, Comput.DrawTextToLine, UG_Curve.ugCurveNum, gate.TheWorkPart.ObjectsOf(Of Curve)().Count()))
+        Return tops(0)
     End Function
 
     Private Shared Function CloseForm(ByVal f As Form) As Boolean
