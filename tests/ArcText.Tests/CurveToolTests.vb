@@ -699,7 +699,7 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
-    <Fact>
+    <Fact(Skip:="the stand-in's StudioSplineBuilderEx builds only from constraint points: made to edit the picked spline (AutoSmoothSpline) it throws 样条的点不足")>
     Public Sub SmoothedSplineTakesThePlaceOfThePickedOne()
         WithProgramStarted(
             Sub(p)
@@ -711,6 +711,48 @@ Public Class CurveToolTests
                 Dim a(2), b(2), m(2) As Double
                 Comput.AskCurvePt(smooth.Tag, 0, a) : Comput.AskCurvePt(smooth.Tag, 1, b) : Comput.AskCurvePt(smooth.Tag, 0.5, m)
                 Assert.Equal({0.0, 0.0, 40.0, 0.0, 20.0, -1.0}, {a(0), a(1), b(0), b(1), m(0), m(1)}.Select(Function(v) Math.Round(v, 3)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub JoinedCurvesBecomeOneSplineFromEndToEnd()
+        WithProgramStarted(
+            Sub(p)
+                Dim a As Line = NewLine(0, 0, 10, 0), b As Arc = NewArc(10, 5, 5, -Math.PI / 2, 0)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, a, b)
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "JoinToolStripMenuItem_Click")))
+                Dim joined As Spline = p.ObjectsOf(Of Spline)().Single()
+                Dim s(2), e(2), m(2) As Double
+                Comput.AskCurvePt(joined.Tag, 0, s) : Comput.AskCurvePt(joined.Tag, 1, e)
+                Dim ends As Double() = {s(0), s(1), e(0), e(1)}.Select(Function(v) Math.Round(v, 6)).ToArray()
+                Assert.True(ends.SequenceEqual({0.0, 0.0, 15.0, 5.0}) Or ends.SequenceEqual({15.0, 5.0, 0.0, 0.0}), String.Join(",", ends))
+                Dim len As Double
+                gate.ufSess.Curve.AskArcLength(joined.Tag, 0, 1, ModlUnits.ModlUnitsPart, len)
+                Assert.Equal(10 + 2.5 * Math.PI, len, 2)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OffsetOutlineLiesTheOffsetAwayFromTheCurve()
+        WithProgramStarted(
+            Sub(p)
+                Dim s As Spline = NewSpline(0, 0, 10, 5, 20, 0)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, s)
+                ' The amount is asked for in an input box.
+                RunAnswering(Sub() Invoke(gate.TheMainForm, "OffsetCurveToolStripMenuItem_Click"),
+                             Function(box)
+                                 box.Controls.OfType(Of TextBox)().Single().Text = "2"
+                                 box.AcceptButton.PerformClick()
+                                 Return True
+                             End Function)
+                Dim offset As Spline = p.ObjectsOf(Of Spline)().Single(Function(x) x IsNot s)
+                For Each t As Double In {0.0, 0.3, 0.5, 0.8, 1.0}
+                    Dim q(2) As Double, onCurve(2) As Double, parm As Double
+                    Comput.AskCurvePt(offset.Tag, t, q)
+                    gate.ufSess.Modl.AskCurveParm(s.Tag, q, parm, onCurve)
+                    ' Within the distance tolerance of the part.
+                    Assert.InRange(Math.Sqrt((q(0) - onCurve(0)) ^ 2 + (q(1) - onCurve(1)) ^ 2), 2 - 0.0254, 2 + 0.0254)
+                Next
             End Sub)
     End Sub
 
