@@ -756,4 +756,28 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CurvesAreCopiedOntoTheFaceAtThePointGiven()
+        WithProgramStarted(
+            Sub(p)
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                Invoke(gate.TheMainForm, "LabelPickupTopFace_Click")
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                ' A square character at (0, 100) in the XY plane, placed by its centre.
+                Dim chars As Line() = ArcSquareCharacters(90)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars)
+                StandInDialogs.QueuePoint(0, 100, 0)
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "ReLocationCurveToolStripMenuItem_Click")))
+                Dim copies As Line() = p.ObjectsOf(Of Line)().Where(Function(l) Not chars.Contains(l)).ToArray()
+                Assert.Equal(4, copies.Length)
+                ' The copy stands on the cone under the point, in its tangent plane, its size kept; the original stays.
+                Dim c As Double() = CharacterCentres(copies)(0)
+                Assert.Equal({0.0, 100.0, -50.0}, c.Select(Function(v) Math.Round(v, 6)))
+                Assert.All(copies, Sub(l) Assert.Equal(3.0, Dist(l.StartPoint, l.EndPoint), 6))
+                Assert.All(copies, Sub(l) Assert.Equal(0.0, ((l.EndPoint.Y - l.StartPoint.Y) + (l.EndPoint.Z - l.StartPoint.Z)) / 3, 6))
+                Assert.Equal(0.0, chars(0).StartPoint.Z, 9)
+            End Sub)
+    End Sub
+
 End Class
