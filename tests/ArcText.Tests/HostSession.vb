@@ -10,12 +10,15 @@ Public Module HostSession
     ' settings leave the checkout as it is.
     Private copied As Boolean
 
+    ''' <summary>The temp folder of this test run, one per process so that runs side by side keep apart.</summary>
+    Public ReadOnly TempFolder As String = Path.Combine(Path.GetTempPath(), "ArcTextTests-" & Process.GetCurrentProcess().Id)
+
     Public Function OpenPartAsTheHostDoes(ByVal name As String) As Part
         Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not File.Exists(Path.Combine(root.FullName, "ArcText.sln"))
             root = root.Parent
         End While
-        Dim temp As String = Path.Combine(Path.GetTempPath(), "ArcTextTests")
+        Dim temp As String = TempFolder
         Dim baseDir As String = Path.Combine(temp, "BaseDir")
         If Not copied Then
             If Directory.Exists(baseDir) Then Directory.Delete(baseDir, True)
@@ -28,7 +31,29 @@ Public Module HostSession
         Return Session.GetSession().Parts.NewPart(Path.Combine(temp, name))
     End Function
 
+    ''' <summary>
+    ''' Ends the program as the user does: every open window is closed, so the forms' closing handlers reset what
+    ''' they hold for the next start; the message boxes closing asks are answered, and what stays open is disposed.
+    ''' </summary>
+    Public Sub CloseProgram()
+        StandInDialogs.Clear()
+        RunAnswering(Sub()
+                         For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Reverse().ToArray()
+                             If Not f.IsDisposed Then f.Close()
+                         Next
+                     End Sub)
+        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToArray()
+            f.Dispose()
+        Next
+    End Sub
+
     Private Sub CopyFolder(ByVal source As String, ByVal target As String)
+        ' Under MONO_IOMAP a new file can land in the folder whose name differs only by case (iniFile, inifile).
+        If Path.DirectorySeparatorChar = "/"c Then
+            Directory.CreateDirectory(target)
+            System.Diagnostics.Process.Start("cp", "-R """ & source & "/."" """ & target & """").WaitForExit()
+            Return
+        End If
         Directory.CreateDirectory(target)
         For Each f As String In Directory.GetFiles(source)
             File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
@@ -45,5 +70,15 @@ Public Module HostSession
         Module_NX_CAM.TheSystemTempPath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.IniFilePath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.ArcText_Temp_Dir = Module_NX_CAM.TheVBtoGripPathName
+        ' The other paths the modules build from UGII_BASE_DIR when first touched (the data files of the HZK,
+        ' Excel and CAM dialogs) are put under this base folder too.
+        gate.The_UGII_BASE_DIR_Path = baseDir
+        For Each m As Type In {GetType(Comput), GetType(DrawText), GetType(Module_NX_CAM)}
+            For Each f In m.GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public).Where(Function(x) x.FieldType Is GetType(String))
+                Dim v As String = CStr(f.GetValue(Nothing))
+                Dim at As Integer = If(v Is Nothing, -1, Math.Max(v.IndexOf("\GALROTEC_Soft"), v.IndexOf("\ValroNo")))
+                If at >= 0 Then f.SetValue(Nothing, baseDir & v.Substring(at))
+            Next
+        Next
     End Sub
 End Module
