@@ -55,6 +55,7 @@ Public Class CamAndExportTests
             Comput.BreakSplineForAcad = False
             For Each product As String In {"AutoCAD", "ZWCAD"}
                 Comput.ExportToZWCAD_AutoCAD = If(product = "AutoCAD", 1, 0)
+                Comput.AcadStart_ID = False : Comput.ZWCADStart_ID = False ' a new drawing
                 StandInDialogs.QueueSelection(Selection.Response.Ok, picked)
                 ' 输出所选曲线 for AutoCAD, 成组输出 for ZWCAD.
                 Dim shown = RunAnswering(Sub() CallPrivate(main, If(product = "AutoCAD", "AcadOutToolStripMenuItem_Click", "GroupCurveToAcadToolStripMenuItem_Click"), Nothing, EventArgs.Empty))
@@ -88,9 +89,18 @@ Public Class CamAndExportTests
         Dim face As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -5), New Geom.V3(0, 0, 1)), 1000)).GetFaces()(0)
         StandInDialogs.QueueSelection(Selection.Response.Ok, face)
         CallPrivate(main, "LabelPickupTopFace_Click", Nothing, EventArgs.Empty)
+        ' 关联文字: the drawn text and its block are kept in a group of their own.
+        CallPrivate(main, "LinkTextToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         main.TextBoxRadius.Text = "300"
         main.RtBox1.Text = "AB"
         main.Chk_HZK.Checked = True
+        ' 活字块设计 (FormHZK on the whole text): the block's name and its own width (not sized to the text), kept by OK.
+        main.Label41_Click(Nothing, EventArgs.Empty)
+        Dim design As FormHZK = Application.OpenForms.OfType(Of FormHZK)().Single()
+        design.TextBox_HzkName.Text = "HZK01"
+        design.CheckBox_AutoHZK.Checked = False
+        design.TextBox_Width.Text = "20"
+        design.BtnOk.PerformClick()
         Dim theMain As FormMain = main
         RunAnswering(Sub() CallPrivate(theMain, "TakeOutOfBtnNX_Click"), Function(f) f.Modal AndAlso TypeOf f Is CheckFontLibForm AndAlso f.Visible.Equals(True) AndAlso CloseForm(f))
         Return gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.HasUserAttribute("DranoTix_HzkName", NXObject.AttributeType.String, -1))
@@ -110,7 +120,7 @@ Public Class CamAndExportTests
             StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, top)
             Dim shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectTopArc_Click", Nothing, EventArgs.Empty))
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
-            Assert.Equal("活字块", dlg.DataGridView.Rows(0).Cells(0).Value)
+            Assert.Equal("HZK01", dlg.DataGridView.Rows(0).Cells(0).Value)
             Assert.Equal("300.00", dlg.DataGridView.Rows(0).Cells(1).Value)
 
             ' 输出活字块图纸 to AutoCAD: the sheet block, then a line of texts per block.
@@ -121,7 +131,7 @@ Public Class CamAndExportTests
             Dim drawing() As String = DrawingLines("AutoCAD")
             Dim sheet As Integer = File.ReadAllLines(Path.Combine(gate.The_UGII_BASE_DIR_Path, "GALROTEC_Soft", "ArcText", "HzkBlank.dwg")).Count(Function(l) l.Contains(" handle="))
             Assert.Equal(sheet, drawing.Count(Function(l) l.Contains(" handle=") AndAlso Not l.StartsWith("TEXT ")))
-            Assert.Contains(drawing, Function(l) l.StartsWith("TEXT ") AndAlso l.Contains("text=""活字块"""))
+            Assert.Contains(drawing, Function(l) l.StartsWith("TEXT ") AndAlso l.Contains("text=""HZK01"""))
 
             ' FormExcelOutSet (配置): the area column is switched off and kept as the HZK layout.
             Dim configured As Boolean = False
@@ -145,9 +155,11 @@ Public Class CamAndExportTests
             Dim header() As String = rows.Single(Function(r) r(0) = "活块名称")
             Assert.DoesNotContain("面积", header)
             Assert.Contains("中心半径", header)
-            Dim blocks = rows.Where(Function(r) r(0) = "活字块").ToArray()
+            Dim blocks = rows.Where(Function(r) r(0) = "HZK01").ToArray()
             Assert.Single(blocks)
             Assert.Equal("300.00", blocks(0)(Array.IndexOf(header, "中心半径")))
+            ' The width designed in FormHZK.
+            Assert.Equal("20.00", blocks(0)(Array.IndexOf(header, "活块宽度")))
         Finally
             CloseForms()
         End Try
@@ -213,6 +225,155 @@ Public Class CamAndExportTests
             Assert.Equal(0.3, op.ParamNumber("SurfaceContourBuilder.CutParameters.TextDepth.Value", 0), 6)
             Assert.Equal(300.0, op.ParamNumber("SurfaceContourBuilder.FeedsBuilder.FeedCutBuilder.Value", 0))
             Assert.Contains("name P001_1", PartText.ToText(gate.TheWorkPart))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CavityDialogMakesTheSectionThePlanarMillAndTheDrillOperationsWithItsTools()
+        Dim main As FormMain = Nothing
+        Dim top As Curve = DrawHzkBlock("cavity_test.prt", main)
+        Try
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim bottom As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -60), New Geom.V3(0, 0, -1)), 1000)).GetFaces()(0)
+            ' 创建活字槽铣操作: the side mould's bottom face, the block outline, its bottom hole, the default tools.
+            Dim dlg As FormHZK_PlanMill = ShowForm(New FormHZK_PlanMill)
+            StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, bottom)
+            CallPrivate(dlg, "BtnSelectBotFace_Click", Nothing, EventArgs.Empty)
+            Dim outline = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray()
+            StandInDialogs.QueueSelection(Selection.Response.Ok, outline)
+            CallPrivate(dlg, "BtnSelectCurveOutside_Click", Nothing, EventArgs.Empty)
+            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0"))
+            StandInDialogs.QueueSelection(Selection.Response.Ok, hole)
+            CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty)
+            dlg.CheckBox_Hole.Checked = True
+            dlg.CheckBoxPreDrill.Checked = True
+            dlg.TextBoxBaseToolDia.Text = "6"
+            CallPrivate(dlg, "BtnCreateToolByLib_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"EM6", "DRL6A118", "DRL10A118"}, {dlg.TextBoxTool_R.Text, dlg.TextBoxTool_PreDrill.Text, dlg.TextBoxTool_Hole.Text})
+
+            ' 创建操作, behind its licence check; the program's advice on tool sizes is answered by closing it.
+            dlg.TextBoxOperName.Text = "HW_HZK"
+            Dim shown = RunAnswering(Sub() CallPrivate(dlg, "CreateCavityOperations"))
+            Assert.DoesNotContain(shown, Function(m) m.Contains("直线长度为零") OrElse m.Contains("请重新指定"))
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim prog As CAM.NCGroup = setup.CAMGroupCollection.FindObject("HW_HZK")
+            Dim Op = Function(name As String) CType(setup.CAMOperationCollection.FindObject(name), CAM.Operation)
+            ' The pre-drill at the cavity, the planar mills of the cavity with the main cutter, the hole drilling.
+            Assert.Same(prog, Op("HW_HZK_Y").GetParent(CAM.CAMSetup.View.ProgramOrder))
+            Assert.Equal("DRL6A118", Op("HW_HZK_Y").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            For Each name As String In {"HW_HZK_K", "HW_HZK_Q", "HW_HZK_C", "HW_HZK_D"}
+                Assert.IsType(Of CAM.PlanarMilling)(Op(name))
+                Assert.Same(prog, Op(name).GetParent(CAM.CAMSetup.View.ProgramOrder))
+                Assert.Equal("EM6", Op(name).GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Next
+            Dim drill As CAM.Operation = Op("HW_HZK_DC_0")
+            Assert.Equal("DRL10A118", drill.GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Assert.Equal({hole.Tag}, drill.GeometryTags.ToArray())
+            ' The cavity's radial section is drawn beside it.
+            Assert.True(CInt(GetType(FormHZK_PlanMill).GetField("LocalSectionIndex", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)) >= 0)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BlockMillingDialogMakesTheBlockSolidAndItsMillingAndDrillingOperations()
+        Dim main As FormMain = Nothing
+        Dim top As Curve = DrawHzkBlock("block_mill_test.prt", main)
+        Try
+            Dim bottom As Face = Body.Sheet(gate.TheWorkPart, New Geom.PlaneSurf(Geom.Frame.FromZ(New Geom.V3(0, 0, -60), New Geom.V3(0, 0, -1)), 1000)).GetFaces()(0)
+            StandInDialogs.QueueSelection(Selection.Response.Ok, bottom)
+            CallPrivate(main, "LabelPickupBottomFace_Click", Nothing, EventArgs.Empty)
+            ' 进入加工模块, then 创建铣活字块操作: the block outline, its hole, the default cutters.
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim shown = RunAnswering(Sub() CallPrivate(main, "MillHzkToolStripMenuItem_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Dim dlg As FormCreateSolid_Hzk_And_Operation = Application.OpenForms.OfType(Of FormCreateSolid_Hzk_And_Operation)().Single()
+            StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray())
+            CallPrivate(dlg, "BtnSelectCurve_Click", Nothing, EventArgs.Empty)
+            StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0")))
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            dlg.TextBoxMainToolDia.Text = "6"
+            CallPrivate(dlg, "LabelDefaultCutter_Click", Nothing, EventArgs.Empty)
+            dlg.TextBoxHzkName.Text = "HW"
+
+            ' 创建操作: the block's solids first, then its program group of operations.
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnCreateOperation_Click", Nothing, EventArgs.Empty))
+            Assert.True(gate.TheWorkPart.ObjectsOf(Of Body)().Count(Function(b) Not b.IsSheetBody) > 0)
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim group As CAM.NCGroup = setup.CAMGroupCollection.FindObject("HW")
+            Dim Op = Function(name As String) CType(setup.CAMOperationCollection.FindObject(name), CAM.Operation)
+            ' The side roughing contour cuts the block's solid with the main cutter.
+            Assert.Same(group, Op("HW_K1").GetParent(CAM.CAMSetup.View.ProgramOrder))
+            Assert.Equal("EM6", Op("HW_K1").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Assert.NotEmpty(Op("HW_K1").GeometryTags)
+            ' Drilling, chamfering and tapping at the block's holes (one picked gives all of its block), the tap
+            ' sized from the hole.
+            Dim holes = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) AndAlso
+                                                                          c.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1).StringValue = "HZK_HOLE_0").Select(Function(c) c.Tag).OrderBy(Function(t) t).ToArray()
+            Assert.Equal(2, holes.Length)
+            Assert.Equal(holes, Op("HW_ZK").GeometryTags.OrderBy(Function(t) t).ToArray())
+            Assert.Equal("DRL10A118", Op("HW_ZK").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+            Assert.Equal(holes, Op("HW_GS").GeometryTags.OrderBy(Function(t) t).ToArray())
+            Assert.Equal("TAP_M12X1.75", Op("HW_GS").GetParent(CAM.CAMSetup.View.MachineTool).Name)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToolDialogFromTheMenuPutsTheEndMillInThePartWithItsDiameter()
+        Dim main As FormMain = StartOnNewPart("tool_dialog_test.prt")
+        Try
+            ' 加工›创建刀具 (in the CAM module): an end mill of diameter 8, named by the dialog.
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim named As String = Nothing
+            Dim shown = RunAnswering(Sub() CallPrivate(main, "CreateCutterToolStripMenuItem_Click", Nothing, EventArgs.Empty),
+                                     Function(f)
+                                         Dim dlg = TryCast(f, FormSelectDalbezoMillTool)
+                                         If dlg Is Nothing OrElse named IsNot Nothing Then Return False
+                                         dlg.TabControlToolCreate.SelectedIndex = 0
+                                         dlg.CheckBox_AutoToolName.Checked = True
+                                         dlg.TextBoxMill_ToolDia.Text = "8"
+                                         named = dlg.TextBoxToolName.Text
+                                         dlg.BtnCreateTool.PerformClick()
+                                         Return True
+                                     End Function)
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Assert.Equal("EM8", named)
+            Dim tool As CAM.NCGroup = gate.TheWorkPart.CAMSetup.CAMGroupCollection.FindObject("EM8")
+            Assert.Same(gate.TheWorkPart.CAMSetup.GetRoot(CAM.CAMSetup.View.MachineTool), tool.GetParent())
+            Assert.Equal(8.0, tool.ParamNumber("MillToolBuilder.TlDiameterBuilder.Value", 0))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProgramGroupIsCreatedInsideTheProgramSelectedInTheNavigator()
+        Dim main As FormMain = StartOnNewPart("program_group_test.prt")
+        Try
+            CallPrivate(main, "ToCAMToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
+            Dim parent As CAM.NCGroup = setup.CAMGroupCollection.CreateProgram(setup.GetRoot(CAM.CAMSetup.View.ProgramOrder), "mill_planar", "PROGRAM", CAM.NCGroupCollection.UseDefaultName.False, "SIDE")
+            ' 创建程序组 from the engraving dialog, inside the program picked in the navigator.
+            Dim dlg As FormAddNXOper = ShowForm(New FormAddNXOper)
+            CallPrivate(dlg, "LabelCreateProg_Click", Nothing, EventArgs.Empty)
+            Dim create As FormCreateProgGroup = Application.OpenForms.OfType(Of FormCreateProgGroup)().Single()
+            create.TextBoxNewProgNcGroupName.Text = "SIDE_TEXT"
+            gate.ufSess.UiOnt.SelectedNodes = {parent.Tag}
+            Dim shown = RunAnswering(Sub() create.BtnCreateInside.PerformClick())
+            gate.ufSess.UiOnt.SelectedNodes = {}
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Dim made As CAM.NCGroup = setup.CAMGroupCollection.FindObject("SIDE_TEXT")
+            Assert.Same(parent, made.GetParent())
+            Assert.Contains(made, parent.GetMembers())
+            ' The same name again is refused with the program's message.
+            shown = RunAnswering(Sub() create.BtnCreateInside.PerformClick())
+            Assert.Equal({"同名程序组或程序已经存在！"}, shown)
         Finally
             CloseForms()
         End Try
