@@ -27,6 +27,8 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Back to the plain arc-text mode the next start expects.
+        If Not Main.IsDisposed Then Main.ArcTextToolStripMenuItem.PerformClick()
         CloseProgram()
     End Sub
 
@@ -229,5 +231,290 @@ Public Class WorkspaceAndFontTests
         Finally
             Comput.AutoSaveSourceFile = False
         End Try
+    End Sub
+    ''' <summary>Opens a modal dialog of type T the way Open does and works in it while it is shown; it is closed after.</summary>
+    Private Shared Sub WithModal(Of T As Form)(ByVal Open As Action, ByVal Work As Action(Of T))
+        Dim Failure As Exception = Nothing
+        Dim Done As Boolean = False
+        RunAnswering(Open, Function(f)
+                               Dim Dialog As T = TryCast(f, T)
+                               If Dialog Is Nothing OrElse Not Dialog.Visible OrElse Done Then Return False
+                               Done = True
+                               Try
+                                   Work(Dialog)
+                               Catch ex As Exception
+                                   Failure = ex
+                               End Try
+                               If Not Dialog.IsDisposed Then Dialog.Close()
+                               Return True
+                           End Function)
+        Assert.True(Done, GetType(T).Name & " was not shown")
+        If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
+    End Sub
+
+    <Fact>
+    Public Sub WindowsFontConvertedToALibraryHoldsTheGlyphOutlines()
+        Dim Flb As String = Path.Combine(Dir, "converted.flb")
+        Main.MakeLibToolStripMenuItem.PerformClick()
+        Dim Maker As MakeFontForm = DrawText.TheMakeForm
+        Maker.RichTextBox1.Text = "AHo"
+        Dim Shown = RunAnswering(Sub() Maker.MenuItem6.PerformClick(), Answer(Maker.SaveFileDialog1, Flb))
+        Assert.Equal({"转换完毕！"}, Shown)
+
+        Dim Glyphs(65535) As Comput.UnitFontFormat
+        Dim Ready As Boolean
+        ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
+        Assert.True(Ready)
+        Assert.True(Glyphs(AscW(" "c)).BeInput)
+        ' "A" is all straight segments, "o" all curves; "H" is 10 high, from -5 to 5, as every glyph is scaled by it.
+        Assert.Equal(0, Glyphs(AscW("A"c)).NumSpline)
+        Assert.True(Glyphs(AscW("A"c)).NumLine >= 8)
+        Assert.Equal(0, Glyphs(AscW("o"c)).NumLine)
+        Assert.True(Glyphs(AscW("o"c)).NumSpline >= 4)
+        Dim H As Comput.UnitFontFormat = Glyphs(AscW("H"c))
+        Dim Ys = Enumerable.Range(1, H.NumLine).SelectMany(Function(i) {H.LineObj(i).sPt_y, H.LineObj(i).ePt_y}).ToArray()
+        Assert.Equal(5.0, Ys.Max(), 6)
+        Assert.Equal(-5.0, Ys.Min(), 6)
+        Maker.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LibraryViewerListsTheCharactersOfTheOpenedLibrary()
+        WithModal(Of CheckFontLibForm)(Sub() Main.ChkLibToolStripMenuItem.PerformClick(),
+            Sub(Viewer)
+                RunAnswering(Sub() Viewer.OpenToolStripMenuItem.PerformClick(), Answer(Viewer.OpenFileDialog1, MyFontFlb.Replace("\", "/")))
+                Assert.Equal("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz ", Viewer.TextBox1.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MergedLibrariesKeepBothSetsAndTheLaterCharacterWins()
+        Dim Base As String = Path.Combine(Dir, "base.flb"), Added As String = Path.Combine(Dir, "added.flb"), Merged As String = Path.Combine(Dir, "base_New.flb")
+        File.Copy(MyFontFlb.Replace("\", "/"), Base)
+        File.WriteAllLines(Added, {"\A", "5", "0,0,1,1", "$A", "\#", "6", "0,0,2,2", "$#"})
+        WithModal(Of FormJoinFontLib)(Sub() Main.CombFontFileToolStripMenuItem.PerformClick(),
+            Sub(Joiner)
+                RunAnswering(Sub() Invoke(Joiner, "LabelIniLibBroswer_Click", Nothing, EventArgs.Empty), Answer(Joiner.OpenFileDialog1, Base))
+                RunAnswering(Sub() Invoke(Joiner, "LabelNewLibBroswer_Click", Nothing, EventArgs.Empty), Answer(Joiner.OpenFileDialog1, Added))
+                RunAnswering(Sub() Joiner.BtnJoin.PerformClick(), Answer(Joiner.SaveFileDialog1, Merged))
+            End Sub)
+        Dim Lines() As String = File.ReadAllLines(Merged)
+        Dim Chars As String = String.Concat(Lines.Where(Function(l) l.StartsWith("\")).Select(Function(l) l.Substring(1)))
+        Assert.Equal("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz #", Chars)
+        Dim A As Integer = Array.IndexOf(Lines, "\A")
+        Assert.Equal({"\A", "5", "0,0,1,1", "$A"}, Lines.Skip(A).Take(4))
+        Assert.Equal(File.ReadAllLines(Base).SkipWhile(Function(l) l <> "\B").TakeWhile(Function(l) l <> "$B"), Lines.SkipWhile(Function(l) l <> "\B").TakeWhile(Function(l) l <> "$B"))
+    End Sub
+
+    <Fact>
+    Public Sub LibraryMovedToABackupFolderIsFoundThroughTheLibraryPathsAndCopiedBesideThePart()
+        Dim Backup As String = Path.Combine(Dir, "backup")
+        Directory.CreateDirectory(Backup)
+        File.Copy(MyFontFlb.Replace("\", "/"), Path.Combine(Backup, "moved.flb"))
+        Dim KeptPath As String = Comput.FontPathForSearch(0)
+        Try
+            WithModal(Of FormFontPath)(Sub() Main.FontPathStripMenuItem.PerformClick(),
+                Sub(Paths)
+                    Paths.TextBox1.Text = Backup
+                    Paths.CheckBox_CreateLocalFontLib.Checked = True
+                    Paths.BtnOK.PerformClick()
+                End Sub)
+            Main.RtBox1_GotFocus(Nothing, Nothing)
+            Main.RdbOutFont1.Checked = True
+            RunAnswering(Sub() Main.ReadFontLib1(Path.Combine(Dir, "gone", "moved.flb")))
+            Assert.Equal(Backup & "\moved.flb", Main.TextBoxLib1.Text)
+            Assert.True(Comput.MyCharPart1_1(AscW("Q"c)).BeInput)
+            Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(ThePart.FullPath), "ttsFont", "moved.flb")))
+        Finally
+            Comput.FontPathForSearch(0) = KeptPath
+            Comput.CopyFontLibToLocal = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ArcTextFlattenedIntoAStraightLineOfTheSameCurves()
+        Main.RtBox1.Text = "AB"
+        Main.RdbOutFont1.Checked = True
+        RunAnswering(Sub() Invoke(Main, "Label_FA_Click", Nothing, EventArgs.Empty), Answer(Main.OpenFileDialog1, MyFontFlb.Replace("\", "/")))
+        Draw()
+        Dim Glyph() As Curve = ThePart.ObjectsOf(Of Curve)().Where(Function(c) c.Name = "").ToArray()
+        Main.ArcToLineToolStripMenuItem.PerformClick()
+        Dim Flatten As FormArcToLine = Application.OpenForms.OfType(Of FormArcToLine)().Single()
+        ' The text was laid out on the circle of radius 235 about the origin, with its middle on the Y axis.
+        Flatten.RdbChange.Checked = True
+        Flatten.TextBoxCpt_X.Text = "0" : Flatten.TextBoxCpt_Y.Text = "0" : Flatten.TextBoxCpt_Z.Text = "0"
+        Flatten.TextBoxR.Text = "235"
+        Flatten.TextBox_FontX.Text = "0" : Flatten.TextBox_FontY.Text = "235" : Flatten.TextBox_FontZ.Text = "0"
+        StandInDialogs.Clear()
+        StandInDialogs.QueuePoint(-20, 300, 0)
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Glyph)
+        RunAnswering(Sub() Flatten.BtnSelectArcText.PerformClick())
+
+        Dim Made() As Curve = ThePart.ObjectsOf(Of Curve)().Except(Glyph).Where(Function(c) c.Name = "").ToArray()
+        Assert.Equal(Glyph.Length, Made.Length)
+        ' Straight: the 10 high letters stand between y 295 and 305 about the start point's height.
+        For Each c As Curve In Made
+            Dim Ys As IEnumerable(Of Double) = If(TypeOf c Is Line, {CType(c, Line).StartPoint.Y, CType(c, Line).EndPoint.Y}, CType(c, Spline).ThruPoints.Select(Function(q) q.point(1)))
+            Assert.All(Ys, Sub(y) Assert.InRange(y, 294.9, 305.1))
+        Next
+        Flatten.Close()
+    End Sub
+    Private Shared Function NewLine(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As NXObject
+        Dim Coords As New NXOpen.UF.UFCurve.Line With {.start_point = {x1, y1, 0}, .end_point = {x2, y2, 0}}
+        Dim T As Tag
+        gate.ufSess.Curve.CreateLine(Coords, T)
+        Return NXOpen.Utilities.NXObjectManager.Get(T)
+    End Function
+
+    ''' <summary>A "J" drawn at (100, 50): its stem, its hook (a spline) and its centre line, 6 long.</summary>
+    Private Shared Sub NewJ(ByRef Stem As NXObject, ByRef Hook As NXObject, ByRef Centre As NXObject)
+        Stem = NewLine(101, 55, 101, 47)
+        Dim Pts(2) As NXOpen.UF.UFCurve.PtSlopeCrvatr
+        Dim Xy As Double()() = {New Double() {101, 47, 0}, New Double() {100, 45, 0}, New Double() {98, 47, 0}}
+        For i As Integer = 0 To 2
+            Pts(i).point = Xy(i) : Pts(i).slope = {0, 0, 0} : Pts(i).slope_type = -1 : Pts(i).crvatr = {0, 0, 0} : Pts(i).crvatr_type = -1
+        Next
+        Dim HookTag As Tag
+        gate.ufSess.Curve.CreateSplineThruPts(2, 0, 3, Pts, Nothing, 1, HookTag)
+        Hook = NXOpen.Utilities.NXObjectManager.Get(HookTag)
+        Centre = NewLine(97, 50, 103, 50)
+    End Sub
+
+    <Fact>
+    Public Sub LibraryCreatedFromNXCurvesHoldsTheCharactersPickedAboutTheirCentreLines()
+        Dim Stem As NXObject = Nothing, Hook As NXObject = Nothing, Centre As NXObject = Nothing
+        NewJ(Stem, Hook, Centre)
+        Dim Flb As String = Path.Combine(Dir, "picked.flb")
+
+        Invoke(Main, "Label_New1_Click", Nothing, EventArgs.Empty)
+        Dim Creator As CreatUserFontForm = Application.OpenForms.OfType(Of CreatUserFontForm)().Single()
+        Creator.RtBox_Low.Text = "J"
+        StandInDialogs.Clear()
+        StandInDialogs.QueueSelection(Selection.Response.Ok, Stem, Hook, Centre)
+        StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Centre)
+        Dim Shown = RunAnswering(Sub() Creator.BtnStart.PerformClick(), Answer(Creator.SaveFileDialog1, Flb))
+        Assert.Equal({"创建完毕！"}, Shown)
+        Assert.Equal("", Creator.RtBox_Low.Text)
+
+        Dim Glyphs(65535) As Comput.UnitFontFormat
+        Dim Ready As Boolean
+        ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
+        Dim J As Comput.UnitFontFormat = Glyphs(AscW("J"c))
+        Assert.True(J.BeInput And Glyphs(32).BeInput)
+        Assert.Equal(6.0, J.UnitWith, 6)
+        Assert.Equal(1, J.NumLine)
+        Assert.Equal({1.0, 5.0, 1.0, -3.0}, {J.LineObj(1).sPt_x, J.LineObj(1).sPt_y, J.LineObj(1).ePt_x, J.LineObj(1).ePt_y}, New DoubleTolerance)
+        Assert.True(J.NumSpline >= 1)
+        Dim Last As Comput.SplineFormat = J.SplineObj(J.NumSpline)
+        Assert.Equal({1.0, -3.0}, {J.SplineObj(1).xPt(1), J.SplineObj(1).yPt(1)}, New DoubleTolerance)
+        Assert.Equal({-2.0, -3.0}, {Last.xPt(Last.NumPoint), Last.yPt(Last.NumPoint)}, New DoubleTolerance)
+        Creator.Close()
+    End Sub
+
+    Private Class DoubleTolerance
+        Implements IEqualityComparer(Of Double)
+        Public Overloads Function Equals(ByVal a As Double, ByVal b As Double) As Boolean Implements IEqualityComparer(Of Double).Equals
+            Return Math.Abs(a - b) < 0.000001
+        End Function
+        Public Overloads Function GetHashCode(ByVal a As Double) As Integer Implements IEqualityComparer(Of Double).GetHashCode
+            Return 0
+        End Function
+    End Class
+    Private Shared Sub SetText(ByVal Obj As NXObject, ByVal Title As String, ByVal Value As String)
+        Obj.SetUserAttribute(New NXObject.AttributeInformation With {.Title = Title, .Type = NXObject.AttributeType.String, .StringValue = Value}, Update.Option.Now)
+    End Sub
+
+    Private Shared Function HandleOf(ByVal Obj As NXObject) As String
+        Dim H As String = ""
+        gate.ufSess.Tag.AskHandleFromTag(Obj.Tag, H)
+        Return H
+    End Function
+
+    <Fact>
+    Public Sub DrawWithALibraryKeptInThePartDrawsItsCharacters()
+        ' The part holds library "PartLib" with one character, "J", in the attributes its reader looks for.
+        Dim Stem As NXObject = Nothing, Hook As NXObject = Nothing, Centre As NXObject = Nothing
+        NewJ(Stem, Hook, Centre)
+        SetText(ThePart, "InsideFontLibIndex", "0")
+        SetText(ThePart, "InsideFontLibName_0", "PartLib")
+        SetText(ThePart, "PartLib_CenLineIndex", "0")
+        SetText(ThePart, "PartLib_CenHndl_0", HandleOf(Centre))
+        SetText(Centre, "CharName", "J")
+        SetText(Centre, "FontLibName", "PartLib")
+        For Each Kind In {New With {.Name = "Line", .Curve = Stem}, New With {.Name = "Spline", .Curve = Hook}}
+            SetText(Centre, Kind.Name & "HandleIndex", "0")
+            SetText(Centre, Kind.Name & "CurveHandleIndex", "0")
+            SetText(Centre, Kind.Name & "CurveHandle_0", HandleOf(Kind.Curve))
+        Next
+        Dim Before() As Curve = ThePart.ObjectsOf(Of Curve)()
+
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "J"
+        Main.RdbInFont1.Checked = True
+        StandInDialogs.Clear()
+        StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Centre)
+        Invoke(Main, "LabelPickInsideLib1_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("PartLib", Main.ComboBox_Lib1.GetItemText(Main.ComboBox_Lib1.SelectedItem))
+        Draw()
+
+        Dim Glyph() As Curve = ThePart.ObjectsOf(Of Curve)().Except(Before).Where(Function(c) c.Name = "").ToArray()
+        Dim Lines As Integer, Splines As Integer
+        CountGlyph(ModuleCreateInsideLib.TheInsideTempFontLibFileName, "J"c, Lines, Splines)
+        Assert.Equal(1, Lines)
+        Assert.True(Splines >= 1)
+        Assert.Equal(Lines, Glyph.OfType(Of Line)().Count())
+        Assert.Equal(Splines, Glyph.OfType(Of Spline)().Count())
+        Dim Radius As Func(Of Point3d, Double) = Function(p) Math.Sqrt(p.X * p.X + p.Y * p.Y)
+        Assert.All(Glyph.OfType(Of Line)(), Sub(l) Assert.InRange(Radius(l.StartPoint), 225.0, 245.0))
+    End Sub
+    ''' <summary>Saves the workspace, its zone 1 holding Text, as FileName through 文件›保存工作空间.</summary>
+    Private Sub SaveWorkspace(ByVal Text As String, ByVal FileName As String)
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = Text
+        RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), Answer(Main.SaveFileDialog1, FileName))
+    End Sub
+
+    <Fact>
+    Public Sub BatchImportOpensTheChosenSourceAndItsDrawIsRefusedOnThisCopy()
+        Dim One As String = Path.Combine(Dir, "one.rtf"), Two As String = Path.Combine(Dir, "two.rtf")
+        SaveWorkspace("AB", One)
+        SaveWorkspace("CD", Two)
+        RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
+        Dim Shown = RunAnswering(Sub() Main.DrawSourceFileToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, """one.rtf"" ""two.rtf"""))
+        Assert.Equal("AB", Main.RtBox1.Text.TrimEnd())
+        Assert.Equal(One, gate.TheMainSourcePath)
+        Assert.Single(Shown.Where(Function(m) m.Contains("软件还没有注册")))
+        Assert.Empty(ThePart.ObjectsOf(Of Curve)())
+    End Sub
+
+    <Fact>
+    Public Sub RtfFileImportedBecomesTheTextOfTheCurrentZone()
+        Dim Rtf As String = Path.Combine(Dir, "outside.rtf")
+        Using Box As New RichTextBox With {.Text = "RTF3"}
+            Box.SaveFile(Rtf, RichTextBoxStreamType.RichText)
+        End Using
+        Main.RtBox3_GotFocus(Nothing, Nothing)
+        RunAnswering(Sub() Main.ImportsRtfToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Rtf))
+        Assert.Equal("RTF3", Main.RtBox3.Text.TrimEnd())
+        Assert.Equal("", Main.RtBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CleaningRemovesOnlyTheSourcesOfTextBlocksNoLongerInThePart()
+        Comput.AutoSaveSourceFile = True
+        Try
+            Main.LinkTextToolStripMenuItem.PerformClick()
+            TypeClass1("XY")
+            Draw()
+        Finally
+            Comput.AutoSaveSourceFile = False
+        End Try
+        Dim Sources As String = Path.Combine(Path.GetDirectoryName(ThePart.FullPath), "源文件")
+        Dim Kept As String = Path.Combine(Sources, ThePart.ObjectsOf(Of Group)().Single().Name.Substring(0, 14) & ".rtf")
+        Dim Orphan As String = Path.Combine(Sources, "19990101000000.rtf")
+        File.WriteAllText(Orphan, "")
+        RunChoosing(Sub() Main.CleanSourcefileToolStripMenuItem.PerformClick(), "Yes")
+        Assert.False(File.Exists(Orphan))
+        Assert.True(File.Exists(Kept))
     End Sub
 End Class
