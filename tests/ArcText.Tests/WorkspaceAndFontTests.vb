@@ -23,6 +23,8 @@ Public Class WorkspaceAndFontTests
         ThePart = OpenPartAsTheHostDoes("vfont_" & Guid.NewGuid().ToString("N") & ".prt")
         RunAnswering(Sub() gate.Main())
         Main = Application.OpenForms.OfType(Of FormMain)().Single()
+        ' The start reopens the source file of the last session; each test begins on a new workspace.
+        RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
         Directory.CreateDirectory(Dir)
     End Sub
 
