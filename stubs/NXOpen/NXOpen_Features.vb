@@ -1187,7 +1187,8 @@ Namespace Global.NXOpen.Features
             [EditPoles] = 0
         End Enum
         Public Enum [Types]
-            [None] = 0
+            [ThroughPoints] = 0
+            [ByPoles] = 1
         End Enum
         Public Enum [WCSOptionType]
             [Z] = 0

@@ -353,6 +353,19 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AutoTrimClosesTheCornersOfAChain()
+        WithProgramStarted(
+            Sub(p)
+                ' The trim behind the licence check of FormCheckCurveLoop, on a 10 × 10 square: at (0, 0) one side
+                ' stops 0.5 short, at (10, 0) one runs 0.3 past, at (10, 10) both stop short.
+                Dim sides As Line() = {NewLine(0, 0, 10, 0), NewLine(10, -0.3, 10, 9.7), NewLine(9.6, 10, 0, 10), NewLine(0, 10, 0, 0.5)}
+                UG_Curve.AutoTrimConnectCurve(sides.Select(Function(l) l.Tag).ToArray(), 3, 0.009, 0.5, 1.0, False)
+                Dim ends As String() = sides.Select(Function(l) String.Join(",", {l.StartPoint.X, l.StartPoint.Y, l.EndPoint.X, l.EndPoint.Y}.Select(Function(v) Math.Round(v, 6)))).ToArray()
+                Assert.Equal({"0,0,10,0", "10,0,10,10", "10,10,0,10", "0,10,0,0"}, ends)
+            End Sub)
+    End Sub
+
     ''' <summary>Square characters 3 wide at radius 100, at the angles given (degrees).</summary>
     Private Shared Function ArcSquareCharacters(ByVal ParamArray degrees As Double()) As Line()
         Dim chars As New List(Of Line)
@@ -696,7 +709,7 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
-    <Fact(Skip:="the stand-in's StudioSplineBuilderEx builds only from constraint points: made to edit the picked spline (AutoSmoothSpline) it throws 样条的点不足")>
+    <Fact>
     Public Sub SmoothedSplineTakesThePlaceOfThePickedOne()
         WithProgramStarted(
             Sub(p)

@@ -1,6 +1,6 @@
 ' Stand-in for Siemens NX (NXOpen.Features): the curve builders. Commit computes the curves with the geometry
 ' classes (projected onto faces or a plane, joined into splines, offset in their plane, moved or copied by a
-' motion, trimmed at a bounding curve) and records the feature; GetCommittedObjects answers the new curves (or
+' motion, trimmed or extended to a bounding curve) and records the feature; GetCommittedObjects answers the new curves (or
 ' points), as NX does for non-associative output. Not the real product.
 
 Option Strict Off
@@ -41,8 +41,11 @@ Namespace Global.NXOpen.Features
     Partial Public Class [CurveList]
         Inherits Global.NXOpen.TaggedObject
         Friend ReadOnly Items As New List(Of Object)
+        ''' <summary>The help point given with each curve (where it was picked).</summary>
+        Friend ReadOnly HelpPoints As New List(Of V3)
         Public Sub [Add](ByVal curve As Global.NXOpen.Curve, Optional ByVal view As Global.NXOpen.View = Nothing, Optional ByVal helpPoint As Global.NXOpen.Point3d = Nothing)
             Items.Add(curve)
+            HelpPoints.Add(ToV3(helpPoint))
         End Sub
     End Class
     Partial Public Class [FirstBoundingObject]
@@ -260,30 +263,96 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [TrimCurveBuilder]
-        ''' <summary>Cuts the curves to trim where they meet the first bounding objects' curves, keeping the piece at the curve's help point side (the longer piece).</summary>
+        ''' <summary>
+        ''' Each curve to trim runs to the point where it meets the first bounding curves (on them or, with linear
+        ''' extension, on their straight continuations past their ends) nearest its help point: the piece on the
+        ''' help point's side goes, or the end runs on straight to that point. With TrimBoundingObjects the
+        ''' bounding curve is trimmed to the same point, at the end its pick point names.
+        ''' </summary>
         Protected Overrides Sub Build()
             Dim p = BuilderPart()
-            Dim bounds As New List(Of CurveGeom)
+            Dim tol = Math.Max(p.DistanceTolerance, 0.000001)
+            Dim bounds As New List(Of NXObject)
             For Each b In FirstBoundingObject.Items
-                If TypeOf b Is Section Then bounds.AddRange(DirectCast(b, Section).CurveGeoms())
-                If TypeOf b Is Curve Then bounds.Add(DirectCast(b, Curve).Geom)
+                If TypeOf b Is Section Then bounds.AddRange(DirectCast(b, Section).GetObjects().Where(Function(o) TypeOf o Is Curve OrElse TypeOf o Is Edge))
+                If TypeOf b Is Curve OrElse TypeOf b Is Edge Then bounds.Add(DirectCast(b, NXObject))
             Next
+            Dim extend = CurveExtensionType = CurveExtensionTypes.Linear
             Dim made As New List(Of NXObject)
-            For Each o In CurvesToTrim.GetObjects().OfType(Of Curve)()
+            For Each o In CurvesToTrim.GetObjects().OfType(Of Curve)().ToList()
                 Dim g = o.Geom
-                Dim ts As New List(Of Double)
-                For Each bg In bounds
-                    ts.AddRange(Ops.Intersect(g, bg, p.DistanceTolerance).Select(Function(h) h.T1))
+                Dim k = CurveList.Items.IndexOf(o)
+                Dim hp = If(k >= 0, CurveList.HelpPoints(k), g.Point(0.5 * (g.T0 + g.T1)))
+                Dim best As V3? = Nothing, bestBound As NXObject = Nothing
+                For Each b In bounds.Where(Function(x) x IsNot o AndAlso Not x.IsDeleted)
+                    For Each q In Meets(g, GeomOf(b), extend, tol)
+                        If Not best.HasValue OrElse q.Dist(hp) < best.Value.Dist(hp) Then best = q : bestBound = b
+                    Next
                 Next
-                If ts.Count = 0 Then Continue For
-                Dim t = ts.OrderBy(Function(x) Math.Abs(x - 0.5 * (g.T0 + g.T1))).First()
-                Dim a = g.Piece(g.T0, t), b = g.Piece(t, g.T1)
-                o.Geom = If(a.TotalLength() >= b.TotalLength(), a, b)
+                If Not best.HasValue Then Continue For
+                SetGeom(o, EndTo(g, hp, best.Value, tol))
                 made.Add(o)
+                If TrimBoundingObjects AndAlso TypeOf bestBound Is Curve Then
+                    Dim bc = DirectCast(bestBound, Curve)
+                    SetGeom(bc, EndTo(bc.Geom, ToV3(FirstBoundingObjectPickPoint), best.Value, tol))
+                    If Not made.Contains(bc) Then made.Add(bc)
+                End If
             Next
             CommitResult = NewFeature(Of TrimCurve)("TRIM_CURVE", Nothing, Nothing)
             CommittedList.AddRange(made)
         End Sub
+
+        Private Shared Function GeomOf(ByVal o As NXObject) As CurveGeom
+            Return If(TypeOf o Is Curve, DirectCast(o, Curve).Geom, DirectCast(o, Edge).Geom)
+        End Function
+
+        ''' <summary>A curve's new geometry; a spline so changed is no longer defined through its points.</summary>
+        Private Shared Sub SetGeom(ByVal c As Curve, ByVal g As CurveGeom)
+            c.Geom = g
+            If TypeOf c Is Spline Then DirectCast(c, Spline).ThruPoints = Nothing
+        End Sub
+
+        ''' <summary>The points where two curves meet, with their straight continuations past both ends when extend.</summary>
+        Private Shared Function Meets(ByVal a As CurveGeom, ByVal b As CurveGeom, ByVal extend As Boolean, ByVal tol As Double) As List(Of V3)
+            Dim reach = a.TotalLength() + b.TotalLength() + a.StartPoint.Dist(b.StartPoint)
+            Dim res As New List(Of V3)
+            For Each x In Pieces(a, extend, reach)
+                For Each y In Pieces(b, extend, reach)
+                    For Each h In Ops.Intersect(x, y, tol)
+                        If Not res.Any(Function(q) q.Dist(h.P) <= 10 * tol) Then res.Add(h.P)
+                    Next
+                Next
+            Next
+            Return res
+        End Function
+        Private Shared Function Pieces(ByVal g As CurveGeom, ByVal extend As Boolean, ByVal reach As Double) As List(Of CurveGeom)
+            Dim res As New List(Of CurveGeom) From {g}
+            If extend Then
+                res.Add(New LineGeom(g.EndPoint, g.EndPoint + reach * g.Tangent(g.T1).Unit()))
+                res.Add(New LineGeom(g.StartPoint, g.StartPoint - reach * g.Tangent(g.T0).Unit()))
+            End If
+            Return res
+        End Function
+
+        ''' <summary>
+        ''' The curve cut at q, the piece on the help point's side left out; or, q lying beyond an end, that end
+        ''' run on straight to q.
+        ''' </summary>
+        Private Shared Function EndTo(ByVal g As CurveGeom, ByVal hp As V3, ByVal q As V3, ByVal tol As Double) As CurveGeom
+            Dim tq As Double
+            If g.Closest(q, tq).Dist(q) <= 10 * tol Then
+                Dim th As Double
+                g.Closest(hp, th)
+                Dim keep = If(th > tq, g.Piece(g.T0, tq), g.Piece(tq, g.T1))
+                Return If(keep.TotalLength() > tol, keep, g)
+            End If
+            If q.Dist(g.EndPoint) <= q.Dist(g.StartPoint) Then
+                If TypeOf g Is LineGeom Then Return New LineGeom(g.StartPoint, q)
+                Return Fit.JoinChain({g, New LineGeom(g.EndPoint, q)}, tol)
+            End If
+            If TypeOf g Is LineGeom Then Return New LineGeom(q, g.EndPoint)
+            Return Fit.JoinChain({New LineGeom(q, g.StartPoint), g}, tol)
+        End Function
     End Class
 
     Partial Public Class [RemoveParametersBuilder]

@@ -48,7 +48,9 @@ Namespace Global.NXOpen.Features
             Return Made(Of RemoveParametersBuilder)()
         End Function
         Public Function [CreateStudioSplineBuilderEx](ByVal spline As Object) As StudioSplineBuilderEx
-            Return Made(Of StudioSplineBuilderEx)()
+            Dim b = Made(Of StudioSplineBuilderEx)()
+            If TypeOf spline Is Spline Then b.Load(DirectCast(spline, Spline))
+            Return b
         End Function
         Public Function [CreateSweepAlongGuideBuilder](ByVal feature As SweepAlongGuide) As SweepAlongGuideBuilder
             Return Made(Of SweepAlongGuideBuilder)()
