@@ -679,6 +679,57 @@ Public Class CurveToolTests
     End Sub
 
     <Fact>
+    Public Sub SurfaceTextIsUnwrappedFlatKeepingItsLengths()
+        WithProgramStarted(
+            Sub(p)
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                Invoke(gate.TheMainForm, "LabelPickupTopFace_Click")
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                ' A character on the cone between radius 95 and 105 and between 88° and 92°: two circles and two lines
+                ' down the cone.
+                Dim chars As New List(Of Curve)
+                For Each r As Double In {95.0, 105.0}
+                    Dim t As Tag
+                    gate.ufSess.Curve.CreateArc(New UFCurve.Arc With {.arc_center = {0, 0, 50 - r}, .radius = r, .start_angle = 88 * Math.PI / 180, .end_angle = 92 * Math.PI / 180, .matrix_tag = Tag.Null}, t)
+                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
+                Next
+                For Each deg As Double In {88.0, 92.0}
+                    Dim c As Double = Math.Cos(deg * Math.PI / 180), s As Double = Math.Sin(deg * Math.PI / 180), t As Tag
+                    gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {95 * c, 95 * s, -45}, .end_point = {105 * c, 105 * s, -55}}, t)
+                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
+                Next
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
+                ' The plane is asked for first.
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "UnWrapCurveToolStripMenuItem_Click"),
+                                          Function(box)
+                                              box.Controls.Find("TextBox_ZC", True).Single().Text = "-60"
+                                              box.Controls.Find("BtnOk", True).Cast(Of Button)().Single().PerformClick()
+                                              Return True
+                                          End Function))
+                Dim flat As Curve() = p.ObjectsOf(Of Curve)().Where(Function(c) Not chars.Contains(c)).ToArray()
+                Assert.Equal(4, flat.Length)
+                Dim lengths = flat.Select(Function(c)
+                                              Dim len As Double
+                                              gate.ufSess.Curve.AskArcLength(c.Tag, 0, 1, ModlUnits.ModlUnitsPart, len)
+                                              Return Math.Round(len, 3)
+                                          End Function).OrderBy(Function(l) l)
+                Assert.Equal({Math.Round(95 * Math.PI / 45, 3), Math.Round(105 * Math.PI / 45, 3), Math.Round(10 * Math.Sqrt(2), 3), Math.Round(10 * Math.Sqrt(2), 3)}, lengths)
+                ' Flat on the plane, the circles' middles either side of the character's centre (0, 100).
+                Dim mids As New List(Of Double())
+                For Each c As Curve In flat
+                    For Each u As Double In {0.0, 0.5, 1.0}
+                        Dim q(2) As Double
+                        Comput.AskCurvePt(c.Tag, u, q)
+                        Assert.Equal(-60.0, q(2), 6)
+                        If u = 0.5 AndAlso TypeOf c IsNot Line Then mids.Add(q)
+                    Next
+                Next
+                Assert.Equal({0.0, 100.0}, {(mids(0)(0) + mids(1)(0)) / 2, (mids(0)(1) + mids(1)(1)) / 2}.Select(Function(v) Math.Round(v, 6)))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SolidTextStandsOnTheFaceAlongItsNormal()
         WithProgramStarted(
             Sub(p)

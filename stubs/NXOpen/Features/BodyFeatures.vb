@@ -1,5 +1,5 @@
 ' Stand-in for Siemens NX (NXOpen.Features): the face and body builders: offset faces, thicken a sheet, trim a
-' body by faces, datum planes, unwrap curves; sweeps, swept, N-sided surfaces, drafts and booleans are recorded
+' body by faces, datum planes, unwrap curves from a cone onto its tangent plane; sweeps, swept, N-sided surfaces, drafts and booleans are recorded
 ' as features of the bodies they name (the stand-in does not reshape those bodies). Not the real product.
 
 Option Strict Off
@@ -186,19 +186,87 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [WrapBuilder]
-        ''' <summary>Unwrap: the curves on the faces laid onto the plane along its normal (the stand-in keeps their length only where the face is flat).</summary>
+        ''' <summary>
+        ''' Unwrap: on a cone or cylinder (a face of revolution with a straight profile) the curves, carried onto it
+        ''' along its normal, are laid onto the plane that touches it keeping their lengths: the face develops about
+        ''' the line where the plane touches it and is cut opposite that line. On other faces they are carried onto
+        ''' the plane along its normal.
+        ''' </summary>
         Protected Overrides Sub Build()
             Dim p = BuilderPart()
-            Dim surf As SurfaceGeom = Nothing
-            If Plane IsNot Nothing Then surf = Plane.Surface()
+            Dim surf As PlaneSurf = Nothing
+            If Plane.Value IsNot Nothing Then
+                surf = Plane.Value.Surface()
+            ElseIf ToV3(Plane.Normal).Length() > 0 Then
+                surf = Plane.Surface()
+            End If
             If surf Is Nothing Then Throw New NXException("没有展开平面")
+            Dim tol = If(DistanceTolerance > 0, DistanceTolerance, p.DistanceTolerance)
+            Dim cone = Faces.Faces().Select(Function(f) TryCast(f.Surf, RevolvedSurf)).FirstOrDefault(Function(s) s IsNot Nothing AndAlso TypeOf s.Profile Is LineGeom)
+            Dim dev = If(cone Is Nothing, Nothing, Developed(cone, surf))
             Dim made As New List(Of NXObject)
             For Each g In Curves.CurveGeoms()
-                made.AddRange(AddCurves(p, Ops.ProjectCurve(g, {surf}, Nothing, DistanceTolerance)))
+                If cone Is Nothing Then
+                    made.AddRange(AddCurves(p, Ops.ProjectCurve(g, {surf}, Nothing, tol)))
+                    Continue For
+                End If
+                Dim pts As New List(Of V3)
+                For Each t In g.SampleParams(0.1 * tol, 0.05, 0, 8)
+                    Dim q = dev(g.Point(t))
+                    If pts.Count = 0 OrElse pts(pts.Count - 1).Dist(q) > 0.01 * tol Then pts.Add(q)
+                Next
+                If pts.Count < 2 Then Continue For
+                Dim ln As New LineGeom(pts(0), pts(pts.Count - 1))
+                Dim tt As Double
+                Dim straight = pts.All(Function(q) ln.Closest(q, tt).Dist(q) <= 0.01 * tol)
+                made.AddRange(AddCurves(p, {If(straight, CType(ln, CurveGeom), Fit.Interpolate(pts, Nothing, 3))}))
             Next
             CommitResult = NewFeature(Of WrapUnwrap)("UNWRAP", Nothing, made)
             CommittedList.AddRange(made)
         End Sub
+
+        ''' <summary>
+        ''' Where a point, carried onto the cone (or cylinder) along its normal, lands when the cone is rolled out
+        ''' onto the plane that touches it: its distance from the apex stays, its angle about the axis from the
+        ''' touching line (within half a turn) shrinks by the sine of the cone's half angle.
+        ''' </summary>
+        Private Shared Function Developed(ByVal s As RevolvedSurf, ByVal pl As PlaneSurf) As Func(Of V3, V3)
+            Dim f = s.F
+            ' (radius, height, angle) about the axis.
+            Dim polar As Func(Of V3, V3) = Function(q)
+                                               Dim l = f.ToLocal(q)
+                                               Return New V3(Math.Sqrt(l.X * l.X + l.Y * l.Y), l.Z, Math.Atan2(l.Y, l.X))
+                                           End Function
+            Dim ln = DirectCast(s.Profile, LineGeom)
+            Dim a = polar(ln.P0), b = polar(ln.P1)
+            Dim len = Math.Sqrt((b.X - a.X) ^ 2 + (b.Y - a.Y) ^ 2)
+            If len = 0 Then Throw New NXException("展开面的母线长度为零")
+            ' The profile's unit direction in (radius, height): its radius part is the sine of the half angle.
+            Dim er = (b.X - a.X) / len, ez = (b.Y - a.Y) / len
+            Dim u0 = polar(pl.F.Origin).Z
+            Dim radial = Math.Cos(u0) * f.X + Math.Sin(u0) * f.Y
+            Dim tang = f.Z.Cross(radial)
+            Dim e = er * radial + ez * f.Z
+            Dim onLine As Func(Of Double, V3) = Function(sl) f.Origin + (a.X + sl * er) * radial + (a.Y + sl * ez) * f.Z
+            Dim n = pl.F.Z
+            Return Function(q)
+                       Dim h = polar(q)
+                       ' The foot on the cone: the distance along the profile from its start.
+                       Dim sl = (h.X - a.X) * er + (h.Y - a.Y) * ez
+                       Dim du = h.Z - u0
+                       While du > Math.PI : du -= 2 * Math.PI : End While
+                       While du <= -Math.PI : du += 2 * Math.PI : End While
+                       Dim r As V3
+                       If Math.Abs(er) < 0.000000000001 Then
+                           r = onLine(sl) + ((a.X + sl * er) * du) * tang
+                       Else
+                           Dim apex = -a.X / er
+                           Dim phi = du * er
+                           r = onLine(apex) + (sl - apex) * (Math.Cos(phi) * e + Math.Sin(phi) * tang)
+                       End If
+                       Return r - (r - pl.F.Origin).Dot(n) * n
+                   End Function
+        End Function
     End Class
 
     ''' <summary>The builders whose results the stand-in records without reshaping the bodies.</summary>
