@@ -754,7 +754,17 @@ Public Class CurveToolTests
                     Dim cx As Double = lines.Average(Function(l) l.P0.X), cy As Double = lines.Average(Function(l) l.P0.Y)
                     Dim r As Double = Ring(cx, cy)
                     Dim n As New NXOpen.Geom.V3(cx / r / Math.Sqrt(2), cy / r / Math.Sqrt(2), 1 / Math.Sqrt(2))
-                    Assert.Equal(4, lines.Count(Function(l) Math.Abs((l.P1 - l.P0).Unit().Dot(n)) > 0.999))
+                    Dim sides = lines.Where(Function(l) Math.Abs((l.P1 - l.P0).Unit().Dot(n)) > 0.999).ToArray()
+                    Assert.Equal(4, sides.Length)
+                    ' Trimmed and offset as the dialog asks: from 0.2 behind the face to the text height before it,
+                    ' along the face's own normal.
+                    Dim face As NXOpen.Geom.SurfaceGeom = cone.GetFaces()(0).Surf
+                    Dim height = Function(q As NXOpen.Geom.V3)
+                                     Dim u, v As Double
+                                     Dim c As NXOpen.Geom.V3 = face.Closest(q, u, v)
+                                     Return Math.Round((q - c).Dot(face.Normal(u, v)), 6)
+                                 End Function
+                    Assert.All(sides, Sub(l) Assert.Equal({-0.2, 1.0}, {height(l.P0), height(l.P1)}.OrderBy(Function(v) v)))
                 Next
                 f.Close()
             End Sub)

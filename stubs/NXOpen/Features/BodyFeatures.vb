@@ -1,6 +1,7 @@
-' Stand-in for Siemens NX (NXOpen.Features): the face and body builders: offset faces, thicken a sheet, trim a
-' body by faces, datum planes, unwrap curves from a cone onto its tangent plane; sweeps, swept, N-sided surfaces, drafts and booleans are recorded
-' as features of the bodies they name (the stand-in does not reshape those bodies). Not the real product.
+' Stand-in for Siemens NX (NXOpen.Features): the face and body builders: offset faces (offset surfaces, an extruded
+' body's sides and edges following its moved caps), thicken a sheet, trim a body by faces, datum planes, unwrap
+' curves from a cone onto its tangent plane; sweeps, drafts and booleans are recorded as features of the bodies
+' they name (the stand-in does not reshape those bodies). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -28,26 +29,219 @@ Namespace Global.NXOpen.Features
     End Class
 
     Friend Module FaceMoves
-        ''' <summary>The face's surface moved by d along its normal at the middle of its uv box (exact for planes).</summary>
+        ''' <summary>
+        ''' The face's surface moved by d along its normal at each point: a plane moves, a surface of revolution or
+        ''' an extrusion gets its profile offset in its own plane (a line moves, an arc changes radius, other curves
+        ''' are fitted through offset points); its parameters, box and loops stay.
+        ''' </summary>
         Public Function OffsetSurf(ByVal s As SurfaceGeom, ByVal d As Double) As SurfaceGeom
-            Dim n = s.Normal(0.5 * (s.UMin + s.UMax), 0.5 * (s.VMin + s.VMax))
-            Return s.Transformed(Xf.Translation(d * n))
+            If TypeOf s Is RevolvedSurf Then
+                Dim r = DirectCast(s, RevolvedSurf)
+                Return Keep(s, New RevolvedSurf(r.F.Clone(), OffsetCurve(r.Profile, Function(v) r.Normal(0, v), d), r.UMin, r.UMax))
+            ElseIf TypeOf s Is ExtrudedSurf Then
+                Dim e = DirectCast(s, ExtrudedSurf)
+                Return Keep(s, New ExtrudedSurf(OffsetCurve(e.Base, Function(u) e.Normal(u, e.VMin), d), e.D, e.VMin, e.VMax))
+            End If
+            Return s.Transformed(Xf.Translation(d * s.Normal(0.5 * (s.UMin + s.UMax), 0.5 * (s.VMin + s.VMax))))
+        End Function
+
+        Private Function Keep(ByVal from As SurfaceGeom, ByVal s As SurfaceGeom) As SurfaceGeom
+            s.UMin = from.UMin : s.UMax = from.UMax : s.VMin = from.VMin : s.VMax = from.VMax : s.Reversed = from.Reversed
+            s.Loops = from.Loops.Select(Function(l) l.ToList()).ToList()
+            Return s
+        End Function
+
+        ''' <summary>The curve moved by d along the normals nf gives at its parameters, keeping its parameters.</summary>
+        Private Function OffsetCurve(ByVal c As CurveGeom, ByVal nf As Func(Of Double, V3), ByVal d As Double) As CurveGeom
+            If TypeOf c Is LineGeom Then Return c.Transformed(Xf.Translation(d * nf(0.5 * (c.T0 + c.T1))))
+            If TypeOf c Is ArcGeom Then
+                Dim a = DirectCast(c, ArcGeom)
+                Dim m = 0.5 * (a.A0 + a.A1)
+                Dim outward = (a.Point(m) - a.Center).Dot(nf(m)) > 0
+                Return New ArcGeom(a.F.Clone(), a.R + If(outward, d, -d), a.A0, a.A1)
+            End If
+            Dim ts = c.SampleParams(0, 0.05, 0, 8)
+            Dim g = Fit.Interpolate(ts.Select(Function(t) c.Point(t) + d * nf(t)).ToList(), Nothing, 3, ts.ToArray())
+            Return New NurbsGeom(g.Deg, g.Knots.Select(Function(k) c.T0 + k * (c.T1 - c.T0)).ToArray(), g.Poles)
+        End Function
+
+        ''' <summary>A copy of the surface without its loops, its box opened wide (a turn either way about an axis).</summary>
+        Public Function Unbounded(ByVal s As SurfaceGeom) As SurfaceGeom
+            Dim c = s.Transformed(New Xf())
+            c.Loops = New List(Of List(Of V3))
+            If TypeOf c Is RevolvedSurf Then
+                c.UMin = -4 * Math.PI : c.UMax = 4 * Math.PI
+                Dim pr = DirectCast(c, RevolvedSurf).Profile
+                If TypeOf pr Is LineGeom Then c.VMin = -1000 : c.VMax = 1000
+                If TypeOf pr Is ArcGeom Then c.VMin = pr.T0 - Math.PI / 2 : c.VMax = pr.T1 + Math.PI / 2
+            ElseIf TypeOf c Is PlaneSurf Then
+                c.UMin = -1000000.0 : c.UMax = 1000000.0 : c.VMin = -1000000.0 : c.VMax = 1000000.0
+            ElseIf TypeOf c Is ExtrudedSurf Then
+                c.VMin = -1000000.0 : c.VMax = 1000000.0
+            End If
+            Return c
+        End Function
+
+        ''' <summary>The distance along dir from p to the surface (the nearest meeting, either way), with its (u, v); NaN when the line misses it.</summary>
+        Public Function HitAlong(ByVal s As SurfaceGeom, ByVal p As V3, ByVal dir As V3, ByRef u As Double, ByRef v As Double) As Double
+            Dim su, sv As Double
+            s.Closest(p, su, sv)
+            Dim hs = s.LineHits(p, dir, su, sv)
+            If hs.Count = 0 Then Return Double.NaN
+            Dim h = hs.OrderBy(Function(x) Math.Abs(x.Z)).First()
+            u = h.X : v = h.Y
+            Return h.Z
+        End Function
+
+        ''' <summary>The loops of one face carried along dir onto another surface (an unbounded one), which gets them and their box.</summary>
+        Public Sub CarryLoops(ByVal from As SurfaceGeom, ByVal onto As SurfaceGeom, ByVal dir As V3)
+            Dim loops As New List(Of List(Of V3))
+            For Each lp In from.Loops
+                Dim uv As New List(Of V3)
+                For Each q In lp
+                    Dim u, v As Double
+                    If Double.IsNaN(HitAlong(onto, from.Point(q.X, q.Y), dir, u, v)) Then Continue For
+                    ' Angles about an axis run on without jumping a turn.
+                    If TypeOf onto Is RevolvedSurf AndAlso uv.Count > 0 Then
+                        While u - uv(uv.Count - 1).X > Math.PI : u -= 2 * Math.PI : End While
+                        While u - uv(uv.Count - 1).X < -Math.PI : u += 2 * Math.PI : End While
+                    End If
+                    uv.Add(New V3(u, v, 0))
+                Next
+                If uv.Count > 2 Then loops.Add(uv)
+            Next
+            onto.Loops = loops
+            If loops.Count = 0 Then Return
+            Dim all = loops.SelectMany(Function(l) l).ToList()
+            onto.UMin = all.Min(Function(q) q.X) : onto.UMax = all.Max(Function(q) q.X)
+            onto.VMin = all.Min(Function(q) q.Y) : onto.VMax = all.Max(Function(q) q.Y)
+        End Sub
+    End Module
+
+    ''' <summary>Bodies swept along one direction (extruded): side faces along it, caps at its ends.</summary>
+    Friend Module Prisms
+        ''' <summary>The body's side faces (extrusions, all along one direction d), or Nothing when it has none or they disagree.</summary>
+        Public Function SidesOf(ByVal b As Body, ByRef d As V3) As List(Of Face)
+            Dim sides = b.GetFaces().Where(Function(f) TypeOf f.Surf Is ExtrudedSurf).ToList()
+            If sides.Count = 0 Then Return Nothing
+            Dim d0 = DirectCast(sides(0).Surf, ExtrudedSurf).D
+            If sides.Any(Function(f) Math.Abs(Math.Abs(DirectCast(f.Surf, ExtrudedSurf).D.Dot(d0)) - 1) > 0.000001) Then Return Nothing
+            d = d0
+            Return sides
+        End Function
+
+        ''' <summary>The middle of a face in (u, v): its first loop's centre, else its box's.</summary>
+        Public Function MidUV(ByVal s As SurfaceGeom) As V3
+            If s.Loops.Count > 0 AndAlso s.Loops(0).Count > 0 Then Return New V3(s.Loops(0).Average(Function(q) q.X), s.Loops(0).Average(Function(q) q.Y), 0)
+            Return New V3(0.5 * (s.UMin + s.UMax), 0.5 * (s.VMin + s.VMax), 0)
+        End Function
+
+        ''' <summary>+1 for a cap facing along d (the upper end), -1 for one facing against it.</summary>
+        Private Function Facing(ByVal cap As Face, ByVal d As V3) As Integer
+            Dim m = MidUV(cap.Surf)
+            Return If(cap.Surf.Normal(m.X, m.Y).Dot(d) >= 0, 1, -1)
+        End Function
+
+        ''' <summary>Where the line p + v d first meets one of the caps: v, and the cap; the fallback when it meets none.</summary>
+        Private Function Reach(ByVal caps As List(Of Tuple(Of Face, SurfaceGeom)), ByVal p As V3, ByVal d As V3, ByVal fallback As Double, ByRef which As Face) As Double
+            Dim best = Double.NaN
+            For Each c In caps
+                Dim u, v As Double
+                Dim s = HitAlong(c.Item2, p, d, u, v)
+                If Double.IsNaN(s) Then Continue For
+                ' With several caps at one end, the one whose outline holds the point.
+                If Double.IsNaN(best) OrElse c.Item1.Surf.Contains(u, v) Then best = s : which = c.Item1
+            Next
+            Return If(Double.IsNaN(best), fallback, best)
+        End Function
+
+        ''' <summary>
+        ''' After its caps changed: each side face runs from the cap at its lower end to the cap at its upper end
+        ''' (outlined in uv where they are not square to it), and the edges between the faces follow.
+        ''' </summary>
+        Public Sub Refit(ByVal b As Body)
+            Dim d As V3
+            Dim sides = SidesOf(b, d)
+            If sides Is Nothing Then Return
+            Dim caps = b.GetFaces().Where(Function(f) Not sides.Contains(f)).Select(Function(f) Tuple.Create(f, Unbounded(f.Surf))).ToList()
+            Dim ends As New Dictionary(Of Face, Tuple(Of List(Of Double), Double(), Double(), Face, Face))
+            For Each f In sides
+                Dim e = DirectCast(f.Surf, ExtrudedSurf)
+                Dim lower = caps.Where(Function(c) Facing(c.Item1, e.D) < 0).ToList(), upper = caps.Where(Function(c) Facing(c.Item1, e.D) > 0).ToList()
+                Dim ts = e.Base.SampleParams(0.001 * Math.Max(1, e.Base.TotalLength()), 0.05, 0, 4)
+                Dim lo(ts.Count - 1), hi(ts.Count - 1) As Double
+                Dim loCap As Face = Nothing, hiCap As Face = Nothing
+                For k = 0 To ts.Count - 1
+                    Dim p = e.Base.Point(ts(k))
+                    lo(k) = Reach(lower, p, e.D, e.VMin, loCap)
+                    hi(k) = Reach(upper, p, e.D, e.VMax, hiCap)
+                Next
+                e.VMin = lo.Min() : e.VMax = hi.Max()
+                e.Loops.Clear()
+                If lo.Max() - lo.Min() > 0.000000001 OrElse hi.Max() - hi.Min() > 0.000000001 Then
+                    Dim lp As New List(Of V3)
+                    For k = 0 To ts.Count - 1 : lp.Add(New V3(ts(k), lo(k), 0)) : Next
+                    For k = ts.Count - 1 To 0 Step -1 : lp.Add(New V3(ts(k), hi(k), 0)) : Next
+                    e.Loops.Add(lp)
+                End If
+                ends(f) = Tuple.Create(ts, lo, hi, loCap, hiCap)
+            Next
+            For Each ed In b.GetEdges()
+                Dim fs = ed.GetFaces()
+                Dim sf = fs.Where(Function(x) ends.ContainsKey(x)).ToList()
+                If sf.Count = 1 AndAlso fs.Length = 2 Then
+                    ' Between a side and a cap: the side's end on that cap.
+                    Dim cap = fs.First(Function(x) x IsNot sf(0))
+                    Dim en = ends(sf(0))
+                    Dim vs = If(cap Is en.Item4, en.Item2, If(cap Is en.Item5, en.Item3, Nothing))
+                    If vs IsNot Nothing Then ed.Geom = AlongBase(DirectCast(sf(0).Surf, ExtrudedSurf), en.Item1, vs)
+                ElseIf sf.Count = 2 Then
+                    ' Between two sides: along d where the first one's base meets the second.
+                    Dim a = DirectCast(sf(0).Surf, ExtrudedSurf), bs = DirectCast(sf(1).Surf, ExtrudedSurf)
+                    Dim en = ends(sf(0))
+                    Dim atEnd = Math.Min(a.Base.EndPoint.Dist(bs.Base.StartPoint), a.Base.EndPoint.Dist(bs.Base.EndPoint)) <
+                                Math.Min(a.Base.StartPoint.Dist(bs.Base.StartPoint), a.Base.StartPoint.Dist(bs.Base.EndPoint))
+                    Dim k = If(atEnd, en.Item1.Count - 1, 0)
+                    Dim q = a.Base.Point(en.Item1(k))
+                    ed.Geom = New LineGeom(q + en.Item2(k) * a.D, q + en.Item3(k) * a.D)
+                End If
+            Next
+        End Sub
+
+        ''' <summary>The side's base carried to the heights vs (at its parameters ts): moved when they are equal, else fitted.</summary>
+        Private Function AlongBase(ByVal e As ExtrudedSurf, ByVal ts As List(Of Double), ByVal vs As Double()) As CurveGeom
+            If vs.Max() - vs.Min() <= 0.000000001 Then Return e.Base.Transformed(Xf.Translation(vs(0) * e.D))
+            Dim pts = ts.Select(Function(t, k) e.Base.Point(t) + vs(k) * e.D).ToList()
+            Dim ln As New LineGeom(pts(0), pts(pts.Count - 1))
+            Dim tt As Double
+            If pts.All(Function(q) ln.Closest(q, tt).Dist(q) <= 0.0000001) Then Return ln
+            Return Fit.Interpolate(pts, Nothing, 3)
         End Function
     End Module
 
     Partial Public Class [OffsetFaceBuilder]
-        ''' <summary>Each face moves along its normal by the distance.</summary>
+        ''' <summary>
+        ''' Each face moves along its normal by the distance; a cap of an extruded body keeps its outline as seen
+        ''' along the body, whose sides and edges then reach it.
+        ''' </summary>
         Protected Overrides Sub Build()
             Dim d = Value(Distance.RightHandSide)
             Dim faces = FaceCollector.Faces()
             If faces.Count = 0 Then Throw New NXException("没有要偏置的面")
+            Dim reshaped As New List(Of Body)
             For Each f In faces
-                Dim n = f.Surf.Normal(0.5 * (f.Surf.UMin + f.Surf.UMax), 0.5 * (f.Surf.VMin + f.Surf.VMax))
-                f.Surf = OffsetSurf(f.Surf, d)
+                Dim old = f.Surf
+                f.Surf = OffsetSurf(old, d)
                 Dim b = f.GetBody()
-                If b IsNot Nothing AndAlso TypeOf f.Surf Is PlaneSurf Then TrimBody2Builder.SideFacesTo(b, f, n, f.Surf.Point(0, 0))
+                Dim dir As V3
+                Dim sides = If(b Is Nothing, Nothing, SidesOf(b, dir))
+                If sides Is Nothing OrElse sides.Contains(f) OrElse old.Loops.Count = 0 Then Continue For
+                Dim ns = Unbounded(f.Surf)
+                CarryLoops(old, ns, dir)
+                f.Surf = ns
+                If Not reshaped.Contains(b) Then reshaped.Add(b)
             Next
-            Dim bodies = faces.Select(Function(f) f.GetBody()).Where(Function(b) b IsNot Nothing).Distinct().ToList()
+            For Each b In reshaped : Refit(b) : Next
             Dim feat = NewFeature(Of BodyFeatureOf)("OFFSET_FACE", Nothing, Nothing)
             CommitResult = feat
             CommittedList.Add(feat)
@@ -79,8 +273,9 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [TrimBody2Builder]
         ''' <summary>
-        ''' Each target body's cap face on the side the tool faces' normal points to (the other side when ReverseDirection)
-        ''' are replaced by the tool surface bounded by the cap's loops carried onto it along the cap normal.
+        ''' Each target body's cap on the side the tool faces' normal points to (the other side when ReverseDirection)
+        ''' is replaced by the tool surface, bounded by the cap's loops carried onto it along the way the cap faces
+        ''' (along the sides of an extruded body, whose sides and edges then end at it).
         ''' </summary>
         Protected Overrides Sub Build()
             Dim p = BuilderPart()
@@ -91,36 +286,30 @@ Namespace Global.NXOpen.Features
             Dim surfs = tools.Select(Function(f) f.Surf).ToList()
             Dim made As New List(Of Face)
             For Each b In bodies
-                For Each cap In b.GetFaces().Where(Function(f) TypeOf f.Surf Is PlaneSurf AndAlso f.Surf.Loops.Count > 0).ToList()
-                    Dim pl = DirectCast(cap.Surf, PlaneSurf)
-                    Dim n = pl.Normal(0, 0)
-                    Dim c = pl.F.ToAbs(New V3(pl.Loops(0).Average(Function(q) q.X), pl.Loops(0).Average(Function(q) q.Y), 0))
+                Dim d As V3
+                Dim sides = SidesOf(b, d)
+                Dim caps = If(sides Is Nothing, b.GetFaces().Where(Function(f) TypeOf f.Surf Is PlaneSurf).ToList(), b.GetFaces().Where(Function(f) Not sides.Contains(f)).ToList())
+                For Each cap In caps.Where(Function(f) f.Surf.Loops.Count > 0).ToList()
+                    Dim s = cap.Surf
+                    Dim m = MidUV(s)
+                    Dim n = s.Normal(m.X, m.Y)
+                    If sides IsNot Nothing Then n = If(n.Dot(d) >= 0, d, -d)
                     Dim sf = -1, su = 0.0, sv = 0.0
-                    Dim hit = Ops.ProjectPoint(c, surfs, n, sf, su, sv)
+                    Dim hit = Ops.ProjectPoint(s.Point(m.X, m.Y), surfs, n, sf, su, sv)
                     If Not hit.HasValue Then Continue For
                     Dim tool = surfs(sf)
                     ' The material on the side the tool's normal points to goes (the other side when reversed):
                     ' the cap facing that side is replaced.
                     Dim beyond = n.Dot(tool.Normal(su, sv)) > 0
                     If beyond = BooleanTool.ReverseDirection Then Continue For
-                    Dim loops As New List(Of List(Of V3))
-                    For Each lp In pl.Loops
-                        Dim uv As New List(Of V3)
-                        For Each q In lp
-                            Dim qq = Ops.ProjectPoint(pl.F.ToAbs(q), {tool}, n, 0, su, sv)
-                            If qq.HasValue Then uv.Add(New V3(su, sv, 0))
-                        Next
-                        If uv.Count > 2 Then loops.Add(uv)
-                    Next
-                    If loops.Count = 0 Then Continue For
-                    Dim ns = tool.Transformed(New Xf())
-                    ns.Loops = loops
+                    Dim ns = Unbounded(tool)
+                    CarryLoops(s, ns, n)
+                    If ns.Loops.Count = 0 Then Continue For
                     ns.Reversed = (ns.Normal(su, sv).Dot(n) < 0) <> tool.Reversed
                     cap.Surf = ns
                     made.Add(cap)
-                    ' The side faces swept along the cap normal now end at the tool (at the cap's centre).
-                    SideFacesTo(b, cap, n, hit.Value)
                 Next
+                If sides IsNot Nothing Then Refit(b)
             Next
             Dim feat = NewFeature(Of TrimBody2)("TRIM_BODY", Nothing, Nothing)
             feat.TrimmedFaceTags.AddRange(made.Select(Function(f) f.Tag))
@@ -130,16 +319,6 @@ Namespace Global.NXOpen.Features
         Public Function [GetFeature]() As TrimBody2
             Return TryCast(CommitResult, TrimBody2)
         End Function
-
-        ''' <summary>The body's faces swept along n end at the point's height along n (their end towards the cap).</summary>
-        Friend Shared Sub SideFacesTo(ByVal b As Body, ByVal cap As Face, ByVal n As V3, ByVal p As V3)
-            For Each f In b.GetFaces()
-                Dim e = TryCast(f.Surf, ExtrudedSurf)
-                If e Is Nothing OrElse f Is cap OrElse Math.Abs(Math.Abs(e.D.Dot(n)) - 1) > 0.000001 Then Continue For
-                Dim h = (p - e.Base.StartPoint).Dot(e.D)
-                If e.D.Dot(n) > 0 Then e.VMax = h Else e.VMin = h
-            Next
-        End Sub
     End Class
 
     Partial Public Class [TrimBody2]
