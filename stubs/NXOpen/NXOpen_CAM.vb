@@ -276,7 +276,9 @@ Namespace Global.NXOpen.CAM
                 _GeometryList = value
             End Set
         End Property
+        ''' <summary>Starts the geometry list with its first, empty set, where the code finds it by FindItem(0).</summary>
         Public Sub [InitializeData](Optional ByVal a0 As Boolean = Nothing)
+            If GeometryList.Length = 0 Then GeometryList.Append(New Global.NXOpen.CAM.GeometrySet())
         End Sub
     End Class
 
@@ -1304,7 +1306,13 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [GeometrySet]
         Inherits Global.NXOpen.TaggedObject
-        Public Property [GetItems] As Global.NXOpen.TaggedObject()
+        ''' <summary>Stand-in: the objects the set's collector selects.</summary>
+        Public Shadows ReadOnly Property [GetItems] As Global.NXOpen.TaggedObject()
+            Get
+                If _ScCollector Is Nothing Then Return New Global.NXOpen.TaggedObject() {}
+                Return _ScCollector.GetObjects()
+            End Get
+        End Property
         Private _ScCollector As Global.NXOpen.ScCollector
         Public Property [ScCollector] As Global.NXOpen.ScCollector
             Get
@@ -1936,8 +1944,6 @@ Namespace Global.NXOpen.CAM
         Public Property [DeltaZc] As Double
         Public Property [MotionType] As Global.NXOpen.CAM.OperationTransformBuilder.Motion
         Public Property [MoveCopyInstance] As Global.NXOpen.CAM.OperationTransformBuilder.Result
-        Public Sub [RemoveTransformation]()
-        End Sub
         Public Property [RepositionFromCsys] As Global.NXOpen.CartesianCoordinateSystem
         Public Property [RepositionToCsys] As Global.NXOpen.CartesianCoordinateSystem
         Public Property [TransformType] As Global.NXOpen.CAM.OperationTransformBuilder.Transform
@@ -1990,7 +1996,9 @@ Namespace Global.NXOpen.CAM
                 _GeometryList = value
             End Set
         End Property
+        ''' <summary>Starts the geometry list with its first, empty set, where the code finds it by FindItem(0).</summary>
         Public Sub [InitializeData](Optional ByVal a0 As Boolean = Nothing)
+            If GeometryList.Length = 0 Then GeometryList.Append(New Global.NXOpen.CAM.GeometrySet())
         End Sub
     End Class
 
