@@ -453,8 +453,6 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [GuideList]
         Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Section = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [Height]
@@ -1104,8 +1102,6 @@ Namespace Global.NXOpen.Features
 
     Partial Public Class [SectionList]
         Inherits Global.NXOpen.TaggedObject
-        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Section() = Nothing)
-        End Sub
     End Class
 
     Partial Public Class [StartExtend]

@@ -771,6 +771,38 @@ Public Class CurveToolTests
     End Sub
 
     <Fact>
+    Public Sub DecorationLineBecomesASolidSweptAlongItOnTheFace()
+        WithProgramStarted(
+            Sub(p)
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
+                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                Invoke(gate.TheMainForm, "LabelPickupTopFace_Click")
+                gate.TheMainForm.TextBox_X.Text = "0" : gate.TheMainForm.TextBox_Y.Text = "0" : gate.TheMainForm.TextBox_Z.Text = "0"
+                Dim f As FormManuFill3DCreate = ShowForm(New FormManuFill3DCreate)
+                StandInDialogs.QueueSelection(Selection.Response.Ok, NewLine(-5, 100, 5, 100))
+                Invoke(f, "LabelSelectArcText_Click")
+                f.RdbOnlySingleLine.Checked = True
+                Assert.Empty(RunAnswering(Sub() f.BtnUpdateSolidText.PerformClick()))
+                ' The stroke, laid on the face offset by the fill height and lengthened by 0.1 at each end, carries
+                ' the trapezoid section along it.
+                Dim solid As Body = p.ObjectsOf(Of Body)().Single(Function(b) Not b.IsSheetBody)
+                Assert.Equal(4, solid.GetFaces().Count(Function(x) TypeOf x.Surf Is NXOpen.Geom.SweptSurf))
+                Dim caps = solid.GetFaces().Where(Function(x) TypeOf x.Surf Is NXOpen.Geom.PlaneSurf).Select(Function(x) x.Surf).ToArray()
+                Assert.Equal(2, caps.Length)
+                Dim area = Function(s As NXOpen.Geom.SurfaceGeom)
+                               Dim l = s.Loops(0), a As Double = 0
+                               For i As Integer = 0 To l.Count - 1
+                                   a += l(i).X * l((i + 1) Mod l.Count).Y - l((i + 1) Mod l.Count).X * l(i).Y
+                               Next
+                               Return Math.Abs(a / 2)
+                           End Function
+                Assert.Equal(area(caps(0)), area(caps(1)), 6)
+                Assert.Equal({-5.1, 5.1}, caps.Select(Function(s) Math.Round(s.Loops(0).Average(Function(q) s.Point(q.X, q.Y).X), 1)).OrderBy(Function(x) x))
+                f.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SmoothedSplineTakesThePlaceOfThePickedOne()
         WithProgramStarted(
             Sub(p)

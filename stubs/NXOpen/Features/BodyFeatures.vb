@@ -1,7 +1,7 @@
 ' Stand-in for Siemens NX (NXOpen.Features): the face and body builders: offset faces (offset surfaces, an extruded
 ' body's sides and edges following its moved caps), thicken a sheet, trim a body by faces, datum planes, unwrap
-' curves from a cone onto its tangent plane; sweeps, drafts and booleans are recorded as features of the bodies
-' they name (the stand-in does not reshape those bodies). Not the real product.
+' curves from a cone onto its tangent plane, sweep a section along a guide; drafts are recorded as features of
+' the bodies they name (the stand-in does not reshape those bodies). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -448,15 +448,20 @@ Namespace Global.NXOpen.Features
         End Function
     End Class
 
-    ''' <summary>The builders whose results the stand-in records without reshaping the bodies.</summary>
     Partial Public Class [SweepAlongGuideBuilder]
+        ''' <summary>The section swept along the guide: a solid for a closed section, a sheet for an open one.</summary>
         Protected Overrides Sub Build()
-            Record(Of SweepAlongGuide)("SWEEP_ALONG_GUIDE")
+            Dim p = BuilderPart()
+            Dim tol = Math.Max(If(DistanceTolerance > 0, DistanceTolerance, p.DistanceTolerance), 0.000001)
+            Dim feat = NewFeature(Of SweepAlongGuide)("SWEEP_ALONG_GUIDE", SweepSections(p, {Section}, Guide, tol), Nothing)
+            CommitResult = feat
+            CommittedList.Add(feat)
         End Sub
         Public Function [GetFeature]() As SweepAlongGuide
             Return TryCast(CommitResult, SweepAlongGuide)
         End Function
     End Class
+    ''' <summary>The builders whose results the stand-in records without reshaping the bodies.</summary>
     Partial Public Class [DraftBuilder]
         Protected Overrides Sub Build()
             Record(Of BodyFeatureOf)("DRAFT")

@@ -1,5 +1,5 @@
 ' Stand-in for Siemens NX: bodies the feature builders make from chained section curves (extruded
-' regions with holes, extruded sheets, offset outlines of open chains). Not the real product.
+' regions with holes, extruded sheets, sections swept along a guide, offset outlines of open chains). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -131,6 +131,74 @@ Namespace Global.NXOpen.Features
                 Next
             Next
             Return Body.Build(p, surfaces, edges, False)
+        End Function
+
+        ''' <summary>
+        ''' Each chain of the sections swept along the guide (its chain joined into one curve, run from the end the
+        ''' section stands at): see Sweep.
+        ''' </summary>
+        Public Function SweepSections(ByVal p As Part, ByVal sections As IEnumerable(Of Section), ByVal guide As Section, ByVal tol As Double) As List(Of Body)
+            Dim gch = If(guide Is Nothing, New List(Of SectionChain), guide.Chains())
+            If gch.Count = 0 Then Throw New NXException("没有引导线")
+            Dim g = If(gch(0).Curves.Count = 1, gch(0).Curves(0), Fit.JoinChain(gch(0).Curves, 10 * tol))
+            If g Is Nothing Then Throw New NXException("引导线不相连")
+            Dim res As New List(Of Body)
+            For Each s In sections.Where(Function(x) x IsNot Nothing)
+                For Each ch In s.Chains()
+                    Dim pts = ch.Polygon(tol)
+                    Dim c = pts.Aggregate(New V3(), Function(a, q) a + q) / pts.Count
+                    res.Add(Sweep(p, ch, If(c.Dist(g.EndPoint) < c.Dist(g.StartPoint), SectionChain.Flip(g), g), tol))
+                Next
+            Next
+            If res.Count = 0 Then Throw New NXException("没有截面线")
+            Return res
+        End Function
+
+        ''' <summary>
+        ''' A closed chain standing at the guide's start swept along it: a face per curve (normals out of the
+        ''' material), a planar cap at each end and their edges. An open chain gives a sheet.
+        ''' </summary>
+        Public Function Sweep(ByVal p As Part, ByVal chain As SectionChain, ByVal guide As CurveGeom, ByVal tol As Double) As Body
+            Dim t0 = guide.Tangent(guide.T0).Unit()
+            Dim poly = chain.Polygon(tol)
+            Dim nrm As New V3()
+            For i = 0 To poly.Count - 1
+                nrm = nrm + poly(i).Cross(poly((i + 1) Mod poly.Count))
+            Next
+            ' Counter-clockwise about the guide, C'(u) x G'(v) points out of the loop.
+            Dim ccw = nrm.Dot(t0) > 0
+            Dim surfaces As New List(Of SurfaceGeom)
+            For Each c In chain.Curves
+                surfaces.Add(New SweptSurf(c, guide) With {.Reversed = Not ccw})
+            Next
+            Dim n = chain.Curves.Count
+            Dim toEnd = DirectCast(surfaces(0), SweptSurf).At(guide.T1)
+            If chain.Closed Then
+                Dim centre = poly.Aggregate(New V3(), Function(a, q) a + q) / poly.Count
+                Dim cf = Frame.FromZ(centre, If(nrm.Length() > 0, nrm, t0))
+                For Each atEnd In {False, True}
+                    Dim f = If(atEnd, cf.Transformed(toEnd), cf.Clone())
+                    Dim cap As New PlaneSurf(f)
+                    Dim lp = poly.Select(Function(q) f.ToLocal(If(atEnd, toEnd.Apply(q), q))).Select(Function(l) New V3(l.X, l.Y, 0)).ToList()
+                    cap.UMin = lp.Min(Function(q) q.X) : cap.UMax = lp.Max(Function(q) q.X)
+                    cap.VMin = lp.Min(Function(q) q.Y) : cap.VMax = lp.Max(Function(q) q.Y)
+                    cap.Loops.Add(lp)
+                    ' Outward: the start cap faces back along the guide, the end cap on along it.
+                    Dim outward = If(atEnd, guide.Tangent(guide.T1), -t0)
+                    cap.Reversed = f.Z.Dot(outward) < 0
+                    surfaces.Add(cap)
+                Next
+            End If
+            Dim edges As New List(Of KeyValuePair(Of CurveGeom, Integer()))
+            For i = 0 To n - 1
+                Dim c = chain.Curves(i)
+                edges.Add(New KeyValuePair(Of CurveGeom, Integer())(c, If(chain.Closed, {i, n}, {i})))
+                edges.Add(New KeyValuePair(Of CurveGeom, Integer())(c.Transformed(toEnd), If(chain.Closed, {i, n + 1}, {i})))
+                Dim faces As Integer() = If(i > 0, {i - 1, i}, If(chain.Closed AndAlso n > 1, {n - 1, i}, {i}))
+                edges.Add(New KeyValuePair(Of CurveGeom, Integer())(Iso.IsoCurve(surfaces(i), True, c.T0), faces))
+            Next
+            If Not chain.Closed Then edges.Add(New KeyValuePair(Of CurveGeom, Integer())(Iso.IsoCurve(surfaces(n - 1), True, chain.Curves(n - 1).T1), {n - 1}))
+            Return Body.Build(p, surfaces, edges, Not chain.Closed)
         End Function
 
         ''' <summary>A sheet: a face per curve of the chain swept along d from s0 to s1, and their edges.</summary>

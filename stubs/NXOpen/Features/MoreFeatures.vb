@@ -1,6 +1,6 @@
 ' Stand-in for Siemens NX (NXOpen.Features): offset surfaces (offset copies of faces as a sheet), studio splines
-' through their constraint points or edited at a new degree, unite booleans (the tool's faces join the target body); swept and N-sided
-' surfaces are recorded. Not the real product.
+' through their constraint points or edited at a new degree, unite booleans (the tool's faces join the target body), swept bodies;
+' N-sided surfaces are recorded. Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -129,9 +129,27 @@ Namespace Global.NXOpen.Features
         End Function
     End Class
 
+    Partial Public Class [SectionList]
+        Friend ReadOnly Items As New List(Of Section)
+        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Section() = Nothing)
+            If a0 IsNot Nothing Then Items.AddRange(a0.Where(Function(s) s IsNot Nothing))
+        End Sub
+    End Class
+    Partial Public Class [GuideList]
+        Friend ReadOnly Items As New List(Of Section)
+        Public Sub [Append](Optional ByRef a0 As Global.NXOpen.Section = Nothing)
+            If a0 IsNot Nothing Then Items.Add(a0)
+        End Sub
+    End Class
+
     Partial Public Class [SweptBuilder]
+        ''' <summary>The sections swept along the first guide (orientation along it, scale 1): solids for closed sections.</summary>
         Protected Overrides Sub Build()
-            Record(Of Swept)("SWEPT")
+            Dim p = BuilderPart()
+            Dim tol = Math.Max(If(G0Tolerance > 0, G0Tolerance, p.DistanceTolerance), 0.000001)
+            Dim feat = NewFeature(Of Swept)("SWEPT", SweepSections(p, SectionList.Items, GuideList.Items.FirstOrDefault(), tol), Nothing)
+            CommitResult = feat
+            CommittedList.Add(feat)
         End Sub
         Public Function [GetFeature]() As Swept
             Return TryCast(CommitResult, Swept)

@@ -13,6 +13,7 @@ Namespace Global.NXOpen.Geom
     '   PLANE    ox oy oz  xx xy xz  yx yy yz               S = O + u X + v Y
     '   REVOLVED ox oy oz  xx xy xz  yx yy yz  <curve>      profile in the X-Z half plane turned u radians about Z
     '   EXTRUDED dx dy dz  <curve>                           S = C(u) + v D
+    '   SWEPT    <section curve> <guide curve>               the section carried along the guide (SweptSurf)
     ' A face's "loop u v u v ..." lines bound it inside its uv box (first loop outer, others holes).
     ''' <summary>Curves and surfaces as tokens: a kind letter, then numbers (see PartTextWriter).</summary>
     Public Module GeomText
@@ -84,6 +85,10 @@ Namespace Global.NXOpen.Geom
                 Dim r = DirectCast(s, RevolvedSurf)
                 l.Add(r.F.Origin.ToArr()) : l.Add(r.F.X.ToArr()) : l.Add(r.F.Y.ToArr())
                 AddCurve(r.Profile, l)
+            ElseIf TypeOf s Is SweptSurf Then
+                Dim w = DirectCast(s, SweptSurf)
+                AddCurve(w.Section, l)
+                AddCurve(w.Guide, l)
             Else
                 Dim e = DirectCast(s, ExtrudedSurf)
                 l.Add(e.D.ToArr())
@@ -108,6 +113,9 @@ Namespace Global.NXOpen.Geom
                 Case "REVOLVED"
                     Dim o = p3(), x = p3(), y = p3()
                     s = New RevolvedSurf(New Frame(o, x, y), ReadCurve(v, k))
+                Case "SWEPT"
+                    Dim c = ReadCurve(v, k)
+                    s = New SweptSurf(c, ReadCurve(v, k))
                 Case Else
                     Dim d = p3()
                     s = New ExtrudedSurf(ReadCurve(v, k), d, 0, 0)

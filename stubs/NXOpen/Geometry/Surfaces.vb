@@ -1,4 +1,4 @@
-' Stand-in for NX: surface geometry for faces (planes, surfaces of revolution such as cylinders, cones and tyre side walls, extrusions).
+' Stand-in for NX: surface geometry for faces (planes, surfaces of revolution such as cylinders, cones and tyre side walls, extrusions, sweeps along a guide).
 
 Option Strict On
 Option Explicit On
@@ -292,6 +292,75 @@ Namespace Global.NXOpen.Geom
         End Function
     End Class
 
+
+    ''' <summary>
+    ''' A section curve swept along a guide: S(u, v) = G(v) + R(v) (C(u) - G(T0)), R(v) the turn that carries the
+    ''' guide's start along it without twisting about it (a rotation-minimising frame, by double reflection).
+    ''' </summary>
+    Public Class SweptSurf
+        Inherits SurfaceGeom
+        Public Section As CurveGeom, Guide As CurveGeom
+        Private ReadOnly Ts As List(Of Double)
+        Private ReadOnly Tans As New List(Of V3), Refs As New List(Of V3)
+
+        Public Sub New(section As CurveGeom, guide As CurveGeom)
+            Me.Section = section : Me.Guide = guide
+            UMin = section.T0 : UMax = section.T1 : VMin = guide.T0 : VMax = guide.T1
+            Ts = guide.SampleParams(0, 0.02, 0, 16)
+            Dim t0 = guide.Tangent(Ts(0)).Unit()
+            Dim r = t0.AnyPerp()
+            Tans.Add(t0) : Refs.Add(r)
+            For i = 1 To Ts.Count - 1
+                Dim v1 = guide.Point(Ts(i)) - guide.Point(Ts(i - 1))
+                Dim t1 = guide.Tangent(Ts(i)).Unit()
+                Dim c1 = v1.Dot(v1)
+                If c1 > 0 Then
+                    Dim rl = r - (2 / c1) * v1.Dot(r) * v1, tl = Tans(i - 1) - (2 / c1) * v1.Dot(Tans(i - 1)) * v1
+                    Dim v2 = t1 - tl, c2 = v2.Dot(v2)
+                    r = If(c2 > 0, rl - (2 / c2) * v2.Dot(rl) * v2, rl)
+                End If
+                r = (r - r.Dot(t1) * t1).Unit()
+                Tans.Add(t1) : Refs.Add(r)
+            Next
+        End Sub
+
+        Public Overrides ReadOnly Property Kind As String
+            Get
+                Return "SWEPT"
+            End Get
+        End Property
+
+        ''' <summary>The map that carries the section from the guide's start to v.</summary>
+        Public Function At(v As Double) As Xf
+            Dim k = 0
+            While k < Ts.Count - 2 AndAlso Ts(k + 1) <= v : k += 1 : End While
+            Dim t = Guide.Tangent(v).Unit()
+            ' The sample's frame turned the least way onto the tangent at v.
+            Dim ax = Tans(k).Cross(t)
+            Dim r = Refs(k)
+            If ax.Length() > 1.0E-15 Then r = Xf.Rotation(New V3(), ax, Math.Atan2(ax.Length(), Tans(k).Dot(t))).ApplyVec(r)
+            Dim x = Xf.FrameToFrame(New Frame(New V3(), Tans(0), Refs(0)), New Frame(New V3(), t, r))
+            x.T = Guide.Point(v) - x.ApplyVec(Guide.Point(Guide.T0))
+            Return x
+        End Function
+
+        Public Overrides Sub Eval(u As Double, v As Double, ByRef p As V3, ByRef su As V3, ByRef sv As V3, ByRef suu As V3, ByRef svv As V3, ByRef suv As V3)
+            Dim c, c1, c2 As V3
+            Section.Eval(u, c, c1, c2)
+            Dim h = 0.00001 * Math.Max(1, Math.Abs(Guide.T1 - Guide.T0))
+            Dim x = At(v), xa = At(v - h), xb = At(v + h)
+            p = x.Apply(c) : su = x.ApplyVec(c1) : suu = x.ApplyVec(c2)
+            Dim pa = xa.Apply(c), pb = xb.Apply(c)
+            sv = (pb - pa) / (2 * h)
+            svv = (pb - 2 * p + pa) / (h * h)
+            suv = (xb.ApplyVec(c1) - xa.ApplyVec(c1)) / (2 * h)
+        End Sub
+
+        Public Overrides Function Transformed(x As Xf) As SurfaceGeom
+            Return Copy(New SweptSurf(Section.Transformed(x), Guide.Transformed(x)))
+        End Function
+    End Class
+
 End Namespace
 
 Namespace Global.NXOpen.Geom
@@ -314,6 +383,11 @@ Namespace Global.NXOpen.Geom
                 If rad < 0.000000001 Then Return Nothing
                 Dim x = (p - c).Unit()
                 Return New ArcGeom(New Frame(c, x, r.F.Z.Cross(x)), rad, s.UMin, s.UMax)
+            ElseIf TypeOf s Is SweptSurf Then
+                Dim w = DirectCast(s, SweptSurf)
+                If Not uConst Then Return w.Section.Piece(s.UMin, s.UMax).Transformed(w.At(value))
+                Dim g = w.Guide.Piece(s.VMin, s.VMax)
+                Return Fit.Interpolate(g.SampleParams(0, 0.02, 0, 8).Select(Function(t) s.Point(value, t)).ToList(), Nothing, 3)
             Else
                 Dim e = DirectCast(s, ExtrudedSurf)
                 If uConst Then Return New LineGeom(s.Point(value, s.VMin), s.Point(value, s.VMax))
