@@ -102,13 +102,20 @@ Namespace Global.NXOpen.Features
             Dim inputs = SectionToProject.GetObjects()
             For Each o In inputs
                 If TypeOf o Is Point Then
-                    Dim sf = -1, su = 0.0, sv = 0.0
-                    Dim q = Ops.ProjectPoint(DirectCast(o, Point).Pos, surfs, dir, sf, su, sv)
-                    If q.HasValue Then
-                        Dim np As New Point With {.Pos = q.Value}
-                        p.AddObject(np)
-                        made.Add(np)
-                    End If
+                    ' The nearest image only, or one on each face the point lands on.
+                    Dim groups As New List(Of List(Of SurfaceGeom))
+                    If NearestPointOption Then groups.Add(surfs) Else groups.AddRange(surfs.Select(Function(x) New List(Of SurfaceGeom) From {x}))
+                    For Each onto In groups
+                        Dim sf = -1, su = 0.0, sv = 0.0
+                        Dim q = Ops.ProjectPoint(DirectCast(o, Point).Pos, onto, dir, sf, su, sv)
+                        If onto.Count = 1 AndAlso Not dir.HasValue AndAlso q.HasValue AndAlso Not IsFoot(DirectCast(o, Point).Pos, q.Value, onto(0)) Then q = Nothing
+                        If Not q.HasValue AndAlso onto.Count = 1 Then q = OnEdge(DirectCast(o, Point).Pos, onto(0), dir, tol)
+                        If q.HasValue Then
+                            Dim np As New Point With {.Pos = q.Value}
+                            p.AddObject(np)
+                            made.Add(np)
+                        End If
+                    Next
                 End If
             Next
             For Each g In SectionToProject.CurveGeoms()
@@ -118,6 +125,34 @@ Namespace Global.NXOpen.Features
             CommitResult = NewFeature(Of Feature)("PROJECT_CURVE", Nothing, made)
             CommittedList.AddRange(made)
         End Sub
+    End Class
+
+    Partial Public Class [ProjectCurveBuilder]
+        ''' <summary>True when q is where p lands on the face along its normal (not a nearest point held at the face's edge).</summary>
+        Private Shared Function IsFoot(ByVal p As V3, ByVal q As V3, ByVal s As SurfaceGeom) As Boolean
+            Dim u, v As Double
+            s.Closest(q, u, v)
+            Dim off = p - q, n = s.Normal(u, v)
+            Return (off - off.Dot(n) * n).Length() <= 0.000001 * Math.Max(1, off.Length())
+        End Function
+
+        ''' <summary>A point whose image falls on a plane face's boundary (within tol of a loop's side): that image.</summary>
+        Private Shared Function OnEdge(ByVal q As V3, ByVal s As SurfaceGeom, ByVal dir As V3?, ByVal tol As Double) As V3?
+            Dim pl = TryCast(s, PlaneSurf)
+            If pl Is Nothing OrElse pl.Loops.Count = 0 Then Return Nothing
+            Dim d = If(dir.HasValue, dir.Value.Unit(), pl.F.Z)
+            Dim den = d.Dot(pl.F.Z)
+            If Math.Abs(den) < 0.000000000001 Then Return Nothing
+            Dim img = q + ((pl.F.Origin - q).Dot(pl.F.Z) / den) * d
+            Dim l = pl.F.ToLocal(img)
+            For Each lp In pl.Loops
+                For i = 0 To lp.Count - 1
+                    Dim t As Double
+                    If New LineGeom(lp(i), lp((i + 1) Mod lp.Count)).Closest(New V3(l.X, l.Y, 0), t).Dist(New V3(l.X, l.Y, 0)) <= tol Then Return img
+                Next
+            Next
+            Return Nothing
+        End Function
     End Class
 
     Partial Public Class [JoinCurvesBuilder]

@@ -1,6 +1,6 @@
 ' Stand-in for Siemens NX (NXOpen.Features): offset surfaces (offset copies of faces as a sheet), studio splines
-' through their constraint points or edited at a new degree, unite booleans (the tool's faces join the target body), swept bodies;
-' N-sided surfaces are recorded. Not the real product.
+' through their constraint points or edited at a new degree, unite booleans (the tool's faces join the target body), swept bodies,
+' N-sided surfaces (a plane patch filling the loop). Not the real product.
 
 Option Strict Off
 Option Explicit On
@@ -157,8 +157,31 @@ Namespace Global.NXOpen.Features
     End Class
 
     Partial Public Class [NSidedSurfaceBuilder]
+        ''' <summary>
+        ''' A sheet filling the outer loop: the plane that fits its curves best, trimmed to the loop seen along its
+        ''' normal; its edges are the loop's curves.
+        ''' </summary>
         Protected Overrides Sub Build()
-            Record(Of NSidedSurface)("N_SIDED_SURFACE")
+            Dim p = BuilderPart()
+            Dim tol = Math.Max(If(PositionTolerance > 0, PositionTolerance, p.DistanceTolerance), 0.000001)
+            Dim ch = OuterLoop.Chains()
+            If ch.Count = 0 OrElse Not ch(0).Closed Then Throw New NXException("边界曲线不封闭")
+            Dim pts = ch(0).Polygon(tol)
+            Dim n As New V3()
+            For i = 0 To pts.Count - 1
+                n = n + pts(i).Cross(pts((i + 1) Mod pts.Count))
+            Next
+            If pts.Count < 3 OrElse n.Length() < 0.000000001 Then Throw New NXException("边界曲线围不成面")
+            Dim f = Frame.FromZ(pts.Aggregate(New V3(), Function(a, q) a + q) / pts.Count, n)
+            Dim s As New PlaneSurf(f)
+            Dim lp = pts.Select(Function(q) f.ToLocal(q)).Select(Function(l) New V3(l.X, l.Y, 0)).ToList()
+            s.UMin = lp.Min(Function(q) q.X) : s.UMax = lp.Max(Function(q) q.X)
+            s.VMin = lp.Min(Function(q) q.Y) : s.VMax = lp.Max(Function(q) q.Y)
+            s.Loops.Add(lp)
+            Dim sheet = Body.Build(p, {s}, ch(0).Curves.Select(Function(c) New KeyValuePair(Of CurveGeom, Integer())(c, {0})).ToList(), True)
+            Dim feat = NewFeature(Of NSidedSurface)("N_SIDED_SURFACE", {sheet}, Nothing)
+            CommitResult = feat
+            CommittedList.Add(feat)
         End Sub
     End Class
 

@@ -366,10 +366,22 @@ End Namespace
 Namespace Global.NXOpen.Geom
     Public Module Iso
         ''' <summary>
-        ''' The curve of the surface where u (uConst) or v is held at value, over the face's box; Nothing when it
-        ''' shrinks to a point.
+        ''' The curve of the surface where u (uConst) or v is held at value, over the face's box, or on a face
+        ''' bounded by loops over the first stretch inside them; Nothing when it shrinks to a point or misses the face.
         ''' </summary>
         Public Function IsoCurve(s As SurfaceGeom, uConst As Boolean, value As Double) As CurveGeom
+            If s.Loops.Count > 0 Then
+                Dim span = InsideSpan(s.Loops, uConst, value)
+                If span Is Nothing Then Return Nothing
+                Dim c = s.Transformed(New Xf())
+                c.Loops = New List(Of List(Of V3))
+                If uConst Then
+                    c.VMin = span(0) : c.VMax = span(1)
+                Else
+                    c.UMin = span(0) : c.UMax = span(1)
+                End If
+                Return IsoCurve(c, uConst, value)
+            End If
             If TypeOf s Is PlaneSurf Then
                 Dim f = DirectCast(s, PlaneSurf).F
                 If uConst Then Return New LineGeom(s.Point(value, s.VMin), s.Point(value, s.VMax))
@@ -393,6 +405,23 @@ Namespace Global.NXOpen.Geom
                 If uConst Then Return New LineGeom(s.Point(value, s.VMin), s.Point(value, s.VMax))
                 Return e.Base.Piece(s.UMin, s.UMax).Transformed(Xf.Translation(value * e.D))
             End If
+        End Function
+
+        ''' <summary>The first stretch of the line u = value (uConst) or v = value inside the loops (even-odd), as the other parameter's range.</summary>
+        Private Function InsideSpan(loops As List(Of List(Of V3)), uConst As Boolean, value As Double) As Double()
+            Dim cuts As New List(Of Double)
+            For Each lp In loops
+                For i = 0 To lp.Count - 1
+                    Dim a = lp(i), b = lp((i + 1) Mod lp.Count)
+                    Dim ax = If(uConst, a.X, a.Y), bx = If(uConst, b.X, b.Y), ay = If(uConst, a.Y, a.X), by = If(uConst, b.Y, b.X)
+                    If (ax > value) <> (bx > value) Then cuts.Add(ay + (value - ax) / (bx - ax) * (by - ay))
+                Next
+            Next
+            cuts.Sort()
+            For i = 0 To cuts.Count - 2 Step 2
+                If cuts(i + 1) > cuts(i) Then Return New Double() {cuts(i), cuts(i + 1)}
+            Next
+            Return Nothing
         End Function
 
         ''' <summary>The sides of the face's box as curves (closed directions and points left out).</summary>
