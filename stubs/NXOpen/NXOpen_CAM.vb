@@ -69,11 +69,6 @@ Namespace Global.NXOpen.CAM
         Public Property [StepoverType] As Global.NXOpen.CAM.StepoverBuilder.StepoverTypes
     End Class
 
-    Partial Public Class [BoundaryMemberSetPlanarMill]
-        Inherits Global.NXOpen.TaggedObject
-        Public Property [ToolPosition] As Integer
-    End Class
-
     Partial Public Class [BoundarySet]
         Inherits Global.NXOpen.TaggedObject
         Public Enum [BoundaryTypes]
@@ -90,28 +85,6 @@ Namespace Global.NXOpen.CAM
             [Outside] = 2
             [OutsideOrRight] = 3
         End Enum
-    End Class
-
-    Partial Public Class [BoundarySetPlanarMill]
-        Inherits Global.NXOpen.TaggedObject
-        Public Sub [AppendCurves](Optional ByRef a0 As Global.NXOpen.Curve() = Nothing, Optional ByRef a1 As Global.NXOpen.Point3d = Nothing, Optional ByVal a2 As Object = Nothing)
-        End Sub
-        Private _BoundaryMemberList As Global.NXOpen.CAM.BoundaryMemberList
-        Public Property [BoundaryMemberList] As Global.NXOpen.CAM.BoundaryMemberList
-            Get
-                If _BoundaryMemberList Is Nothing Then _BoundaryMemberList = New Global.NXOpen.CAM.BoundaryMemberList()
-                Return _BoundaryMemberList
-            End Get
-            Set(value As Global.NXOpen.CAM.BoundaryMemberList)
-                _BoundaryMemberList = value
-            End Set
-        End Property
-        Public Property [BoundaryType] As Global.NXOpen.CAM.BoundarySet.BoundaryTypes
-        Public Property [CustomStock] As Boolean
-        Public Property [Plane] As Global.NXOpen.Plane
-        Public Property [PlaneType] As Global.NXOpen.CAM.BoundarySet.PlaneTypes
-        Public Property [Stock] As Double
-        Public Property [ToolSide] As Global.NXOpen.CAM.BoundarySet.ToolSideTypes
     End Class
 
     Partial Public Class [CAMSession]
@@ -153,7 +126,15 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [ClearanceBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [ClearanceType] As Global.NXOpen.CAM.NcmClearanceBuilder.ClearanceTypes
+        Private _PlaneXform As Global.NXOpen.Plane
         Public Property [PlaneXform] As Global.NXOpen.Plane
+            Get
+                Return _PlaneXform
+            End Get
+            Set(value As Global.NXOpen.Plane)
+                _PlaneXform = CamPlanes.Keep(value)
+            End Set
+        End Property
         Public Property [SafeDistance] As Integer
     End Class
 
@@ -1063,7 +1044,15 @@ Namespace Global.NXOpen.CAM
             End Set
         End Property
         Public Property [MinimumClearance] As Global.NXOpen.CAM.NcmPlanarEngRetBuilder.MinClearanceTypes
+        Private _Plane As Global.NXOpen.Plane
         Public Property [Plane] As Global.NXOpen.Plane
+            Get
+                Return _Plane
+            End Get
+            Set(value As Global.NXOpen.Plane)
+                _Plane = CamPlanes.Keep(value)
+            End Set
+        End Property
         Private _RadiusBuilder As Global.NXOpen.CAM.RadiusBuilder
         Public Property [RadiusBuilder] As Global.NXOpen.CAM.RadiusBuilder
             Get
@@ -1301,7 +1290,15 @@ Namespace Global.NXOpen.CAM
 
     Partial Public Class [Geometry]
         Inherits Global.NXOpen.TaggedObject
+        Private _FloorPlane As Global.NXOpen.Plane
         Public Property [FloorPlane] As Global.NXOpen.Plane
+            Get
+                Return _FloorPlane
+            End Get
+            Set(value As Global.NXOpen.Plane)
+                _FloorPlane = CamPlanes.Keep(value)
+            End Set
+        End Property
     End Class
 
     Partial Public Class [GeometrySet]
@@ -2464,8 +2461,16 @@ Namespace Global.NXOpen.CAM
                 _ProjectionVector = value
             End Set
         End Property
+        Private _DriveMethod As Global.NXOpen.CAM.SurfaceContourBuilder.DriveMethodTypes
         Public Sub [SetDriveMethod](ByVal a0 As Global.NXOpen.CAM.SurfaceContourBuilder.DriveMethodTypes)
+            _DriveMethod = a0
         End Sub
+        ''' <summary>Stand-in only: the drive method last set.</summary>
+        Public ReadOnly Property DriveMethod As Global.NXOpen.CAM.SurfaceContourBuilder.DriveMethodTypes
+            Get
+                Return _DriveMethod
+            End Get
+        End Property
         Private _StartOfPath As Global.NXOpen.CAM.StartOfPath
         Public Property [StartOfPath] As Global.NXOpen.CAM.StartOfPath
             Get
@@ -2786,7 +2791,15 @@ Namespace Global.NXOpen.CAM
     Partial Public Class [TransferCommonClearanceBuilder]
         Inherits Global.NXOpen.Builder
         Public Property [ClearanceType] As Global.NXOpen.CAM.NcmClearanceBuilder.ClearanceTypes
+        Private _PlaneXform As Global.NXOpen.Plane
         Public Property [PlaneXform] As Global.NXOpen.Plane
+            Get
+                Return _PlaneXform
+            End Get
+            Set(value As Global.NXOpen.Plane)
+                _PlaneXform = CamPlanes.Keep(value)
+            End Set
+        End Property
     End Class
 
     Partial Public Class [TransferInitialFinalBuilder]

@@ -117,6 +117,13 @@ Public Class CamAndExportTests
         Return True
     End Function
 
+    ' The points of an operation's tool path as its CLSF file gives them (GOTO x, y, z).
+    Private Shared Function ClsfPoints(ByVal op As CAM.Operation) As Geom.V3()
+        Dim cls As String = Path.Combine(Path.GetTempPath(), op.Name & ".cls")
+        gate.TheWorkPart.CAMSetup.OutputClsf({op}, "CLSF_STANDARD", cls, 1)
+        Return File.ReadAllLines(cls).Where(Function(l) l.StartsWith("GOTO/")).Select(Function(l) l.Substring(5).Split(","c)).Select(Function(v) New Geom.V3(Val(v(0)), Val(v(1)), Val(v(2)))).ToArray()
+    End Function
+
     <Fact>
     Public Sub HzkDrawingDialogWritesItsBlocksToTheDrawingAndItsTableWithTheConfiguredColumnsToTheWorkbook()
         Dim main As FormMain = Nothing
@@ -261,6 +268,7 @@ Public Class CamAndExportTests
 
             ' 创建操作, behind its licence check; the program's advice on tool sizes is answered by closing it.
             dlg.TextBoxOperName.Text = "HW_HZK"
+            dlg.TextBoxDepth.Text = "18" : dlg.TextBoxFloorStock_F.Text = "0.3" : dlg.TextBoxEngSafeDist.Text = "24" : dlg.TextBoxPreDrillDepthOffset.Text = "1"
             Dim shown = RunAnswering(Sub() CallPrivate(dlg, "CreateCavityOperations"))
             Assert.DoesNotContain(shown, Function(m) m.Contains("直线长度为零") OrElse m.Contains("请重新指定"))
             Dim setup As CAM.CAMSetup = gate.TheWorkPart.CAMSetup
@@ -274,6 +282,16 @@ Public Class CamAndExportTests
                 Assert.Same(prog, Op(name).GetParent(CAM.CAMSetup.View.ProgramOrder))
                 Assert.Equal("EM6", Op(name).GetParent(CAM.CAMSetup.View.MachineTool).Name)
             Next
+            ' Each planar mill keeps the cavity outline as its part boundary. The roughing steps down from the top face
+            ' (-5) to the floor stock above the cavity floor (18 deep); the floor finish reaches the floor.
+            Dim outlineTags = outline.Select(Function(c) c.Tag).OrderBy(Function(t) t).ToArray()
+            For Each name As String In {"HW_HZK_K", "HW_HZK_Q", "HW_HZK_C", "HW_HZK_D"}
+                Assert.Equal(outlineTags, Op(name).GeometryTags.OrderBy(Function(t) t).ToArray())
+            Next
+            Assert.Equal(-22.7, ClsfPoints(Op("HW_HZK_K")).Min(Function(p) p.Z), 3)
+            Assert.Equal(-23.0, ClsfPoints(Op("HW_HZK_D")).Min(Function(p) p.Z), 3)
+            ' The pre-drill: from the engage distance above the top face down to 1 above the floor, and back.
+            Assert.Equal({19.0, -22.0, 19.0}, ClsfPoints(Op("HW_HZK_Y")).Select(Function(p) Math.Round(p.Z, 3)).ToArray())
             Dim drill As CAM.Operation = Op("HW_HZK_DC_0")
             Assert.Equal("DRL10A118", drill.GetParent(CAM.CAMSetup.View.MachineTool).Name)
             Assert.Equal({hole.Tag}, drill.GeometryTags.ToArray())
@@ -305,6 +323,7 @@ Public Class CamAndExportTests
             dlg.TextBoxMainToolDia.Text = "6"
             CallPrivate(dlg, "LabelDefaultCutter_Click", Nothing, EventArgs.Empty)
             dlg.TextBoxHzkName.Text = "HW"
+            dlg.TextBoxDepth.Text = "18" : dlg.TextBoxHoleDesignDepth.Text = "12" : dlg.TextBoxDrillMinDist.Text = "3"
 
             ' 创建操作: the block's solids first, then its program group of operations.
             shown = RunAnswering(Sub() CallPrivate(dlg, "BtnCreateOperation_Click", Nothing, EventArgs.Empty))
@@ -315,13 +334,32 @@ Public Class CamAndExportTests
             ' The side roughing contour cuts the block's solid with the main cutter.
             Assert.Same(group, Op("HW_K1").GetParent(CAM.CAMSetup.View.ProgramOrder))
             Assert.Equal("EM6", Op("HW_K1").GetParent(CAM.CAMSetup.View.MachineTool).Name)
-            Assert.NotEmpty(Op("HW_K1").GeometryTags)
+            ' Its flow curves are the edges at the foot and the head of the block's four walls, and its passes climb
+            ' from the one loop to the other.
+            Dim edgeZ As New List(Of Double)
+            For Each t As Tag In Op("HW_K1").GeometryTags
+                Dim v1(2), v2(2) As Double, n As Integer
+                gate.ufSess.Modl.AskEdgeVerts(t, v1, v2, n)
+                edgeZ.AddRange({v1(2), v2(2)})
+            Next
+            Assert.Equal(8, Op("HW_K1").GeometryTags.Count)
+            Dim climb = ClsfPoints(Op("HW_K1"))
+            Assert.Contains(climb, Function(p) Math.Abs(p.Z - edgeZ.Min()) < 0.001)
+            Assert.Contains(climb, Function(p) Math.Abs(p.Z - edgeZ.Max()) < 0.001)
+            Assert.True(edgeZ.Max() - edgeZ.Min() > 1)
+            ' The bottom is milled from the back (tool axis -Z) inside the block outline, up to the block's bottom
+            ' (the top face -5 less the depth 18).
+            Assert.Equal(gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).Select(Function(c) c.Tag).OrderBy(Function(t) t).ToArray(),
+                         Op("HW_D").GeometryTags.OrderBy(Function(t) t).ToArray())
+            Assert.Equal(-23.0, ClsfPoints(Op("HW_D")).Max(Function(p) p.Z), 3)
             ' Drilling, chamfering and tapping at the block's holes (one picked gives all of its block), the tap
             ' sized from the hole.
             Dim holes = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) AndAlso
                                                                           c.GetUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1).StringValue = "HZK_HOLE_0").Select(Function(c) c.Tag).OrderBy(Function(t) t).ToArray()
             Assert.Equal(2, holes.Length)
             Assert.Equal(holes, Op("HW_ZK").GeometryTags.OrderBy(Function(t) t).ToArray())
+            ' Each hole is drilled from the clearance 3 below the block's bottom up the design depth 12 into it.
+            Assert.Equal({-26.0, -11.0, -26.0, -26.0, -11.0, -26.0}, ClsfPoints(Op("HW_ZK")).Select(Function(p) Math.Round(p.Z, 3)).ToArray())
             Assert.Equal("DRL10A118", Op("HW_ZK").GetParent(CAM.CAMSetup.View.MachineTool).Name)
             Assert.Equal(holes, Op("HW_GS").GeometryTags.OrderBy(Function(t) t).ToArray())
             Assert.Equal("TAP_M12X1.75", Op("HW_GS").GetParent(CAM.CAMSetup.View.MachineTool).Name)

@@ -121,4 +121,61 @@ Namespace Global.NXOpen.CAM
         End Sub
     End Class
 
+    ''' <summary>A boundary set of a planar mill: its members (one per curve, in order), its plane, tool side and stock.</summary>
+    Partial Public Class [BoundarySetPlanarMill]
+        Inherits Global.NXOpen.TaggedObject
+        ''' <summary>Stand-in only: where the boundary starts (the start point given with the curves).</summary>
+        Public Property StartPoint As Global.NXOpen.Point3d
+        ''' <summary>Each curve becomes a member, in the order given.</summary>
+        Public Sub [AppendCurves](ByRef curves As Global.NXOpen.Curve(), ByRef startPoint As Global.NXOpen.Point3d, ByVal matrix As Object)
+            If curves Is Nothing Then Return
+            For Each c In curves
+                If c Is Nothing Then Continue For
+                Dim m As New BoundaryMemberSetPlanarMill()
+                m.ScCollector.ReplaceRules(New SelectionIntentRule() {New CurveDumbRule(New Object() {c})})
+                BoundaryMemberList.Items.Add(m)
+            Next
+            Me.StartPoint = startPoint
+        End Sub
+        Private _BoundaryMemberList As New Global.NXOpen.CAM.BoundaryMemberList()
+        Public ReadOnly Property [BoundaryMemberList] As Global.NXOpen.CAM.BoundaryMemberList
+            Get
+                Return _BoundaryMemberList
+            End Get
+        End Property
+        ''' <summary>Stand-in only: the members' curves, in order.</summary>
+        Public Function Curves() As List(Of Curve)
+            Return BoundaryMemberList.Items.OfType(Of TaggedObject)().SelectMany(Function(m) m.ScCollector.GetObjects()).OfType(Of Curve)().ToList()
+        End Function
+        Public Property [BoundaryType] As Global.NXOpen.CAM.BoundarySet.BoundaryTypes
+        Public Property [CustomStock] As Boolean
+        Private _Plane As Global.NXOpen.Plane
+        ''' <summary>The plane the boundary lies in (its origin and normal are kept; NX keeps no link to the plane object).</summary>
+        Public Property [Plane] As Global.NXOpen.Plane
+            Get
+                Return _Plane
+            End Get
+            Set(value As Global.NXOpen.Plane)
+                _Plane = CamPlanes.Keep(value)
+            End Set
+        End Property
+        Public Property [PlaneType] As Global.NXOpen.CAM.BoundarySet.PlaneTypes
+        Public Property [Stock] As Double
+        Public Property [ToolSide] As Global.NXOpen.CAM.BoundarySet.ToolSideTypes
+    End Class
+
+    ''' <summary>A member of a boundary set: its curve (held in its collector) and the tool position on it.</summary>
+    Partial Public Class [BoundaryMemberSetPlanarMill]
+        Inherits Global.NXOpen.TaggedObject
+        Public Property [ToolPosition] As Integer
+    End Class
+
+    ''' <summary>Stand-in only: a CAM parameter that names a plane keeps a copy of its origin and normal, as NX keeps the plane's data and not the plane.</summary>
+    Friend Module CamPlanes
+        Public Function Keep(ByVal p As Global.NXOpen.Plane) As Global.NXOpen.Plane
+            If p Is Nothing Then Return Nothing
+            Return New Global.NXOpen.Plane With {.Origin = p.Origin, .Normal = p.Normal}
+        End Function
+    End Module
+
 End Namespace

@@ -85,6 +85,7 @@ Namespace Global.NXOpen.CAM
             End If
             b.Target = Me
             b.Destroyed = False
+            CamDrives.Opened(b, Me)
             Return DirectCast(b, T)
         End Function
 
@@ -106,9 +107,11 @@ Namespace Global.NXOpen.CAM
             End Try
         End Function
 
-        ''' <summary>Called when one of the object's builders is committed: the sections' curves become its geometry.</summary>
+        ''' <summary>Called when one of the object's builders is committed: its drive geometry (boundary or flow curves), else the committed builder's section curves, become its geometry.</summary>
         Friend Sub BuilderCommitted(ByVal b As Builder)
-            Dim g = CamParams.Geometry(b)
+            CamDrives.Committed(b)
+            Dim g = CamDrives.Drive(Me)
+            If g.Count = 0 Then g = CamParams.Geometry(b)
             If g.Count > 0 Then
                 GeometryTags.Clear()
                 GeometryTags.AddRange(g.Select(Function(o) o.Tag))

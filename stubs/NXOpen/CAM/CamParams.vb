@@ -16,7 +16,7 @@ Namespace Global.NXOpen.CAM
         ''' <summary>The value fields of o's class and its bases below TaggedObject/Builder.</summary>
         Private Function Fields(ByVal t As Type) As List(Of FieldInfo)
             Dim res As New List(Of FieldInfo)
-            While t IsNot Nothing AndAlso t IsNot GetType(TaggedObject) AndAlso t IsNot GetType(Builder) AndAlso t IsNot GetType(NXObject) AndAlso t IsNot GetType(Object)
+            While t IsNot Nothing AndAlso t IsNot GetType(TaggedObject) AndAlso t IsNot GetType(Builder) AndAlso t IsNot GetType(NXObject) AndAlso t IsNot GetType(DisplayableObject) AndAlso t IsNot GetType(Object)
                 res.AddRange(t.GetFields(Flags).Where(Function(f) Not f.IsInitOnly OrElse f.FieldType.IsGenericType))
                 t = t.BaseType
             End While

@@ -268,7 +268,7 @@ Namespace Global.NXOpen.CAM
             If useDefault = UseDefaultName.True OrElse String.IsNullOrEmpty(n) Then n = CamTemplates.DefaultName(subtype)
             If p.ObjectsOf(Of CAMObject)().Any(Function(o) String.Equals(o.Name, n, StringComparison.OrdinalIgnoreCase)) Then Throw New NXException("操作名称已存在: " & n)
             Dim st = subtype.ToUpperInvariant()
-            Dim op As Operation = If(st.Contains("CONTOUR"), New SurfaceContour(), If(st.StartsWith("PLANAR"), CType(New PlanarMilling(), Operation), New Operation()))
+            Dim op As Operation = If(st.Contains("CONTOUR"), New SurfaceContour(), If(st.StartsWith("PLANAR") OrElse st = "CLEANUP_CORNERS", CType(New PlanarMilling(), Operation), New Operation()))
             op.Kind = "OPERATION" : op.TemplateType = type : op.Subtype = subtype
             CamTemplates.CopyParameters(type, subtype, op)
             op.SetName(n)
@@ -316,7 +316,7 @@ Namespace Global.NXOpen.CAM
         Private ReadOnly Order As New List(Of String)
         Private ReadOnly BuiltIn As New Dictionary(Of String, String())(StringComparer.OrdinalIgnoreCase) From {
             {"cam_general", {"PROGRAM", "MCS", "WORKPIECE", "METHOD"}},
-            {"mill_planar", {"PROGRAM", "MCS", "WORKPIECE", "MILL", "CHAMFER_MILL", "METHOD", "MILL_METHOD", "PLANAR_MILL", "PLANAR_PROFILE"}},
+            {"mill_planar", {"PROGRAM", "MCS", "WORKPIECE", "MILL", "CHAMFER_MILL", "METHOD", "MILL_METHOD", "PLANAR_MILL", "PLANAR_PROFILE", "CLEANUP_CORNERS"}},
             {"mill_contour", {"PROGRAM", "MCS", "WORKPIECE", "MILL", "BALL_MILL", "METHOD", "MILL_METHOD", "FIXED-CONTOUR"}},
             {"drill", {"PROGRAM", "MCS", "WORKPIECE", "DRILLING_TOOL", "METHOD", "DRILL_METHOD", "DRILLING"}}}
         Public ReadOnly GroupKinds As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {

@@ -46,10 +46,22 @@ Namespace Global.NXOpen.CAM
         Public Sub Generate(ByVal op As Operation)
             op.Path.Clear()
             Dim a = Axis(op)
+            ' A tool axis a GRIP program gave the operation.
+            If op.GripValues.ContainsKey("AxisX") Then a = New V3(op.GripValues("AxisX"), op.GripValues("AxisY"), op.GripValues("AxisZ")).Unit()
             Dim dep = Depth(op)
             Dim clear = 10.0
             If op.GripValues.ContainsKey("Clearance") AndAlso op.GripValues("Clearance") > 0 Then clear = op.GripValues("Clearance")
             Dim cut = Feed(op, "FeedCutBuilder", 250), eng = Feed(op, "FeedEngageBuilder", cut), ret = Feed(op, "FeedRetractBuilder", cut)
+            Dim sets = CamDrives.PartSets(op)
+            If sets.Count > 0 Then
+                PlanarPath(op, sets, clear, eng, cut, ret)
+                Return
+            End If
+            Dim flows = CamDrives.FlowSections(op)
+            If flows.Count >= 2 Then
+                StreamlinePath(op, flows(0), flows(1), a, clear, eng, cut, ret)
+                Return
+            End If
             Dim geo = op.GeometryTags.Select(Function(t) TryCast(TaggedObject.Find(t), NXObject)).Where(Function(o) o IsNot Nothing).ToList()
             Dim curves As New List(Of CurveGeom)
             For Each o In geo
@@ -66,19 +78,156 @@ Namespace Global.NXOpen.CAM
                     If pts.Count > 0 Then s.RemoveAt(0)
                     pts.AddRange(s)
                 Next
-                Add(op, 0, 0, pts(0) + clear * a, a)
-                Add(op, 1, eng, pts(0) - dep * a, a)
-                For i = 1 To pts.Count - 1
-                    Add(op, 2, cut, pts(i) - dep * a, a)
-                Next
-                Add(op, 3, ret, pts(pts.Count - 1) + clear * a, a)
+                Pass(op, pts.Select(Function(p) p - dep * a).ToList(), a, Function(p) p + (clear + dep) * a, eng, cut, ret)
             Next
-            ' Points and the centres of circles: down to the depth and back (drilling).
+            ' Points and the centres of circles: down to the depth and back (drilling). A drill program that gave
+            ' the top plane and the tool axis starts each hole on that plane.
             Dim holes = geo.OfType(Of Point)().Select(Function(x) x.Pos).Concat(arcs.Select(Function(x) DirectCast(x.Geom, ArcGeom).Center))
-            For Each pt In holes
+            Dim g = op.GripValues
+            Dim hasTop = g.ContainsKey("TopX")
+            Dim top = If(hasTop, New V3(g("TopX"), g("TopY"), g("TopZ")), New V3())
+            For Each h In holes
+                Dim pt = If(hasTop, h - (h - top).Dot(a) * a, h)
                 Add(op, 0, 0, pt + clear * a, a)
                 Add(op, 1, eng, pt - dep * a, a)
                 Add(op, 3, ret, pt + clear * a, a)
+            Next
+        End Sub
+
+        ''' <summary>One pass: rapid to the clearance over its start, engage, cut along it, retract to the clearance.</summary>
+        Private Sub Pass(ByVal op As Operation, ByVal pts As List(Of V3), ByVal a As V3, ByVal clearOf As Func(Of V3, V3), ByVal eng As Double, ByVal cut As Double, ByVal ret As Double)
+            If pts.Count = 0 Then Return
+            Add(op, 0, 0, clearOf(pts(0)), a)
+            Add(op, 1, eng, pts(0), a)
+            For i = 1 To pts.Count - 1
+                Add(op, 2, cut, pts(i), a)
+            Next
+            Add(op, 3, ret, clearOf(pts(pts.Count - 1)), a)
+        End Sub
+
+        ''' <summary>Where the line through p along a meets the plane (p itself when the plane is missing or parallel).</summary>
+        Private Function AlongTo(ByVal p As V3, ByVal a As V3, ByVal pl As Plane) As V3
+            If pl Is Nothing Then Return p
+            Dim n = ToV3(pl.Normal).Unit()
+            Dim an = a.Dot(n)
+            If Math.Abs(an) < 0.000000001 Then Return p
+            Return p + ((ToV3(pl.Origin) - p).Dot(n) / an) * a
+        End Function
+
+        ''' <summary>The points along a chain, closed chains back to their start.</summary>
+        Private Function ChainPoints(ByVal ch As SectionChain) As List(Of V3)
+            Dim pts = ch.Polygon(0.01)
+            If ch.Closed AndAlso pts.Count > 1 Then pts.Add(pts(0))
+            Return pts
+        End Function
+
+        ''' <summary>
+        ''' Planar milling: each part boundary set, its curves brought onto the set's plane along the tool axis, is cut
+        ''' at each cut level from that plane down to the floor plane (levels the common depth apart, the last one
+        ''' the floor stock above the floor); rapids go to the clearance plane.
+        ''' </summary>
+        Private Sub PlanarPath(ByVal op As Operation, ByVal sets As List(Of BoundarySetPlanarMill), ByVal clear As Double, ByVal eng As Double, ByVal cut As Double, ByVal ret As Double)
+            Dim pm = CamDrives.Held(Of PlanarMillingBuilder)(op)
+            Dim a As V3
+            If pm.ToolAxisFix.Vector IsNot Nothing Then
+                a = ToV3(pm.ToolAxisFix.Vector.Vector).Unit()
+            ElseIf sets(0).Plane IsNot Nothing Then
+                a = ToV3(sets(0).Plane.Normal).Unit()
+            Else
+                a = Axis(op)
+            End If
+            Dim floor = pm.Geometry.FloorPlane
+            Dim clearPlane = pm.NonCuttingBuilder.ClearanceBuilder.PlaneXform
+            Dim common = pm.CutLevel.CommonDepth.Value
+            Dim floorStock = pm.CutParameters.FloorStock.Value
+            Dim clearOf As Func(Of V3, V3) = Function(p)
+                                                 Dim q = AlongTo(p, a, clearPlane)
+                                                 Return If(clearPlane IsNot Nothing AndAlso (q - p).Dot(a) > 0, q, p + clear * a)
+                                             End Function
+            For Each s In sets
+                For Each ch In SectionChain.Build(s.Curves().Where(Function(c) c.Geom IsNot Nothing).Select(Function(c) c.Geom).ToList(), 0.01)
+                    Dim pts = ChainPoints(ch).Select(Function(p) AlongTo(p, a, s.Plane)).ToList()
+                    Dim total = If(floor Is Nothing, 0.0, (pts(0) - AlongTo(pts(0), a, floor)).Dot(a)) - floorStock
+                    Dim levels As New List(Of Double)
+                    If common > 0 AndAlso total > common Then
+                        For k = 1 To CInt(Math.Ceiling(total / common - 0.000001)) - 1
+                            levels.Add(k * common)
+                        Next
+                    End If
+                    levels.Add(Math.Max(total, 0))
+                    For Each d In levels
+                        Pass(op, pts.Select(Function(p) p - d * a).ToList(), a, clearOf, eng, cut, ret)
+                    Next
+                Next
+            Next
+        End Sub
+
+        ''' <summary>Points at equal steps along a polyline (count points, its ends included).</summary>
+        Private Function Resample(ByVal pts As List(Of V3), ByVal count As Integer) As List(Of V3)
+            Dim cum As New List(Of Double) From {0}
+            For i = 1 To pts.Count - 1
+                cum.Add(cum(i - 1) + pts(i).Dist(pts(i - 1)))
+            Next
+            Dim total = cum(cum.Count - 1)
+            Dim res As New List(Of V3)
+            Dim j = 1
+            For k = 0 To count - 1
+                Dim s = total * k / (count - 1)
+                While j < pts.Count - 1 AndAlso cum(j) < s
+                    j += 1
+                End While
+                If pts.Count = 1 OrElse total = 0 Then res.Add(pts(0)) : Continue For
+                Dim seg = cum(j) - cum(j - 1)
+                Dim f = If(seg > 0, (s - cum(j - 1)) / seg, 0)
+                res.Add(pts(j - 1) + f * (pts(j) - pts(j - 1)))
+            Next
+            Return res
+        End Function
+
+        ''' <summary>
+        ''' Streamline (flow curve) drive: passes across the cut area from the first flow curve to the second, each
+        ''' pass the blend of the two at its fraction (the step extents reach past them by their percentages); the
+        ''' passes are the stepover distance apart, or only the extents when intermediate paths are left out.
+        ''' </summary>
+        Private Sub StreamlinePath(ByVal op As Operation, ByVal s0 As Section, ByVal s1 As Section, ByVal a As V3, ByVal clear As Double, ByVal eng As Double, ByVal cut As Double, ByVal ret As Double)
+            Dim dp = CamDrives.Held(Of DPMItpBuilder)(op)
+            Dim sc = CamDrives.Held(Of SurfaceContourBuilder)(op)
+            Dim c0 = s0.Chains(), c1 = s1.Chains()
+            If c0.Count = 0 OrElse c1.Count = 0 Then Return
+            Dim p0 = ChainPoints(c0(0)), p1 = ChainPoints(c1(0))
+            Dim n = Math.Min(Math.Max(Math.Max(p0.Count, p1.Count), 2), 2000)
+            Dim r0 = Resample(p0, n), r1 = Resample(p1, n)
+            If c0(0).Closed AndAlso c1(0).Closed Then
+                ' The second loop started at the point nearest the first one's start and run the same way round.
+                Dim ring = r1.Take(n - 1).ToList()
+                Dim j = Enumerable.Range(0, ring.Count).OrderBy(Function(i) ring(i).Dist(r0(0))).First()
+                Dim fwd = ring.Skip(j).Concat(ring.Take(j)).ToList()
+                Dim bwd = New List(Of V3) From {fwd(0)}
+                bwd.AddRange(fwd.Skip(1).Reverse())
+                Dim q = (n - 1) \ 4
+                r1 = If(fwd(q).Dist(r0(q)) <= bwd(q).Dist(r0(q)), fwd, bwd)
+                r1.Add(r1(0))
+            ElseIf r0(0).Dist(r1(0)) > r0(0).Dist(r1(n - 1)) Then
+                r1.Reverse()
+            End If
+            Dim gap = Enumerable.Range(0, n).Max(Function(i) r0(i).Dist(r1(i)))
+            Dim t0 = -dp.TrimExtendBuilder.StartStep / 100.0, t1 = 1 + dp.TrimExtendBuilder.EndStep / 100.0
+            Dim passes As Integer
+            If dp.StepoverBuilder.StepoverType = StepoverBuilder.StepoverTypes.EliminateIntermediatePaths Then
+                passes = Math.Max(dp.StepoverBuilder.NumberOfStepovers, 0) + 1
+            Else
+                Dim stepDist = dp.StepoverBuilder.DistanceBuilder.Value
+                passes = If(stepDist > 0, CInt(Math.Min(Math.Ceiling(gap * (t1 - t0) / stepDist - 0.000001), 1000)), 1)
+            End If
+            passes = Math.Max(passes, 1)
+            Dim clearPlane = sc.NonCuttingBuilder.TransferCommonClearanceBuilder.PlaneXform
+            Dim clearOf As Func(Of V3, V3) = Function(p)
+                                                 Dim q = AlongTo(p, a, clearPlane)
+                                                 Return If(clearPlane IsNot Nothing AndAlso (q - p).Dot(a) > 0, q, p + clear * a)
+                                             End Function
+            For k = 0 To passes
+                Dim t = t0 + (t1 - t0) * k / passes
+                Pass(op, Enumerable.Range(0, n).Select(Function(i) r0(i) + t * (r1(i) - r0(i))).ToList(), a, clearOf, eng, cut, ret)
             Next
         End Sub
 

@@ -115,7 +115,7 @@ Namespace Global.NXOpen.Grip
             WriteLines("OperNameToVB.txt", made)
         End Sub
 
-        ''' <summary>ArcText_NC_S: BoundaryName.txt holds, per curve, its name, its operation's name and the tool axis (three lines); each operation gets its curve.</summary>
+        ''' <summary>ArcText_NC_S: BoundaryName.txt holds, per curve, five lines: its name, its operation's name and the tool axis (three values); each operation gets its curve.</summary>
         Public Sub ArcTextNCSingle(ByVal args As Object)
             Dim s = Setup()
             Dim lines = ReadLines("BoundaryName.txt").Select(Function(l) l.Trim()).ToList()
@@ -128,6 +128,8 @@ Namespace Global.NXOpen.Grip
                     op.GeometryTags.Clear()
                     op.GeometryTags.Add(c.Tag)
                     SetValues(op, s)
+                    Dim axis = If(i + 4 < lines.Count, Wcs().VecToAbs(New V3(Num(lines(i + 2)), Num(lines(i + 3)), Num(lines(i + 4)))).Unit(), New V3())
+                    If axis.Length() > 0 Then op.GripValues("AxisX") = axis.X : op.GripValues("AxisY") = axis.Y : op.GripValues("AxisZ") = axis.Z
                 End If
                 i += 5
             End While
@@ -162,7 +164,14 @@ Namespace Global.NXOpen.Grip
             op.UfParams(4005) = Num(s(16))
         End Sub
 
-        ''' <summary>drill_hzk: the operation NXCAMDrillSetup.txt names drills at the arcs DrillPtArcName.txt names, from the top plane down to the floor plane.</summary>
+        ''' <summary>
+        ''' drill_hzk: the operation NXCAMDrillSetup.txt names drills at the arcs DrillPtArcName.txt names, from the top
+        ''' plane down to the floor plane along the tool axis, the clearance distance above the top, at the cut feed.
+        ''' The file (CreatCamHzkDrillInfoFileForGrip), a value a line: 0 operation, 1 hole count, 2 kind, 3-5 top
+        ''' point, 6-8 floor point, 9-11 clearance point, 12 chip breaking, 13 step, 14 retract, 15 dwell, 16-18 tool
+        ''' axis, 19 clearance distance, 20 tip diameter, 21 cut feed, 22 spindle speed, 23 spindle direction; points
+        ''' and axis in the work coordinate system.
+        ''' </summary>
         Public Sub DrillHzk(ByVal args As Object)
             Dim s = ReadLines("NXCAMDrillSetup.txt")
             Dim part = WorkPart()
@@ -173,10 +182,14 @@ Namespace Global.NXOpen.Grip
                 op.GeometryTags.Clear()
                 op.GeometryTags.AddRange(arcs.Select(Function(c) c.Tag))
             End If
-            Dim top = New V3(Num(s(3)), Num(s(4)), Num(s(5))), floor = New V3(Num(s(6)), Num(s(7)), Num(s(8)))
-            Dim axis = New V3(Num(s(15)), Num(s(16)), Num(s(17)))
-            op.GripValues("Depth") = If(axis.Length() > 0, (top - floor).Dot(axis.Unit()), top.Dist(floor))
-            op.GripValues("Clearance") = Num(s(18))
+            Dim top = WcsToAbs(New V3(Num(s(3)), Num(s(4)), Num(s(5)))), floor = WcsToAbs(New V3(Num(s(6)), Num(s(7)), Num(s(8))))
+            Dim axis = Wcs().VecToAbs(New V3(Num(s(16)), Num(s(17)), Num(s(18)))).Unit()
+            If axis.Length() = 0 Then axis = (top - floor).Unit()
+            op.GripValues("Depth") = (top - floor).Dot(axis)
+            op.GripValues("Clearance") = Num(s(19))
+            If Num(s(21)) > 0 Then op.GripValues("FeedCut") = Num(s(21))
+            op.GripValues("TopX") = top.X : op.GripValues("TopY") = top.Y : op.GripValues("TopZ") = top.Z
+            op.GripValues("AxisX") = axis.X : op.GripValues("AxisY") = axis.Y : op.GripValues("AxisZ") = axis.Z
         End Sub
     End Module
 
