@@ -81,16 +81,18 @@ Namespace Global.NXOpen.CAM
                 Pass(op, pts.Select(Function(p) p - dep * a).ToList(), a, Function(p) p + (clear + dep) * a, eng, cut, ret)
             Next
             ' Points and the centres of circles: down to the depth and back (drilling). A drill program that gave
-            ' the top plane and the tool axis starts each hole on that plane.
-            Dim holes = geo.OfType(Of Point)().Select(Function(x) x.Pos).Concat(arcs.Select(Function(x) DirectCast(x.Geom, ArcGeom).Center))
+            ' the top plane and the tool axis starts each hole on that plane; one that asked for the arcs' normals
+            ' drills each circle along its own axis (turned to the operation's side).
+            Dim holes = geo.OfType(Of Point)().Select(Function(x) Tuple.Create(x.Pos, a)).Concat(arcs.Select(Function(x) DirectCast(x.Geom, ArcGeom)).Select(Function(x) Tuple.Create(x.Center, If(op.GripValues.ContainsKey("AxisOfArcs"), If(x.F.Z.Dot(a) < 0, -x.F.Z, x.F.Z), a))))
             Dim g = op.GripValues
             Dim hasTop = g.ContainsKey("TopX")
             Dim top = If(hasTop, New V3(g("TopX"), g("TopY"), g("TopZ")), New V3())
             For Each h In holes
-                Dim pt = If(hasTop, h - (h - top).Dot(a) * a, h)
-                Add(op, 0, 0, pt + clear * a, a)
-                Add(op, 1, eng, pt - dep * a, a)
-                Add(op, 3, ret, pt + clear * a, a)
+                Dim ha = h.Item2
+                Dim pt = If(hasTop, h.Item1 - (h.Item1 - top).Dot(ha) * ha, h.Item1)
+                Add(op, 0, 0, pt + clear * ha, ha)
+                Add(op, 1, eng, pt - dep * ha, ha)
+                Add(op, 3, ret, pt + clear * ha, ha)
             Next
         End Sub
 

@@ -147,7 +147,13 @@ Namespace Global.NXOpen.Grip
             SetValues(op, s)
         End Sub
 
-        ''' <summary>drill_Point: the operation NXCAMDrillSetup.txt names drills at the arcs DrillPtArcName.txt names, to the tip depth, with its feeds and clearance.</summary>
+        ''' <summary>
+        ''' drill_Point: the operation NXCAMDrillSetup.txt names drills at the arcs DrillPtArcName.txt names, to the tip
+        ''' depth, with its feeds and clearance. The file (CreatCamDrillPointInfoFileForGrip), a value a line: 0 operation,
+        ''' 1 hole count, 2 kind, 3 clearance, 4 retract, 5 step, 6 dwell, 7 tip depth, 8 rapid height, 9 engage feed,
+        ''' 10 cut feed, 11 retract feed, 12 tool axis kind (0 +ZM, 1 the vector in 13-15, work coordinates, 2 normal to
+        ''' each arc), 16 spindle speed.
+        ''' </summary>
         Public Sub DrillPoint(ByVal args As Object)
             Dim s = ReadLines("NXCAMDrillSetup.txt")
             Dim part = WorkPart()
@@ -162,6 +168,9 @@ Namespace Global.NXOpen.Grip
             op.GripValues("FeedCut") = Num(s(10))
             op.GripValues("FeedRetract") = Num(s(11))
             op.UfParams(4005) = Num(s(16))
+            Dim axis = Wcs().VecToAbs(New V3(Num(s(13)), Num(s(14)), Num(s(15)))).Unit()
+            If Num(s(12)) = 1 AndAlso axis.Length() > 0 Then op.GripValues("AxisX") = axis.X : op.GripValues("AxisY") = axis.Y : op.GripValues("AxisZ") = axis.Z
+            If Num(s(12)) = 2 Then op.GripValues("AxisOfArcs") = 1
         End Sub
 
         ''' <summary>
