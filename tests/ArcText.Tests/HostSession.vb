@@ -47,20 +47,10 @@ Public Module HostSession
         Next
     End Sub
 
+    ' As the host copies it: inifile stays a link to iniFile.
     Private Sub CopyFolder(ByVal source As String, ByVal target As String)
-        ' Under MONO_IOMAP a new file can land in the folder whose name differs only by case (iniFile, inifile).
-        If Path.DirectorySeparatorChar = "/"c Then
-            Directory.CreateDirectory(target)
-            System.Diagnostics.Process.Start("cp", "-R """ & source & "/."" """ & target & """").WaitForExit()
-            Return
-        End If
-        Directory.CreateDirectory(target)
-        For Each f As String In Directory.GetFiles(source)
-            File.Copy(f, Path.Combine(target, Path.GetFileName(f)), True)
-        Next
-        For Each d As String In Directory.GetDirectories(source)
-            CopyFolder(d, Path.Combine(target, Path.GetFileName(d)))
-        Next
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
+        Diagnostics.Process.Start("cp", "-a """ & source & """ """ & target & """").WaitForExit()
     End Sub
 
     Private Sub SetDerivedPaths(ByVal baseDir As String)
@@ -70,6 +60,8 @@ Public Module HostSession
         Module_NX_CAM.TheSystemTempPath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.IniFilePath = Module_NX_CAM.TheVBtoGripPathName
         Module_NX_CAM.ArcText_Temp_Dir = Module_NX_CAM.TheVBtoGripPathName
+        ModuleCreateInsideLib.TheInsideFontLibFilePath = Module_NX_CAM.TheVBtoGripPathName
+        ModuleCreateInsideLib.TheInsideTempFontLibFileName = Module_NX_CAM.TheVBtoGripPathName & "\InsideTempFontOnline.flb"
         ' The other paths the modules build from UGII_BASE_DIR when first touched (the data files of the HZK,
         ' Excel and CAM dialogs) are put under this base folder too.
         gate.The_UGII_BASE_DIR_Path = baseDir
