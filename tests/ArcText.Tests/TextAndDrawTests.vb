@@ -339,4 +339,25 @@ Public Class TextAndDrawTests
         Assert.True(Shown > 0)
     End Sub
 
+    <Fact>
+    Public Sub UserExpressionMadeInItsDialogSetsTheDrawnHeight()
+        Main.ToolStripMenuItemExp.PerformClick()
+        Dim Exps As FormEditUserExpression = Application.OpenForms.OfType(Of FormEditUserExpression)().Single()
+        Ctl(Of RadioButton)(Exps, "RdbUserDefineExp").PerformClick()
+        Ctl(Of TextBox)(Exps, "TextBoxName").Text = "TyreH"
+        Ctl(Of TextBox)(Exps, "TextBoxExp").Text = "6"
+        Assert.Empty(RunAnswering(Sub() Press(Exps, "BtnCreateExp")))
+        Ctl(Of TextBox)(Exps, "TextBoxExp").Text = "2*4"
+        Press(Exps, "BtnEditExp")
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Main.TextBoxH1.Text = "TyreH"
+        Draw()
+        For Each c In Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius)
+            Assert.Equal(231.0, c(2), 2)
+            Assert.Equal(239.0, c(3), 2)
+        Next
+    End Sub
+
 End Class

@@ -1,5 +1,5 @@
 ' Stand-in for Siemens NX (NXOpen .NET API): an expression "name=formula//comment" held by a part.
-' Not the real product: a formula is evaluated when it is a number or the name of another expression.
+' Not the real product: a formula is evaluated from numbers, names of other expressions, + - * / ^ and brackets.
 
 Option Strict Off
 Option Explicit On
@@ -23,13 +23,79 @@ Namespace Global.NXOpen
         End Property
 
         Private Function Evaluate(ByVal depth As Integer) As Double
-            Dim f As String = RightHandSide.Trim()
-            Dim d As Double
-            If Double.TryParse(f, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
             If depth > 100 Then Throw New NXException("表达式循环引用: " & Name)
-            Dim other As Expression = ExpressionCollection.Find(TryCast(OwningPart, Part), f)
-            If other Is Nothing Then Throw New NXException("表达式无法计算: " & Name & "=" & RightHandSide)
-            Return other.Evaluate(depth + 1)
+            Dim f As String = RightHandSide.Replace(" ", "")
+            Dim at As Integer = 0
+            Dim d As Double
+            Try
+                d = Sum(f, at, depth)
+            Catch ex As NXException When ex.Message.StartsWith("表达式循环引用")
+                Throw
+            Catch ex As Exception
+                at = -1
+            End Try
+            If at <> f.Length Then Throw New NXException("表达式无法计算: " & Name & "=" & RightHandSide)
+            Return d
+        End Function
+
+        ' formula := term {(+|-) term}; term := power {(*|/) power}; power := unary [^ power]; unary := [-|+] (number | name | "(" formula ")")
+        Private Function Sum(ByVal f As String, ByRef at As Integer, ByVal depth As Integer) As Double
+            Dim v As Double = Product(f, at, depth)
+            While at < f.Length AndAlso (f(at) = "+"c OrElse f(at) = "-"c)
+                at += 1
+                v = If(f(at - 1) = "+"c, v + Product(f, at, depth), v - Product(f, at, depth))
+            End While
+            Return v
+        End Function
+
+        Private Function Product(ByVal f As String, ByRef at As Integer, ByVal depth As Integer) As Double
+            Dim v As Double = Power(f, at, depth)
+            While at < f.Length AndAlso (f(at) = "*"c OrElse f(at) = "/"c)
+                at += 1
+                v = If(f(at - 1) = "*"c, v * Power(f, at, depth), v / Power(f, at, depth))
+            End While
+            Return v
+        End Function
+
+        Private Function Power(ByVal f As String, ByRef at As Integer, ByVal depth As Integer) As Double
+            Dim v As Double
+            If f(at) = "-"c OrElse f(at) = "+"c Then
+                at += 1
+                v = If(f(at - 1) = "-"c, -Power(f, at, depth), Power(f, at, depth))
+                Return v
+            End If
+            If f(at) = "("c Then
+                at += 1
+                v = Sum(f, at, depth)
+                If f(at) <> ")"c Then Throw New FormatException()
+                at += 1
+            Else
+                Dim start As Integer = at
+                If Char.IsDigit(f(at)) OrElse f(at) = "."c Then
+                    While at < f.Length AndAlso (Char.IsDigit(f(at)) OrElse f(at) = "."c)
+                        at += 1
+                    End While
+                    If at + 1 < f.Length AndAlso Char.ToUpperInvariant(f(at)) = "E"c Then
+                        at += If(f(at + 1) = "-"c OrElse f(at + 1) = "+"c, 2, 1)
+                        While at < f.Length AndAlso Char.IsDigit(f(at))
+                            at += 1
+                        End While
+                    End If
+                    v = Double.Parse(f.Substring(start, at - start), NumberStyles.Float, CultureInfo.InvariantCulture)
+                Else
+                    While at < f.Length AndAlso (Char.IsLetterOrDigit(f(at)) OrElse f(at) = "_"c)
+                        at += 1
+                    End While
+                    Dim other As Expression = ExpressionCollection.Find(TryCast(OwningPart, Part), f.Substring(start, at - start))
+                    If other Is Nothing Then Throw New FormatException()
+                    v = other.Evaluate(depth + 1)
+                End If
+            End If
+            If at < f.Length AndAlso f(at) = "^"c Then
+                at += 1
+                v = Math.Pow(v, Power(f, at, depth))
+            End If
+            Return v
         End Function
 
         ''' <summary>"name=formula", with "//comment" when there is one (UFModl.AskExp).</summary>
