@@ -636,10 +636,12 @@ Partial Public Class FormMain
         ThisForm.ShowDialog(Me)
     End Sub
 
-    ' 选择对象，获取对象图层: the text goes to the layer of the picked object.
+    ' 选择对象，获取对象图层: the text goes to the layer of the picked curve or solid.
     Private Sub LabelSelectLayer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelSelectLayer.Click
         Dim Obj As TaggedObject = Nothing
-        Dim Mask(0) As Selection.MaskTriple
+        Dim Mask(1) As Selection.MaskTriple
+        Mask(0).Type = Selection.SelectType.Curve
+        Mask(1).Type = Selection.SelectType.SolidBody
         Try
             Me.Visible = False
             If SelectSingleObj("选择对象", "选择对象，获取对象图层", False, Mask, Obj) <> Selection.Response.ObjectSelected OrElse Obj Is Nothing Then Exit Sub
@@ -787,6 +789,7 @@ Partial Public Class FormMain
     Private Sub LabelGetArcJournal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelGetArcJournal.Click, LabelGetPartLength.Click
         Dim Obj As TaggedObject = Nothing
         Dim Mask(0) As Selection.MaskTriple
+        Mask(0).Type = Selection.SelectType.Curve
         Try
             Me.Visible = False
             If SelectSingleObj("选择曲线", "选择曲线，以曲线长度作为充填宽度", False, Mask, Obj) <> Selection.Response.ObjectSelected OrElse Obj Is Nothing Then Exit Sub

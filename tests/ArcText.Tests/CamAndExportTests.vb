@@ -288,11 +288,10 @@ Public Class CamAndExportTests
             StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, bottom)
             CallPrivate(dlg, "BtnSelectBotFace_Click", Nothing, EventArgs.Empty)
             Dim outline = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray()
-            StandInDialogs.QueueSelection(Selection.Response.Ok, outline)
-            CallPrivate(dlg, "BtnSelectCurveOutside_Click", Nothing, EventArgs.Empty)
+            ' The outline's lines and arcs and the hole are picked in the dialogs' own lists.
+            RunAnswering(Sub() CallPrivate(dlg, "BtnSelectCurveOutside_Click", Nothing, EventArgs.Empty), PickFromSelectionList(outline))
             Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0"))
-            StandInDialogs.QueueSelection(Selection.Response.Ok, hole)
-            CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty)
+            RunAnswering(Sub() CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty), PickFromSelectionList(hole))
             dlg.CheckBox_Hole.Checked = True
             dlg.CheckBoxPreDrill.Checked = True
             dlg.TextBoxBaseToolDia.Text = "6"
@@ -348,10 +347,12 @@ Public Class CamAndExportTests
             Dim shown = RunAnswering(Sub() CallPrivate(main, "MillHzkToolStripMenuItem_Click", Nothing, EventArgs.Empty))
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
             Dim dlg As FormCreateSolid_Hzk_And_Operation = Application.OpenForms.OfType(Of FormCreateSolid_Hzk_And_Operation)().Single()
-            StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray())
-            CallPrivate(dlg, "BtnSelectCurve_Click", Nothing, EventArgs.Empty)
-            StandInDialogs.QueueSelection(Selection.Response.Ok, gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0")))
-            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty))
+            ' The outline's lines and arcs and the hole are picked in the dialog's own lists.
+            Dim outline = gate.TheWorkPart.ObjectsOf(Of Curve)().Where(Function(c) c.Color = top.Color AndAlso c.Layer = top.Layer).ToArray()
+            Assert.Contains(outline, Function(c) TypeOf c Is Arc)
+            RunAnswering(Sub() CallPrivate(dlg, "BtnSelectCurve_Click", Nothing, EventArgs.Empty), PickFromSelectionList(outline))
+            Dim hole As Curve = gate.TheWorkPart.ObjectsOf(Of Curve)().Single(Function(c) c.Name.EndsWith("_HOLE_0"))
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectHole_Click", Nothing, EventArgs.Empty), PickFromSelectionList(hole))
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
             dlg.TextBoxMainToolDia.Text = "6"
             CallPrivate(dlg, "LabelDefaultCutter_Click", Nothing, EventArgs.Empty)

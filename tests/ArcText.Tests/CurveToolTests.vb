@@ -78,8 +78,8 @@ Public Class CurveToolTests
                 Dim arc As Arc = NewArc(0, 0, 10, 0, Math.PI)
                 Dim f As New FormCurveLength
                 f.Show(gate.TheMainForm)
-                StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, arc)
-                Invoke(f, "LabelSelectCurve_Click")
+                ' The arc is picked in the dialog's own list, as its mask {circle, 2} offers it.
+                RunAnswering(Sub() Invoke(f, "LabelSelectCurve_Click"), PickFromSelectionList(arc))
                 Assert.Equal(10 * Math.PI, Val(f.TextBoxCurveLength.Text), 6)
                 ' From the quarter point to the end: a quarter of the circle's length.
                 StandInDialogs.QueuePoint(0, 10, 0)

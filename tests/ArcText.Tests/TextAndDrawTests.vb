@@ -417,6 +417,35 @@ Public Class TextAndDrawTests
     End Sub
 
     <Fact>
+    Public Sub PanelPicksTakeTheLayerLengthHandleAndWrapRadiusOfTheArcPickedFromTheirLists()
+        ' An arc r180 over 90° on layer 7, picked in each pick's own selection list.
+        Dim ArcTag As Tag
+        Uf.Curve.CreateArc(New UFCurve.Arc With {.arc_center = {0, 0, 0}, .radius = 180, .start_angle = 0, .end_angle = Math.PI / 2, .matrix_tag = Tag.Null}, ArcTag)
+        Uf.Obj.SetLayer(ArcTag, 7)
+        Dim TheArc As NXObject = Utilities.NXObjectManager.Get(ArcTag)
+        Dim Pick = Sub(Name As String, Sender As Control) RunAnswering(Sub() GetType(FormMain).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, {Sender, EventArgs.Empty}),
+                                                                       PickFromSelectionList(TheArc))
+        ' The layer of the arc: the next text is drawn on it.
+        Pick("LabelSelectLayer_Click", Main.LabelSelectLayer)
+        Assert.Equal("7", Main.TextBoxCustomLayer.Text)
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Draw()
+        Dim Text = ThePart.ObjectsOf(Of Curve)().Where(Function(c) c IsNot TheArc AndAlso Not c.Name.Contains("CENTER")).ToList()
+        Assert.NotEmpty(Text)
+        Assert.All(Text, Sub(c) Assert.Equal(7, c.Layer))
+        ' 选择非关联曲线: its length; 选择关联曲线: its handle; the wrap radius: its radius.
+        Pick("LabelGetArcJournal_Click", Main.LabelGetPartLength)
+        Assert.Equal(90 * Math.PI, Val(Main.TextBoxFill.Text), 6)
+        Pick("LabelGetArcJournal_Click", Main.LabelGetArcJournal)
+        Dim Handle As String = ""
+        Uf.Tag.AskHandleFromTag(ArcTag, Handle)
+        Assert.Equal(Handle, Main.TextBoxParamFill.Text)
+        Pick("LabelSelectWrapArc_Click", Main.LabelSelectWrapArc)
+        Assert.Equal(180.0, Val(Main.TextBoxWrapBaseRadius.Text), 9)
+    End Sub
+
+    <Fact>
     Public Sub MovingAlongTheRadiusShiftsTheCentreByTheStepAndTheBlockHeight()
         Main.RtBox1_GotFocus(Nothing, Nothing)
         Main.RtBox1.Text = "TYRE"

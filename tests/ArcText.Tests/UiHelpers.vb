@@ -37,14 +37,15 @@ Public Module UiHelpers
     End Function
 
     ''' <summary>
-    ''' Answers the stand-in's selection dialog as the user does by hand: selects the row of Target in its list and
-    ''' presses 确定, or presses 取消 when the list does not offer it.
+    ''' Answers the stand-in's selection dialog as the user does by hand: selects the rows of the Targets in its list and
+    ''' presses 确定, or presses 取消 when the list does not offer them all.
     ''' </summary>
-    Public Function PickFromSelectionList(ByVal Target As Object) As Func(Of Form, Boolean)
+    Public Function PickFromSelectionList(ByVal ParamArray Targets() As Object) As Func(Of Form, Boolean)
         Return Function(f)
-                   Dim Row As ListViewItem = f.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().FirstOrDefault(Function(i) i.Tag Is Target)
-                   If Row IsNot Nothing Then Row.Selected = True
-                   f.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().Single(Function(b) b.Text = If(Row Is Nothing, "取消", "确定")).PerformClick()
+                   Dim Rows As ListViewItem() = f.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Where(Function(i) Targets.Contains(i.Tag)).ToArray()
+                   Dim Offered As Boolean = Rows.Length = Targets.Length
+                   If Offered Then Array.ForEach(Rows, Sub(r) r.Selected = True)
+                   f.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().Single(Function(b) b.Text = If(Offered, "确定", "取消")).PerformClick()
                    Return True
                End Function
     End Function

@@ -87,8 +87,9 @@ Public Class VentAndSolidTextTests
             ' 法向刀轴/排气孔: the holes picked; the update they start is refused on this copy, its work runs behind the check.
             Dim f As FormCreateTireFaceNormalLine = ShowForm(New FormCreateTireFaceNormalLine)
             f.TextBoxTopLen.Text = "10" : f.TextBoxBottomLen.Text = "20" : f.TextBoxVentDia.Text = "2" : f.TextBoxBackAngle.Text = "0"
-            StandInDialogs.QueueSelection(Selection.Response.Ok, holes.ToArray())
-            Assert.Equal({"试用期已到，请注册软件或者使用USB锁！"}, CallPrivate(f, "LabelSelectArcPoint_Click", Nothing, EventArgs.Empty))
+            ' The hole circles are picked in the dialog's own list.
+            Assert.Equal({"试用期已到，请注册软件或者使用USB锁！"}, RunAnswering(Sub() GetType(FormCreateTireFaceNormalLine).GetMethod("LabelSelectArcPoint_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty}),
+                                                                                   PickFromSelectionList(holes.ToArray())))
             Assert.Empty(CallPrivate(f, "CreateVentSolids"))
             ' A cylinder per hole, 30 long (20 below the face, 10 above) along the cone's normal (radial, up) / √2.
             Dim Solids = Function() p.ObjectsOf(Of Body)().Where(Function(b) Not b.IsSheetBody).ToArray()

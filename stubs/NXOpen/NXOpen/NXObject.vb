@@ -66,13 +66,15 @@ Namespace Global.NXOpen
                 Return 0
             End Get
         End Property
-        ''' <summary>Whether a selection mask takes this object; subtype 0 or UF_all_subtype takes every subtype (see Selection.SelectType).</summary>
+        ''' <summary>Whether a selection mask takes this object; subtype 0 or UF_all_subtype takes every subtype (see Selection.SelectType).
+        ''' A circle mask takes arcs and circles whatever subtype it names (the code asks for them with subtype 2).</summary>
         Protected Friend Overridable Function FitsMask(ByVal m As Selection.MaskTriple) As Boolean
             If m.Type = Selection.SelectType.Curve Then
                 Dim curve As Boolean = UFType = 3 OrElse UFType = 5 OrElse UFType = 6 OrElse UFType = 9
                 Return curve AndAlso (m.Subtype = 0 OrElse m.Subtype = Selection.SelectSubtype.CurveSegment OrElse m.Subtype = UFType)
             End If
             If m.Type <> UFType Then Return False
+            If UFType = Global.NXOpen.UF.UFConstants.UF_circle_type Then Return True
             Return m.Subtype = 0 OrElse m.Subtype = Global.NXOpen.UF.UFConstants.UF_all_subtype OrElse m.Subtype = UFSubtype
         End Function
 
