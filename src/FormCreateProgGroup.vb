@@ -108,7 +108,7 @@ Public Class FormCreateProgGroup
             '获取创建位置起始的对象的TAG和顺序号
             Dim SiblingTag As Tag = Nothing
             Dim SiblingIndex As Integer = 0
-            GetCamObjExitSibling(TargetNodes(0), SiblingTag, SiblingIndex)
+            If ThisCreateType <> 2 Then GetCamObjExitSibling(TargetNodes(0), SiblingTag, SiblingIndex)
 
             '创建程序组
             Dim NewProgGroup As CAM.NCGroup = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateProgram(RootNcGroup, MachineToolTypeNames(0), MachineToolSubTypeNames(0), NXOpen.CAM.NCGroupCollection.UseDefaultName.False, NewGroupName)

@@ -14,7 +14,7 @@ Partial Public Class FormManuFill3DCreate
     ''' </summary>
     Public LocalIniSelectedNXObjTag() As NXOpen.Tag = Nothing
     Private LocalIniTextCurveTag() As NXOpen.Tag
-    Public LocalIniTextCurveIndex As Integer
+    Public LocalIniTextCurveIndex As Integer = -1
 
     Public LocalUndoMarkId_SolidText As NXOpen.Session.UndoMarkId
 

@@ -1197,7 +1197,7 @@ Partial Module Module_NX_CAM
                 End If
                 ' The recorded slot is reused only when the new operation went into the same
                 ' program group the old one came from.
-                If OpenSideAttachID = True AndAlso TheOldParentGroup.Tag <> 0 And NewProgGroup.Tag <> 0 And TheOldParentGroup.Tag = NewProgGroup.Tag Then
+                If OpenSideAttachID = True AndAlso TheOldParentGroup.Tag <> 0 AndAlso NewProgGroup.Tag <> 0 AndAlso TheOldParentGroup.Tag = NewProgGroup.Tag Then
                     '插入进原来的操作组的原先位置
                     Call gate.ufSess.Ncgroup.InsertMember(TheOldParentGroup.Tag, TheOperationOnlyTest(0).Tag, ThePredMemberTag, TheNcgroupPosition)
                 End If

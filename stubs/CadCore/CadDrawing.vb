@@ -204,9 +204,9 @@ Namespace CadStandIn
             Me.Path = path
         End Sub
 
-        ''' <summary>The drawing a stand-in application opens: Drawing1 in its own folder under the temp folder.</summary>
+        ''' <summary>The drawing a stand-in application opens: Drawing1 in its own folder under %TEMP% (the system temp folder where TEMP is unset).</summary>
         Public Shared Function NewForProduct(ByVal product As String) As Drawing
-            Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), product)
+            Dim folder = IO.Path.Combine(If(Environment.GetEnvironmentVariable("TEMP"), IO.Path.GetTempPath()), product)
             Directory.CreateDirectory(folder)
             Dim d As New Drawing(product, IO.Path.Combine(folder, "Drawing1.txt"))
             d.Changed()

@@ -33,11 +33,11 @@ Namespace Global.Microsoft.Office.Interop.Excel
     Public Class Workbooks
         Private count As Integer
 
-        ''' <summary>A new workbook saved as Book&lt;n&gt;.csv in the Excel folder under the temp folder.</summary>
+        ''' <summary>A new workbook saved as Book&lt;n&gt;.csv in the Excel folder under %TEMP% (the system temp folder where TEMP is unset).</summary>
         Public ReadOnly Property Add As Workbook
             Get
                 count += 1
-                Dim folder = Path.Combine(Path.GetTempPath(), "Excel")
+                Dim folder = Path.Combine(If(Environment.GetEnvironmentVariable("TEMP"), Path.GetTempPath()), "Excel")
                 Directory.CreateDirectory(folder)
                 Return New Workbook(Path.Combine(folder, "Book" & count & ".csv"))
             End Get

@@ -26,7 +26,7 @@ Public Class CamAndExportTests
 
     ' The entity lines of a stand-in drawing, keyed by kind.
     Private Shared Function DrawingLines(ByVal product As String) As String()
-        Return File.ReadAllLines(Path.Combine(Path.GetTempPath(), product, "Drawing1.txt"))
+        Return File.ReadAllLines(Path.Combine(HostSession.TempFolder, product, "Drawing1.txt"))
     End Function
 
     ' The values of each "key=" field of an entity line, rounded to 6 places.
@@ -194,9 +194,9 @@ Public Class CamAndExportTests
                                                End Sub)
                              Return True
                          End Function)
-            Dim before As Integer = If(Directory.Exists(Path.Combine(Path.GetTempPath(), "Excel")), Directory.GetFiles(Path.Combine(Path.GetTempPath(), "Excel")).Length, 0)
+            Dim before As Integer = If(Directory.Exists(Path.Combine(HostSession.TempFolder, "Excel")), Directory.GetFiles(Path.Combine(HostSession.TempFolder, "Excel")).Length, 0)
             shown = RunAnswering(Sub() CallPrivate(dlg, "LabelHzkExcel_Click", Nothing, EventArgs.Empty))
-            Dim book As String = New DirectoryInfo(Path.Combine(Path.GetTempPath(), "Excel")).GetFiles("Book*.csv").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
+            Dim book As String = New DirectoryInfo(Path.Combine(HostSession.TempFolder, "Excel")).GetFiles("Book*.csv").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
             Dim rows = File.ReadAllLines(book).Select(Function(l) l.Split(","c).Select(Function(c) c.Trim(""""c)).ToArray()).ToArray()
             Dim header() As String = rows.Single(Function(r) r(0) = "活块名称")
             Assert.DoesNotContain("面积", header)
@@ -248,6 +248,7 @@ Public Class CamAndExportTests
             gate.ufSess.UiOnt.SelectedNodes = {}
             Assert.Equal({"ENGRAVE", "MCS_TEXT", "EM1"}, {dlg.TextBoxProg.Text, dlg.TextBoxMcs.Text, dlg.TextBoxTool.Text})
             dlg.RdbOpen.Checked = True
+            dlg.RdbDriveManu.Checked = True
             StandInDialogs.QueueSelection(Selection.Response.Ok, Objects(charA.Concat(charB)))
             Dim shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectOpenCurve_Click", Nothing, EventArgs.Empty))
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
@@ -263,14 +264,35 @@ Public Class CamAndExportTests
             StandInDialogs.QueueMessageButton(1)
             shown = RunAnswering(Sub() dlg.BtnOk2_Sub_Again_Sub(), Function(f) TypeOf f Is FormShowWrap)
             Assert.True(shown.Count = 0, String.Join(vbLf, shown))
-            Dim op As CAM.Operation = setup.CAMOperationCollection.FindObject("P001_1")
+            Dim op As CAM.Operation = setup.CAMOperationCollection.FindObject("P001")
             Assert.Same(prog, op.GetParent(CAM.CAMSetup.View.ProgramOrder))
             Assert.Same(mcs, op.GetParent(CAM.CAMSetup.View.Geometry))
             Assert.Same(tool, op.GetParent(CAM.CAMSetup.View.MachineTool))
             Assert.Equal(charA.Concat(charB).OrderBy(Function(t) t), op.GeometryTags.OrderBy(Function(t) t))
             Assert.Equal(0.3, op.ParamNumber("SurfaceContourBuilder.CutParameters.TextDepth.Value", 0), 6)
             Assert.Equal(300.0, op.ParamNumber("SurfaceContourBuilder.FeedsBuilder.FeedCutBuilder.Value", 0))
-            Assert.Contains("name P001_1", PartText.ToText(gate.TheWorkPart))
+            Assert.NotEmpty(ClsfPoints(op))
+            Assert.Contains("name P001", PartText.ToText(gate.TheWorkPart))
+
+            ' 封闭边界, 框选 on two squares, made the same way.
+            Dim squares As Tag() = {Line(20, 300, 24, 300), Line(24, 300, 24, 304), Line(24, 304, 20, 304), Line(20, 304, 20, 300),
+                                    Line(30, 300, 34, 300), Line(34, 300, 34, 304), Line(34, 304, 30, 304), Line(30, 304, 30, 300)}
+            dlg.RdbClose.Checked = True
+            StandInDialogs.QueueSelection(Selection.Response.Ok, Objects(squares))
+            shown = RunAnswering(Sub() CallPrivate(dlg, "BtnSelectAllClosedBoundary_Click", Nothing, EventArgs.Empty))
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            dlg.TextBox_Oper.Text = "P002"
+            ' 创建 behind its licence check: the outlines and holes joined into the drive, then the creation.
+            shown = RunAnswering(Sub()
+                                     CallPrivate(dlg, "DriveCurveTwoInOne")
+                                     dlg.BtnOk2_Sub_Again_Sub()
+                                 End Sub, Function(f) TypeOf f Is FormShowWrap)
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Dim closed As CAM.Operation = setup.CAMOperationCollection.FindObject("P002")
+            Assert.Equal(squares.OrderBy(Function(t) t), closed.GeometryTags.OrderBy(Function(t) t))
+            Assert.Equal(0.3, closed.ParamNumber("SurfaceContourBuilder.CutParameters.TextDepth.Value", 0), 6)
+            Assert.Equal(300.0, closed.ParamNumber("SurfaceContourBuilder.FeedsBuilder.FeedCutBuilder.Value", 0))
+            Assert.NotEmpty(ClsfPoints(closed))
         Finally
             CloseForms()
         End Try
@@ -448,6 +470,14 @@ Public Class CamAndExportTests
             Dim made As CAM.NCGroup = setup.CAMGroupCollection.FindObject("SIDE_TEXT")
             Assert.Same(parent, made.GetParent())
             Assert.Contains(made, parent.GetMembers())
+            ' Inside the root, NC_PROGRAM, which has no parent of its own.
+            create.TextBoxNewProgNcGroupName.Text = "ROOT_TEXT"
+            Dim root As CAM.NCGroup = setup.GetRoot(CAM.CAMSetup.View.ProgramOrder)
+            gate.ufSess.UiOnt.SelectedNodes = {root.Tag}
+            shown = RunAnswering(Sub() create.BtnCreateInside.PerformClick())
+            gate.ufSess.UiOnt.SelectedNodes = {}
+            Assert.True(shown.Count = 0, String.Join(vbLf, shown))
+            Assert.Contains(setup.CAMGroupCollection.FindObject("ROOT_TEXT"), root.GetMembers())
             ' The same name again is refused with the program's message.
             shown = RunAnswering(Sub() create.BtnCreateInside.PerformClick())
             Assert.Equal({"同名程序组或程序已经存在！"}, shown)

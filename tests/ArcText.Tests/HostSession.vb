@@ -34,6 +34,7 @@ Public Module HostSession
         CopyFolder(Path.Combine(root.FullName, "src", "BaseDir"), baseDir)
         Environment.SetEnvironmentVariable("UGII_BASE_DIR", baseDir)
         Environment.SetEnvironmentVariable("temp", temp)
+        Environment.SetEnvironmentVariable("TEMP", temp)
         SetDerivedPaths(baseDir)
         ' No CAD program runs yet in this session, so the plug-in holds no link to one (an earlier test's drawing
         ' would take this test's entities).

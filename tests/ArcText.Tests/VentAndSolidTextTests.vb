@@ -44,6 +44,8 @@ Public Class VentAndSolidTextTests
             Dim p As Part = gate.TheWorkPart
             ' 创建法向实体文字: the dialog's own tyre face, the drawn text, closed profiles along the face normal.
             Dim f As FormManuFill3DCreate = ShowForm(New FormManuFill3DCreate)
+            ' 更新 before any text is picked is refused with the program's message.
+            Assert.Equal({"还没有选择文字曲线！"}, RunAnswering(Sub() f.BtnUpdateSolidText.PerformClick()))
             StandInDialogs.QueueSelection(Selection.Response.Ok, face)
             Assert.Empty(CallPrivate(f, "LabelSelectTireFace_Click", Nothing, EventArgs.Empty))
             f.RdbTextAndClosedProfile.Checked = True : f.Rdb_MixedNormal.Checked = True
