@@ -132,6 +132,9 @@ Partial Public Class FormMain
             Catch ex As Exception
 
             End Try
+            For BoxID = 1 To 10
+                MendMonoRtfLoad(ZoneBox(BoxID))
+            Next
 
             ' This clears 127 x 127 = 16,129 entries in each of the ten TheCombStrValue tables.
             ' Both dimensions must allow index 126, or the outer Catch ends the load here.

@@ -906,6 +906,36 @@ Partial Public Class FormMain
         Return Boxes(N - 1)
     End Function
 
+    ''' <summary>
+    ''' A zone loaded from rich text ends where its final \par stands, as Windows' reader leaves it. Mono's reader makes
+    ''' that \par a line break followed by an empty last line, at which SelectionColor throws, and gives the colours as
+    ''' plain ARGB values where Windows' SelectionColor gives the named colour (Color.Red) that the zone's class colours
+    ''' are compared with: the colours are named again and the break taken out. Where the reader adds no break
+    ''' (Windows), nothing is done.
+    ''' </summary>
+    Private Sub MendMonoRtfLoad(ByVal ThisBox As RichTextBox)
+        Static ReaderAddsBreak As Boolean = ReadsFinalParAsBreak()
+        If Not ReaderAddsBreak OrElse Not ThisBox.Text.EndsWith(vbLf) Then Exit Sub
+        ' An empty zone is emptied as a new box is; with its break deleted, its caret could not be read either.
+        If ThisBox.TextLength = 1 Then ThisBox.Text = "" : Exit Sub
+        For i As Integer = 0 To ThisBox.TextLength - 2
+            ThisBox.Select(i, 1)
+            Dim Argb As Integer = ThisBox.SelectionColor.ToArgb
+            For Each Known As KnownColor In [Enum].GetValues(GetType(KnownColor))
+                If Color.FromKnownColor(Known).ToArgb = Argb AndAlso Not Color.FromKnownColor(Known).IsSystemColor Then ThisBox.SelectionColor = Color.FromKnownColor(Known) : Exit For
+            Next
+        Next
+        ThisBox.Select(ThisBox.TextLength - 1, 1)
+        ThisBox.SelectedText = ""
+        ThisBox.Select(0, 0)
+    End Sub
+
+    Private Shared Function ReadsFinalParAsBreak() As Boolean
+        Using Probe As New RichTextBox With {.Rtf = "{\rtf1 A\par}"}
+            Return Probe.Text <> "A"
+        End Using
+    End Function
+
     Private Function ZoneOfBox(ByVal ThisBox As RichTextBox) As Integer
         For N As Integer = 1 To 10
             If ZoneBox(N) Is ThisBox Then Return N

@@ -80,6 +80,7 @@ Partial Public Class FormMain
         If ThisFile = "" Then Exit Sub
         Try
             TheCurrentRichBox.LoadFile(ThisFile, RichTextBoxStreamType.RichText)
+            MendMonoRtfLoad(TheCurrentRichBox)
             ChangeHideCharColor(TheCurrentRichBox)
             ShowExitTip = True
         Catch ex As Exception
@@ -902,6 +903,7 @@ Partial Public Class FormMain
             If TheNumber >= 1 And TheNumber <= 100 Then
                 For N As Integer = 1 To 10
                     ZoneBox(N).Rtf = ZoneRtf(N - 1)
+                    MendMonoRtfLoad(ZoneBox(N))
                 Next
                 SetShowPartMothed()
             End If

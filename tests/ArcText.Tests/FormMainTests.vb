@@ -73,10 +73,9 @@ Public Class FormMainTests
             Comput.RTBox1MainColor2 = Color.Green
             Run(f, "ReadSourceFile", file)
 
-            ' Mono's rich text boxes end the text they read with the paragraph mark they wrote.
-            Assert.Equal("ABC", f.RtBox1.Text.TrimEnd(ChrW(10)))
-            Assert.Equal("Zone2", f.RtBox2.Text.TrimEnd(ChrW(10)))
-            Assert.Equal("xyz", f.RtBox6.Text.TrimEnd(ChrW(10)))
+            Assert.Equal("ABC", f.RtBox1.Text)
+            Assert.Equal("Zone2", f.RtBox2.Text)
+            Assert.Equal("xyz", f.RtBox6.Text)
             ' (Mono's rich text reader drops character colours, so the class of each character is not
             ' checked here; the zone's class colours come from the format file.)
             Assert.Equal(Color.Red.ToArgb, Comput.RTBox1MainColor2.ToArgb)
@@ -260,7 +259,7 @@ Public Class FormMainTests
             Run(f, "GetArcTextInformationAndOpenIt", args)
             Assert.False(CBool(args(5)))
             Assert.Equal(1, CInt(args(4)))
-            Assert.Equal("Group", f.RtBox1.Text.TrimEnd(ChrW(10)))
+            Assert.Equal("Group", f.RtBox1.Text)
             Assert.Equal("20261215101010GROUP.rtf", Comput.SourceFileName)
             Dim exported As String = Path.Combine(Module_NX_CAM.IniFilePath, Comput.SourceFileName)
             Run(f, "SubSaveSourceFile", exported)

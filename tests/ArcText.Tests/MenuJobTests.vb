@@ -295,8 +295,8 @@ Public Class MenuJobTests
         Main.RtBox1.Text = ""
         Main.RtBox2.Text = ""
         RunAnswering(Sub() Main.ImportWholeFileToolStripMenuItem.PerformClick(), Answer)
-        Assert.Equal("TYRE 195", Main.RtBox1.Text.TrimEnd())
-        Assert.Equal("ZONE2", Main.RtBox2.Text.TrimEnd())
+        Assert.Equal("TYRE 195", Main.RtBox1.Text)
+        Assert.Equal("ZONE2", Main.RtBox2.Text)
         Assert.StartsWith(Path.ChangeExtension(Target, Nothing), Comput.SourceFilePathName)
     End Sub
 

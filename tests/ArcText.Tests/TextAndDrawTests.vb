@@ -410,10 +410,66 @@ Public Class TextAndDrawTests
         Main.RtBox1_GotFocus(Nothing, Nothing)
         Main.RtBox1.Text = "TYRE"
         Draw()
+        Dim Drawn = Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius).ToList()
         Dim Block As Group = ThePart.ObjectsOf(Of Group)().Last()
         Main.RtBox1.Text = ""
         RunAnswering(Sub() Main.PickTextToolStripMenuItem.PerformClick(), PickFromSelectionList(Block))
-        Assert.Equal("TYRE", Main.RtBox1.Text.TrimEnd(ChrW(10)))
+        Assert.Equal("TYRE", Main.RtBox1.Text)
+        ' Drawn again (绘制), the block replaces its curves where they were.
+        Draw()
+        Dim Again = Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius).ToList()
+        Assert.Equal(4, Again.Count)
+        For i As Integer = 0 To 3
+            Assert.InRange(Again(i)(0), Drawn(i)(0) - 0.002, Drawn(i)(0) + 0.002)
+            Assert.Equal(Drawn(i)(2), Again(i)(2), 2)
+            Assert.Equal(Drawn(i)(3), Again(i)(3), 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RefreshedTextBlockIsDrawnAgainWhereItWas()
+        ' A block of two zones (关联文字): TYRE on radius 150, 8 high, Y and R of the second class 5 high, and AB
+        ' on radius 120, 6 high.
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Main.TextBoxRadius.Text = "150"
+        Main.TextBoxH1.Text = "8"
+        Main.TextBoxD1.Text = "2"
+        Main.RtBox1.Select(1, 2)
+        Main.RdBFont2.PerformClick()
+        Main.TextBoxH2.Text = "5"
+        Main.RtBox2_GotFocus(Nothing, Nothing)
+        Main.RtBox2.Text = "AB"
+        Main.TextBoxRadius.Text = "120"
+        Main.TextBoxH1.Text = "6"
+        Draw()
+        ' Each character's angle and span along its radius, zone 1's (outside radius 135) first.
+        Dim Placed As Func(Of List(Of Double())) = Function() Characters(Function(p) Math.Atan2(p(1), p(0)), Function(p) p(0) ^ 2 + p(1) ^ 2 > 135 ^ 2).Concat(
+                                                    Characters(Function(p) Math.Atan2(p(1), p(0)), Function(p) p(0) ^ 2 + p(1) ^ 2 < 135 ^ 2)).Select(AddressOf OnRadius).ToList()
+        Dim Drawn = Placed()
+        Assert.Equal(6, Drawn.Count)
+        Dim Block As Group = ThePart.ObjectsOf(Of Group)().Single()
+        ' 文件›刷新所有文字块, 全部更新 and then 选择更新 (the block picked, then OK): each reloads the block's source,
+        ' and the draw it starts goes on behind the licence check.
+        For Each Update As String In {"BtnUpdateAll", "BtnUpdateSelected"}
+            StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Block)
+            StandInDialogs.QueueSelection(Selection.Response.Ok)
+            RunAnswering(Sub() Main.RefreshAllTextToolStripMenuItem.PerformClick(), Answer(Of FormUpdateSelection)(Sub(f) Press(f, Update)))
+            StandInDialogs.Clear()
+            Assert.Equal({"TYRE", "AB"}, {Main.RtBox1.Text, Main.RtBox2.Text})
+            Draw()
+            Dim Again = Placed()
+            Assert.Equal(Drawn.Count, Again.Count)
+            ' (Mono's RTF writer keeps the font's 8.25 points as 8, and its hinted outlines make the characters a
+            ' little narrower: the angles move by less than 0.002.)
+            For i As Integer = 0 To Drawn.Count - 1
+                Assert.InRange(Again(i)(0), Drawn(i)(0) - 0.002, Drawn(i)(0) + 0.002)
+                Assert.Equal(Drawn(i)(2), Again(i)(2), 2)
+                Assert.Equal(Drawn(i)(3), Again(i)(3), 2)
+            Next
+        Next
     End Sub
 
     <Fact>

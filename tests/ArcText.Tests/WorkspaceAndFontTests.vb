@@ -140,18 +140,23 @@ Public Class WorkspaceAndFontTests
         RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
         Assert.Equal("", Main.RtBox1.Text & Main.RtBox2.Text & Main.RtBox3.Text)
         RunAnswering(Sub() Main.OpenToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Source))
+        ' Saved as another workspace and opened again, the zones hold the same texts, no line break added.
+        Dim Second As String = Path.Combine(Dir, "three2.rtf")
+        RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), Answer(Main.SaveFileDialog1, Second))
+        RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
+        RunAnswering(Sub() Main.OpenToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Second))
 
-        Assert.Equal("ABC", Main.RtBox1.Text.TrimEnd())
+        Assert.Equal("ABC", Main.RtBox1.Text)
         Assert.Equal("12", Main.TextBoxH1.Text)
         Main.RtBox2_GotFocus(Nothing, Nothing)
-        Assert.Equal("DEF", Main.RtBox2.Text.TrimEnd())
+        Assert.Equal("DEF", Main.RtBox2.Text)
         Main.RtBox2.Select(1, 1)
         Assert.Equal(15.0F, Main.RtBox2.SelectionFont.Size)
         Assert.True(Main.RtBox2.SelectionFont.Bold)
         Assert.Equal("8", Main.TextBoxH1.Text)
         Assert.Equal("300", Main.TextBoxRadius.Text)
         Main.RtBox3_GotFocus(Nothing, Nothing)
-        Assert.Equal("GHI", Main.RtBox3.Text.TrimEnd())
+        Assert.Equal("GHI", Main.RtBox3.Text)
         Assert.True(Main.RdbOutFont1.Checked)
         Assert.EndsWith("myFont.flb", Main.TextBoxLib1.Text)
     End Sub
@@ -171,7 +176,7 @@ Public Class WorkspaceAndFontTests
             Main.RtBox1.Text = "other"
             Main.TextBoxH1.Text = "3"
             RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
-            Assert.Equal("TPL", Main.RtBox1.Text.TrimEnd())
+            Assert.Equal("TPL", Main.RtBox1.Text)
             Assert.Equal("7", Main.TextBoxH1.Text)
             Assert.EndsWith("新建源文件.rtf", gate.TheMainSourcePath)
         Finally
@@ -217,6 +222,24 @@ Public Class WorkspaceAndFontTests
         Assert.Equal(Blocks.Select(Function(g) g.Name & ".rtf").OrderBy(Function(n) n), Sources.Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n))
         Assert.Equal({"AB", "CD"}, Sources.Select(AddressOf RtfText).OrderBy(Function(t) t))
         Assert.True(Sources.All(Function(f) File.Exists(Path.ChangeExtension(f, ".txt"))))
+
+        ' 批量导入源文件 of each source: its draw goes on behind the licence check, as a block of its own with the
+        ' curves of the block it came from.
+        RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
+        For Each Source As String In Sources
+            RunAnswering(Sub() Main.DrawSourceFileToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Source))
+            Assert.Equal(RtfText(Source), Main.RtBox1.Text)
+            Draw()
+        Next
+        Dim CurveCount As Func(Of Group, Integer) = Function(g)
+                                                        Dim Members() As Tag = Nothing, n As Integer
+                                                        gate.ufSess.Group.AskGroupData(g.Tag, Members, n)
+                                                        Return Members.Count(Function(m) TypeOf Utilities.NXObjectManager.Get(m) Is Curve)
+                                                    End Function
+        Dim Imported() As Group = ThePart.ObjectsOf(Of Group)().Except(Blocks).ToArray()
+        Assert.Equal(2, Imported.Length)
+        Assert.Equal(Blocks.Select(CurveCount).OrderBy(Function(n) n), Imported.Select(CurveCount).OrderBy(Function(n) n))
+        Assert.True(Imported.All(Function(g) CurveCount(g) > 0))
     End Sub
 
     <Fact>
@@ -477,13 +500,38 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     <Fact>
+    Public Sub WorkspaceOpenedAgainDrawsTheTextItWasSavedWith()
+        Dim Source As String = Path.Combine(Dir, "tyre.rtf")
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Draw()
+        Dim First() As Curve = ThePart.ObjectsOf(Of Curve)().ToArray()
+        Assert.NotEmpty(First)
+        RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), Answer(Main.SaveFileDialog1, Source))
+        RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
+        RunAnswering(Sub() Main.OpenToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Source))
+        Draw()
+        ' The same characters at the same height: as many curves, spanning the same band.
+        Dim Again() As Curve = ThePart.ObjectsOf(Of Curve)().Except(First).ToArray()
+        Dim Ys As Func(Of Curve, IEnumerable(Of Double)) = Function(c)
+                                                             Dim Pts As Double() = Nothing, n As Integer
+                                                             gate.ufSess.Modl.AskCurvePoints(c.Tag, 0.001, 0, 0, n, Pts)
+                                                             Return Enumerable.Range(0, n).Select(Function(i) Pts(3 * i + 1))
+                                                         End Function
+        Dim Band As Func(Of Curve(), Double()) = Function(cs) {cs.SelectMany(Ys).Min(), cs.SelectMany(Ys).Max()}
+        Assert.Equal(First.Length, Again.Length)
+        Assert.Equal(Band(First)(0), Band(Again)(0), 2)
+        Assert.Equal(Band(First)(1), Band(Again)(1), 2)
+    End Sub
+
+    <Fact>
     Public Sub BatchImportOpensTheChosenSourceAndItsDrawIsRefusedOnThisCopy()
         Dim One As String = Path.Combine(Dir, "one.rtf"), Two As String = Path.Combine(Dir, "two.rtf")
         SaveWorkspace("AB", One)
         SaveWorkspace("CD", Two)
         RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
         Dim Shown = RunAnswering(Sub() Main.DrawSourceFileToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, """one.rtf"" ""two.rtf"""))
-        Assert.Equal("AB", Main.RtBox1.Text.TrimEnd())
+        Assert.Equal("AB", Main.RtBox1.Text)
         Assert.Equal(One, gate.TheMainSourcePath)
         Assert.Single(Shown.Where(Function(m) m.Contains("软件还没有注册")))
         Assert.Empty(ThePart.ObjectsOf(Of Curve)())
@@ -497,7 +545,7 @@ Public Class WorkspaceAndFontTests
         End Using
         Main.RtBox3_GotFocus(Nothing, Nothing)
         RunAnswering(Sub() Main.ImportsRtfToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Rtf))
-        Assert.Equal("RTF3", Main.RtBox3.Text.TrimEnd())
+        Assert.Equal("RTF3", Main.RtBox3.Text)
         Assert.Equal("", Main.RtBox1.Text)
     End Sub
 
