@@ -1,9 +1,14 @@
 ''' <summary>
 ''' 字间距高级设置: the distance of one character pair (Text1, Text2 → Text3) of the current input
 ''' box, with the box's pair options. It works on the Trans tables, as FormCharDistanceTable does,
-''' and 应用 commits them to the box's tables and to the tables the layout reads.
+''' and 应用 commits them to the box's tables and to the tables the layout reads. Opened by
+''' 修改隐形字符参数 (StartFormCharComb), it shows the hidden character HideCharBound and its width
+''' instead of the pair.
 ''' </summary>
 Public Class FormCharComb
+
+    ' The code of the hidden character shown, or -1 when the form shows a pair.
+    Private HideChar As Integer = -1
 
     Private Sub FormCharComb_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         gate.AdvancedCharDistanceFormEdit = Me
@@ -25,6 +30,14 @@ Public Class FormCharComb
         CheckBox_0W1.Checked = TheTextFormatParam(TheLocalTempBox - 1).Width0_1
         CheckBox_0W2.Checked = TheTextFormatParam(TheLocalTempBox - 1).Width0_2
         CheckBoxUseFontScale.Checked = TheTextFormatParam(TheLocalTempBox - 1).CharDistanceLinkByFontHorScale
+        If StartFormCharComb Then
+            HideChar = HideCharBound
+            Label1.Text = "隐形字："
+            Label2.Text = "宽度："
+            Text2.Visible = False
+            Text1.ReadOnly = True
+            Text1.Text = ChrW(HideChar)
+        End If
         ShowPairValue()
     End Sub
 
@@ -42,7 +55,11 @@ Public Class FormCharComb
 
     Private Sub ShowPairValue()
         Dim a, b As Integer
-        If PairCodes(a, b) Then
+        If HideChar >= 0 Then
+            ' The width as FormInsertHideChar shows it: the table holds it per 10 units of height.
+            Text3.Enabled = True
+            Text3.Text = Format(0.1 * CharHeight(0) * TheTransDistHideChar(HideChar).CharWidth, "0.0#########")
+        ElseIf PairCodes(a, b) Then
             Text3.Enabled = True
             Text3.Text = TheTransCombStrValue(a, b).ToString
         Else
@@ -56,7 +73,13 @@ Public Class FormCharComb
 
     Private Sub Text3_TextChanged(sender As Object, e As EventArgs) Handles Text3.TextChanged
         Dim a, b As Integer
-        If PairCodes(a, b) Then TheTransCombStrValue(a, b) = Val(Text3.Text)
+        If HideChar >= 0 Then
+            ' As FormInsertHideChar stores it; a width of 0 makes the character a plain one again.
+            TheTransDistHideChar(HideChar).CharWidth = Val(Text3.Text) * 10.0# / CharHeight(0)
+            TheTransDistHideChar(HideChar).HideCharID = Math.Round(TheTransDistHideChar(HideChar).CharWidth, 12) <> 0
+        ElseIf PairCodes(a, b) Then
+            TheTransCombStrValue(a, b) = Val(Text3.Text)
+        End If
     End Sub
 
     Private Sub CheckBoxUseVarSpaceChar_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxUseVarSpaceChar.CheckedChanged
@@ -72,10 +95,11 @@ Public Class FormCharComb
         TheTextFormatParam(TheLocalTempBox - 1).Width0_2 = CheckBox_0W2.Checked
     End Sub
 
-    ''' <summary>Commits the pair tables to the box and to the tables the layout reads.</summary>
+    ''' <summary>Commits the pair and hidden-character tables to the box and to the tables the layout reads.</summary>
     Public Sub ApplyPairTables()
         Dim BoxStr(,) As Double = BoxCombStrValue(TheLocalTempBox)
         Dim BoxSpace(,) As Double = BoxCombSpaceValue(TheLocalTempBox)
+        Dim BoxHide() As DistHideCharType = BoxDistHideChar(TheLocalTempBox)
         For i = 0 To 126
             For j = 0 To 126
                 BoxStr(i, j) = TheTransCombStrValue(i, j)
@@ -83,6 +107,10 @@ Public Class FormCharComb
                 CombStrValue(i, j) = TheTransCombStrValue(i, j)
                 CombSpaceValue(i, j) = TheTransCombSpaceValue(i, j)
             Next
+        Next
+        For i = 0 To 65535
+            BoxHide(i) = TheTransDistHideChar(i)
+            DistHideChar(i) = TheTransDistHideChar(i)
         Next
     End Sub
 

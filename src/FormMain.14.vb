@@ -289,7 +289,7 @@ Partial Public Class FormMain
                     HideCharBound = AscW(CurrentHideChar)
                     StartFormCharComb = True
                     SetupCharDistAndHideChar()
-                    StartFormCharComb = True
+                    StartFormCharComb = False
                     Exit Sub
                 End If
             Catch ex As Exception
@@ -507,7 +507,7 @@ Partial Public Class FormMain
                 HideCharBound = AscW(CurrentHideChar)
                 StartFormCharComb = True
                 SetupCharDistAndHideChar()
-                StartFormCharComb = True
+                StartFormCharComb = False
                 Exit Sub
             End If
         End If
@@ -679,7 +679,7 @@ Partial Public Class FormMain
                 HideCharBound = AscW(CurrentHideChar)
                 StartFormCharComb = True
                 SetupCharDistAndHideChar()
-                StartFormCharComb = True
+                StartFormCharComb = False
                 Exit Sub
             End If
         End If

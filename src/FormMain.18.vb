@@ -115,10 +115,11 @@ Partial Public Class FormMain
         Dim TheFormShowASC As New FormShowASC
         TheFormShowASC.Text = "Unicode字符集(世界上绝大多数语言字符集)"
         Dim sb As New StringBuilder
-        ' The list starts at 32 to leave out the control characters below space: 65535 - 32 + 1 =
-        ' 65504 entries, each a single UTF-16 unit, so only codes up to U+FFFF are listed.
+        ' The list starts at 32 to leave out the control characters below space, and leaves out
+        ' the surrogates U+D800 to U+DFFF, which are no characters alone: 65504 - 2048 = 63456
+        ' entries, each a single UTF-16 unit, so only codes up to U+FFFF are listed.
         For i As Integer = 32 To 65535
-            sb.Append(ChrW(i))
+            If i < &HD800 Or i > &HDFFF Then sb.Append(ChrW(i))
         Next
 
         TheFormShowASC.TextBoxShow.Text = sb.ToString()

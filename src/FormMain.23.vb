@@ -244,7 +244,7 @@ Partial Public Class FormMain
                 HideCharBound = AscW(CurrentHideChar)
                 StartFormCharComb = True
                 SetupCharDistAndHideChar()
-                StartFormCharComb = True
+                StartFormCharComb = False
             End If
         End If
     End Sub

@@ -192,6 +192,22 @@ Public Class TextAndDrawTests
         Assert.Equal(4, Chars.Count)
         Assert.Equal(2.0, Chars(1).Min(Function(p) p(0)) - Chars(0).Max(Function(p) p(0)), 3)
         Assert.Equal(8.0, Chars(2).Min(Function(p) p(0)) - Chars(1).Max(Function(p) p(0)), 3)
+        ' 修改隐形字符参数 with the caret before the #: its width, 6, set to 9 widens the gap by 3.
+        Main.RtBox1.Select(2, 0)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.RtBox1, {EventArgs.Empty})
+        Main.EditHideCharToolStripMenuItem.PerformClick()
+        Dim Editor As FormCharComb = gate.AdvancedCharDistanceFormEdit
+        Assert.Equal("#", Editor.Text1.Text)
+        Assert.Equal(6.0, Val(Editor.Text3.Text))
+        Editor.Text3.Text = "9"
+        Editor.BtnOk.PerformClick()
+        Draw()
+        Chars = Characters(Function(p) -p(0))
+        Assert.Equal(11.0, Chars(2).Min(Function(p) p(0)) - Chars(1).Max(Function(p) p(0)), 2)
+        ' Opened again from the zone's label, it shows the new width.
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.LabelSetupHideChar, {EventArgs.Empty})
+        Assert.Equal(9.0, Val(gate.AdvancedCharDistanceFormEdit.Text3.Text))
+        gate.AdvancedCharDistanceFormEdit.BtnCancel.PerformClick()
         Main.DelHideCharToolStripMenuItem.PerformClick()
         Assert.Equal("TYRE", Main.RtBox1.Text)
     End Sub
