@@ -918,12 +918,12 @@ Partial Public Class FormMain
         If Not ReaderAddsBreak OrElse Not ThisBox.Text.EndsWith(vbLf) Then Exit Sub
         ' An empty zone is emptied as a new box is; with its break deleted, its caret could not be read either.
         If ThisBox.TextLength = 1 Then ThisBox.Text = "" : Exit Sub
+        Static Named() As Color = [Enum].GetValues(GetType(KnownColor)).Cast(Of KnownColor)().Select(AddressOf Color.FromKnownColor).Where(Function(c) Not c.IsSystemColor).ToArray()
         For i As Integer = 0 To ThisBox.TextLength - 2
             ThisBox.Select(i, 1)
             Dim Argb As Integer = ThisBox.SelectionColor.ToArgb
-            For Each Known As KnownColor In [Enum].GetValues(GetType(KnownColor))
-                If Color.FromKnownColor(Known).ToArgb = Argb AndAlso Not Color.FromKnownColor(Known).IsSystemColor Then ThisBox.SelectionColor = Color.FromKnownColor(Known) : Exit For
-            Next
+            Dim Index As Integer = Array.FindIndex(Named, Function(c) c.ToArgb = Argb)
+            If Index >= 0 Then ThisBox.SelectionColor = Named(Index)
         Next
         ThisBox.Select(ThisBox.TextLength - 1, 1)
         ThisBox.SelectedText = ""
