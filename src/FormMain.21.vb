@@ -1270,6 +1270,8 @@ Partial Public Class FormMain
             Dim Passes() As Integer = If(TheTextFormatParam(N - 1).FillAllWidth, New Integer() {1, 2}, New Integer() {0})
             For Each ThisPass As Integer In Passes
                 ComputFillTimes = ThisPass
+                ' Pass 1 stores line k's spacing at TheFillStruct(k - 1); pass 2 reads line 1's at index 0.
+                TheFillStructNum = If(ThisPass = 2, 0, -1)
                 ' Line spacing mode 2 takes each line's own height; modes 1 and 3 the class heights.
                 If TypeLineDist = 2 Then
                     GetFinalPositionB(Char0, Char1)
@@ -1849,10 +1851,11 @@ Partial Public Class FormMain
 
     ''' <summary>
     ''' 充满排布区 / 正常充填: the width to fill and its options are usable only when the zone fills
-    ''' its width. Both buttons call this, whichever of them is checked.
+    ''' its width. Both buttons call this, whichever of them is checked. 正常充填 decides: a zone's
+    ''' panel sets it first, while 充满排布区 still shows the zone before.
     ''' </summary>
     Private Sub SetFillTypeControls()
-        Dim Fill As Boolean = RdbFill.Checked
+        Dim Fill As Boolean = Not RdbNormal.Checked
         If CurrentBox >= 1 And CurrentBox <= 10 Then TheTextFormatParam(CurrentBox - 1).FillAllWidth = Fill
         For Each c As Control In {TextBoxFill, TextBoxParamFill, TextBoxFillFac, LabelGetArcJournal, LabelGetPartLength, Label27, Label29, CheckBoxFillLen_StartEnd}
             c.Enabled = Fill

@@ -145,6 +145,39 @@ Public Class TextAndDrawTests
     End Sub
 
     <Fact>
+    Public Sub FilledZoneSpreadsEachLineOverTheWidthCentredOnEveryDraw()
+        ' 充满排布区 (关联文字): ABCD on R150, 10 high, spread over 100 with the gap factor 1.
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "ABCD"
+        Main.RdB_Arc.Checked = True
+        Main.TextBoxRadius.Text = "150"
+        Main.TextBoxH1.Text = "10"
+        Main.RdbFill.Checked = True
+        Main.TextBoxFill.Text = "100"
+        Main.TextBoxFillFac.Text = "1"
+        ' The points kept, as angles: their span along R150 is the width, its middle 90 degrees.
+        Dim Spread = Sub(Keep As Func(Of Double, Boolean))
+                         Dim A = TextCurvePoints().SelectMany(Function(c) c).Where(Function(p) Keep(Math.Sqrt(p(0) ^ 2 + p(1) ^ 2))).Select(Function(p) Math.Atan2(p(1), p(0)) * 180 / Math.PI).ToList()
+                         Assert.InRange((A.Max() - A.Min()) * Math.PI / 180 * 150, 99.5, 100.5)
+                         Assert.InRange((A.Max() + A.Min()) / 2, 89.95, 90.05)
+                     End Sub
+        For Each Again As Integer In {1, 2}
+            Assert.DoesNotContain(Draw(), Function(m) m.Contains("Exception"))
+            Spread(Function(r) True)
+            Assert.Equal(100.0, Val(ThePart.ObjectsOf(Of Group)().Last().GetUserAttribute("TheTotalTextCenLen", NXObject.AttributeType.String, -1).StringValue), 6)
+        Next
+        ' Two lines, with 行间距-1 and 行间距-2: each line spread over the width and centred.
+        Main.RtBox1.Text = "AB" & vbLf & "CDEF"
+        For Each Spacing As ToolStripMenuItem In {Main.ToolStripMenuItem1, Main.ToolStripMenuItem2}
+            Spacing.PerformClick()
+            Assert.DoesNotContain(Draw(), Function(m) m.Contains("Exception"))
+            Spread(Function(r) r > 150)
+            Spread(Function(r) r < 150)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ReplaceAllChangesEveryMatchOfTheCurrentZone()
         Main.RtBox2_GotFocus(Nothing, Nothing)
         Main.RtBox2.Text = "AB CAB ab"
