@@ -58,6 +58,11 @@ Module Program
         gate.GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, Type.EmptyTypes, Nothing).Invoke(Nothing, Nothing)
         Dim mainForm As Form = Application.OpenForms.OfType(Of ArcText.FormMain)().FirstOrDefault()
         If mainForm IsNot Nothing Then Application.Run(mainForm)
+        ' What stays open (a tool window, or one a closed dialog owns) is disposed now, while the fonts live: at exit
+        ' Mono finalizes every object in no order, and a form's finalizer lays out its owner, whose fonts may be gone.
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
 
         Dim text As String = NXOpen.PartText.ToText(part)
         Console.Out.Write(text)
