@@ -385,7 +385,7 @@ Partial Public Class FormCharDistanceTable
         ' opener filled it.
         If RichTextBoxForDist.Text = "" AndAlso gate.TheMainForm IsNot Nothing Then
             Dim ZoneBox() As Control = gate.TheMainForm.Controls.Find("RtBox" & TheLocalTempBox.ToString, True)
-            If ZoneBox.Length > 0 Then RichTextBoxForDist.Rtf = CType(ZoneBox(0), RichTextBox).Rtf
+            If ZoneBox.Length > 0 Then RichTextBoxForDist.Rtf = gate.TheMainForm.BoxRtf(CType(ZoneBox(0), RichTextBox))
         End If
         LocalTopForBigFont = 2
         LocalZoomFactor = RichTextBoxForDist.ZoomFactor

@@ -392,25 +392,25 @@ Partial Public Class FormMain
 
         ' Box 1 is saved to ".rtf" and boxes 2 to 10 to ".rtf2" through ".rtf10". Existing files
         ' are overwritten.
-        RtBox1.SaveFile(TextFileName & ".rtf", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox1, TextFileName & ".rtf")
 
-        RtBox2.SaveFile(TextFileName & ".rtf2", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox2, TextFileName & ".rtf2")
 
-        RtBox3.SaveFile(TextFileName & ".rtf3", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox3, TextFileName & ".rtf3")
 
-        RtBox4.SaveFile(TextFileName & ".rtf4", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox4, TextFileName & ".rtf4")
 
-        RtBox5.SaveFile(TextFileName & ".rtf5", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox5, TextFileName & ".rtf5")
 
-        RtBox6.SaveFile(TextFileName & ".rtf6", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox6, TextFileName & ".rtf6")
 
-        RtBox7.SaveFile(TextFileName & ".rtf7", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox7, TextFileName & ".rtf7")
 
-        RtBox8.SaveFile(TextFileName & ".rtf8", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox8, TextFileName & ".rtf8")
 
-        RtBox9.SaveFile(TextFileName & ".rtf9", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox9, TextFileName & ".rtf9")
 
-        RtBox10.SaveFile(TextFileName & ".rtf10", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox10, TextFileName & ".rtf10")
 
         ' The text is the main file path, then a dashed separator line, then the settings from
         ' PrepareToSave. The same text is shown in TextBoxDetail and written to the .txt file.

@@ -936,6 +936,59 @@ Partial Public Class FormMain
         End Using
     End Function
 
+    ''' <summary>
+    ''' Saves a zone or the format as rich text, through BoxRtf where the platform's writer breaks characters above U+007F.
+    ''' </summary>
+    Private Sub SaveRtf(ByVal ThisBox As RichTextBox, ByVal FileName As String)
+        If RtfWriterBreaks() Then File.WriteAllText(FileName, BoxRtf(ThisBox), Encoding.ASCII) Else ThisBox.SaveFile(FileName, RichTextBoxStreamType.RichText)
+    End Sub
+
+    ''' <summary>
+    ''' The box's rich text. Mono's writer gives a character above U+007F as \' and its 2 to 4 hex digits, which a reader
+    ''' takes as one byte followed by literal text (\'E93B is both "é3B" and U+E93B), and then escapes backslashes and
+    ''' braces in the first part of a run only. Where it does so and the box holds such a character, the text after the
+    ''' writer's font and colour tables is written again from the box's own characters, each with its font and colour,
+    ''' the characters above U+007F as \uN? (which Mono's reader reads). Where the writer is correct (Windows), its RTF is kept.
+    ''' </summary>
+    Friend Function BoxRtf(ByVal ThisBox As RichTextBox) As String
+        Dim Rtf As String = ThisBox.Rtf, Text As String = ThisBox.Text
+        If Not RtfWriterBreaks() OrElse Text.All(Function(c) AscW(c) < 128) Then Return Rtf
+        Dim Head As String = Rtf.Substring(0, Rtf.IndexOf("\pard"))
+        Dim Fonts As List(Of String) = RegularExpressions.Regex.Matches(Head, "\{\\f\d+\\fnil\\fcharset0 ([^;]*);").Cast(Of RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToList
+        Dim Colors As List(Of Integer) = RegularExpressions.Regex.Matches(Head, "\\red(\d+)\\green(\d+)\\blue(\d+);").Cast(Of RegularExpressions.Match).Select(Function(m) Color.FromArgb(CInt(m.Groups(1).Value), CInt(m.Groups(2).Value), CInt(m.Groups(3).Value)).ToArgb).ToList
+        Dim Body As New StringBuilder(Head & "\pard"), Last As String = "", At As Integer = 0
+        Dim SelStart As Integer = ThisBox.SelectionStart, SelLen As Integer = ThisBox.SelectionLength
+        For Each Line As String In Text.Split(ChrW(10))
+            ' A line of one font and colour (Mono's SelectionFont and SelectionColor tell it within a line) is looked up once.
+            ThisBox.Select(At, Line.Length)
+            Dim Whole As Boolean = ThisBox.SelectionFont IsNot Nothing AndAlso Not ThisBox.SelectionColor.IsEmpty
+            For i As Integer = 0 To Line.Length - 1
+                If Not Whole Then ThisBox.Select(At + i, 1)
+                Dim f As Font = ThisBox.SelectionFont
+                Dim Format As String = "\f" & Fonts.IndexOf(f.Name) & "\fs" & Int(f.Size * 2) & If(f.Bold, "\b", "\b0") & If(f.Italic, "\i", "\i0") & If(f.Strikeout, "\strike", "\strike0") & If(f.Underline, "\ul", "\ul0") & If(Colors.Count = 0, "", "\cf" & Colors.IndexOf(ThisBox.SelectionColor.ToArgb))
+                If Format <> Last Then Body.Append(Format & " ") : Last = Format
+                Dim c As Integer = AscW(Line(i))
+                Body.Append(If(c > 127, "\u" & If(c > 32767, c - 65536, c) & "?", If("\{}".Contains(Line(i)), "\", "") & Line(i)))
+            Next
+            Body.Append("\par" & Environment.NewLine)
+            At += Line.Length + 1
+        Next
+        ThisBox.Select(SelStart, SelLen)
+        Return Body.Append("}" & Environment.NewLine).ToString
+    End Function
+
+    ' The one-time probe: Mono's writer gives 主 as \'4E3B, read back as "N3B"; Windows' reads back as 主.
+    Private Shared Function RtfWriterBreaks() As Boolean
+        Static Breaks As Boolean = WritesCharAsBytes()
+        Return Breaks
+    End Function
+
+    Private Shared Function WritesCharAsBytes() As Boolean
+        Using Probe As New RichTextBox With {.Text = "主"}, Back As New RichTextBox With {.Rtf = Probe.Rtf}
+            Return Not Back.Text.StartsWith("主")
+        End Using
+    End Function
+
     Private Function ZoneOfBox(ByVal ThisBox As RichTextBox) As Integer
         For N As Integer = 1 To 10
             If ZoneBox(N) Is ThisBox Then Return N

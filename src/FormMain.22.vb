@@ -893,7 +893,7 @@ Partial Public Class FormMain
         End If
         Dim ZoneRtf(9) As String
         For N As Integer = 1 To 10
-            ZoneRtf(N - 1) = ZoneBox(N).Rtf
+            ZoneRtf(N - 1) = BoxRtf(ZoneBox(N))
         Next
         For Each b As Tag In Blocks
             Dim FileCount As Integer = 0

@@ -71,43 +71,43 @@ Partial Public Class FormMain
                 '默认情况下不保存源文件，设置中含有相应选择的情况下才自动保存
                 '对线盒目录保存一个文件
                 If NowRTBox_Text_01 <> "" Then
-                    RtBox1.SaveFile(gate.TheLinkSourceFileName, RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox1, gate.TheLinkSourceFileName)
                 End If
 
                 If NowRTBox_Text_02 <> "" Then
-                    RtBox2.SaveFile(gate.TheLinkSourceFileName & "2", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox2, gate.TheLinkSourceFileName & "2")
                 End If
 
                 If NowRTBox_Text_03 <> "" Then
-                    RtBox3.SaveFile(gate.TheLinkSourceFileName & "3", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox3, gate.TheLinkSourceFileName & "3")
                 End If
 
                 If NowRTBox_Text_04 <> "" Then
-                    RtBox4.SaveFile(gate.TheLinkSourceFileName & "4", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox4, gate.TheLinkSourceFileName & "4")
                 End If
 
                 If NowRTBox_Text_05 <> "" Then
-                    RtBox5.SaveFile(gate.TheLinkSourceFileName & "5", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox5, gate.TheLinkSourceFileName & "5")
                 End If
 
                 If NowRTBox_Text_06 <> "" Then
-                    RtBox6.SaveFile(gate.TheLinkSourceFileName & "6", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox6, gate.TheLinkSourceFileName & "6")
                 End If
 
                 If NowRTBox_Text_07 <> "" Then
-                    RtBox7.SaveFile(gate.TheLinkSourceFileName & "7", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox7, gate.TheLinkSourceFileName & "7")
                 End If
 
                 If NowRTBox_Text_08 <> "" Then
-                    RtBox8.SaveFile(gate.TheLinkSourceFileName & "8", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox8, gate.TheLinkSourceFileName & "8")
                 End If
 
                 If NowRTBox_Text_09 <> "" Then
-                    RtBox9.SaveFile(gate.TheLinkSourceFileName & "9", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox9, gate.TheLinkSourceFileName & "9")
                 End If
 
                 If NowRTBox_Text_10 <> "" Then
-                    RtBox10.SaveFile(gate.TheLinkSourceFileName & "10", RichTextBoxStreamType.RichText)
+                    SaveRtf(RtBox10, gate.TheLinkSourceFileName & "10")
                 End If
 
 

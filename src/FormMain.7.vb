@@ -488,49 +488,49 @@ Partial Public Class FormMain
 
         ' Box 1 is always saved; boxes 2 to 10 are saved only when their recorded text is
         ' non-empty, so empty boxes leave no file.
-        RtBox1.SaveFile(TempSourceFilePath & ".rtf", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBox1, TempSourceFilePath & ".rtf")
         If NowRTBox_Text_02 <> "" Then
-            RtBox2.SaveFile(TempSourceFilePath & ".rtf2", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox2, TempSourceFilePath & ".rtf2")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_03 <> "" Then
-            RtBox3.SaveFile(TempSourceFilePath & ".rtf3", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox3, TempSourceFilePath & ".rtf3")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_04 <> "" Then
-            RtBox4.SaveFile(TempSourceFilePath & ".rtf4", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox4, TempSourceFilePath & ".rtf4")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_05 <> "" Then
-            RtBox5.SaveFile(TempSourceFilePath & ".rtf5", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox5, TempSourceFilePath & ".rtf5")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_06 <> "" Then
-            RtBox6.SaveFile(TempSourceFilePath & ".rtf6", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox6, TempSourceFilePath & ".rtf6")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_07 <> "" Then
-            RtBox7.SaveFile(TempSourceFilePath & ".rtf7", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox7, TempSourceFilePath & ".rtf7")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_08 <> "" Then
-            RtBox8.SaveFile(TempSourceFilePath & ".rtf8", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox8, TempSourceFilePath & ".rtf8")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_09 <> "" Then
-            RtBox9.SaveFile(TempSourceFilePath & ".rtf9", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox9, TempSourceFilePath & ".rtf9")
         Else
             'Do Nothing
         End If
         If NowRTBox_Text_10 <> "" Then
-            RtBox10.SaveFile(TempSourceFilePath & ".rtf10", RichTextBoxStreamType.RichText)
+            SaveRtf(RtBox10, TempSourceFilePath & ".rtf10")
         Else
             'Do Nothing
         End If
@@ -543,7 +543,7 @@ Partial Public Class FormMain
 
         If File.Exists(TempSourceFilePath & ".rtftxt") Then File.Delete(TempSourceFilePath & ".rtftxt")
         RtBoxText.Text = TextString
-        RtBoxText.SaveFile(TempSourceFilePath & ".rtftxt", RichTextBoxStreamType.RichText)
+        SaveRtf(RtBoxText, TempSourceFilePath & ".rtftxt")
 
         If NowBoxNum = 1 Then Call RtBox1_GotFocus(Nothing, Nothing)
         If NowBoxNum = 2 Then Call RtBox2_GotFocus(Nothing, Nothing)

@@ -242,6 +242,65 @@ Public Class WorkspaceAndFontTests
         Assert.True(Imported.All(Function(g) CurveCount(g) > 0))
     End Sub
 
+    ''' <summary>关联文字: KEY on radius 100, 8 high, drawn; then TYRE on 150, 8 high, and ZZ on 200, 6 high, each a block of its own (复制当前文字块).</summary>
+    Private Function DrawThreeBlocks() As Group()
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        For Each Block As String() In {({"KEY", "100", "8"}), ({"TYRE", "150", "8"}), ({"ZZ", "200", "6"})}
+            TypeClass1(Block(0))
+            ' In the Windows font (a session before, in this process, may have left zone 1 on a library, both shown checked).
+            Main.RdbWinFont1.Checked = False
+            Main.RdbWinFont1.Checked = True
+            Main.TextBoxRadius.Text = Block(1)
+            Main.TextBoxH1.Text = Block(2)
+            If Block(0) = "KEY" Then Draw() Else RunAnswering(Sub() Main.CopyArcTextUseByOtherModel())
+        Next
+        Return ThePart.ObjectsOf(Of Group)()
+    End Function
+
+    ''' <summary>Where the blocks' texts lie, in the order they were first drawn: the radii each one's text curves span, as "r96-104".</summary>
+    Private Function Bands() As String()
+        Dim Result As New List(Of String)
+        For Each g As Group In ThePart.ObjectsOf(Of Group)().OrderBy(Function(x) x.Name)
+            Dim Members() As Tag = Nothing, n As Integer, Radii As New List(Of Double)
+            gate.ufSess.Group.AskGroupData(g.Tag, Members, n)
+            For Each c As Curve In Members.Select(AddressOf Utilities.NXObjectManager.Get).OfType(Of Curve)().Where(Function(x) Not x.Name.Contains("CENTER") AndAlso Not x.IsBlanked)
+                Dim Pts As Double() = Nothing
+                gate.ufSess.Modl.AskCurvePoints(c.Tag, 0.001, 0, 0, n, Pts)
+                Radii.AddRange(Enumerable.Range(0, n).Select(Function(i) Math.Sqrt(Pts(3 * i) ^ 2 + Pts(3 * i + 1) ^ 2)))
+            Next
+            ' (A block drawn again is a new group of the same name; the old one is left empty.)
+            If Radii.Count > 0 Then Result.Add("r" & Math.Round(Radii.Min()) & "-" & Math.Round(Radii.Max()))
+        Next
+        Return Result.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub TextBlocksPickedOrRefreshedComeBackWithTheirOwnRadiusAndHeight()
+        Dim Blocks() As Group = DrawThreeBlocks()
+        Dim Placed() As String = {"r96-104", "r146-154", "r197-203"}
+        Assert.Equal(Placed, Bands())
+        ' 选择曲线文字 on KEY: the panel shows its radius and height, and 绘制 leaves it where it was.
+        RunAnswering(Sub() Main.PickTextToolStripMenuItem.PerformClick(), PickFromSelectionList(Blocks(0)))
+        Assert.Equal({"KEY", "100", "8"}, {Main.RtBox1.Text, Main.TextBoxRadius.Text, Main.TextBoxH1.Text})
+        Draw()
+        Assert.Equal(Placed, Bands())
+        ' 刷新所有文字块: 全部更新 loads every block, ZZ last, and 选择更新 TYRE; their draws go on behind the licence
+        ' check: drawn then (绘制), the block loaded last stays where it was.
+        For Each Update As String In {"BtnUpdateAll", "BtnUpdateSelected"}
+            StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Blocks(1))
+            StandInDialogs.QueueSelection(Selection.Response.Ok)
+            RunAnswering(Sub() Main.RefreshAllTextToolStripMenuItem.PerformClick(),
+                         Function(f)
+                             If Not TypeOf f Is FormUpdateSelection Then Return False
+                             CType(f.Controls.Find(Update, True)(0), Button).PerformClick()
+                             Return True
+                         End Function)
+            StandInDialogs.Clear()
+            Draw()
+            Assert.Equal(Placed, Bands())
+        Next
+    End Sub
+
     <Fact>
     Public Sub LinkedDrawSavesItsSourceBesideThePart()
         Comput.AutoSaveSourceFile = True
