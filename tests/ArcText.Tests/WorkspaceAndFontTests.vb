@@ -124,13 +124,13 @@ Public Class WorkspaceAndFontTests
         Main.RtBox1.Text = "ABC"
         Main.TextBoxH1.Text = "12"
         Main.RtBox2_GotFocus(Nothing, Nothing)
-        Main.RtBox2.Text = "DEF"
+        Main.RtBox2.Text = "轮胎 AB"
         Main.RtBox2.SelectAll()
         Main.RtBox2.SelectionFont = BigFont
         Main.TextBoxH1.Text = "8"
         Main.TextBoxRadius.Text = "300"
         Main.RtBox3_GotFocus(Nothing, Nothing)
-        Main.RtBox3.Text = "GHI"
+        Main.RtBox3.Text = "é3B"
         Main.RdbOutFont1.Checked = True
         RunAnswering(Sub() Invoke(Main, "Label_FA_Click", Nothing, EventArgs.Empty), Answer(Main.OpenFileDialog1, MyFontFlb.Replace("\", "/")))
         Main.RtBox1_GotFocus(Nothing, Nothing)
@@ -149,14 +149,14 @@ Public Class WorkspaceAndFontTests
         Assert.Equal("ABC", Main.RtBox1.Text)
         Assert.Equal("12", Main.TextBoxH1.Text)
         Main.RtBox2_GotFocus(Nothing, Nothing)
-        Assert.Equal("DEF", Main.RtBox2.Text)
+        Assert.Equal("轮胎 AB", Main.RtBox2.Text)
         Main.RtBox2.Select(1, 1)
         Assert.Equal(15.0F, Main.RtBox2.SelectionFont.Size)
         Assert.True(Main.RtBox2.SelectionFont.Bold)
         Assert.Equal("8", Main.TextBoxH1.Text)
         Assert.Equal("300", Main.TextBoxRadius.Text)
         Main.RtBox3_GotFocus(Nothing, Nothing)
-        Assert.Equal("GHI", Main.RtBox3.Text)
+        Assert.Equal("é3B", Main.RtBox3.Text)
         Assert.True(Main.RdbOutFont1.Checked)
         Assert.EndsWith("myFont.flb", Main.TextBoxLib1.Text)
     End Sub
@@ -170,13 +170,13 @@ Public Class WorkspaceAndFontTests
         Next
         Try
             Main.RtBox1_GotFocus(Nothing, Nothing)
-            Main.RtBox1.Text = "TPL"
+            Main.RtBox1.Text = "轮胎 AB é3B"
             Main.TextBoxH1.Text = "7"
             Main.SetAllTempleteToolStripMenuItem.PerformClick()
             Main.RtBox1.Text = "other"
             Main.TextBoxH1.Text = "3"
             RunChoosing(Sub() Main.NewToolStripMenuItem.PerformClick(), "No")
-            Assert.Equal("TPL", Main.RtBox1.Text)
+            Assert.Equal("轮胎 AB é3B", Main.RtBox1.Text)
             Assert.Equal("7", Main.TextBoxH1.Text)
             Assert.EndsWith("新建源文件.rtf", gate.TheMainSourcePath)
         Finally
@@ -202,13 +202,8 @@ Public Class WorkspaceAndFontTests
 
     <Fact>
     Public Sub BatchExportWritesOneSourceFilePerTextBlock()
-        Main.LinkTextToolStripMenuItem.PerformClick()
-        TypeClass1("AB")
-        Draw()
-        TypeClass1("CD")
-        RunAnswering(Sub() Main.CopyArcTextUseByOtherModel())
-        Dim Blocks() As Group = ThePart.ObjectsOf(Of Group)()
-        Assert.Equal(2, Blocks.Length)
+        Dim Blocks() As Group = DrawThreeBlocks()
+        Assert.Equal(3, Blocks.Length)
 
         Dim Browser As FolderBrowserDialog = Main.FolderBrowserDialog1
         RunAnswering(Sub() Main.ExportSourceToolStripMenuItem.PerformClick(),
@@ -220,8 +215,11 @@ Public Class WorkspaceAndFontTests
                      End Function)
         Dim Sources() As String = Directory.GetFiles(Dir, "*.rtf")
         Assert.Equal(Blocks.Select(Function(g) g.Name & ".rtf").OrderBy(Function(n) n), Sources.Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n))
-        Assert.Equal({"AB", "CD"}, Sources.Select(AddressOf RtfText).OrderBy(Function(t) t))
-        Assert.True(Sources.All(Function(f) File.Exists(Path.ChangeExtension(f, ".txt"))))
+        Sources = Sources.OrderBy(AddressOf RtfText).ToArray()
+        Assert.Equal({"KEY", "TYRE", "ZZ"}, Sources.Select(AddressOf RtfText))
+        ' Each format file holds its own block's radius and height (zone 1's come first).
+        Assert.Equal({"排布半径/100 字高/8", "排布半径/150 字高/8", "排布半径/200 字高/6"}, Sources.Select(Function(f) String.Join(" ",
+                     File.ReadAllLines(Path.ChangeExtension(f, ".txt")).Select(Function(l) l.Trim()).Where(Function(l) l.StartsWith("排布半径/") Or l.StartsWith("字高/")).Take(2))))
 
         ' 批量导入源文件 of each source: its draw goes on behind the licence check, as a block of its own with the
         ' curves of the block it came from.
@@ -237,9 +235,12 @@ Public Class WorkspaceAndFontTests
                                                         Return Members.Count(Function(m) TypeOf Utilities.NXObjectManager.Get(m) Is Curve)
                                                     End Function
         Dim Imported() As Group = ThePart.ObjectsOf(Of Group)().Except(Blocks).ToArray()
-        Assert.Equal(2, Imported.Length)
+        Assert.Equal(3, Imported.Length)
         Assert.Equal(Blocks.Select(CurveCount).OrderBy(Function(n) n), Imported.Select(CurveCount).OrderBy(Function(n) n))
         Assert.True(Imported.All(Function(g) CurveCount(g) > 0))
+        ' Each drawn at its own radius and height.
+        Dim Placed() As String = {"r96-104", "r146-154", "r197-203"}
+        Assert.Equal(Placed.SelectMany(Function(b) {b, b}), Bands())
     End Sub
 
     ''' <summary>关联文字: KEY on radius 100, 8 high, drawn; then TYRE on 150, 8 high, and ZZ on 200, 6 high, each a block of its own (复制当前文字块).</summary>
@@ -257,10 +258,10 @@ Public Class WorkspaceAndFontTests
         Return ThePart.ObjectsOf(Of Group)()
     End Function
 
-    ''' <summary>Where the blocks' texts lie, in the order they were first drawn: the radii each one's text curves span, as "r96-104".</summary>
+    ''' <summary>Where the blocks' texts lie, from the inside out: the radii each one's text curves span, as "r96-104".</summary>
     Private Function Bands() As String()
         Dim Result As New List(Of String)
-        For Each g As Group In ThePart.ObjectsOf(Of Group)().OrderBy(Function(x) x.Name)
+        For Each g As Group In ThePart.ObjectsOf(Of Group)()
             Dim Members() As Tag = Nothing, n As Integer, Radii As New List(Of Double)
             gate.ufSess.Group.AskGroupData(g.Tag, Members, n)
             For Each c As Curve In Members.Select(AddressOf Utilities.NXObjectManager.Get).OfType(Of Curve)().Where(Function(x) Not x.Name.Contains("CENTER") AndAlso Not x.IsBlanked)
@@ -271,7 +272,7 @@ Public Class WorkspaceAndFontTests
             ' (A block drawn again is a new group of the same name; the old one is left empty.)
             If Radii.Count > 0 Then Result.Add("r" & Math.Round(Radii.Min()) & "-" & Math.Round(Radii.Max()))
         Next
-        Return Result.ToArray()
+        Return Result.OrderBy(Function(b) Val(b.Substring(1))).ToArray()
     End Function
 
     <Fact>
@@ -284,8 +285,8 @@ Public Class WorkspaceAndFontTests
         Assert.Equal({"KEY", "100", "8"}, {Main.RtBox1.Text, Main.TextBoxRadius.Text, Main.TextBoxH1.Text})
         Draw()
         Assert.Equal(Placed, Bands())
-        ' 刷新所有文字块: 全部更新 loads every block, ZZ last, and 选择更新 TYRE; their draws go on behind the licence
-        ' check: drawn then (绘制), the block loaded last stays where it was.
+        ' 刷新所有文字块: 全部更新 loads each block in turn, 选择更新 TYRE; their draws go on behind the licence check:
+        ' drawn then (绘制), the block loaded last stays where it was.
         For Each Update As String In {"BtnUpdateAll", "BtnUpdateSelected"}
             StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Blocks(1))
             StandInDialogs.QueueSelection(Selection.Response.Ok)
