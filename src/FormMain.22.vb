@@ -873,8 +873,10 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' 更新-根据编号: every text block of the number given is drawn again; blocks numbered 1 to 100 take
-    ''' the current zones' text with them.
+    ''' 更新-根据编号: every text block of the number given is drawn again at its own place, taking zone by
+    ''' zone what FormUpdateCondition lists: the current height, spacing (with the hidden-character and
+    ''' pair tables), width factor, line width, slant, external font library and line spacing; blocks
+    ''' numbered 1 to 100 take the current zones' text with them.
     ''' </summary>
     Private Sub UpdateWidthNumberToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateWidthNumberToolStripMenuItem.Click, UpdateWidthNumber2ToolStripMenuItem.Click, UpdAdvToolStripMenuItem.Click
         LocalUpdateContinue = False
@@ -892,8 +894,20 @@ Partial Public Class FormMain
             Exit Sub
         End If
         Dim ZoneRtf(9) As String
+        Dim Kept As New Dictionary(Of String, Array)
+        GetValueFromInterfaceControl(CurrentBox - 1)
         For N As Integer = 1 To 10
             ZoneRtf(N - 1) = ZoneBox(N).Rtf
+            ' A library goes along only where the class uses an external one (1); system fonts stay the block's.
+            Dim Z As TextParamFormat = TheTextFormatParam(N - 1)
+            TheUpdateDate(N - 1) = New TheUpdateStruct With {
+                .FontLibName_0 = If(Z.UseSystemFont1 = 1, Z.FontLibName(0), Nothing), .FontLibName_1 = If(Z.UseSystemFont2 = 1, Z.FontLibName(1), Nothing),
+                .CharHeight_0 = Z.TheCharHeight(0), .CharHeight_1 = Z.TheCharHeight(1), .CharDist_0 = Z.TheCharDist(0), .CharDist_1 = Z.TheCharDist(1),
+                .FontFacHor_0 = Z.FontFacHor(0), .FontFacHor_1 = Z.FontFacHor(1), .LineWidth_0 = Z.LineWidth(0), .LineWidth_1 = Z.LineWidth(1),
+                .SlantAngle_0 = Z.TextAngle1, .SlantAngle_1 = Z.TextAngle2, .LineDistStr = Z.TheLineDistStr}
+            For Each Name As String In {"TheDistHideChar", "TheCombStrValue", "TheCombSpaceValue"}
+                Kept(Name & N.ToString) = CType(CType(GetType(Comput).GetField(Name & N.ToString).GetValue(Nothing), Array).Clone(), Array)
+            Next
         Next
         For Each b As Tag In Blocks
             Dim FileCount As Integer = 0
@@ -907,6 +921,23 @@ Partial Public Class FormMain
                 Next
                 SetShowPartMothed()
             End If
+            For N As Integer = 1 To 10
+                Dim K As TheUpdateStruct = TheUpdateDate(N - 1)
+                With TheTextFormatParam(N - 1)
+                    If K.FontLibName_0 IsNot Nothing Then .FontLibName(0) = K.FontLibName_0
+                    If K.FontLibName_1 IsNot Nothing Then .FontLibName(1) = K.FontLibName_1
+                    .TheCharHeight(0) = K.CharHeight_0 : .TheCharHeight(1) = K.CharHeight_1 : .TheCharDist(0) = K.CharDist_0 : .TheCharDist(1) = K.CharDist_1
+                    .FontFacHor(0) = K.FontFacHor_0 : .FontFacHor(1) = K.FontFacHor_1 : .LineWidth(0) = K.LineWidth_0 : .LineWidth(1) = K.LineWidth_1
+                    .TextAngle1 = K.SlantAngle_0 : .TextAngle2 = K.SlantAngle_1 : .TheLineDistStr = K.LineDistStr
+                End With
+                ' The draw reads the external libraries again, under the names they have now.
+                GetType(Comput).GetField("FontLib" & N.ToString & "1ReadAgain").SetValue(Nothing, True)
+                GetType(Comput).GetField("FontLib" & N.ToString & "2ReadAgain").SetValue(Nothing, True)
+            Next
+            For Each Table As KeyValuePair(Of String, Array) In Kept
+                Array.Copy(Table.Value, CType(GetType(Comput).GetField(Table.Key).GetValue(Nothing), Array), Table.Value.Length)
+            Next
+            SetInterFaceControlParm(TheTextFormatParam(CurrentBox - 1))
             StartTypeUpdateArcText()
             If Not SerialNumberBeenPassed Then Exit For
         Next

@@ -366,4 +366,80 @@ Public Class MenuJobTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub UpdateByNumberGivesItsBlocksTheCurrentZonesValuesAtTheirOwnPlaces()
+        Dim Draw = Sub() RunAnswering(Sub() GetType(FormMain).GetMethod("TakeOutOfBtnNX_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing))
+        ' The block on radius R: its text curves' radial span and middle angle (degrees), then the gaps between its
+        ' characters at its middle radius, in the order of the angle.
+        Dim Block = Function(R As Double) As Double()
+                        Dim Pts = Curves().Where(Function(c) Not c.Name.Contains("CENTER") AndAlso Not c.IsBlanked).Select(
+                            Function(c)
+                                Dim P As Double() = Nothing, n As Integer
+                                Uf.Modl.AskCurvePoints(c.Tag, 0.01, 0, 0, n, P)
+                                Return Enumerable.Range(0, n).Select(Function(k) New Double() {Math.Sqrt(P(3 * k) ^ 2 + P(3 * k + 1) ^ 2), Math.Atan2(P(3 * k + 1), P(3 * k))}).ToArray()
+                            End Function).Where(Function(c) Math.Abs(c(0)(0) - R) < 20).ToList()
+                        Dim Spans As New List(Of Double())
+                        For Each c In Pts.Select(Function(x) New Double() {x.Min(Function(p) p(1)), x.Max(Function(p) p(1))}).OrderBy(Function(x) x(0))
+                            If Spans.Count > 0 AndAlso c(0) <= Spans.Last()(1) Then Spans.Last()(1) = Math.Max(Spans.Last()(1), c(1)) Else Spans.Add(c)
+                        Next
+                        Dim Rs = Pts.SelectMany(Function(x) x).Select(Function(p) p(0)).ToArray()
+                        Return {Rs.Min(), Rs.Max(), 90 * (Spans.First()(0) + Spans.Last()(1)) / Math.PI}.Concat(
+                            Enumerable.Range(1, Spans.Count - 1).Select(Function(k) (Spans(k)(0) - Spans(k - 1)(1)) * (Rs.Min() + Rs.Max()) / 2)).ToArray()
+                    End Function
+        ' Drawn again 12 high at its own radius and angle, with Chars characters, the spacing's gap (3) last.
+        Dim Redrawn = Function(R As Double, Angle As Double, Chars As Integer) As Double()
+                          Dim Got = Block(R)
+                          Assert.Equal({R - 6, R + 6, Angle}, Got.Take(3).Select(Function(x) Math.Round(x)).ToArray())
+                          Assert.Equal(Chars - 1, Got.Length - 3)
+                          Assert.InRange(Got.Last(), 2.5, 3.0)
+                          Return Got
+                      End Function
+        ' 更新-根据编号 with Num: refused by the licence check, it stops at the first block it reaches, which is then drawn
+        ' as 绘制 draws once the check has passed; redrawn, that block's group comes last, so the next update reaches the next.
+        Dim Update = Sub(Num As String)
+                         RunAnswering(Sub() Main.UpdateWidthNumberToolStripMenuItem.PerformClick(),
+                                      Function(f)
+                                          Dim u = TryCast(f, FormUpdateCondition)
+                                          If u IsNot Nothing Then u.TextBoxUpdateNum.Text = Num : u.BtnOk.PerformClick()
+                                          Return u IsNot Nothing
+                                      End Function)
+                         Draw()
+                     End Sub
+        ' 关联文字, arc text 8 high with spacing 1: blocks of numbers 5, 7 and 200, each at its radius and angle
+        ' (phase), drawn one after the other as 复制当前文字块 draws them.
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RdB_Arc.Checked = True
+        Main.TextBoxH1.Text = "8" : Main.TextBoxD1.Text = "1"
+        For Each b As String() In {({"KEY", "100", "60", "5"}), ({"TYRE", "150", "120", "5"}), ({"ZZ", "200", "30", "7"}), ({"AB", "250", "150", "200"}), ({"CD", "300", "20", "200"})}
+            Main.RtBox1.Text = b(0) : Main.TextBoxRadius.Text = b(1) : Main.TextBoxPhase.Text = b(2) : Main.TextBoxUpdateNum.Text = b(3)
+            gate.CreateNewLinkText = True
+            Draw()
+        Next
+        Dim ZZ As Double() = Block(200)
+        ' Zone 1 now: NEW, 12 high, spacing 3, with a hidden # 6 wide between E and W.
+        Main.RtBox1.Text = "NEW" : Main.TextBoxH1.Text = "12" : Main.TextBoxD1.Text = "3"
+        Main.RtBox1.Select(2, 0)
+        RunAnswering(Sub() Main.InsertHideCharToolStripMenuItem.PerformClick(),
+                     Function(f)
+                         If Not TypeOf f Is FormInsertHideChar Then Return False
+                         f.Controls.Find("TextBoxShow", True)(0).Text = "#"
+                         f.Controls.Find("TextBoxHideWidth", True)(0).Text = "6"
+                         CType(f.Controls.Find("BtnInsert", True)(0), Button).PerformClick()
+                         CType(f.Controls.Find("BtnCancel", True)(0), Button).PerformClick()
+                         Return True
+                     End Function)
+        Update("5") : Update("5")
+        ' KEY and TYRE: NEW, the hidden character's width standing between W and E; ZZ as it was.
+        For Each b As Double() In {({100.0, 60}), ({150.0, 120})}
+            Dim Got = Redrawn(b(0), b(1), 3)
+            Assert.InRange(Got(3) - Got(4), 6.0, 7.0)
+        Next
+        Assert.Equal(ZZ, Block(200))
+        ' Number 200: each block keeps its own text (two characters) and takes the height and the spacing.
+        Update("200") : Update("200")
+        Redrawn(250, 150, 2)
+        Redrawn(300, 20, 2)
+    End Sub
+
 End Class
