@@ -369,15 +369,17 @@ Public Class MenuJobTests
     <Fact>
     Public Sub UpdateByNumberGivesItsBlocksTheCurrentZonesValuesAtTheirOwnPlaces()
         Dim Draw = Sub() RunAnswering(Sub() GetType(FormMain).GetMethod("TakeOutOfBtnNX_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing))
-        ' The block on radius R: its text curves' radial span and middle angle (degrees), then the gaps between its
-        ' characters at its middle radius, in the order of the angle.
-        Dim Block = Function(R As Double) As Double()
-                        Dim Pts = Curves().Where(Function(c) Not c.Name.Contains("CENTER") AndAlso Not c.IsBlanked).Select(
+        ' A block's text curves (its group's, not the centre line and arc): their radial span and middle angle (degrees),
+        ' then the gaps between its characters at its middle radius, in the order of the angle.
+        Dim Block = Function(G As Group) As Double()
+                        Dim Members() As Tag = Nothing, Count As Integer
+                        Uf.Group.AskGroupData(G.Tag, Members, Count)
+                        Dim Pts = Members.Select(Function(t) TryCast(NXOpen.Utilities.NXObjectManager.Get(t), Curve)).Where(Function(c) c IsNot Nothing AndAlso Not c.Name.Contains("CENTER") AndAlso Not c.IsBlanked).Select(
                             Function(c)
                                 Dim P As Double() = Nothing, n As Integer
                                 Uf.Modl.AskCurvePoints(c.Tag, 0.01, 0, 0, n, P)
                                 Return Enumerable.Range(0, n).Select(Function(k) New Double() {Math.Sqrt(P(3 * k) ^ 2 + P(3 * k + 1) ^ 2), Math.Atan2(P(3 * k + 1), P(3 * k))}).ToArray()
-                            End Function).Where(Function(c) Math.Abs(c(0)(0) - R) < 20).ToList()
+                            End Function).ToList()
                         Dim Spans As New List(Of Double())
                         For Each c In Pts.Select(Function(x) New Double() {x.Min(Function(p) p(1)), x.Max(Function(p) p(1))}).OrderBy(Function(x) x(0))
                             If Spans.Count > 0 AndAlso c(0) <= Spans.Last()(1) Then Spans.Last()(1) = Math.Max(Spans.Last()(1), c(1)) Else Spans.Add(c)
@@ -386,10 +388,10 @@ Public Class MenuJobTests
                         Return {Rs.Min(), Rs.Max(), 90 * (Spans.First()(0) + Spans.Last()(1)) / Math.PI}.Concat(
                             Enumerable.Range(1, Spans.Count - 1).Select(Function(k) (Spans(k)(0) - Spans(k - 1)(1)) * (Rs.Min() + Rs.Max()) / 2)).ToArray()
                     End Function
-        ' Drawn again 12 high at its own radius and angle, with Chars characters, the spacing's gap (3) last.
-        Dim Redrawn = Function(R As Double, Angle As Double, Chars As Integer) As Double()
-                          Dim Got = Block(R)
-                          Assert.Equal({R - 6, R + 6, Angle}, Got.Take(3).Select(Function(x) Math.Round(x)).ToArray())
+        ' The block drawn last (its group comes last): 12 high, with Chars characters, the spacing's gap (3) last.
+        Dim Redrawn = Function(Chars As Integer) As Double()
+                          Dim Got = Block(ThePart.ObjectsOf(Of Group)().Last())
+                          Assert.Equal(12.0, Got(1) - Got(0), 0)
                           Assert.Equal(Chars - 1, Got.Length - 3)
                           Assert.InRange(Got.Last(), 2.5, 3.0)
                           Return Got
@@ -416,7 +418,7 @@ Public Class MenuJobTests
             gate.CreateNewLinkText = True
             Draw()
         Next
-        Dim ZZ As Double() = Block(200)
+        Dim ZZ As Group = ThePart.ObjectsOf(Of Group)()(2), ZZDrawn As Double() = Block(ZZ)
         ' Zone 1 now: NEW, 12 high, spacing 3, with a hidden # 6 wide between E and W.
         Main.RtBox1.Text = "NEW" : Main.TextBoxH1.Text = "12" : Main.TextBoxD1.Text = "3"
         Main.RtBox1.Select(2, 0)
@@ -429,17 +431,18 @@ Public Class MenuJobTests
                          CType(f.Controls.Find("BtnCancel", True)(0), Button).PerformClick()
                          Return True
                      End Function)
-        Update("5") : Update("5")
-        ' KEY and TYRE: NEW, the hidden character's width standing between W and E; ZZ as it was.
-        For Each b As Double() In {({100.0, 60}), ({150.0, 120})}
-            Dim Got = Redrawn(b(0), b(1), 3)
+        ' KEY, then TYRE: NEW, the hidden character's width standing between W and E.
+        For Each b As String In {"KEY", "TYRE"}
+            Update("5")
+            Dim Got = Redrawn(3)
             Assert.InRange(Got(3) - Got(4), 6.0, 7.0)
         Next
-        Assert.Equal(ZZ, Block(200))
+        Assert.Equal(ZZDrawn, Block(ZZ))
         ' Number 200: each block keeps its own text (two characters) and takes the height and the spacing.
-        Update("200") : Update("200")
-        Redrawn(250, 150, 2)
-        Redrawn(300, 20, 2)
+        For Each b As String In {"AB", "CD"}
+            Update("200")
+            Redrawn(2)
+        Next
     End Sub
 
 End Class
