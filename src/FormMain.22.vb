@@ -897,7 +897,7 @@ Partial Public Class FormMain
         Dim Kept As New Dictionary(Of String, Array)
         GetValueFromInterfaceControl(CurrentBox - 1)
         For N As Integer = 1 To 10
-            ZoneRtf(N - 1) = ZoneBox(N).Rtf
+            ZoneRtf(N - 1) = BoxRtf(ZoneBox(N))
             ' A library goes along only where the class uses an external one (1); system fonts stay the block's.
             Dim Z As TextParamFormat = TheTextFormatParam(N - 1)
             TheUpdateDate(N - 1) = New TheUpdateStruct With {
