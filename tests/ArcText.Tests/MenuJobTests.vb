@@ -388,10 +388,11 @@ Public Class MenuJobTests
                         Return {Rs.Min(), Rs.Max(), 90 * (Spans.First()(0) + Spans.Last()(1)) / Math.PI}.Concat(
                             Enumerable.Range(1, Spans.Count - 1).Select(Function(k) (Spans(k)(0) - Spans(k - 1)(1)) * (Rs.Min() + Rs.Max()) / 2)).ToArray()
                     End Function
-        ' The block drawn last (its group comes last): 12 high, with Chars characters, the spacing's gap (3) last.
-        Dim Redrawn = Function(Chars As Integer) As Double()
+        ' The block drawn last (its group comes last): 12 high at its own radius R and angle, with Chars characters, the
+        ' spacing's gap (3) last.
+        Dim Redrawn = Function(R As Double, Angle As Double, Chars As Integer) As Double()
                           Dim Got = Block(ThePart.ObjectsOf(Of Group)().Last())
-                          Assert.Equal(12.0, Got(1) - Got(0), 0)
+                          Assert.Equal({R - 6, R + 6, Angle}, Got.Take(3).Select(Function(x) Math.Round(x)).ToArray())
                           Assert.Equal(Chars - 1, Got.Length - 3)
                           Assert.InRange(Got.Last(), 2.5, 3.0)
                           Return Got
@@ -432,16 +433,16 @@ Public Class MenuJobTests
                          Return True
                      End Function)
         ' KEY, then TYRE: NEW, the hidden character's width standing between W and E.
-        For Each b As String In {"KEY", "TYRE"}
+        For Each b As Double() In {({100.0, 60}), ({150.0, 120})}
             Update("5")
-            Dim Got = Redrawn(3)
+            Dim Got = Redrawn(b(0), b(1), 3)
             Assert.InRange(Got(3) - Got(4), 6.0, 7.0)
         Next
         Assert.Equal(ZZDrawn, Block(ZZ))
         ' Number 200: each block keeps its own text (two characters) and takes the height and the spacing.
-        For Each b As String In {"AB", "CD"}
+        For Each b As Double() In {({250.0, 150}), ({300.0, 20})}
             Update("200")
-            Redrawn(2)
+            Redrawn(b(0), b(1), 2)
         Next
     End Sub
 
