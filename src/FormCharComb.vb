@@ -132,7 +132,7 @@ Public Class FormCharComb
         TheFormCharDistanceTable.Show(Me.Owner)
     End Sub
 
-    Private Shared Function BoxCombStrValue(ByVal ThisBox As Integer) As Double(,)
+    Friend Shared Function BoxCombStrValue(ByVal ThisBox As Integer) As Double(,)
         Select Case ThisBox
             Case 2 : Return TheCombStrValue2
             Case 3 : Return TheCombStrValue3
@@ -147,7 +147,7 @@ Public Class FormCharComb
         End Select
     End Function
 
-    Private Shared Function BoxCombSpaceValue(ByVal ThisBox As Integer) As Double(,)
+    Friend Shared Function BoxCombSpaceValue(ByVal ThisBox As Integer) As Double(,)
         Select Case ThisBox
             Case 2 : Return TheCombSpaceValue2
             Case 3 : Return TheCombSpaceValue3
@@ -162,7 +162,7 @@ Public Class FormCharComb
         End Select
     End Function
 
-    Private Shared Function BoxDistHideChar(ByVal ThisBox As Integer) As DistHideCharType()
+    Friend Shared Function BoxDistHideChar(ByVal ThisBox As Integer) As DistHideCharType()
         Select Case ThisBox
             Case 2 : Return TheDistHideChar2
             Case 3 : Return TheDistHideChar3

@@ -894,7 +894,8 @@ Partial Public Class FormMain
             Exit Sub
         End If
         Dim ZoneRtf(9) As String
-        Dim Kept As New Dictionary(Of String, Array)
+        ' Each zone's hidden-character and pair tables with their copies: {the table, the copy}.
+        Dim Kept As New List(Of Array())
         GetValueFromInterfaceControl(CurrentBox - 1)
         For N As Integer = 1 To 10
             ZoneRtf(N - 1) = BoxRtf(ZoneBox(N))
@@ -905,8 +906,8 @@ Partial Public Class FormMain
                 .CharHeight_0 = Z.TheCharHeight(0), .CharHeight_1 = Z.TheCharHeight(1), .CharDist_0 = Z.TheCharDist(0), .CharDist_1 = Z.TheCharDist(1),
                 .FontFacHor_0 = Z.FontFacHor(0), .FontFacHor_1 = Z.FontFacHor(1), .LineWidth_0 = Z.LineWidth(0), .LineWidth_1 = Z.LineWidth(1),
                 .SlantAngle_0 = Z.TextAngle1, .SlantAngle_1 = Z.TextAngle2, .LineDistStr = Z.TheLineDistStr}
-            For Each Name As String In {"TheDistHideChar", "TheCombStrValue", "TheCombSpaceValue"}
-                Kept(Name & N.ToString) = CType(CType(GetType(Comput).GetField(Name & N.ToString).GetValue(Nothing), Array).Clone(), Array)
+            For Each Table As Array In New Array() {FormCharComb.BoxDistHideChar(N), FormCharComb.BoxCombStrValue(N), FormCharComb.BoxCombSpaceValue(N)}
+                Kept.Add({Table, CType(Table.Clone(), Array)})
             Next
         Next
         For Each b As Tag In Blocks
@@ -934,8 +935,8 @@ Partial Public Class FormMain
                 GetType(Comput).GetField("FontLib" & N.ToString & "1ReadAgain").SetValue(Nothing, True)
                 GetType(Comput).GetField("FontLib" & N.ToString & "2ReadAgain").SetValue(Nothing, True)
             Next
-            For Each Table As KeyValuePair(Of String, Array) In Kept
-                Array.Copy(Table.Value, CType(GetType(Comput).GetField(Table.Key).GetValue(Nothing), Array), Table.Value.Length)
+            For Each Table As Array() In Kept
+                Array.Copy(Table(1), Table(0), Table(1).Length)
             Next
             SetInterFaceControlParm(TheTextFormatParam(CurrentBox - 1))
             StartTypeUpdateArcText()
