@@ -468,7 +468,15 @@ Public Class TextAndDrawTests
         Draw()
         Dim Again = Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius).ToList()
         Assert.Equal(4, Again.Count)
-        For i As Integer = 0 To 3
+        AssertPlacedAsBefore(Drawn, Again)
+    End Sub
+
+    ' Each character drawn again at its angle and its span along the radius as before. (Mono's RTF writer keeps the
+    ' font's 8.25 points as 8, and its hinted outlines make the characters a little narrower: the angles move by less
+    ' than 0.002.)
+    Private Shared Sub AssertPlacedAsBefore(ByVal Drawn As List(Of Double()), ByVal Again As List(Of Double()))
+        Assert.Equal(Drawn.Count, Again.Count)
+        For i As Integer = 0 To Drawn.Count - 1
             Assert.InRange(Again(i)(0), Drawn(i)(0) - 0.002, Drawn(i)(0) + 0.002)
             Assert.Equal(Drawn(i)(2), Again(i)(2), 2)
             Assert.Equal(Drawn(i)(3), Again(i)(3), 2)
@@ -509,15 +517,7 @@ Public Class TextAndDrawTests
             StandInDialogs.Clear()
             Assert.Equal({"TYRE", "AB"}, {Main.RtBox1.Text, Main.RtBox2.Text})
             Draw()
-            Dim Again = Placed()
-            Assert.Equal(Drawn.Count, Again.Count)
-            ' (Mono's RTF writer keeps the font's 8.25 points as 8, and its hinted outlines make the characters a
-            ' little narrower: the angles move by less than 0.002.)
-            For i As Integer = 0 To Drawn.Count - 1
-                Assert.InRange(Again(i)(0), Drawn(i)(0) - 0.002, Drawn(i)(0) + 0.002)
-                Assert.Equal(Drawn(i)(2), Again(i)(2), 2)
-                Assert.Equal(Drawn(i)(3), Again(i)(3), 2)
-            Next
+            AssertPlacedAsBefore(Drawn, Placed())
         Next
     End Sub
 
