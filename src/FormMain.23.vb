@@ -18,11 +18,10 @@ Partial Public Class FormMain
         Next
         InitializeComponent()
         ' Those focuses checked the zone's font buttons before the designer put them in their rows, where checking
-        ' one cleared no other: the rows are cleared and set again from the focused zone.
+        ' one cleared no other: the rows are cleared, and the load checks the loaded zone's buttons again.
         For Each FontButton As RadioButton In {RdbWinFont1, RdbOutFont1, RdbInFont1, RdbWinFont2, RdbOutFont2, RdbInFont2}
             FontButton.Checked = False
         Next
-        SetInterFaceControlParm(TheTextFormatParam(CurrentBox - 1))
     End Sub
 
     ''' <summary>
