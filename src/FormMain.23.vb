@@ -17,10 +17,12 @@ Partial Public Class FormMain
             IniTextFormatParam(i, False)
         Next
         InitializeComponent()
-        ' Those focuses checked the zone's font buttons before the designer put them in their rows, where checking
-        ' one cleared no other: the rows are cleared, and the load checks the loaded zone's buttons again.
-        For Each FontButton As RadioButton In {RdbWinFont1, RdbOutFont1, RdbInFont1, RdbWinFont2, RdbOutFont2, RdbInFont2}
-            FontButton.Checked = False
+        ' Those focuses checked the zone's font, arcing and vertical-alignment buttons before the designer put them in
+        ' their rows, where checking one cleared no other: the rows are cleared, and the load checks the loaded zone's
+        ' buttons again.
+        For Each ZoneButton As RadioButton In {RdbWinFont1, RdbOutFont1, RdbInFont1, RdbWinFont2, RdbOutFont2, RdbInFont2,
+                                               RdBNoARC, RdB_ARC_VER, RdBAllARC, RdB_ARC_HOR, RdBTop, RdBMid, RdBBottom}
+            ZoneButton.Checked = False
         Next
     End Sub
 
