@@ -248,8 +248,7 @@ Public Class WorkspaceAndFontTests
         Main.LinkTextToolStripMenuItem.PerformClick()
         For Each Block As String() In {({"KEY", "100", "8"}), ({"TYRE", "150", "8"}), ({"ZZ", "200", "6"})}
             TypeClass1(Block(0))
-            ' In the Windows font (a session before, in this process, may have left zone 1 on a library, both shown checked).
-            Main.RdbWinFont1.Checked = False
+            ' In the Windows font.
             Main.RdbWinFont1.Checked = True
             Main.TextBoxRadius.Text = Block(1)
             Main.TextBoxH1.Text = Block(2)
