@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports NXOpen
 Imports NXOpen.UF
@@ -33,6 +34,63 @@ Public Class StartTests
             Dim messages As List(Of String) = RunAnswering(Sub() gate.Main())
             Assert.Equal({"本工具箱中已经有组件启动，不能同时启动两个程序！请关闭已经启动的组件程序"}, messages)
             Assert.Single(Application.OpenForms.OfType(Of FormMain)())
+        Finally
+            CloseProgram()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartedAgainInTheSameSessionEachFontRowShowsTheZonesOwnChoice()
+        ' NX keeps the plug-in loaded: closed and started again, the program finds the modules as the first use left them.
+        Dim ThePart As Part = OpenPartAsTheHostDoes("second_start.prt")
+        Dim Source As String = Path.Combine(HostSession.TempFolder, "second_start.rtf")
+        Dim Library As String = Path.Combine(HostSession.TempFolder, "second_start.flb")
+        File.WriteAllLines(Library, {"\A", "5", "0,0,1,1", "$A", "\B", "5", "0,0,2,2", "$B"})
+        Dim Main As FormMain = Nothing
+        Dim Start = Sub()
+                        RunAnswering(Sub() gate.Main())
+                        Main = gate.TheMainForm
+                    End Sub
+        Dim Run = Sub(Name As String, Args As Object()) GetType(FormMain).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Args)
+        ' A file dialog is answered with FileName, as typed and confirmed.
+        Dim Answer = Function(FileName As String) New Func(Of Form, Boolean)(
+            Function(f)
+                Dim Dialog = TryCast(f.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), FileDialog)
+                If Dialog Is Nothing Then Return False
+                CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), ComboBox).Text = FileName
+                CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), Button).PerformClick()
+                Return True
+            End Function)
+        ' The two font rows (系统, 外部, 内部 of class 1, then of class 2) as checked, and zone 1's two font sources.
+        Dim Rows = Function() String.Join(" ", {Main.FlowLayoutPanel1, Main.FlowLayoutPanel2}.Select(Function(Row) String.Concat(Row.Controls.OfType(Of RadioButton)().Select(Function(b) If(b.Checked, "x", "-"))))) &
+                              " " & Comput.TheTextFormatParam(0).UseSystemFont1 & Comput.TheTextFormatParam(0).UseSystemFont2
+        Try
+            Start()
+            Assert.Equal("x-- x-- 00", Rows())
+            Main.RtBox1_GotFocus(Nothing, Nothing)
+            Main.RdbOutFont1.Checked = True
+            Main.RdbOutFont2.Checked = True
+            CloseProgram()
+            ' Not saved: the start template's 系统.
+            Start()
+            Assert.Equal("x-- x-- 00", Rows())
+
+            ' Saved on an external library (one straight stroke a letter), the workspace is opened again on it.
+            Main.RtBox1_GotFocus(Nothing, Nothing)
+            Main.RtBox1.Text = "AB"
+            Main.RdbOutFont1.Checked = True
+            Main.RdbOutFont2.Checked = True
+            RunAnswering(Sub() Run("Label_FA_Click", {Nothing, EventArgs.Empty}), Answer(Library))
+            RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), Answer(Source))
+            CloseProgram()
+            Start()
+            Assert.Equal("-x- -x- 11", Rows())
+            Main.RdbWinFont1.Checked = True
+            Main.RdbWinFont2.Checked = True
+            Assert.Equal("x-- x-- 00", Rows())
+            ' Drawn in the system font: its B has curves, where the library has none.
+            RunAnswering(Sub() Run("TakeOutOfBtnNX_Click", Nothing))
+            Assert.NotEmpty(ThePart.ObjectsOf(Of Spline)())
         Finally
             CloseProgram()
         End Try
