@@ -40,7 +40,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub StartedAgainInTheSameSessionEachFontRowShowsTheZonesOwnChoice()
+    Public Sub StartedAgainInTheSameSessionEachButtonGroupShowsTheZonesOwnChoice()
         ' NX keeps the plug-in loaded: closed and started again, the program finds the modules as the first use left them.
         Dim ThePart As Part = OpenPartAsTheHostDoes("second_start.prt")
         Dim Source As String = Path.Combine(HostSession.TempFolder, "second_start.rtf")
@@ -52,42 +52,37 @@ Public Class StartTests
                         Main = gate.TheMainForm
                     End Sub
         Dim Run = Sub(Name As String, Args As Object()) GetType(FormMain).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Args)
-        ' A file dialog is answered with FileName, as typed and confirmed.
-        Dim Answer = Function(FileName As String) New Func(Of Form, Boolean)(
-            Function(f)
-                Dim Dialog = TryCast(f.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), FileDialog)
-                If Dialog Is Nothing Then Return False
-                CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), ComboBox).Text = FileName
-                CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog), Button).PerformClick()
-                Return True
-            End Function)
-        ' The two font rows (系统, 外部, 内部 of class 1, then of class 2) as checked, and zone 1's two font sources.
-        Dim Rows = Function() String.Join(" ", {Main.FlowLayoutPanel1, Main.FlowLayoutPanel2}.Select(Function(Row) String.Concat(Row.Controls.OfType(Of RadioButton)().Select(Function(b) If(b.Checked, "x", "-"))))) &
+        ' The two font rows (系统, 外部, 内部 of class 1, then of class 2), the arcing and the vertical-alignment buttons as
+        ' checked, and zone 1's two font sources.
+        Dim Rows = Function() String.Join(" ", New Control() {Main.FlowLayoutPanel1, Main.FlowLayoutPanel2, Main.GroupBoxArc, Main.Panel4}.Select(Function(Row) String.Concat(Row.Controls.OfType(Of RadioButton)().Select(Function(b) If(b.Checked, "x", "-"))))) &
                               " " & Comput.TheTextFormatParam(0).UseSystemFont1 & Comput.TheTextFormatParam(0).UseSystemFont2
         Try
             Start()
-            Assert.Equal("x-- x-- 00", Rows())
+            Assert.Equal("x-- x-- ---x -x- 00", Rows())
             Main.RtBox1_GotFocus(Nothing, Nothing)
             Main.RdbOutFont1.Checked = True
             Main.RdbOutFont2.Checked = True
+            Main.RtBox2_GotFocus(Nothing, Nothing)
+            Main.RdBAllARC.Checked = True
+            Main.RdBTop.Checked = True
             CloseProgram()
-            ' Not saved: the start template's 系统.
+            ' Not saved: the start template's 系统, no arcing, bottom alignment.
             Start()
-            Assert.Equal("x-- x-- 00", Rows())
+            Assert.Equal("x-- x-- ---x -x- 00", Rows())
 
             ' Saved on an external library (one straight stroke a letter), the workspace is opened again on it.
             Main.RtBox1_GotFocus(Nothing, Nothing)
             Main.RtBox1.Text = "AB"
             Main.RdbOutFont1.Checked = True
             Main.RdbOutFont2.Checked = True
-            RunAnswering(Sub() Run("Label_FA_Click", {Nothing, EventArgs.Empty}), Answer(Library))
-            RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), Answer(Source))
+            RunAnswering(Sub() Run("Label_FA_Click", {Nothing, EventArgs.Empty}), WorkspaceAndFontTests.Answer(Main.OpenFileDialog1, Library))
+            RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), WorkspaceAndFontTests.Answer(Main.SaveFileDialog1, Source))
             CloseProgram()
             Start()
-            Assert.Equal("-x- -x- 11", Rows())
+            Assert.Equal("-x- -x- ---x -x- 11", Rows())
             Main.RdbWinFont1.Checked = True
             Main.RdbWinFont2.Checked = True
-            Assert.Equal("x-- x-- 00", Rows())
+            Assert.Equal("x-- x-- ---x -x- 00", Rows())
             ' Drawn in the system font: its B has curves, where the library has none.
             RunAnswering(Sub() Run("TakeOutOfBtnNX_Click", Nothing))
             Assert.NotEmpty(ThePart.ObjectsOf(Of Spline)())

@@ -43,7 +43,7 @@ Public Class WorkspaceAndFontTests
     End Function
 
     ''' <summary>Answers the window of a file dialog (Mono's) with a file name, as a user types it and presses Open/Save.</summary>
-    Private Shared Function Answer(ByVal Dialog As FileDialog, ByVal FileName As String) As Func(Of Form, Boolean)
+    Friend Shared Function Answer(ByVal Dialog As FileDialog, ByVal FileName As String) As Func(Of Form, Boolean)
         Return Function(ThisForm)
                    If Field(Of Form)(Dialog, GetType(FileDialog), "form") IsNot ThisForm OrElse Not ThisForm.Visible Then Return False
                    Field(Of ComboBox)(Dialog, GetType(FileDialog), "fileNameComboBox").Text = FileName
