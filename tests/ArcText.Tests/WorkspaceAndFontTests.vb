@@ -516,11 +516,13 @@ Public Class WorkspaceAndFontTests
 
     <Fact>
     Public Sub DrawWithALibraryKeptInThePartDrawsItsCharacters()
-        ' The part holds library "PartLib" with one character, "J", in the attributes its reader looks for.
+        ' The part holds library "PartLib" with one character, "J", in the attributes its reader looks for, listed after "LibA".
         Dim Stem As NXObject = Nothing, Hook As NXObject = Nothing, Centre As NXObject = Nothing
         NewJ(Stem, Hook, Centre)
-        SetText(ThePart, "InsideFontLibIndex", "0")
-        SetText(ThePart, "InsideFontLibName_0", "PartLib")
+        SetText(ThePart, "InsideFontLibIndex", "1")
+        SetText(ThePart, "InsideFontLibName_0", "LibA")
+        SetText(ThePart, "LibA_CenLineIndex", "0")
+        SetText(ThePart, "InsideFontLibName_1", "PartLib")
         SetText(ThePart, "PartLib_CenLineIndex", "0")
         SetText(ThePart, "PartLib_CenHndl_0", HandleOf(Centre))
         SetText(Centre, "CharName", "J")
@@ -538,6 +540,10 @@ Public Class WorkspaceAndFontTests
         StandInDialogs.Clear()
         StandInDialogs.QueueSelection(Selection.Response.ObjectSelected, Centre)
         Invoke(Main, "LabelPickInsideLib1_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("PartLib", Main.ComboBox_Lib1.GetItemText(Main.ComboBox_Lib1.SelectedItem))
+        ' Zone 1 shown again after zone 2 (whose list stands on LibA) keeps its library.
+        Main.RtBox2_GotFocus(Nothing, Nothing)
+        Main.RtBox1_GotFocus(Nothing, Nothing)
         Assert.Equal("PartLib", Main.ComboBox_Lib1.GetItemText(Main.ComboBox_Lib1.SelectedItem))
         Draw()
 
