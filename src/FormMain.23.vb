@@ -670,7 +670,7 @@ Partial Public Class FormMain
 
     ' The internal library the user chooses for class 1 or 2 of the current zone; the lists' refills
     ' (ReadInsideFontLib_InForm) while a zone is shown leave the zone's kept name alone.
-    Private Sub ComboBox_Lib1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox_Lib1.SelectionChangeCommitted, ComboBox_Lib2.SelectionChangeCommitted
+    Private Sub ComboBox_Lib1_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox_Lib1.SelectionChangeCommitted, ComboBox_Lib2.SelectionChangeCommitted
         If CurrentBox < 1 Or CurrentBox > 10 Then Exit Sub
         Dim Box As ComboBox = CType(sender, ComboBox)
         If Box Is ComboBox_Lib1 Then
