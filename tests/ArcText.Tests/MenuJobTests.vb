@@ -374,12 +374,8 @@ Public Class MenuJobTests
         Dim Block = Function(G As Group) As Double()
                         Dim Members() As Tag = Nothing, Count As Integer
                         Uf.Group.AskGroupData(G.Tag, Members, Count)
-                        Dim Pts = Members.Select(Function(t) TryCast(NXOpen.Utilities.NXObjectManager.Get(t), Curve)).Where(Function(c) c IsNot Nothing AndAlso Not c.Name.Contains("CENTER") AndAlso Not c.IsBlanked).Select(
-                            Function(c)
-                                Dim P As Double() = Nothing, n As Integer
-                                Uf.Modl.AskCurvePoints(c.Tag, 0.01, 0, 0, n, P)
-                                Return Enumerable.Range(0, n).Select(Function(k) New Double() {Math.Sqrt(P(3 * k) ^ 2 + P(3 * k + 1) ^ 2), Math.Atan2(P(3 * k + 1), P(3 * k))}).ToArray()
-                            End Function).ToList()
+                        Dim Pts = TextCurvePoints(Members.Select(AddressOf NXOpen.Utilities.NXObjectManager.Get).OfType(Of Curve)()).Select(
+                            Function(c) c.Select(Function(p) New Double() {Math.Sqrt(p(0) ^ 2 + p(1) ^ 2), Math.Atan2(p(1), p(0))}).ToArray()).ToList()
                         Dim Spans As New List(Of Double())
                         For Each c In Pts.Select(Function(x) New Double() {x.Min(Function(p) p(1)), x.Max(Function(p) p(1))}).OrderBy(Function(x) x(0))
                             If Spans.Count > 0 AndAlso c(0) <= Spans.Last()(1) Then Spans.Last()(1) = Math.Max(Spans.Last()(1), c(1)) Else Spans.Add(c)

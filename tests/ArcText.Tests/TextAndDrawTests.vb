@@ -30,16 +30,9 @@ Public Class TextAndDrawTests
         Return RunAnswering(Sub() GetType(FormMain).GetMethod("TakeOutOfBtnNX_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing))
     End Function
 
-    ' The text's curves (not the centre line and arc, nor hidden helpers), each as points along it.
+    ' The text's curves of the part, each as points along it.
     Private Function TextCurvePoints() As List(Of Double()())
-        Dim Result As New List(Of Double()())
-        For Each c As Curve In ThePart.ObjectsOf(Of Curve)()
-            If c.Name.Contains("CENTER") OrElse c.IsBlanked Then Continue For
-            Dim Pts As Double() = Nothing, n As Integer
-            Uf.Modl.AskCurvePoints(c.Tag, 0.001, 0, 0, n, Pts)
-            Result.Add(Enumerable.Range(0, n).Select(Function(i) New Double() {Pts(3 * i), Pts(3 * i + 1), Pts(3 * i + 2)}).ToArray())
-        Next
-        Return Result
+        Return UiHelpers.TextCurvePoints(ThePart.ObjectsOf(Of Curve)())
     End Function
 
     ' The characters: curves whose spans along Key overlap belong to one; in reading order (Key falling).

@@ -50,6 +50,18 @@ Public Module UiHelpers
                End Function
     End Function
 
+    ''' <summary>The text's curves among Curves (not the centre line and arc, nor hidden helpers), each as points along it.</summary>
+    Public Function TextCurvePoints(ByVal Curves As IEnumerable(Of NXOpen.Curve)) As List(Of Double()())
+        Dim Result As New List(Of Double()())
+        For Each c As NXOpen.Curve In Curves
+            If c.Name.Contains("CENTER") OrElse c.IsBlanked Then Continue For
+            Dim Pts As Double() = Nothing, n As Integer
+            NXOpen.UF.UFSession.GetUFSession().Modl.AskCurvePoints(c.Tag, 0.001, 0, 0, n, Pts)
+            Result.Add(Enumerable.Range(0, n).Select(Function(i) New Double() {Pts(3 * i), Pts(3 * i + 1), Pts(3 * i + 2)}).ToArray())
+        Next
+        Return Result
+    End Function
+
     Public Function ShowForm(Of T As Form)(ByVal ThisForm As T) As T
         ThisForm.Show()
         Application.DoEvents()

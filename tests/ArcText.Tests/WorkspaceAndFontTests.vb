@@ -261,13 +261,9 @@ Public Class WorkspaceAndFontTests
     Private Function Bands() As String()
         Dim Result As New List(Of String)
         For Each g As Group In ThePart.ObjectsOf(Of Group)()
-            Dim Members() As Tag = Nothing, n As Integer, Radii As New List(Of Double)
+            Dim Members() As Tag = Nothing, n As Integer
             gate.ufSess.Group.AskGroupData(g.Tag, Members, n)
-            For Each c As Curve In Members.Select(AddressOf Utilities.NXObjectManager.Get).OfType(Of Curve)().Where(Function(x) Not x.Name.Contains("CENTER") AndAlso Not x.IsBlanked)
-                Dim Pts As Double() = Nothing
-                gate.ufSess.Modl.AskCurvePoints(c.Tag, 0.001, 0, 0, n, Pts)
-                Radii.AddRange(Enumerable.Range(0, n).Select(Function(i) Math.Sqrt(Pts(3 * i) ^ 2 + Pts(3 * i + 1) ^ 2)))
-            Next
+            Dim Radii = TextCurvePoints(Members.Select(AddressOf Utilities.NXObjectManager.Get).OfType(Of Curve)()).SelectMany(Function(c) c).Select(Function(p) Math.Sqrt(p(0) ^ 2 + p(1) ^ 2)).ToList()
             ' (A block drawn again is a new group of the same name; the old one is left empty.)
             If Radii.Count > 0 Then Result.Add("r" & Math.Round(Radii.Min()) & "-" & Math.Round(Radii.Max()))
         Next
