@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports NXOpen
 Imports NXOpen.UF
@@ -51,7 +50,6 @@ Public Class StartTests
                         RunAnswering(Sub() gate.Main())
                         Main = gate.TheMainForm
                     End Sub
-        Dim Run = Sub(Name As String, Args As Object()) GetType(FormMain).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Args)
         ' The two font rows (系统, 外部, 内部 of class 1, then of class 2), the arcing and the vertical-alignment buttons as
         ' checked, and zone 1's two font sources.
         Dim Rows = Function() String.Join(" ", New Control() {Main.FlowLayoutPanel1, Main.FlowLayoutPanel2, Main.GroupBoxArc, Main.Panel4}.Select(Function(Row) String.Concat(Row.Controls.OfType(Of RadioButton)().Select(Function(b) If(b.Checked, "x", "-"))))) &
@@ -75,7 +73,7 @@ Public Class StartTests
             Main.RtBox1.Text = "AB"
             Main.RdbOutFont1.Checked = True
             Main.RdbOutFont2.Checked = True
-            RunAnswering(Sub() Run("Label_FA_Click", {Nothing, EventArgs.Empty}), WorkspaceAndFontTests.Answer(Main.OpenFileDialog1, Library))
+            RunAnswering(Sub() WorkspaceAndFontTests.Invoke(Main, "Label_FA_Click", Nothing, EventArgs.Empty), WorkspaceAndFontTests.Answer(Main.OpenFileDialog1, Library))
             RunAnswering(Sub() Main.SaveToolStripMenuItem.PerformClick(), WorkspaceAndFontTests.Answer(Main.SaveFileDialog1, Source))
             CloseProgram()
             Start()
@@ -84,7 +82,7 @@ Public Class StartTests
             Main.RdbWinFont2.Checked = True
             Assert.Equal("x-- x-- ---x -x- 00", Rows())
             ' Drawn in the system font: its B has curves, where the library has none.
-            RunAnswering(Sub() Run("TakeOutOfBtnNX_Click", Nothing))
+            RunAnswering(Sub() WorkspaceAndFontTests.Invoke(Main, "TakeOutOfBtnNX_Click"))
             Assert.NotEmpty(ThePart.ObjectsOf(Of Spline)())
         Finally
             CloseProgram()

@@ -34,7 +34,7 @@ Public Class WorkspaceAndFontTests
         CloseProgram()
     End Sub
 
-    Private Shared Sub Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object())
+    Friend Shared Sub Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object())
         target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Sub
 
