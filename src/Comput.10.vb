@@ -79,8 +79,9 @@ Partial Module Comput
                 Dim TheStringInput(0) As Object
                 TheStringInput(0) = "0"
 
-                ' A failure of the GRIP run is swallowed here. The result file is still read, and
-                ' the Catch below only covers a missing or unreadable file.
+                ' A failure of the GRIP run is swallowed here. The result file from an earlier call
+                ' is removed first, so a failed run leaves no file to read and the Catch below gives 1.
+                System.IO.File.Delete(TheVBtoGripPathName & "\NormalFaceValue.txt")
                 Try
                     TheSess.ExecuteGrip(The_UGII_BASE_DIR_Path & "\GALROTEC_Soft\ArcText\autonormalangle.grx", TheStringInput)
                 Catch ex As Exception
@@ -209,6 +210,7 @@ Partial Module Comput
                 Dim TheStringInput(0) As Object
                 TheStringInput(0) = "0"
 
+                System.IO.File.Delete(TheVBtoGripPathName & "\NormalFaceValue.txt")
                 Try
                     TheSess.ExecuteGrip(The_UGII_BASE_DIR_Path & "\GALROTEC_Soft\ArcText\autonormalangle.grx", TheStringInput)
                 Catch ex As Exception
@@ -305,6 +307,7 @@ Partial Module Comput
 
                 TheStringInput(0) = "0"
 
+                System.IO.File.Delete(TheVBtoGripPathName & "\NormalFaceValue.txt")
                 Try
                     TheSess.ExecuteGrip(The_UGII_BASE_DIR_Path & "\GALROTEC_Soft\ArcText\GetFacePoints.grx", TheStringInput)
                 Catch ex As Exception
@@ -362,6 +365,7 @@ Partial Module Comput
 
                 '================
             Catch ex As Exception
+                If TheTxtFile IsNot Nothing Then TheTxtFile.Close()
                 ThisAutoAccurateScale = 1.0R
 
             End Try
