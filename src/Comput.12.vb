@@ -632,7 +632,7 @@ Partial Module Comput
         xm = 0.5 * (sPt(0) + ePt(0))
         ym = 0.5 * (sPt(1) + ePt(1))
         v1 = (xm - mPt(0)) * (xm - mPt(0)) + (ym - mPt(1)) * (ym - mPt(1))
-        v2 = (sPt(0) - mPt(0)) * (sPt(0) - mPt(0)) + (sPt(1) - mPt(1)) * (sPt(1) - mPt(1))
+        v2 = (sPt(0) - xm) * (sPt(0) - xm) + (sPt(1) - ym) * (sPt(1) - ym)
         PerpendLineAngles = 0.5 * (v1 + v2) / Sqrt(v1)
         VectTemp(0) = ePt(0) - sPt(0)
         VectTemp(1) = ePt(1) - sPt(1)
