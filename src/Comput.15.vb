@@ -165,7 +165,7 @@ Partial Module Comput
 
                     ' Angle in degrees, rounded to NumOutFormat decimals so that values meant to
                     ' match compare equal in the span tests of the sweep.
-                    TempCurveAngle = Round(EndOfPi * (Atan2(TempPt(1) - CenPt(1), TempPt(0) - CenPt(0)) + Reset_Angle), NumOutFormat)
+                    TempCurveAngle = Round(EndOfPi * (Atan2(TempPt(1), TempPt(0)) + Reset_Angle), NumOutFormat)
 
                     If SeparateIndex3 = 0 Then
                         CurveMinAngle = TempCurveAngle
