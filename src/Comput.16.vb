@@ -430,7 +430,7 @@ Partial Module Comput
                     ' angle by (r - Radius) * tan(SlantAngle) / Radius. Example: Radius 100, r 105
                     ' and SlantAngle 10 give 0.00882 rad, about 0.505 degrees.
                     DeltaAngle = (CalRadius - Radius) * Tan(PiDivBy180 * SlantAngle) / Radius
-                    DeltaX = EndOfPi * (Atan2(ThisPtValueMap(1) - CenPt(1), ThisPtValueMap(0) - CenPt(0)) + DeltaAngle)
+                    DeltaX = EndOfPi * (Atan2(ThisPtValueMap(1), ThisPtValueMap(0)) + DeltaAngle)
                     ' Angles are rounded to NumOutFormat decimal places before they are stored and
                     ' compared.
                     DeltaX = Round(DeltaX, NumOutFormat)
