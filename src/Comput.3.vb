@@ -285,7 +285,7 @@ Partial Module Comput
             objStreamWriter.WriteLine("TheOutToExcelItemHzkCompanyName/" & TheOutToExcelItemHzkCompanyName)
 
         Catch ex As Exception
-
+            Throw
         Finally
             If Not objStreamWriter Is Nothing Then
                 objStreamWriter.Close()
