@@ -138,8 +138,8 @@ Partial Module Comput
         Hzk_Hole_Distance_Delat = 120.0
         Hzk_Hole_Distance_Sink = 5.0
         Dim ReadFileLine As String
+        Dim Acnt As System.IO.StreamReader = Nothing
         Try
-            Dim Acnt As System.IO.StreamReader
             Acnt = New StreamReader(IniFilePath + "\inifile\LetArray.ini", System.Text.Encoding.Default)
             LetOriPath2 = ""
             While Acnt.EndOfStream = False
@@ -174,7 +174,7 @@ Partial Module Comput
                         BridgeFoldOfFontLib = Acnt.ReadLine
                         LocalFoldOfFontLib = Acnt.ReadLine
                         ' If the file ends inside this block, ReadLine returns Nothing and ToLower
-                        ' throws, so the catch below skips the defaults and resets that follow.
+                        ' throws, so the catch below ends the read; the defaults and resets still follow.
                         CopyFontLibToLocal = Acnt.ReadLine.ToLower.Contains("true")
                     Case ReadFileLine.StartsWith("TheParentUseID")
                         TheParentCurveUseID = Acnt.ReadLine.ToLower.Contains("true")
@@ -193,6 +193,10 @@ Partial Module Comput
                 End Select
             End While
             Acnt.Close()
+        Catch ex As Exception
+            If Acnt IsNot Nothing Then Acnt.Close()
+            MessageBox.Show("来自Comput模块的消息：" + vbCrLf + ex.ToString)
+        End Try
             ' A missing value (ReadLine at end of file gives Nothing, which VB compares equal to
             ' "") falls back to these paths.
             If LetOriPath = "" Then LetOriPath = ArcText_Temp_Dir + "\myFont.flb"
@@ -200,8 +204,8 @@ Partial Module Comput
             If TxtOriPath = "" Then TxtOriPath = IniFilePath + "\inifile\start.rtf"
             If DefOriPath = "" Then DefOriPath = IniFilePath + "\inifile\smaple.ugCrv"
 
-            ' These resets sit inside the Try, so a missing or unreadable LetArray.ini leaves them
-            ' unset after the message box.
+            ' These resets sit after the Try, so they apply even when LetArray.ini is missing
+            ' or unreadable.
             GiveTip = 0
             GiveTip2_1 = 0
             GiveTip2_2 = 0
@@ -219,14 +223,12 @@ Partial Module Comput
             OptIdcate(3) = False
             LocalCpt(0) = 0.0
             LocalCpt(1) = 0.0
-            LocalCpt(0) = 0.0
+            LocalCpt(2) = 0.0
             ShowExitTip = False
             MaxSplineNumber = 120
             MaxPointNumber = 1
-        Catch ex As Exception
-            MessageBox.Show("来自Comput模块的消息：" + vbCrLf + ex.ToString)
-        End Try
 
+        Dim Anct3 As StreamReader = Nothing
         Try
             ' Defaults are set first so that LastCam.ini entries can override them. Any failure,
             ' including a missing file or a non-integer label passed to CInt, is swallowed and
@@ -238,7 +240,6 @@ Partial Module Comput
 
             Dim wrkstr As String = ""
             Dim wrkstr2 As String = ""
-            Dim Anct3 As StreamReader
             Anct3 = New StreamReader(IniFilePath + "\inifile\" + "LastCam.ini", System.Text.Encoding.Default)
             While Anct3.EndOfStream = False
                 wrkstr = Anct3.ReadLine
@@ -277,6 +278,7 @@ Partial Module Comput
             End While
             Anct3.Close()
         Catch ex As Exception
+            If Anct3 IsNot Nothing Then Anct3.Close()
         End Try
     End Sub
 
@@ -292,6 +294,7 @@ Partial Module Comput
 
         Dim Anct3 As StreamReader
         Anct3 = New StreamReader(IniFilePath + "\iniFile\" + "Acad_ACI_RGB.txt", System.Text.Encoding.Default)
+        Try
         While Anct3.EndOfStream = False
             wrkstr = Anct3.ReadLine
             If wrkstr = "" Then Continue While
@@ -302,7 +305,9 @@ Partial Module Comput
             AcadTureColorStruct(n).G = CInt(wrkT(5))
             AcadTureColorStruct(n).B = CInt(wrkT(6))
         End While
-        Anct3.Close()
+        Finally
+            Anct3.Close()
+        End Try
         AcadTrueColorReadID = True
     End Sub
     ''' <summary>
@@ -462,7 +467,7 @@ Partial Module Comput
             If InputString(i) = ThisChar Then
                 HasFindNum = HasFindNum + 1
             End If
-            If HasFindNum >= N_index Or HasFindNum >= InputStrLen Then
+            If HasFindNum >= N_index Then
                 Exit For
             End If
         Next
