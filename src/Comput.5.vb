@@ -452,7 +452,7 @@ Partial Module Comput
                                         TheNowCharTrueUnitWith = CombSpaceValue(mm, nn)
                                     End If
                                 Else
-                                    Dim ThisHorScale As Double = Abs(CharIndividualHorScale(AsciiCode, NumColor, TheNowCharHaigh)) * CharFacHor(NumColor)
+                                    Dim ThisHorScale As Double = Abs(CharIndividualHorScale(AsciiCode, NumColor, TheNowCharTrueUnitWith)) * CharFacHor(NumColor)
                                     If ThisHorScale < 0.001 Then
                                         TheNowCharTrueUnitWith = 0
                                     Else
@@ -992,7 +992,7 @@ Partial Module Comput
 
         ' TheCurrentTopPos builds up across calls, one box after another, so boxes have to be laid
         ' out in order. Box 2 starts below box 1's half height, and later boxes add PartDistance
-        ' plus half their own height.
+        ' plus half their own height. Each box adds its lower half height after placement.
         If (CurrentBox = 2) And (gate.DefaultModel <> 4) Then
             TheCurrentTopPos = PartDistance + 0.5 * PartHigth1 + 0.5 * TotalLineHaigh
         End If
@@ -1452,7 +1452,7 @@ Partial Module Comput
                 End If
             End If
         Next
-        If (CurrentBox = 2) And (gate.DefaultModel <> 4) Then
+        If ((CurrentBox = 2) And (gate.DefaultModel <> 4)) Or (CurrentBox = 3) Or (CurrentBox = 4) Or (CurrentBox = 5) Or (CurrentBox = 6) Or (CurrentBox = 7) Or (CurrentBox = 8) Or (CurrentBox = 9) Or (CurrentBox = RoundRemain) Then
             TheCurrentTopPos = TheCurrentTopPos + 0.5 * TotalLineHaigh
         End If
 
