@@ -820,8 +820,10 @@ Partial Module Comput
             End If
             ' At a break, the previous entry is the last real character of the line that is
             ' ending.
-            If Ascii = RoundRemain Or (HH >= FinalIndex) Then  '每行的最后一个文字宽度
+            If Ascii = RoundRemain Then  '每行的最后一个文字宽度
                 ThisLastCharWidth = FinalTxt(HH - 1).CharWidth
+            ElseIf HH >= FinalIndex Then
+                ThisLastCharWidth = FinalTxt(HH).CharWidth
             End If
 
             ' The first fill pass counts characters and spaces per line, leaving out breaks and
@@ -1031,7 +1033,7 @@ Partial Module Comput
         End Select
 
         ' Stacking: box 2's centre sits PartDistance plus half of each box's height below box 1.
-        ' Example: heights 20 and 10 with a gap of 5 give 5 + 10 + 5 = 20. Box 2's lower half is
+        ' Example: heights 20 and 10 with a gap of 5 give 5 + 10 + 5 = 20. Each box's lower half is
         ' added after it is positioned. DefaultModel 4 leaves box 2 out of this.
         If CurrentBox = 2 And gate.DefaultModel <> 4 Then
             TheCurrentTopPos = (PartDistance + PartHigth1 / 2.0R + PartLength1 / 2.0R)
@@ -1519,9 +1521,9 @@ Line19790517:
             End If
         End If
 
-        ' This adds box 2's lower half, completing the centre-to-centre stacking begun before
+        ' This adds the box's lower half, completing the centre-to-centre stacking begun before
         ' positioning.
-        If CurrentBox = 2 And gate.DefaultModel <> 4 Then
+        If (CurrentBox = 2 And gate.DefaultModel <> 4) Or CurrentBox = 3 Or CurrentBox = 4 Or CurrentBox = 5 Or CurrentBox = 6 Or CurrentBox = 7 Or CurrentBox = 8 Or CurrentBox = 9 Or CurrentBox = RoundRemain Then
             TheCurrentTopPos = (TheCurrentTopPos + PartLength1 / 2.0R)
         End If
 EndFlag:
