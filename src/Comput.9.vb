@@ -37,11 +37,13 @@ Partial Module Comput
         DeltaX = edPt(0) - stPt(0)
         DeltaY = edPt(1) - stPt(1)
         DeltaZ = edPt(2) - stPt(2)
-        TanX = DeltaX / DistOfLine
-        TanY = DeltaY / DistOfLine
-        TanZ = DeltaZ / DistOfLine
+        If DistOfLine > 0 Then
+            TanX = DeltaX / DistOfLine
+            TanY = DeltaY / DistOfLine
+            TanZ = DeltaZ / DistOfLine
 
-        Call UnitVect(TanX, TanY, TanZ)
+            Call UnitVect(TanX, TanY, TanZ)
+        End If
 
         DeltaX = DeltaX / Num
         DeltaY = DeltaY / Num
