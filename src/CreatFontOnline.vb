@@ -101,7 +101,7 @@ Module CreatFontOnline
 
         Dim TheFormat As StringFormat = StringFormat.GenericTypographic
 
-        Dim ThePathIterator As Drawing2D.GraphicsPathIterator = New Drawing2D.GraphicsPathIterator(ThePath)
+        Dim ThePathIterator As Drawing2D.GraphicsPathIterator = Nothing
         Dim HRect As RectangleF = New RectangleF
         Dim UnitCharWitdh As Double
         Dim W As Double
@@ -289,6 +289,8 @@ Module CreatFontOnline
                 ThisHRect = ThisPath.GetBounds()
                 ThisThePathIterator.Rewind()
                 W = ThisHRect.Width
+                ThisThePathIterator.Dispose()
+                ThisPath.Dispose()
                 spaWitdh = ScaleHeigth * W
                 ThisCharLib(AscW(SpaceCharDefaultWidthBy)).BeInput = True
                 ThisCharLib(AscW(SpaceCharDefaultWidthBy)).UnitHeigh = 10
