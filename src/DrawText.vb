@@ -158,7 +158,7 @@ Module DrawText
         Dim TheChar As Char
         Dim myPointF As New System.Drawing.Point(0, 0)
         Dim myStringFormat As StringFormat = StringFormat.GenericTypographic
-        Dim MyPathIter As New GraphicsPathIterator(ThePath)
+        Dim MyPathIter As GraphicsPathIterator = Nothing
         Dim BeCanSaveFontToHard As Boolean = False
         Dim TheSpaceCharWidth As Double = 6.18
         Dim Theheigth1 As Double
@@ -299,6 +299,8 @@ Module DrawText
                     TheBoundSpace = TheSpacePath.GetBounds()
                     MyPathIterSpace.Rewind()
                     Dim TheSpaceWidth As Double = TheBoundSpace.Width
+                    MyPathIterSpace.Dispose()
+                    TheSpacePath.Dispose()
 
                     TheSpaceCharWidth = ScaleHeigth * TheSpaceWidth
                 End If
@@ -309,6 +311,8 @@ Module DrawText
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If TheWriter IsNot Nothing Then TheWriter.Close()
         End Try
     End Sub
     Public Sub StartCreatFontByUGNX(ByVal Use10PolesSpline As Boolean)
@@ -383,7 +387,7 @@ Module DrawText
                 Dim I As Integer
                 If Not BeFindSpace Then
                     CreatFontOnline.GetCharDataByUGNX(TheCurFont, SpaceCharDefaultWidthBy, TheWidth, newSplineTag, thenewSplineIndex, newLineTag, thenewLineIndex)    '标准化宽度
-                    TheSpaceCharWidth = ScaleHeigth * TheWidth
+                    TheSpaceCharWidth = TheWidth
                     For I = 0 To thenewLineIndex
                         gate.TheSess.UpdateManager.AddToDeleteList(CType(NXOpen.Utilities.NXObjectManager.Get(newLineTag(I)), NXObject))
                     Next
@@ -399,6 +403,8 @@ Module DrawText
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If TheWriter IsNot Nothing Then TheWriter.Close()
         End Try
         UnitFont = Nothing
     End Sub
@@ -424,11 +430,11 @@ Module DrawText
         C_Value = (t0 + 3 * t1 + 15 * t2 + 13 * t3) / 32
     End Function
     ''' <summary>
-    ''' Weights -1, -3, 3 and 1 add up to zero, so this is a difference, not a position. Only its
+    ''' Weights -1, -1, 1 and 1 add up to zero, so this is a difference, not a position. Only its
     ''' direction is used, through Atan2, so the scale does not matter.
     ''' </summary>
     Public Function Vu_Value(t0 As Double, t1 As Double, t2 As Double, t3 As Double) As Double
-        Vu_Value = (3 * (t2 - t1) + t3 - t0) / 4
+        Vu_Value = (t2 + t3 - t0 - t1) / 4
     End Function
     Public Sub SaveFontData(ByVal Use10PolesSpline As Boolean)
         Dim i As Integer
