@@ -75,16 +75,20 @@ Public Class FindForm
             End If
             
             If Opt1.Checked = True Then
-                FindStrPosition = InStr(ThisStr, FindStr, CompareMethod.Text)
+                FindStrPosition = InStr(ThisStr, FindStr, CompareMethod.Binary)
             Else
-                FindStrPosition = InStrRev(ThisStr, FindStr, -1, CompareMethod.Text)
+                FindStrPosition = InStrRev(ThisStr, FindStr, -1, CompareMethod.Binary)
             End If
             If ThisStr = "" Or FindStrPosition = 0 Or FindStr = "" Then
                 ' Whole-word search reaches its end without matching a last word that is followed
                 ' by a line break, so that word is handled here.
                 If IfWhole And IfEndStr Then
                     FindEndStr()
-                    If EndPos <> 0 And IfSwept Then '搜索最后一个字符串WHOLE
+                    If EndPos <> 0 And (Not IfSwept) And TheCurrentRichBox.SelectionLength > 0 Then
+                        IfEndStr = False : IfFirstStr = False : EndFirstOver = True : ThisStr = ""
+                        Exit Sub
+                    End If
+                    If EndPos <> 0 And IfSwept And TheCurrentRichBox.SelectionLength > 0 Then '搜索最后一个字符串WHOLE
                         If SweptColor = False Then
                             TheCurrentRichBox.SelectedText = Text2.Text
                         Else
@@ -181,7 +185,7 @@ Public Class FindForm
         Clear()
         SelectTextClear()
         ' Replace-all and recolor refuse an empty or line-break-only search string.
-        If FindStr = "" Or FindStr = vbCr Or FindStr = vbLf Or FindStr = vbCrLf Then
+        If Text1.Text = "" Or FindStr = vbCr Or FindStr = vbLf Or FindStr = vbCrLf Then
             If SweptColor = False Then MsgBox("进行全部替换操作时，查找内容不能为空字符串！", vbQuestion + vbCritical + vbMsgBoxSetForeground, "错误提示")
         Else
             IfEnd = False
@@ -261,7 +265,7 @@ Public Class FindForm
             Clear()
             SelectTextClear()
         End If
-        FirstPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", CompareMethod.Text)
+        FirstPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
         If FirstPos = 1 Then
             TheCurrentRichBox.SelectionStart = 0
             TheCurrentRichBox.SelectionLength = Sel_Length
@@ -278,11 +282,11 @@ Public Class FindForm
             SelectTextClear()
         End If
         If Opt1.Checked = True Then
-            ' Searching down, the last word before a carriage return is taken. Searching up, only
+            ' Searching down, the last word before a line feed is taken. Searching up, only
             ' a word at position 1 is selected.
-            EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbCr, -1, CompareMethod.Text)
+            EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbLf, -1, If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
         Else
-            EndPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", CompareMethod.Text)
+            EndPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
         End If
         If EndPos <> 0 Then
             If Opt1.Checked = True Then
@@ -312,7 +316,7 @@ Public Class FindForm
             Clear()
             SelectTextClear()
         End If
-        EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbCr, -1, CompareMethod.Text)
+        EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbLf, -1, If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
         If EndPos <> 0 Then
             TheCurrentRichBox.SelectionStart = EndPos
             TheCurrentRichBox.SelectionLength = Sel_Length
