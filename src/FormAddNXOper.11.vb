@@ -9,7 +9,7 @@ Partial Public Class FormAddNXOper
     ''' <summary>
     ''' Loads the dialog and NXCAMSetup from the string user attributes stored on an existing CAM
     ''' object. Defaults go in first, then attributes are read one by one inside a single Try. The
-    ''' first read that throws ends the loading silently, so every later field keeps its default or
+    ''' first read that throws ends the loading, with a message when warnings are on, so every later field keeps its default or
     ''' its earlier value.
     ''' </summary>
     Private Sub GetAttribParamFromCamObject(ByRef ThisCamObject As CAMObject)
@@ -467,7 +467,7 @@ Partial Public Class FormAddNXOper
             If NXCAMSetup.PlanMillCutMode < 0 Then NXCAMSetup.PlanMillCutMode = 0
             If NXCAMSetup.PlanMillCutMode > 1 Then NXCAMSetup.PlanMillCutMode = 1
         Catch ex As Exception
-
+            If GiveTheReCreateOperWarning Then MsgBox(ex.ToString)
 
         End Try
         ' This runs even when loading ended early. Opposite-side clearing is kept only for a
