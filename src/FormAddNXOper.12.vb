@@ -189,13 +189,13 @@ Partial Public Class FormAddNXOper
                             If GiveTheReCreateOperWarning = True Then
                                 MsgBox("外边界没有完全导入！没有导入的外边界曲线数量： " _
                                        & (BoundaryCurveCurrentNum - BoundaryCurveNum).ToString, _
-                                       vbMsgBoxSetForeground + vbCritical + vbQuestion, "提示")
+                                       vbMsgBoxSetForeground + vbCritical, "提示")
                             End If
                         End If
                     Else
                         UnHighLightClosedBoundary()
                         If GiveTheReCreateOperWarning = True Then
-                            MsgBox("外边界导入失败！曲线可能已经更改。下面将继续导入其他参数。 ", vbMsgBoxSetForeground + vbCritical + vbQuestion, "错误提示")
+                            MsgBox("外边界导入失败！曲线可能已经更改。下面将继续导入其他参数。 ", vbMsgBoxSetForeground + vbCritical, "错误提示")
                         End If
                         ' Only a missing outer boundary sets ThisReturnContinue to False. A
                         ' missing inner boundary is silent.
@@ -242,7 +242,7 @@ Partial Public Class FormAddNXOper
                             If GiveTheReCreateOperWarning = True Then
                                 MsgBox("内边界没有完全导入！没有导入的内边界曲线数量： " _
                                        & (BoundaryCurveCurrentNum - BoundaryCurveNum).ToString, _
-                                       vbMsgBoxSetForeground + vbCritical + vbQuestion, "提示")
+                                       vbMsgBoxSetForeground + vbCritical, "提示")
                             End If
                         End If
                     End If
