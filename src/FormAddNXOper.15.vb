@@ -42,7 +42,7 @@ Partial Public Class FormAddNXOper
             ' comes last, after its final screen coordinates are set.
             ThisMoreCutForm.Show(Me)
             ' This lines the panel's client bottom up with this dialog's client bottom.
-            ThisMoreCutForm.Top = Me.Top + (Me.DisplayRectangle.Height - ThisMoreCutForm.DisplayRectangle.Height) + sizeCaptionH - CInt(0.5 * sizeSideV) - 1
+            ThisMoreCutForm.Top = Me.Top + (Me.DisplayRectangle.Height - ThisMoreCutForm.DisplayRectangle.Height) + sizeCaptionH - CInt(0.5 * sizeSideV)
             ' The panel sits just past this dialog's right edge. With Left 100, Width 516 and side
             ' borders 16, that gives 100 + 516 - 8 + 2 = 610.
             ThisMoreCutForm.Left = Me.Left + Me.Width - CInt(0.5 * sizeSideV) + 2
