@@ -225,7 +225,7 @@ Partial Public Class FormAddNXOper
         NXCAMSetup.Manu_Reserve = Chk_Manu.Checked
         ' For closed curves with reserve-after-create and no reference tool, the cut direction is
         ' the opposite of the Chk_CW setting.
-        If NXCAMSetup.ReserveAfterCreateID And NXCAMSetup.DriveTypeFlag = 1 And Not NXCAMSetup.UseRefernceToolID Then
+        If NXCAMSetup.ReserveAfterCreateID And NXCAMSetup.DriveTypeFlag = 1 And Not CheckBoxUseReferenceTool.Checked Then
             NXCAMSetup.Circle_CW = Not NXCAMSetup.Circle_CW
         End If
         NXCAMSetup.UpToLow = ChkUpToLow.Checked
