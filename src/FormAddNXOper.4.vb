@@ -295,7 +295,7 @@ Partial Public Class FormAddNXOper
             KeyName = "C" & CharStrV(0) & "_" & Math.Round(ThisCharPoint(0), 2).ToString & "_" & Math.Round(ThisCharPoint(1), 2).ToString & "_" & Math.Round(ThisCharPoint(2), 2).ToString
             KeyName = KeyName.Replace(".", "D")
             If AddCharAxisCla.Contains(KeyName) = False Then
-                ThisCharIndex = ThisCharIndex + 1
+                ThisCharIndex = AddCharAxisCla.Count
                 ' Indices are handed out in first-seen order 0, 1, 2, so a character index never
                 ' exceeds the curve count minus one. The stored value is a string and is read back
                 ' with CInt.
