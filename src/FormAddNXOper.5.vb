@@ -986,9 +986,8 @@ Partial Public Class FormAddNXOper
                     Dim Circle_CW_EndCharIndex As Integer = CharCurveIndex
                     Dim Circle_CW_Step As Integer = 1
 
-                    ' Any exception in this branch is swallowed by an empty Catch, unlike the 3+1
-                    ' branch, which shows it. Finally still restores the name, the group and the
-                    ' progress thread.
+                    ' Any exception in this branch is shown, as in the 3+1 branch. Finally still
+                    ' restores the name, the group and the progress thread.
                     Try
                         '创建新的3+1操作组
                         CreatedOrGetThisGroup = True
@@ -1030,7 +1029,7 @@ Partial Public Class FormAddNXOper
                             ShowProcessThread.Start()
                         End If
                         ClearProfile_SortIndex = -1
-                        ' In this branch the array holds exactly one slot per group and never
+                        ' In this branch the array starts with one slot per group and never
                         ' grows. This matches the at most CharCurveIndex+1 iterations of the loop.
                         ReDim TheTotalCamOperation(CharCurveIndex)
                         NXCAMSetup.ThisMulitiCharID = True
@@ -1161,6 +1160,7 @@ Partial Public Class FormAddNXOper
                                 System.Threading.Thread.Sleep(100 * OneCharOneOperDelay)
                             End If
                         Next
+                        ReDim Preserve TheTotalCamOperation(ClearProfile_SortIndex)
                         ProgressWrapMessage = "正在生成操作..."
                         ProgressWrapTotalNum = 1
                         ProgressWrapTotalIndex = 0
@@ -1189,6 +1189,7 @@ Partial Public Class FormAddNXOper
                                         OperState, DispState)
 
                     Catch ex As Exception
+                        MsgBox(ex.ToString)
 
                     Finally
                         NXCAMSetup.ProgramNameBase = TheSingleCharOperName
