@@ -346,7 +346,8 @@ Partial Public Class FormAddNXOper
             ' Out-list entries that also appear in the In list are removed by copying the last
             ' live entry into slot j and shrinking the live count, so order is not kept. Example:
             ' Out [A,B,C], In [B] gives Out [A,C].
-            For j = 0 To ThisDriveCurveNumB
+            j = 0
+            Do While j <= ThisDriveCurveNumB
                 For k = 0 To OutKKK
                     If OutDriveCurve(j).CurveTag = OutDriveCurveEdgeTag(k) Then
 
@@ -360,10 +361,12 @@ Partial Public Class FormAddNXOper
                         OutDriveCurveEdgeTag(k) = OutDriveCurveEdgeTag(OutKKK)
                         OutKKK -= 1
 
-                        Continue For
+                        j -= 1
+                        Exit For
                     End If
                 Next k
-            Next j
+                j += 1
+            Loop
 
             ' Trims Out to the entries still live after the swaps; if every entry matched, this
             ' leaves an empty array, not Nothing.
