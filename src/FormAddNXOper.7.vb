@@ -9,6 +9,8 @@ Imports NXOpen.Annotations
 Partial Public Class FormAddNXOper
     Inherits System.Windows.Forms.Form
 
+    Private LastCloseBoundaryAccepted As Boolean = True
+
     Private Sub BtnAddCloseBoundary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddCloseBoundary.Click
         Dim ObjectSelectCancel As Boolean = False
         Dim Mask_61(0 To 5) As NXOpen.Selection.MaskTriple
@@ -17,6 +19,7 @@ Partial Public Class FormAddNXOper
         Dim k As Integer
 
         Dim ThisDirveCurveNum As Integer
+        Dim CurvesSelected As Boolean
         Dim LineTolearnce As Double = 0.0254
         Dim AngleTolearnce As Double = 0.5
 
@@ -101,7 +104,8 @@ Partial Public Class FormAddNXOper
                 SetHighLightDefinedCurve(TheMixedBoundaryClosedAndOpenedCurveTag, TheMixedBoundaryClosedAndOpenedCurveIndex, 1)
             End If
 
-            If SelectNXObjects("框选封闭轮廓曲线 - 添加", ObjectSelectCancel, Mask_61, ThisLocalNcObject) Then
+            CurvesSelected = SelectNXObjects("框选封闭轮廓曲线 - 添加", ObjectSelectCancel, Mask_61, ThisLocalNcObject)
+            If CurvesSelected Then
                 ' This is the last index of the selection, not the count.
                 ThisDirveCurveNum = ThisLocalNcObject.Length - 1
                 If TheMixedBoundaryClosedAndOpenedCurveIndex >= 0 Then
@@ -170,7 +174,9 @@ Partial Public Class FormAddNXOper
             ' classified together with the boundary curves.
             SetCloseBoubdary_All(TheTemplateCurveTag, CurveNum, LineTolearnce, Comput.MaxSplineDivAngleOfCurve, TextBox_Oper.Text)
 
-            Module_NX_CAM.NXCAMSetup.CurveNC_manu = True
+            If CurvesSelected AndAlso LastCloseBoundaryAccepted Then
+                Module_NX_CAM.NXCAMSetup.CurveNC_manu = True
+            End If
 
             CloseShowMessageDialog = True
 
@@ -193,6 +199,7 @@ Partial Public Class FormAddNXOper
     ''' </summary>
     Private Sub SetCloseBoubdary_All(ByVal ThisDirveCurveTag() As NXOpen.Tag, ByVal ThisIndex As Integer, ByVal ThisLineTolearnce As Double, ByVal ThisAngleTolearnce As Double, ByVal ThisOperationName As String)
         Dim TheOuterString As String
+        LastCloseBoundaryAccepted = True
         If ThisIndex >= 0 Then
 
             Dim TheAllCurveString() As CurveObject_Structure = Nothing
@@ -213,6 +220,7 @@ Partial Public Class FormAddNXOper
                 OpenedMessageLines(2) = "可适当增加断点公差，尝试解决这个问题。比如将公差设置为0.0254或更大的值"
                 OpenedMessageLines(3) = "(目前的公差为：" & ThisLineTolearnce.ToString & ")"
                 ShowMultiNXMessage("出现严重错误", OpenedMessageLines, NXOpen.UF.UiMessageDialogType.UiMessageWarning, "确定", "返回", "取消", True, False, False)
+                LastCloseBoundaryAccepted = False
                 Exit Sub
             End If
 
@@ -325,6 +333,7 @@ Partial Public Class FormAddNXOper
                     ' classification is used.
                     OutDriveCurve = Nothing
                     InDriveCurve = Nothing
+                    LastCloseBoundaryAccepted = False
 
                     Dim ErrorMessageLines(6) As String
                     ErrorMessageLines(0) = "在程序" & ThisOperationName & "中：" & Chr(13) & Chr(10)
