@@ -13,17 +13,17 @@ Public Class FormCamMoreSetup
             ' the program started from.
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
             Else
                 If ufSess.Part.AskNumParts <= 0 Then
                     TheFlagForm.Dispose()
-                    Me.Dispose()
+                    Me.Close()
                     Exit Sub
                 End If
                 If ufSess.Part.AskDisplayPart <> TheStartPartTag Then
                     TheNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" & TheDisplayPartName & "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                     TheFlagForm.Close()
-                    Me.Dispose()
+                    Me.Close()
                     Exit Sub
                 End If
             End If
@@ -227,7 +227,7 @@ Public Class FormCamMoreSetup
                 ThisVect(2) = -NXCAMSetup.zToolAxis
             ' These types have no fixed vector to draw.
             Case 3, 4, 5, 6
-                MsgBox("无法显示动态投影矢量！", vbCritical + vbQuestion + vbMsgBoxSetForeground, "提示") : Exit Sub
+                MsgBox("无法显示动态投影矢量！", vbCritical + vbMsgBoxSetForeground, "提示") : Exit Sub
         End Select
         ' Refresh first so only the latest cone stays on screen.
         ufSess.Disp.Refresh()
