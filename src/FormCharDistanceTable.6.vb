@@ -286,7 +286,7 @@ Partial Public Class FormCharDistanceTable
                                 TextBoxComboChar_3.BringToFront()
                                 If RangeInAscii(valCharUnicode, valNextCharUnicode) Then
                                     TextBoxComboChar_3.Text = (ScaleFactor * TheTransCombSpaceValue(valCharUnicode, valNextCharUnicode)).ToString
-                                    If Math.Round(ScaleFactor * TheTransCombSpaceValue(valCharUnicode, valNextCharUnicode), 3) = 0 Then
+                                    If Math.Round(ScaleFactor * TheTransCombSpaceValue(valCharUnicode, valNextCharUnicode), 12) = 0 Then
                                         TextBoxComboChar_3.BackColor = LocalDefaultTextBoxBackColor
                                         TextBoxComboChar_3.ForeColor = LocalDefaultTextBoxForeColor
                                     Else
