@@ -4,6 +4,7 @@ Public Class FormCopyright
 
     Private Sub FormCopyright_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         thisTitleWight = Me.Width - PictureBox1.Width
+        ThisTitleHeiht = Me.Height - Me.DisplayRectangle.Height
         ' Client area becomes 676 by 916 (280*2+116, 450*2+16); the anchored picture box stretches
         ' to fill it.
         Me.Width = 280 * 2 + 116 + thisTitleWight '这里的大小即为图片源文件像素值
