@@ -27,18 +27,18 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
             ' when the display part is no longer the one it started from.
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
             If ufSess.Part.AskNumParts() <= 0 Then
                 TheFlagForm.Dispose()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
             If ufSess.Part.AskDisplayPart <> TheStartPartTag Then
                 TheNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" & TheDisplayPartName & "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
             End If
         Catch ex As Exception
 
@@ -287,9 +287,9 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
                 tmpText_02(0) = tmpText_03(0) : tmpText_02(1) = tmpText_03(1) : tmpText_02(2) = tmpText_03(2)
                 tmpText_03(0) = tmpPtIns(0) : tmpText_03(1) = tmpPtIns(1) : tmpText_03(2) = tmpPtIns(2)
             End If
-            MapVectWCS_to_ACS(tmpText_03)
-            MapVectWCS_to_ACS(tmpText_01)
-            MapVectWCS_to_ACS(tmpText_02)
+            MapWCS_to_ACS(tmpText_03)
+            MapWCS_to_ACS(tmpText_01)
+            MapWCS_to_ACS(tmpText_02)
             '
             tmpPtStartEnd(0, 0) = tmpText_03(0) : tmpPtStartEnd(0, 1) = tmpText_03(1) : tmpPtStartEnd(0, 2) = tmpText_03(2)
             tmpPtStartEnd(1, 0) = tmpText_01(0) : tmpPtStartEnd(1, 1) = tmpText_01(1) : tmpPtStartEnd(1, 2) = tmpText_01(2)
@@ -303,7 +303,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
                 MidPt_Wcs(0) = tmpPtProj(1, 0) : MidPt_Wcs(1) = tmpPtProj(1, 1) : MidPt_Wcs(2) = tmpPtProj(1, 2)
                 OutPt_Wcs(0) = tmpPtProj(2, 0) : OutPt_Wcs(1) = tmpPtProj(2, 1) : OutPt_Wcs(2) = tmpPtProj(2, 2)
             Else
-                MsgBox("活字块无法创建！注意是否漏选了曲面，或者活字块已经超出了曲面范围！", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
+                MsgBox("活字块无法创建！注意是否漏选了曲面，或者活字块已经超出了曲面范围！", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
                 GetHzk3D_CordValue = False
                 Exit Function
             End If
