@@ -169,25 +169,23 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
                 ' empty or non-numeric value gives 0.
                 LocalTransFormIniPt(0) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormIniPt_0", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
-                ' Components 1 and 2 are read from LocalHzkBoubdaryCurve(1) and (2), so the array
-                ' must hold at least three curves carrying these attributes. Otherwise the
-                ' exception skips the remaining vector components and the two tool fields at the
-                ' end of the block.
-                LocalTransFormIniPt(1) = Val(LocalHzkBoubdaryCurve(1).GetUserAttribute("LocalTransFormIniPt_1", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
+                ' Components 1 and 2 are read from LocalHzkBoubdaryCurve(0), like every other
+                ' attribute in this block, so a single boundary curve is enough.
+                LocalTransFormIniPt(1) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormIniPt_1", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
-                LocalTransFormIniPt(2) = Val(LocalHzkBoubdaryCurve(2).GetUserAttribute("LocalTransFormIniPt_2", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
+                LocalTransFormIniPt(2) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormIniPt_2", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
                 LocalTransFormVectX(0) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormVectX_0", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
-                LocalTransFormVectX(1) = Val(LocalHzkBoubdaryCurve(1).GetUserAttribute("LocalTransFormVectX_1", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
+                LocalTransFormVectX(1) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormVectX_1", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
-                LocalTransFormVectX(2) = Val(LocalHzkBoubdaryCurve(2).GetUserAttribute("LocalTransFormVectX_2", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
+                LocalTransFormVectX(2) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormVectX_2", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
                 LocalTransFormVectY(0) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormVectY_0", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
-                LocalTransFormVectY(1) = Val(LocalHzkBoubdaryCurve(1).GetUserAttribute("LocalTransFormVectY_1", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
+                LocalTransFormVectY(1) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormVectY_1", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
-                LocalTransFormVectY(2) = Val(LocalHzkBoubdaryCurve(2).GetUserAttribute("LocalTransFormVectY_2", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
+                LocalTransFormVectY(2) = Val(LocalHzkBoubdaryCurve(0).GetUserAttribute("LocalTransFormVectY_2", NXOpen.NXObject.AttributeType.String, CheckVisible).StringValue)
 
                 ' GetSomeCamParamFromPart also loads these two fields from the work part.
                 TextBox_FinishedMill.Text = LocalHzkBoubdaryCurve(0).GetUserAttribute("TextBox_FinishedMill", NXOpen.NXObject.AttributeType.String, -1).StringValue
