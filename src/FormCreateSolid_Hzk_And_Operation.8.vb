@@ -39,8 +39,8 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
         ThisMillOpBuilder.NonCuttingBuilder.EngageClosedAreaBuilder.HeightBuilder.Value = ThisCutParam.EnageHeigth
         ThisMillOpBuilder.NonCuttingBuilder.RetractAreaBuilder.HeightBuilder.Value = ThisCutParam.RetractHeigth
 
-        ' Any NXException from the feed settings is swallowed. The remaining feed lines are
-        ' skipped and the operation is still set up and committed.
+        ' Any NXException from the feed settings releases the builder and is passed on to the
+        ' caller, so the operation is not committed.
         Try
             ThisMillOpBuilder.FeedsBuilder.SpindleRpmToggle = 1
             ThisMillOpBuilder.FeedsBuilder.SpindleRpmBuilder.Value = ThisCutParam.SpindleSpeed
@@ -75,7 +75,8 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
             ThisMillOpBuilder.FeedsBuilder.SetMachiningData()
 
         Catch ex As NXException
-
+            ThisMillOpBuilder.Destroy()
+            Throw
         End Try
 
         '编辑预钻孔点参数
