@@ -67,6 +67,8 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
 
         Catch ex As Exception
 
+            MsgBox(ex.Message)
+
 
         End Try
         '--------------------------------------
