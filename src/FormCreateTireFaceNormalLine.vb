@@ -36,13 +36,13 @@ Public Class FormCreateTireFaceNormalLine
             ' The dialog cannot work without a display part, so it closes itself.
             If TheSess.Parts.Display Is Nothing Then '零件关闭
                 TheFlagForm.Close()
-                Call Me.Dispose()
+                Call Me.Close()
                 Exit Sub
             End If
 
             If ufSess.Part.AskNumParts <= 0 Then
                 TheFlagForm.Dispose()
-                Call Me.Dispose()
+                Call Me.Close()
                 Exit Sub
             End If
 
@@ -51,7 +51,7 @@ Public Class FormCreateTireFaceNormalLine
             If ufSess.Part.AskDisplayPart <> TheStartPartTag Then
                 TheNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" & TheDisplayPartName & "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                 TheFlagForm.Close()
-                Call Me.Dispose()
+                Call Me.Close()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -419,6 +419,9 @@ Public Class FormCreateTireFaceNormalLine
                             Call MapACS_to_WCS(ArcCenterABS)
                             TempString = Format(Math.Sqrt(ArcCenterABS(0) * ArcCenterABS(0) + ArcCenterABS(1) * ArcCenterABS(1)), "0.0###")
                             TempString = TempString.Replace(".", "_")
+                            Dim ZVectABS() As Double = {0, 0, 1}
+                            Call MapVectWCS_to_ACS(ZVectABS)
+                            TempString = TempString & "I" & CInt(10000 * ZVectABS(0)).ToString & "J" & CInt(10000 * ZVectABS(1)).ToString & "K" & CInt(10000 * ZVectABS(2)).ToString
 
 
                             ObjTag = NXOpen.Tag.Null
@@ -1163,8 +1166,8 @@ Public Class FormCreateTireFaceNormalLine
             ' -1 and the trim leaves an empty array.
             ReDim LocalArcPointTag(TheDeleteCurveCount)
             Dim FoundObjTag As Tag = NXOpen.Tag.Null
-            ' Collects every circle carrying this ring's HOLE name. Each search resumes from the
-            ' last tag found and stops when it returns Null.
+            ' Collects every circle, then every point, carrying this ring's HOLE name. Each search
+            ' resumes from the last tag found and stops when it returns Null.
             Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
             Dim HoleName As String
             Do While FoundObjTag <> NXOpen.Tag.Null
@@ -1174,6 +1177,18 @@ Public Class FormCreateTireFaceNormalLine
                 End If
                 LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
                 Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
+                If FoundObjTag = NXOpen.Tag.Null Then Exit Do
+            Loop
+
+            FoundObjTag = NXOpen.Tag.Null
+            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
+            Do While FoundObjTag <> NXOpen.Tag.Null
+                LocalArcPointIndex += 1
+                If LocalArcPointIndex > TheDeleteCurveCount Then
+                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
+                End If
+                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
+                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
                 If FoundObjTag = NXOpen.Tag.Null Then Exit Do
             Loop
 
@@ -1209,6 +1224,18 @@ Public Class FormCreateTireFaceNormalLine
                     End If
                     LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
                     Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_circle_type, False, FoundObjTag)
+                    If FoundObjTag = NXOpen.Tag.Null Then Exit Do
+                Loop
+
+                FoundObjTag = NXOpen.Tag.Null
+                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_point_type, False, FoundObjTag)
+                Do While FoundObjTag <> NXOpen.Tag.Null
+                    LocalArcPointIndex += 1
+                    If LocalArcPointIndex > TheDeleteCurveCount Then
+                        ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
+                    End If
+                    LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
+                    Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_point_type, False, FoundObjTag)
                     If FoundObjTag = NXOpen.Tag.Null Then Exit Do
                 Loop
 
@@ -1319,6 +1346,18 @@ Public Class FormCreateTireFaceNormalLine
                 End If
                 LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
                 Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
+                If FoundObjTag = NXOpen.Tag.Null Then Exit Do
+            Loop
+
+            FoundObjTag = NXOpen.Tag.Null
+            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
+            Do While FoundObjTag <> NXOpen.Tag.Null
+                LocalArcPointIndex += 1
+                If LocalArcPointIndex > TheDeleteCurveCount Then
+                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
+                End If
+                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
+                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
                 If FoundObjTag = NXOpen.Tag.Null Then Exit Do
             Loop
 
