@@ -106,13 +106,18 @@ Public Class FormCurveLength
             Dim APointCoord(2), AparamFromLocalCurve As Double, AderiviativeVectorLocalCurve(2) As Double
             Me.Enabled = False
             Me.Visible = False
+            Try
             ' A cancelled pick leaves the parameter and length unchanged.
             If gate.SelectAcsPosition("请选择曲线上的第一个点", APointCoord) Then
                 gate.ufSess.Modl.AskCurveParm(ThisLocalCurveToAskLen_Tag, APointCoord, AparamFromLocalCurve,
                                             AderiviativeVectorLocalCurve)
-                TextBoxCurveStartParam.Text = AparamFromLocalCurve.ToString
+                TextBoxCurveStartParam.Text = AparamFromLocalCurve.ToString(Globalization.CultureInfo.InvariantCulture)
                 LabelComput_Click(sender, e)
             End If
+            Finally
+                Me.Visible = True
+                Me.Enabled = True
+            End Try
         Else
             MsgBox("请首先选择一条曲线", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "提示")
         End If
@@ -125,12 +130,17 @@ Public Class FormCurveLength
             Dim APointCoord(2), AparamFromLocalCurve As Double, AderiviativeVectorLocalCurve(2) As Double
             Me.Enabled = False
             Me.Visible = False
+            Try
             If gate.SelectAcsPosition("请选择曲线上的第二个点", APointCoord) Then
                 gate.ufSess.Modl.AskCurveParm(ThisLocalCurveToAskLen_Tag, APointCoord, AparamFromLocalCurve,
                                             AderiviativeVectorLocalCurve)
-                TextBoxCurveEndParam.Text = AparamFromLocalCurve.ToString
+                TextBoxCurveEndParam.Text = AparamFromLocalCurve.ToString(Globalization.CultureInfo.InvariantCulture)
                 LabelComput_Click(sender, e)
             End If
+            Finally
+                Me.Visible = True
+                Me.Enabled = True
+            End Try
         Else
             MsgBox("请首先选择一条曲线", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "提示")
         End If
