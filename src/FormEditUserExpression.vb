@@ -10,10 +10,10 @@ Public Class FormEditUserExpression
     Private ColumnIndexPlus As Boolean = False   '为升序，若为真则将栏位序号转为负值，以便实现降序排列
     Private ThisCurrentColumn As Int32           '获取ListView点击的栏位序号
     ''' <summary>
-    ''' Highest index of LocalExistExpress, not a count: 146 gives 147 slots. SetExpressStr and
+    ''' Highest index of LocalExistExpress, not a count: 158 gives 159 slots. SetExpressStr and
     ''' FoundInLocalExistExpress both rely on it.
     ''' </summary>
-    Private LocalExistExpIndex As Int32 = 146    '内置变量数组的冗余量
+    Private LocalExistExpIndex As Int32 = 158    '内置变量数组的冗余量
     Private LocalExistExpress() As String        '本地变量名数组
     Private Sub FormEditUserExpression_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Saves position, size and column widths so that Load can restore them the next time the
@@ -242,6 +242,20 @@ Public Class FormEditUserExpression
         LocalExistExpress(144) = "A8"
         LocalExistExpress(145) = "A9"
         LocalExistExpress(146) = "A10"
+
+        LocalExistExpress(147) = "L0"
+        LocalExistExpress(148) = "H0"
+
+        LocalExistExpress(149) = "PL1"
+        LocalExistExpress(150) = "PL2"
+        LocalExistExpress(151) = "PL3"
+        LocalExistExpress(152) = "PL4"
+        LocalExistExpress(153) = "PL5"
+        LocalExistExpress(154) = "PL6"
+        LocalExistExpress(155) = "PL7"
+        LocalExistExpress(156) = "PL8"
+        LocalExistExpress(157) = "PL9"
+        LocalExistExpress(158) = "PL10"
     End Sub
     ''' <summary>
     ''' Enforces a minimum size of 320 x 360. Because of Exit Sub, only one side is corrected per
@@ -1298,13 +1312,15 @@ Public Class FormEditUserExpression
             If ThisExp Is Nothing Then
                 Exit Sub
             End If
-            ' DeleteExp runs first. The row is removed only when the last selected row has the
-            ' same name, so typing another name deletes that expression from the part while the
-            ' list stays as it is.
+            ' DeleteExp runs first. Then the row with the same name, ignoring case, is removed
+            ' from the list if there is one.
             gate.ufSess.Modl.DeleteExp(ThisExpName)
-            If Me.LocalListViewItem.SubItems(0).Text.ToLower = ThisExpName.ToLower Then
-                ListViewMain.SelectedItems(0).Remove()
-            End If
+            For Each ThisItem As ListViewItem In Me.ListViewMain.Items
+                If ThisItem.Text.ToLower = ThisExpName.ToLower Then
+                    ThisItem.Remove()
+                    Exit For
+                End If
+            Next
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
