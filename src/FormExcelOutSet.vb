@@ -192,13 +192,10 @@ Public Class FormExcelOutSet
                 FileSingleName = System.IO.Path.GetFileName(FileFullPath)
                 ' The software's own setup files are refused by file name, compared without regard
                 ' to case, so an export cannot overwrite them.
-                If StrComp(FileSingleName, "IniHzkExcelOutSetup.exltxt", vbTextCompare) = 0 Or StrComp(FileSingleName, "IniHzkExcelOutSetup.exltxt", vbTextCompare) = 0 Or StrComp(FileSingleName, "HzkExcelOutSetup.exltxt", vbTextCompare) = 0 Or StrComp(FileSingleName, "DalbezoExcelOutSetup.exltxt", vbTextCompare) = 0 Then
+                If StrComp(FileSingleName, "IniHzkExcelOutSetup.exltxt", vbTextCompare) = 0 Or StrComp(FileSingleName, "IniDalbezoExcelOutSetup.exltxt", vbTextCompare) = 0 Or StrComp(FileSingleName, "HzkExcelOutSetup.exltxt", vbTextCompare) = 0 Or StrComp(FileSingleName, "DalbezoExcelOutSetup.exltxt", vbTextCompare) = 0 Then
                     MsgBox("这是软件内部使用的文件，不能覆盖！", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "警告")
                     Exit Sub
                 End If
-
-                ' The chosen path is remembered, so the next import or export dialog opens at it.
-                TheHzkOutToExcelItemFile = FileFullPath
 
                 Dim i As Integer
                 ' Only the 31 rows are copied before saving. The title-block fields keep their
@@ -223,9 +220,12 @@ Public Class FormExcelOutSet
                 Next
 
                 SaveLastExcelSetup(FileFullPath)
+
+                ' The chosen path is remembered, so the next import or export dialog opens at it.
+                TheHzkOutToExcelItemFile = FileFullPath
             End If
         Catch ex As Exception
-
+            MsgBox("导出失败：" & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误")
         End Try
     End Sub
 
@@ -240,8 +240,14 @@ Public Class FormExcelOutSet
         Me.OpenFileDialog1.Title = "导入Excel配置对话框"
         Me.OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(TheHzkOutToExcelItemFile)
         Me.OpenFileDialog1.FileName = Path.GetFileName(TheHzkOutToExcelItemFile)
-        ' Any exception from the read or the rebuild ends here silently. The list then keeps
-        ' whatever rows were added before it.
+        ' Any exception from the read or the rebuild ends here silently. The list and the rows
+        ' of the struct array then go back to what they were before the import.
+        Dim OldItems(Me.ListViewExcelItem.Items.Count - 1) As ListViewItem
+        Me.ListViewExcelItem.Items.CopyTo(OldItems, 0)
+        Dim OldStructs(30) As HzkExcelOutStruct
+        For k As Integer = 0 To 30
+            OldStructs(k) = TheHzkOutToExcelItemStruct(k)
+        Next
         Try
             If Me.OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
 
@@ -268,6 +274,11 @@ Public Class FormExcelOutSet
                 Next
             End If
         Catch ex As Exception
+            For k As Integer = 0 To 30
+                TheHzkOutToExcelItemStruct(k) = OldStructs(k)
+            Next
+            Me.ListViewExcelItem.Items.Clear()
+            Me.ListViewExcelItem.Items.AddRange(OldItems)
         End Try
     End Sub
 
