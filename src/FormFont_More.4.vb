@@ -163,6 +163,7 @@ Partial Public Class FormFont_More
         Next
         ' Re-running the character handler shows the restored value for the character in the box.
         TextBox_CharSingle1_TextChanged(sender, e)
+        If TextBox_CharSingle1.Text <> "" Then TheTextFormatParam(ThisLocalBox - 1).OutLineExtensionSingleValue1(AscW(TextBox_CharSingle1.Text)).ValueChangedID = False
     End Sub
 
     Private Sub Label28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label28.Click
@@ -176,6 +177,7 @@ Partial Public Class FormFont_More
         Next
         ' Re-running the character handler shows the restored value for the character in the box.
         TextBox_CharSingle2_TextChanged(sender, e)
+        If TextBox_CharSingle2.Text <> "" Then TheTextFormatParam(ThisLocalBox - 1).OutLineExtensionSingleValue2(AscW(TextBox_CharSingle2.Text)).ValueChangedID = False
     End Sub
 
     Private Sub ChkOffset_Single1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkOffset_Single1.CheckedChanged
