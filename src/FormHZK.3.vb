@@ -391,6 +391,7 @@ Partial Public Class FormHZK
             ' The chord must not exceed twice the radius, because Asin returns NaN outside -1..1.
             ' Example: chord 31.29 at R=100 gives an arc of 31.42.
             AngleDelatOneSide = Math.Asin(0.5 * LenDelat / (Radius_HZK_Now + ThisRadiusDelat))
+            If Double.IsNaN(AngleDelatOneSide) Then Exit Sub
 
             AngleDelat = 2 * AngleDelatOneSide * (Radius_HZK_Now + ThisRadiusDelat)
 
