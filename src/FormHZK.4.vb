@@ -24,8 +24,8 @@ Partial Public Class FormHZK
             PTC(2) = TheMainForm.TextBox_Z.Text
             ' Loops until SelectWcsPosition returns False, one apply per pick. This sets the delta
             ' absolutely: picked distance minus Radius_HZK_Now, e.g. 55 - 50 gives 5. The centre
-            ' text is converted implicitly, so a non-numeric centre throws, and the empty Catch
-            ' ends the loop with no message.
+            ' text is converted implicitly, so a non-numeric centre throws, and the Catch ends
+            ' the loop and shows the message.
             While SelectWcsPosition("选择活字块中心排布半径点", PT1)
                 RADnow = DistOfTwoPt(PTC, PT1)
                 '//处理完成
@@ -35,7 +35,7 @@ Partial Public Class FormHZK
             End While
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString)
         Finally
             Me.Visible = True
             Me.Focus()
@@ -160,8 +160,11 @@ Partial Public Class FormHZK
                 '应用
                 BtnApply_Click(sender, e)
             End While
-            ' Restores the saved box through its own handler. Only numbers 1 to 10 are handled. If
-            ' the loop throws, these lines are skipped and box 1's state stays.
+        Catch ex As Exception
+            MessageBox.Show(ex.ToString)
+        Finally
+            ' Restores the saved box through its own handler. Only numbers 1 to 10 are handled. It
+            ' runs in Finally, so the saved box is restored even if the loop throws.
             If CurrentBoxNum = 1 Then TheMainForm.RtBox1_GotFocus(sender, e)
             If CurrentBoxNum = 2 Then TheMainForm.RtBox2_GotFocus(sender, e)
             If CurrentBoxNum = 3 Then TheMainForm.RtBox3_GotFocus(sender, e)
@@ -172,10 +175,6 @@ Partial Public Class FormHZK
             If CurrentBoxNum = 8 Then TheMainForm.RtBox8_GotFocus(sender, e)
             If CurrentBoxNum = 9 Then TheMainForm.RtBox9_GotFocus(sender, e)
             If CurrentBoxNum = 10 Then TheMainForm.RtBox10_GotFocus(sender, e)
-
-        Catch ex As Exception
-            MessageBox.Show(ex.ToString)
-        Finally
             Me.Visible = True
         End Try
 
@@ -205,6 +204,9 @@ Partial Public Class FormHZK
                 BtnApply_Click(sender, e)
             End While
 
+        Catch ex As Exception
+            MessageBox.Show(ex.ToString)
+        Finally
             If CurrentBoxNum = 1 Then TheMainForm.RtBox1_GotFocus(sender, e)
             If CurrentBoxNum = 2 Then TheMainForm.RtBox2_GotFocus(sender, e)
             If CurrentBoxNum = 3 Then TheMainForm.RtBox3_GotFocus(sender, e)
@@ -215,9 +217,6 @@ Partial Public Class FormHZK
             If CurrentBoxNum = 8 Then TheMainForm.RtBox8_GotFocus(sender, e)
             If CurrentBoxNum = 9 Then TheMainForm.RtBox9_GotFocus(sender, e)
             If CurrentBoxNum = 10 Then TheMainForm.RtBox10_GotFocus(sender, e)
-
-        Catch ex As Exception
-        Finally
             Me.Visible = True
             Me.Focus()
         End Try
@@ -229,10 +228,14 @@ Partial Public Class FormHZK
         If TextBoxArcArrayNum.Text = "" Then
             intValue = 1
         Else
-            ' Implicit conversion: "1.5" rounds to 2, and non-numeric text throws here with no
-            ' Try. Setting Text below runs this handler again. That second pass writes the same
+            ' Implicit conversion: "1.5" rounds to 2, and non-numeric text is taken as 1.
+            ' Setting Text below runs this handler again. That second pass writes the same
             ' value, so it stops there.
-            intValue = TextBoxArcArrayNum.Text
+            Try
+                intValue = TextBoxArcArrayNum.Text
+            Catch ex As Exception
+                intValue = 1
+            End Try
         End If
         If intValue < 1 Then
             intValue = 1
@@ -261,10 +264,10 @@ Partial Public Class FormHZK
                 ' arc-length shift, added to the existing offset. Example: 0.1 rad at radius 50
                 ' adds 5.
                 AngNeed = (Atan2(PT2(1) - PTC(1), PT2(0) - PTC(0)) - AngNow)
-                While AngNeed > PI * 2
+                While AngNeed > PI
                     AngNeed -= PI * 2
                 End While
-                While AngNeed < -PI * 2
+                While AngNeed < -PI
                     AngNeed += PI * 2
                 End While
                 TextBoxArcArrayLen.Text = Format(AngNeed * (HZK_Data_Now.CenterRadius + GetValueFromExpression(HZK_Data_Now.RadiusDelat, 0)) + LEN00, "0.0#######")
@@ -289,8 +292,12 @@ Partial Public Class FormHZK
             intValue = 1
         Else
             ' Same rules as TextBoxArcArrayNum: empty or below 1 becomes 1, and non-numeric text
-            ' throws.
-            intValue = TextBox_BoundNum.Text
+            ' becomes 1.
+            Try
+                intValue = TextBox_BoundNum.Text
+            Catch ex As Exception
+                intValue = 1
+            End Try
 
 
         End If
@@ -399,7 +406,11 @@ Partial Public Class FormHZK
         Dim IsCircle As Boolean = True
         ' This runs on every tab change, auto mode included. The tab index and Type share one
         ' numbering: 0 F, 1 Y, 2 C.
-        HZK_Data_Now.FixedType = LocalFixedType
+        If HZK_Data_Now.AutoHZK = True Then
+            HZK_Data_Now.FixedType = 2
+        Else
+            HZK_Data_Now.FixedType = LocalFixedType
+        End If
         HZK_Data_Now.Type = TabControl1.SelectedIndex
         ' Checking a radio button runs its handler, which sets SelectedIndex again. It stops
         ' because the index is unchanged.
@@ -409,6 +420,14 @@ Partial Public Class FormHZK
         IsCircle = Rdb_C.Checked
 
         Call ControlShowSet(HZK_Data_Now.Type, HZK_Data_Now.FixedType)
+        If HZK_Data_Now.AutoHZK = True Then
+            TextBox_Width.Enabled = False
+            TextBoxArcLen.Enabled = False
+            TextBoxLen.Enabled = False
+            TextBoxTotalLen_F.Enabled = False
+            TextBoxTotalLen_Y.Enabled = False
+            TextBoxArcAngle.Enabled = False
+        End If
         TextBox_AutoRadDelat.Visible = Not IsCircle
         TextBox_AutoLenDelat.Visible = Not IsCircle
         Label23.Visible = Not IsCircle
@@ -521,10 +540,10 @@ Partial Public Class FormHZK
                 Dim AngNow As Double, AngNeed As Double
                 AngNow = Atan2(PT1(1) - PTC(1), PT1(0) - PTC(0))
                 AngNeed = (Atan2(PT2(1) - PTC(1), PT2(0) - PTC(0)) - AngNow)
-                While AngNeed > PI * 2
+                While AngNeed > PI
                     AngNeed -= PI * 2
                 End While
-                While AngNeed < -PI * 2
+                While AngNeed < -PI
                     AngNeed += PI * 2
                 End While
                 ' Same arc-length shift as Label24_Click, here added to the locked arc length.
