@@ -353,12 +353,12 @@ Partial Public Class FormHZK
         MapVectWCS_to_ACS(UpVect)
         MapVectWCS_to_ACS(FromVect)
         MapVectWCS_to_ACS(WorldVect)
-        ' The view centre comes from the main form's X, Y and Z text boxes, converted implicitly
-        ' from text to Double.
-        ViewCenPos(0) = TheMainForm.TextBox_X.Text
-        ViewCenPos(1) = TheMainForm.TextBox_Y.Text
-        ViewCenPos(2) = TheMainForm.TextBox_Z.Text
         Try
+            ' The view centre comes from the main form's X, Y and Z text boxes, converted implicitly
+            ' from text to Double.
+            ViewCenPos(0) = TheMainForm.TextBox_X.Text
+            ViewCenPos(1) = TheMainForm.TextBox_Y.Text
+            ViewCenPos(2) = TheMainForm.TextBox_Z.Text
             Me.Enabled = False
 
 
