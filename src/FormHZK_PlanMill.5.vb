@@ -86,6 +86,7 @@ Partial Public Class FormHZK_PlanMill
             ' These flags are form-level state, so they are reset at the start of every run.
             LocalMsgBoxResult = MsgBoxResult.Abort
             LocalBaseOperName = TextBoxOperName.Text
+            LocalDalbezoNcGroup = Nothing
             ' The current WCS is saved in DalbezoCsysTag, and every exit path sets it back. An
             ' Exit Sub inside this Try also runs the Finally block, which restores the WCS
             ' once more. So even the exit after the WCS/MCS check still leaves the WCS
@@ -384,8 +385,8 @@ Partial Public Class FormHZK_PlanMill
             CreateByCutterName = Rdb_CreateByCutterName.Checked
             ' A separate program group named after the base operation name is made only when
             ' the sub-program option is on and naming by cutter is off. LocalDalbezoNcGroup is
-            ' assigned only on this path. The bottom-hole groups and the Finally block rely on
-            ' it, so otherwise they see whatever an earlier run left there.
+            ' assigned only on this path, and otherwise stays Nothing for this run. The
+            ' bottom-hole groups go under TheProgGroup_RootSub.
             If LocalSubPrgOnce_BC And Not CreateByCutterName Then '根据选项按钮的情况确定是否需要创建新的
                 TheNewProGroup = Nothing
                 OperTypeStr = LocalBaseOperName
@@ -1199,8 +1200,8 @@ F1_Loop:
 
                     LocalPrgNewName_BC = LocalBaseOperName + TextBox_DK_Tag.Text
                     ' Connecting and push-out holes each get their own sub-group under
-                    ' LocalDalbezoNcGroup, with operations numbered _0, _1 and so on.
-                    LocalProgGroup_BC = CreateSubProgramGroup(TheWorkPart, LocalDalbezoNcGroup, LocalPrgNewName_BC)
+                    ' TheProgGroup_RootSub, with operations numbered _0, _1 and so on.
+                    LocalProgGroup_BC = CreateSubProgramGroup(TheWorkPart, TheProgGroup_RootSub, LocalPrgNewName_BC)
                     For i = 0 To DalbezoDrillConnectArcNum
                         DalbezoDrillPtArcObj(0) = DalbezoDrillConnectArcObj(i)
                         TheArctext_MillPlanner.TempIndex = i
@@ -1216,7 +1217,7 @@ F1_Loop:
                     End If
 
                     LocalPrgNewName_BC = LocalBaseOperName + TextBox_DC_Tag.Text
-                    LocalProgGroup_BC = CreateSubProgramGroup(TheWorkPart, LocalDalbezoNcGroup, LocalPrgNewName_BC)
+                    LocalProgGroup_BC = CreateSubProgramGroup(TheWorkPart, TheProgGroup_RootSub, LocalPrgNewName_BC)
                     For i = 0 To DALBEZODrillPushOutArcNum
                         DalbezoDrillPtArcObj(0) = DALBEZODrillPushOuteArcObj(i)
                         TheArctext_MillPlanner.TempIndex = i
@@ -1756,6 +1757,7 @@ F1_Loop:
                 ShowTempMessage(TempStr)
             End If
         Catch ex As Exception
+            Call MsgBox(ex.Message, vbCritical + vbMsgBoxSetForeground, "错误提示")
         Finally
             TabControlGroupSetup.SelectedIndex = 0
             ufSess.UiOnt.Refresh()
