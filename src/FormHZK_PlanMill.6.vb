@@ -374,9 +374,9 @@ Partial Public Class FormHZK_PlanMill
 
         '进给和速度
         Try
-            ' Any exception from the feeds and speeds is caught and dropped. Feed values applied
-            ' before the failing call stay in place, and the corner, tool axis and clearance
-            ' settings below still run and are committed.
+            ' Any exception from the feeds and speeds destroys the builder without a commit and is
+            ' passed to the caller, which shows it; the corner, tool axis and clearance settings
+            ' below do not run.
             moBuilder1.FeedsBuilder.SpindleRpmToggle = True
 
             moBuilder1.FeedsBuilder.SpindleRpmBuilder.Value = ThisCutParam.SpindleSpeed
@@ -403,6 +403,8 @@ Partial Public Class FormHZK_PlanMill
             moBuilder1.FeedsBuilder.SetMachiningData()
 
         Catch ex As Exception
+            moBuilder1.Destroy()
+            Throw
         End Try
 
         '如果是K型根据重叠率创建平面铣后扩优化参数
