@@ -3,8 +3,8 @@ Partial Public Class FormHZK_PlanMill
 
     ''' <summary>
     ''' Writes one line per setting as the key, a slash, then the raw value, with no escaping. Text
-    ''' containing a line break therefore spans more than one line. Any exception is caught and
-    ''' dropped, so the caller is not told of a failure. Lines written before the failure still
+    ''' containing a line break therefore spans more than one line. Any exception is shown in a
+    ''' message box, so a failure is reported. Lines written before the failure still
     ''' reach the file when it is closed.
     ''' </summary>
     Private Sub SaveDalbezoConfigFile(ByVal ThisFileName As String)
@@ -227,6 +227,7 @@ Partial Public Class FormHZK_PlanMill
 
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground)
         Finally
             ' Close flushes the buffered lines to disk and releases the file handle. Without it,
             ' the last lines may never be written and the file stays locked. sw is Nothing only
