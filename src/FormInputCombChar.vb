@@ -34,12 +34,14 @@ Public Class FormInputCombChar
         ThisStrLength = ThisStr.Length - 1
         If ThisStrLength < 0 Then
             ThisCombCount = -1
+            ThisCombIndex = -1
             Exit Sub
         End If
         ' Text longer than 1000 characters is refused, which keeps the distinct set within
         ' ThisCombChar(0 To 999).
         If ThisStrLength >= 1000 Then
             ThisCombCount = -1
+            ThisCombIndex = -1
             Exit Sub
         End If
         ThisCombChar(0) = ThisStr(0)
@@ -49,9 +51,9 @@ Public Class FormInputCombChar
                 ThisChar = ThisStr.Substring(ThisIndex, 1)
                 ThisStrFound = False
                 For ThisIndex1 = 0 To MaxIndex
-                    ' StrComp follows Option Compare Text, so characters differing only in case
-                    ' count as one entry, and the first one seen is kept.
-                    If StrComp(ThisChar, ThisCombChar(ThisIndex1)) = 0 Then
+                    ' StrComp compares in binary mode here, so characters differing only in case
+                    ' count as separate entries, matching the case-sensitive Contains checks.
+                    If StrComp(ThisChar, ThisCombChar(ThisIndex1), CompareMethod.Binary) = 0 Then
                         ThisStrFound = True
                         Exit For
                     End If
@@ -156,25 +158,34 @@ Public Class FormInputCombChar
         ' With nothing selected, SelectedIndex is -1, which gives 0 and ends in Case Else.
         CombStringLength = ComboBoxCombCharLength.SelectedIndex + 1
         NewCombFirstChar = TextBoxNewCombChar.Text
-        ' AscW raises an error on an empty box. MaxLength 1 means only one character is ever read.
+        ' AscW raises an error on an empty box, so that case is refused first. MaxLength 1 means only one character is ever read.
+        If NewCombFirstChar = "" Then
+            MsgBox("出现错误！")
+            Exit Sub
+        End If
         ThisIniAscW = AscW(NewCombFirstChar)
         GetCombinChar(CombStringBridge)
         NewCombString = ""
-        Select Case CombStringLength
-            Case 1
-                SubCreatComb_1(ThisIniAscW)
-            Case 2
-                SubCreatComb_2(ThisIniAscW)
-            Case 3
-                SubCreatComb_3(ThisIniAscW)
-            Case 4
-                SubCreatComb_4(ThisIniAscW)
-            Case 5
-                SubCreatComb_5(ThisIniAscW)
-            Case Else
-                MsgBox("出现错误！")
-                Exit Sub
-        End Select
+        Try
+            Select Case CombStringLength
+                Case 1
+                    SubCreatComb_1(ThisIniAscW)
+                Case 2
+                    SubCreatComb_2(ThisIniAscW)
+                Case 3
+                    SubCreatComb_3(ThisIniAscW)
+                Case 4
+                    SubCreatComb_4(ThisIniAscW)
+                Case 5
+                    SubCreatComb_5(ThisIniAscW)
+                Case Else
+                    MsgBox("出现错误！")
+                    Exit Sub
+            End Select
+        Catch ex As ArgumentException
+            MsgBox("出现错误！")
+            Exit Sub
+        End Try
         ' Every line is written with a leading vbCrLf, so the first one is stripped here.
         If NewCombString.StartsWith(vbCrLf, StringComparison.CurrentCulture) Then
             NewCombString = NewCombString.Substring(2)
