@@ -33,10 +33,11 @@ Public Class FormInsertHideChar
     End Sub
     Private Sub BtnInsert_Click(sender As Object, e As EventArgs) Handles BtnInsert.Click
         InsertHideChar = TextBoxShow.Text
-        If Not (InsertHideChar = " then") Then
+        If Not (InsertHideChar = "") Then
             InsertHideCode = AscW(InsertHideChar)
         Else
             InsertHideCode = -1
+            Exit Sub
         End If
         Dim TheHideCode As Integer = AscW(InsertHideChar)
 
@@ -106,7 +107,7 @@ Public Class FormInsertHideChar
             TheDistHideChar10(InsertHideCode).CharWidth = DistHideChar(InsertHideCode).CharWidth
             TheDistHideChar10(InsertHideCode).HideCharID = DistHideChar(InsertHideCode).HideCharID
         End If
-        ' Only codes 0 to 65534 are inserted. At -1 the width is stored but no text is inserted.
+        ' Only codes 0 to 65534 are inserted. An empty field stores nothing and inserts nothing.
         If InsertHideCode >= 0 And InsertHideCode < 65535 Then
             TheCurrentRichBox.SelectedText = InsertHideChar
             ' This reselects the one character at TheMainInsertLocation so the hidden font and
