@@ -146,10 +146,10 @@ Public Class FormJoinFontLib
                 ListBoxIniLib.Items.Add(System.IO.Path.GetFileName(ThisFileName))
                 LocalIniIndex = 0
                 LabelRemoveRepeatChar.Enabled = True
-                ' Choosing the original rewrites it on disk right away without asking; the reader
-                ' keeps only lines inside character blocks, so any other lines are gone from the
-                ' file afterwards.
-                RemoveRepeatChar()
+                ' Choosing the original asks before rewriting it on disk; the reader keeps only
+                ' lines inside character blocks, so once confirmed any other lines are gone from
+                ' the file afterwards.
+                LabelRemoveRepeatChar_Click(sender, e)
             Else
                 LabelRemoveRepeatChar.Enabled = False
                 TextBoxIniLib.Text = ""
@@ -170,7 +170,7 @@ Public Class FormJoinFontLib
         Try
             ' LocalIniIndex is 0 only after an original was picked, and -1 otherwise.
             If LocalIniIndex < 0 Then
-                MsgBox("还没有指定初始字库！", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.Question,
+                MsgBox("还没有指定初始字库！", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical,
                        "请先指定初始字库")
                 Exit Sub
             End If
@@ -262,6 +262,7 @@ Public Class FormJoinFontLib
             ' Written in the system default code page, the same encoding the libraries are read
             ' with, so reading and writing use one code page.
             MySaveStream = New StreamWriter(NewFileName, False, System.Text.Encoding.Default)
+            Try
             ' Output follows the original's slot order, with characters new to it appended after,
             ' in the order they were first met.
             For INewFont = 0 To OldFontLibIndex
@@ -271,7 +272,9 @@ Public Class FormJoinFontLib
                     Next
                 End If
             Next
-            MySaveStream.Close()
+            Finally
+                MySaveStream.Close()
+            End Try
             Me.Close()
         Catch ex As Exception
             MsgBox(ex.ToString())
@@ -307,6 +310,7 @@ Public Class FormJoinFontLib
         ThisFontString = ""
         ThisFontLibIndex = -1
         MyStream = New StreamReader(ThisFile, System.Text.Encoding.Default)
+        Try
         While MyStream.EndOfStream = False
             IsFirstFromS = False
             IsFirstFromBackSlash = False
@@ -365,7 +369,7 @@ Public Class FormJoinFontLib
             If (IsFirstFromS Or IsFirstFromBackSlash) Then
                 ' The block ends at a line starting with $ or with the End Letter prefix,
                 ' whichever comes first; the start line is already stored at index 0.
-                Do While (ThisLineStr.StartsWith("$") = False And
+                Do While (MyStream.EndOfStream = False AndAlso ThisLineStr.StartsWith("$") = False And
                         ThisLineStr.StartsWith("End Letter Type      ") = False)
                     ThisLineStr = MyStream.ReadLine()
                     ThisLineIndex += 1
@@ -391,7 +395,9 @@ Public Class FormJoinFontLib
         ' LineIndex.
         ReDim Preserve ThisFontLib(ThisFontIndex).LineStr(ThisLineIndex)
         FontIndex = ThisFontLibIndex
-        MyStream.Close()
+        Finally
+            MyStream.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' 事件，移除重复字符
@@ -406,7 +412,11 @@ Public Class FormJoinFontLib
                   "请确认") = MsgBoxResult.No Then
             Exit Sub
         End If
-        RemoveRepeatChar()
+        Try
+            RemoveRepeatChar()
+        Catch ex As Exception
+            MsgBox(ex.ToString())
+        End Try
     End Sub
     ''' <summary>
     ''' 过程，移除重复字符
@@ -421,10 +431,11 @@ Public Class FormJoinFontLib
         Dim FontLibIndex As Integer
         Dim FontLibString As String = ""
         ReadAndClassifyFontLib(LocalIniFontFile, FontLib, FontLibIndex, FontLibString)
+        Dim TempFile As String = LocalIniFontFile & ".tmp"
         Try
-            ' The whole file is read before this writer opens it, because opening with append
-            ' False empties the file at once.
-            MyStream = New StreamWriter(LocalIniFontFile, False, System.Text.Encoding.Default)
+            ' The whole file is read first and written to a temporary file beside it, which then
+            ' replaces the original, so a failed write leaves the original as it was.
+            MyStream = New StreamWriter(TempFile, False, System.Text.Encoding.Default)
             For I = 0 To FontLibIndex
                 If FontLib(I).LineOut Then
                     For ILine = 0 To FontLib(I).LineIndex
@@ -433,11 +444,15 @@ Public Class FormJoinFontLib
                 End If
             Next
             MyStream.Close()
+            File.Replace(TempFile, LocalIniFontFile, Nothing)
         Catch ex As Exception
-
+            MsgBox(ex.ToString())
         Finally
             If MyStream IsNot Nothing Then
                 MyStream.Close()
+            End If
+            If File.Exists(TempFile) Then
+                File.Delete(TempFile)
             End If
         End Try
     End Sub
