@@ -931,10 +931,10 @@ Partial Public Class FormMain
 
         TheSaveStrATFile.Append("*附加说明" & vbCrLf)
         ' This rewrites the stored note in place, so the change persists after this call returns.
-        ' Each non-overlapping pair of line breaks is deleted outright, which joins the lines on
-        ' either side. For example, "a" CRLF CRLF "b" becomes "ab", and three breaks in a row
-        ' leave one.
-        TheTextFormatParam(CurrentBox - 1).OtherModify = TheTextFormatParam(CurrentBox - 1).OtherModify.Replace(vbCrLf & vbCrLf, "")
+        ' Each non-overlapping pair of line breaks becomes a single break, which drops the blank
+        ' line between them. For example, "a" CRLF CRLF "b" becomes "a" CRLF "b", and three
+        ' breaks in a row leave two.
+        TheTextFormatParam(CurrentBox - 1).OtherModify = TheTextFormatParam(CurrentBox - 1).OtherModify.Replace(vbCrLf & vbCrLf, vbCrLf)
         ' This guarantees exactly one line break between the note and the dashes, whether or not
         ' the note already ended with one. An empty note becomes a single empty line.
         If TheTextFormatParam(CurrentBox - 1).OtherModify.EndsWith(vbCrLf) Then
