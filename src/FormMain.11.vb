@@ -271,7 +271,7 @@ Partial Class FormMain
                         Exit For
                     Else
                         '在字库所选目录不存在情况下，试图在上一级目录或下一级目录中查找
-                        If ThisFontFile.IndexOf(BridgeFoldOfFontLib) >= 0 Then
+                        If ThisFontFile.IndexOf(BridgeFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase) >= 0 Then
                             ' The tail keeps the subfolders from BridgeFoldOfFontLib onward, so a
                             ' library moved together with that folder tree is still found.
                             filename1 = ThisFontFile.Substring(ThisFontFile.IndexOf(BridgeFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase))
@@ -285,7 +285,7 @@ Partial Class FormMain
                         End If
                     End If
 
-                    If ThisFontFile.IndexOf(LocalFoldOfFontLib) >= 0 Then
+                    If ThisFontFile.IndexOf(LocalFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase) >= 0 Then
                         filename1 = ThisFontFile.Substring(ThisFontFile.IndexOf(LocalFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase))
                         fileNameStr = FontPathForSearch(JJ) + "\" + filename1
                         If System.IO.File.Exists(fileNameStr) = True Then
