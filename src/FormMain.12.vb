@@ -256,9 +256,8 @@ Partial Public Class FormMain
                 RTBoxMainColor2 = RTBox1MainColor2
             End If
 
-            ' Unlike the other nine regions, this block has no ModelBlock test. Region 2's fonts
-            ' are loaded and checked even when ModelBlock is non-zero.
-            If (Me.RtBox2.Text <> "") Then  '是不是该区域有字
+            ' Like the other nine regions, this block is skipped when ModelBlock is non-zero.
+            If (Me.RtBox2.Text <> "") And (ModelBlock = 0) Then  '是不是该区域有字
 
                 RtBox2_GotFocus(sender, e)
                 SearchFont(RtBox2, 2)
@@ -639,6 +638,7 @@ Partial Public Class FormMain
                 WarningForm.TextBox1.SelectionStart = 0
                 WarningForm.TextBox1.SelectionLength = 0
                 WarningForm.ShowDialog(Me)
+                WarningForm.Dispose()
 
             End If
 
