@@ -194,7 +194,7 @@ Partial Public Class FormMain
         ' CurrentBox outside 1 to 10 does nothing.
         Select Case CurrentBox
             Case 1
-                MsgBox("不能关闭主输入区(第一区)！", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, "主输入区不能关闭")
+                MsgBox("不能关闭主输入区(第一区)！", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "主输入区不能关闭")
                 Return
             Case 2
                 If RtBox2.Text = "" Then
@@ -422,10 +422,9 @@ Partial Public Class FormMain
 
         ' TheTextFormatParam is zero-based, so zone n uses index n - 1. This runs after CurrentBox
         ' is updated and after the previous zone was handled at the top of the method.
-        SetInterFaceControlParm(TheTextFormatParam(0))
-
         RTBoxMainColor1 = RTBox1MainColor1
         RTBoxMainColor2 = RTBox1MainColor2
+        SetInterFaceControlParm(TheTextFormatParam(0))
 
         RTBBoxMainFont1 = RTBBox1MainFont1
         RTBBoxMainFont2 = RTBBox1MainFont2
@@ -590,10 +589,9 @@ Partial Public Class FormMain
 
         CheckBoxPreview.Text = "预览字体实际形状" & "2"
 
-        SetInterFaceControlParm(TheTextFormatParam(1))
-
         RTBoxMainColor1 = RTBox2MainColor1
         RTBoxMainColor2 = RTBox2MainColor2
+        SetInterFaceControlParm(TheTextFormatParam(1))
 
         RTBBoxMainFont1 = RTBBox2MainFont1
         RTBBoxMainFont2 = RTBBox2MainFont2
