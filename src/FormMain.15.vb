@@ -73,6 +73,9 @@ Partial Public Class FormMain
         ' Slot 2 holds area 3, since slots are zero-based. The parameter is ByRef, so changes made
         ' inside are written back into TheTextFormatParam(2). These include CharDistLocate,
         ' WidthToFill, WidthToParamID, ThisHorDefValue and the curve handle string.
+        ' The line-spacing label colour is set during loading, so area 3's main colours are needed first.
+        RTBoxMainColor1 = RTBox3MainColor1
+        RTBoxMainColor2 = RTBox3MainColor2
         SetInterFaceControlParm(TheTextFormatParam(2))
 
         ' From here the shared colour and font fields hold area 3's values; the labels and font
