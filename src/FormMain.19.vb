@@ -454,7 +454,7 @@ Partial Public Class FormMain
                 Catch ex As Exception
                 End Try
 
-                ' If the result file is missing, the StreamReader throws, the inner Catch takes
+                ' If the result file is missing, the StreamReader throws, the inner Catch reports
                 ' it, and the normal angle box keeps its old text.
                 myFileReader = New StreamReader(TheVBtoGripPathName & "\NormalFaceValue.txt", Encoding.Default)
                 theFaceZDirect(0) = Val(myFileReader.ReadLine())
@@ -476,8 +476,10 @@ Partial Public Class FormMain
                 '先根据弧长得到了面的法向量，然后计算出法向角。
                 TextBoxNormalAngle.Text = myNormalAngle.ToString
             Catch ex As Exception
+                MsgBox(ex.Message, CType(vbCritical + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), "错误提示")
             End Try
         Catch ex As Exception
+            MsgBox(ex.Message, CType(vbCritical + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), "错误提示")
         Finally
             Me.Visible = True : Me.BringToFront() : Me.Focus() : Me.Enabled = True
             ufSess.Csys.SetWcs(ScreenCsys)
