@@ -94,12 +94,12 @@ Partial Public Class FormMain
         RotCenterPoint(2) = Val(TextBox_Z.Text)
 
 
-        ' Empty text means no extension. Any other text goes through CDbl, which throws
-        ' InvalidCastException if the text is not numeric, unlike the Val calls above.
+        ' Empty text means no extension. Any other text goes through Val, like the calls
+        ' above.
         If TextBox_CenExten.Text = "" Then
             TheLocateCenterLineExten = 0.0
         Else
-            TheLocateCenterLineExten = CDbl(TextBox_CenExten.Text)
+            TheLocateCenterLineExten = Val(TextBox_CenExten.Text)
         End If
 
         ' The progress text below is updated before each slow library step so the current zone and
