@@ -177,6 +177,7 @@ Partial Public Class FormMain
         ' The read-font-library window stays off for the whole export. Its earlier state is saved
         ' in SetLabelStatus.
         ShowReadFontLibWindow = False
+        Try
         ' The array is first sized to TheIniPtIndexBoundary. It then grows by one slot for each
         ' group past that size and is trimmed to the real count when the loop ends.
         ReDim TheGroupTagArray(UG_Curve.TheIniPtIndexBoundary)
@@ -223,6 +224,9 @@ Partial Public Class FormMain
             End If
         Next
         ResetMainForm()
+        Finally
+            ShowReadFontLibWindow = SetLabelStatus
+        End Try
     End Sub
 
     Private Sub MillHzkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MillHzkToolStripMenuItem.Click
