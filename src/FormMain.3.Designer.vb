@@ -840,7 +840,7 @@ Partial Class FormMain
         Me.RealToolStripMenuItem.Image = My.Resources.Resources.ZoomHS
         Me.RealToolStripMenuItem.ImageTransparentColor = System.Drawing.Color.White
         Me.RealToolStripMenuItem.Name = "RealToolStripMenuItem"
-        Me.RealToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F5
+        Me.RealToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.D0), System.Windows.Forms.Keys)
         Me.RealToolStripMenuItem.Size = New System.Drawing.Size(178, 22)
         Me.RealToolStripMenuItem.Text = "原始大小"
         '
