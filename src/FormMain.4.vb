@@ -1506,7 +1506,7 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                         ' switched off on gate. It stays off for later runs too.
                         CreateTwoBaseRefCurveAuto(WrapAutoBaseRadValue, MaxSplineDivLengthOfCurve, RotCenterPoint)
                         If OutSideRefCurveTag = 0 And InSideRefCurveTag = 0 Then
-                            MsgBox("基准半径不正确，无法贴合文字！", vbMsgBoxSetForeground + vbCritical + vbQuestion, "提示")
+                            MsgBox("基准半径不正确，无法贴合文字！", vbMsgBoxSetForeground + vbCritical, "提示")
                             gate.StartWidthWrap = False
                         End If
 
@@ -2153,10 +2153,11 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                         gate.SetWcsByTwoVect(TempVectX, TempVectZ, TheDrawTextOrg)
 
                     End If
-                    ' Errors from writing the text curves are discarded here, so the outer handler
-                    ' never reports them. The WCS is still restored.
+                    ' Errors from writing the text curves pass on to the outer handler, which
+                    ' reports them. The WCS is still restored.
                     Main_ug_Curve()
                 Catch ex As Exception
+                    Throw
                 Finally
                     If gate.MirrorTextByTotalAngleLine = True Then
                         gate.ufSess.Csys.SetWcs(TempReallyWcsTag)
