@@ -532,9 +532,6 @@ Partial Public Class FormMain
             If (localTotalRadius < 0.0) Or (localRadius_1 < 0.0) Then
                 TextBoxPhase.Text = TextPhase.ToString
             End If
-            If Update_ReplaceFirst Then
-                If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
-            End If
             ' Results are grouped and tagged only when the update was not stopped by an empty part
             ' 1 and is not a linked-arc computation.
             If ((Not isTheEndByEndTextError) AndAlso (Not LocalThisIsLinkArcAddComput)) Then
@@ -547,6 +544,28 @@ Partial Public Class FormMain
                             If (TheTireSideFaceIndex >= 0) AndAlso (StartWithProjectText) Then AddProjectCurve(ugCurve, ugCurveNum)
                         Catch ey As Exception
                             MsgBox(ey.ToString)
+                        End Try
+
+                        Try
+                            If (Not Update_ReplaceFirst) Then
+                                TheTextGroupTag = 0
+                                ' ugCurveNum is the last index, so the member count is ugCurveNum + 1.
+                                ufSess.Group.CreateGroup(ugCurve, ugCurveNum + 1, TheTextGroupTag)
+                                TheTextGroupObj = NXObjectManager.Get(TheTextGroupTag)
+                            Else
+                                For i = 0 To ugCurveNum
+                                    ufSess.Group.AddMemberToGroup(ugCurve(i), TheTextGroupTag)
+                                Next
+                                If Update_ReplaceFirst Then
+                                    If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
+                                End If
+                            End If
+                            If (StartWithProjectText) AndAlso (TheProjCurveTextIndex >= 0) Then
+                                For i = 0 To TheProjCurveTextIndex
+                                    ufSess.Group.AddMemberToGroup(TheProjCurveTextTag(i), TheTextGroupTag)
+                                Next
+                            End If
+                        Catch ex As Exception
                         End Try
                         ' This attribute marks the group as ArcText output, so a later update can
                         ' find it.
@@ -641,27 +660,6 @@ Partial Public Class FormMain
                     End Try
 
                     Try
-                        If (Not Update_ReplaceFirst) Then
-                            TheTextGroupTag = 0
-                            ' ugCurveNum is the last index, so the member count is ugCurveNum + 1.
-                            ufSess.Group.CreateGroup(ugCurve, ugCurveNum + 1, TheTextGroupTag)
-                        Else
-                            For i = 0 To ugCurveNum
-                                ufSess.Group.AddMemberToGroup(ugCurve(i), TheTextGroupTag)
-                            Next
-                            If Update_ReplaceFirst Then
-                                If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
-                            End If
-                        End If
-                        If (StartWithProjectText) AndAlso (TheProjCurveTextIndex >= 0) Then
-                            For i = 0 To TheProjCurveTextIndex
-                                ufSess.Group.AddMemberToGroup(TheProjCurveTextTag(i), TheTextGroupTag)
-                            Next
-                        End If
-                    Catch ex As Exception
-                    End Try
-
-                    Try
                         ' The group name is the start time string followed by "Group".
                         ufSess.Obj.SetName(TheTextGroupTag, TheStartTimeStr + "Group")
                     Catch ex As Exception
@@ -718,7 +716,7 @@ Partial Public Class FormMain
                             ' because blank lines are removed from it.
                             For i = 0 To 9
                                 If ThePartDataSetup(i).PartTextOut Then
-                                    TheTextFormatParam(i).OtherModify = TheTextFormatParam(i).OtherModify.Replace(vbNewLine & vbNewLine, "")
+                                    TheTextFormatParam(i).OtherModify = TheTextFormatParam(i).OtherModify.Replace(vbNewLine & vbNewLine, vbNewLine)
                                     theStringPointer = TheTextFormatParam(i).OtherModify.Length - 1
                                     If TheTextFormatParam(i).OtherModify.EndsWith(vbNewLine) Then TheTextFormatParam(i).OtherModify = TheTextFormatParam(i).OtherModify.Substring(0, theStringPointer - 1)
                                     If TheTextFormatParam(i).OtherModify <> "" Then
@@ -1126,6 +1124,9 @@ Partial Public Class FormMain
                 Catch ex As Exception
 
                 End Try
+            End If
+            If Update_ReplaceFirst Then
+                If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
             End If
         End Try
 
