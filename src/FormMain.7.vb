@@ -410,14 +410,15 @@ Partial Public Class FormMain
                 FormUtilities.ReparentForm(FormFillCurve)
                 TheFillCurveBaseName = ThisIniName
                 .BtnOk_Click(Nothing, Nothing)
-                .Close()
-                ' Restores the main form's visibility and enabled state captured on entry.
-                Visible = NowFormMainVisible
-                Enabled = NowFormMainEnable
             End With
         Catch ex As Exception
             ' Any failure is shown to the user instead of being raised.
             MsgBox(ex.ToString)
+        Finally
+            FormFillCurve.Close()
+            ' Restores the main form's visibility and enabled state captured on entry.
+            Visible = NowFormMainVisible
+            Enabled = NowFormMainEnable
         End Try
     End Sub
 #End Region
