@@ -476,10 +476,10 @@ Partial Public Class FormMain
         sbARC.Append("-------------------------" + vbCrLf)
         sbARC.Append("*TotalRemarkStr" + vbCrLf)
 
-        ' Every double line break is removed outright, which joins the lines around it. For
-        ' example, "a" + vbCrLf + vbCrLf + "b" becomes "ab". The stored remark itself is changed,
-        ' not just the saved copy.
-        TheTextFormatParam(10).OtherModify = TheTextFormatParam(10).OtherModify.Replace(vbCrLf + vbCrLf, "")
+        ' Every double line break becomes a single one, which drops the blank line but keeps the
+        ' lines around it apart. For example, "a" + vbCrLf + vbCrLf + "b" becomes "a" + vbCrLf +
+        ' "b". The stored remark itself is changed, not just the saved copy.
+        TheTextFormatParam(10).OtherModify = TheTextFormatParam(10).OtherModify.Replace(vbCrLf + vbCrLf, vbCrLf)
         '--------2015.05.17
         If TheTextFormatParam(10).OtherModify.EndsWith(vbCrLf) = True Then
             sbARC.Append(TheTextFormatParam(10).OtherModify)                              '2014.7.15
