@@ -12,16 +12,16 @@ Partial Public Class FormManuFill3DCreate
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
-                Dispose()
+                Close()
             Else
                 If ufSess.Part.AskNumParts <= 0 Then
                     TheFlagForm.Dispose()
-                    Dispose()
+                    Close()
                 Else
                     If ufSess.Part.AskDisplayPart <> TheStartPartTag Then
                         TheNXOpen_UI.NXMessageBox.Show("报警信息", NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" & TheDisplayPartName & "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                         TheFlagForm.Close()
-                        Dispose()
+                        Close()
                     End If
                 End If
             End If
@@ -149,6 +149,7 @@ Partial Public Class FormManuFill3DCreate
                 ' Temporary offset bodies collected during this run are deleted under their own
                 ' invisible undo mark. A failure here is ignored.
                 Try
+                    If TheSolidDeleteIndex >= 0 Then ReDim Preserve TheSolidDeleteObject(TheSolidDeleteIndex)
                     Dim solidDeleteMarkId3 As Session.UndoMarkId = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "删除")
                     TheSess.UpdateManager.AddObjectsToDeleteList(TheSolidDeleteObject)
                     TheSess.UpdateManager.DoUpdate(solidDeleteMarkId3)
@@ -202,6 +203,7 @@ Partial Public Class FormManuFill3DCreate
         offsetSurfaceBuilder1.StepOption = True
 
         offsetSurfaceBuilder1.PartialOption = True
+        Try
         offsetSurfaceBuilder1.Commit()
         Dim BgFeatureBody1 As Features.OffsetSurface = offsetSurfaceBuilder1.GetFeature()
 
@@ -225,7 +227,9 @@ Partial Public Class FormManuFill3DCreate
         ' later through TheSolidDeleteObject.
         ufSess.Modl.DeleteObjectParms(ForDeleteTag)
 
-        offsetSurfaceBuilder1.Destroy()
+        Finally
+            offsetSurfaceBuilder1.Destroy()
+        End Try
     End Sub
     ''' <summary>
     ''' Sweeps a four-curve section along one guide curve into a new body, colours it with
@@ -300,6 +304,7 @@ Partial Public Class FormManuFill3DCreate
         sweepAlongGuideBuilder1.Commit()
 
 
+        OutSolidBodyTag = Nothing
         Try
             Dim bodies1 As Body() = CType(sweepAlongGuideBuilder1.GetFeature(), Features.SweepAlongGuide).GetBodies()
 
@@ -309,15 +314,14 @@ Partial Public Class FormManuFill3DCreate
                 CollectDeleteObj(FeatureBodyTag(ijk))
                 If CountSolidBody = True Then
                     TheSolidSinkTextIndex = TheSolidSinkTextIndex + 1
-                    If TheSolidTextBodyIndex > 65535 Then
+                    If TheSolidSinkTextIndex > 65535 Then
                         ReDim Preserve TheSolidSinkTextBody(TheSolidSinkTextIndex)
                     End If
                     TheSolidSinkTextBody(TheSolidSinkTextIndex) = bodies1(ijk)
                 End If
             Next
             ' Only the first body is returned and coloured, though every body was passed to
-            ' CollectDeleteObj. If reading the bodies throws, OutSolidBodyTag keeps the value it
-            ' had on entry, so a caller reusing one variable sees the previous tag.
+            ' CollectDeleteObj. If reading the bodies throws, OutSolidBodyTag is left as Nothing.
             OutSolidBodyTag = FeatureBodyTag(0)
             ufSess.Obj.SetColor(OutSolidBodyTag, TheFillColor)
 
@@ -493,6 +497,7 @@ Partial Public Class FormManuFill3DCreate
             Catch ex As Exception
             End Try
             Try
+                If TheSolidDeleteIndex >= 0 Then ReDim Preserve TheSolidDeleteObject(TheSolidDeleteIndex)
                 Dim solidDeleteMarkId3 As Session.UndoMarkId = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "删除")
                 TheSess.UpdateManager.AddObjectsToDeleteList(TheSolidDeleteObject)
                 TheSess.UpdateManager.DoUpdate(solidDeleteMarkId3)
