@@ -402,6 +402,10 @@ Partial Public Class FormManuFill3DCreate
             ' time.
             Call SaveDataToGroup()   '保存相关信息到组里面
         Catch ex As Exception
+            MsgBox(ex.ToString())
+            Me.Visible = True
+            Me.Enabled = True
+            Me.BringToFront()
         Finally
             If TheIniTireSideFaceIndex >= 0 Then    '在结束的时候设置需要还原文字的3D分离以前的要构建实体的面
                 ReDim TheTireSideFace(TheIniTireSideFaceIndex)   '要进行修饰的目标胎面的NX对象
