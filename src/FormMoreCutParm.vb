@@ -22,14 +22,14 @@ Partial Public Class FormMoreCutParm
 
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
 
             If ufSess.Part.AskNumParts() <= 0 Then
 
                 TheFlagForm.Dispose()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
 
             End If
@@ -40,7 +40,7 @@ Partial Public Class FormMoreCutParm
                 TheDisplayPartName + "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
 
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
 
             End If
@@ -294,8 +294,8 @@ Partial Public Class FormMoreCutParm
 
         ' Exactly one of the two cut-mode labels is visible; Load places them at the same
         ' position.
-        LabelCutRefernceToolMode.Visible = NXCAMSetup.UseRefernceToolID
-        LabelCutMode.Visible = (Not NXCAMSetup.UseRefernceToolID)
+        LabelCutRefernceToolMode.Visible = (NXCAMSetup.DriveTypeFlag = 1 AndAlso NXCAMSetup.UseRefernceToolID = True)
+        LabelCutMode.Visible = (Not LabelCutRefernceToolMode.Visible)
 
 
     End Sub
