@@ -53,6 +53,9 @@ Public Class FormMoveAlongRadial
         ' Add undomark
         OffsetMarkIdThis = gate.TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, ThisOffsetMarkName)
         gate.TheSess.SetUndoMarkName(OffsetMarkIdThis, ThisOffsetMarkName)
+        ThisCenPt_X_Str = gate.TheMainForm.TextBox_X.Text
+        ThisCenPt_Y_Str = gate.TheMainForm.TextBox_Y.Text
+        ThisCenPt_Z_Str = gate.TheMainForm.TextBox_Z.Text
         ThisSign = 1
         SetTheMainFormText()
         gate.TheMainForm.StartTypeUpdateArcText()
@@ -68,6 +71,9 @@ Public Class FormMoveAlongRadial
         ' Add undomark
         OffsetMarkIdThis = gate.TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, ThisOffsetMarkName)
         gate.TheSess.SetUndoMarkName(OffsetMarkIdThis, ThisOffsetMarkName)
+        ThisCenPt_X_Str = gate.TheMainForm.TextBox_X.Text
+        ThisCenPt_Y_Str = gate.TheMainForm.TextBox_Y.Text
+        ThisCenPt_Z_Str = gate.TheMainForm.TextBox_Z.Text
         ThisSign = -1
         SetTheMainFormText()
         gate.TheMainForm.StartTypeUpdateArcText()
@@ -95,6 +101,9 @@ Public Class FormMoveAlongRadial
         ' Add undomark
         OffsetMarkIdThis = gate.TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, ThisOffsetMarkName)
         gate.TheSess.SetUndoMarkName(OffsetMarkIdThis, ThisOffsetMarkName)
+        ThisCenPt_X_Str = gate.TheMainForm.TextBox_X.Text
+        ThisCenPt_Y_Str = gate.TheMainForm.TextBox_Y.Text
+        ThisCenPt_Z_Str = gate.TheMainForm.TextBox_Z.Text
         Dim i As Integer
         Dim TotalNum As Integer = CInt(Val(TextBox_TotalNum.Text))
         If TotalNum < 2 Then
