@@ -997,7 +997,7 @@ Partial Class FormSelectDalbezoMillTool
         Me.TextBoxChmf_CornerRad.Name = "TextBoxChmf_CornerRad"
         Me.TextBoxChmf_CornerRad.Size = New System.Drawing.Size(146, 21)
         Me.TextBoxChmf_CornerRad.TabIndex = 76
-        Me.TextBoxChmf_CornerRad.Text = "20.0"
+        Me.TextBoxChmf_CornerRad.Text = "0.0"
         Me.TextBoxChmf_CornerRad.WordWrap = False
         '
         'Label40
@@ -1018,7 +1018,7 @@ Partial Class FormSelectDalbezoMillTool
         Me.TextBoxChmf_ToolDia.Name = "TextBoxChmf_ToolDia"
         Me.TextBoxChmf_ToolDia.Size = New System.Drawing.Size(146, 21)
         Me.TextBoxChmf_ToolDia.TabIndex = 74
-        Me.TextBoxChmf_ToolDia.Text = "0.0"
+        Me.TextBoxChmf_ToolDia.Text = "20.0"
         Me.TextBoxChmf_ToolDia.WordWrap = False
         '
         'PictureBoxChamfer
