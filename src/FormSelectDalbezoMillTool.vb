@@ -18,6 +18,8 @@ Public Class FormSelectDalbezoMillTool
     Private LocalAutoToolNameID As Boolean = False
     Private LocalAutoToolNameAddID As Boolean = False
 
+    Private LocalToolCreated As Boolean = False
+
 
     ''' <summary>
     ''' An empty LocalToolName marks the dialog as closed without creating anything.
@@ -58,6 +60,7 @@ Public Class FormSelectDalbezoMillTool
         Dim srRead As IO.StreamReader = Nothing
         If ((IO.File.Exists(IniFilePath & "\iniFile\LastToolParam.ini") = True)) Then
             srRead = New IO.StreamReader(IniFilePath & "\iniFile\LastToolParam.ini", System.Text.Encoding.Default)
+            Try
             Do While (srRead.EndOfStream <> True)
                 TextLine = srRead.ReadLine
                 ' Each line is "Key/Value". The value is everything after the first "/", so a
@@ -195,7 +198,9 @@ Public Class FormSelectDalbezoMillTool
                     CheckBoxNameAdd.Checked = Txt.ToLower().Contains("true")
                 End If
             Loop
-            srRead.Close()
+            Finally
+                srRead.Close()
+            End Try
 
 
             ' A caller-chosen tool type overrides the tab stored in the file. FormClosed resets it
@@ -354,11 +359,11 @@ Public Class FormSelectDalbezoMillTool
 
             Dim ToolFluteLen As Double = Val(TextBoxChmf_ToolFluteLen.Text)
 
-            ' CInt throws on empty or non-numeric text, so a bad count here stops name generation.
-            Dim FlutesNum As Integer = CInt(TextBoxChmf_FlutesNum.Text)
-            Dim ToolNum As Integer = CInt(TextBoxChmf_ToolNum.Text)
-            Dim LenAdjust As Integer = CInt(TextBoxChmf_LenAdjust.Text)
-            Dim RadAdjust As Integer = CInt(TextBoxChmf_RadAdjust.Text)
+            ' Val gives 0 for empty or non-numeric text, so a bad count here does not stop name generation.
+            Dim FlutesNum As Integer = CInt(Val(TextBoxChmf_FlutesNum.Text))
+            Dim ToolNum As Integer = CInt(Val(TextBoxChmf_ToolNum.Text))
+            Dim LenAdjust As Integer = CInt(Val(TextBoxChmf_LenAdjust.Text))
+            Dim RadAdjust As Integer = CInt(Val(TextBoxChmf_RadAdjust.Text))
 
             Dim zOffset As Double = Val(TextBoxChmf_ZOffset.Text)
 
@@ -392,6 +397,7 @@ Public Class FormSelectDalbezoMillTool
     ''' </summary>
     Private Sub BtnApply_Click(sender As Object, e As EventArgs) Handles BtnApply.Click
         Dim BatchCreateID As Boolean = CheckBox_AutoToolName.Checked
+        LocalToolCreated = False
 
         Dim AppToolGroup As CAM.NCGroup = Nothing
 
@@ -400,7 +406,7 @@ Public Class FormSelectDalbezoMillTool
         ''端铣刀
         If Index = 0 Then
 
-            ' Val turns unreadable text into 0. The CInt fields below throw instead.
+            ' Val turns unreadable text into 0, including for the count and register fields below.
             Dim ToolDia As Double = Val(TextBoxMill_ToolDia.Text)
             Dim cr As Double = Val(TextBoxMill_CornerRad.Text)
             Dim TapAng As Double = Val(TextBoxMill_TapperHalfAngle.Text)
@@ -409,10 +415,10 @@ Public Class FormSelectDalbezoMillTool
             Dim ToolLen As Double = Val(TextBoxMill_ToolLength.Text)
             Dim FluteLen As Double = Val(TextBoxMill_ToolFluteLen.Text)
 
-            Dim nFlutes As Integer = CInt(TextBoxMill_FlutesNum.Text)
-            Dim ToolNum As Integer = CInt(TextBoxMill_ToolNum.Text)
-            Dim FirstReg As Integer = CInt(TextBoxMill_LengthAdjust.Text)
-            Dim SecondReg As Integer = CInt(TextBoxMill_RadAdjust.Text)
+            Dim nFlutes As Integer = CInt(Val(TextBoxMill_FlutesNum.Text))
+            Dim ToolNum As Integer = CInt(Val(TextBoxMill_ToolNum.Text))
+            Dim FirstReg As Integer = CInt(Val(TextBoxMill_LengthAdjust.Text))
+            Dim SecondReg As Integer = CInt(Val(TextBoxMill_RadAdjust.Text))
             Dim zOffset As Double = Val(TextBoxMill_zOffset.Text)
 
 
@@ -448,9 +454,9 @@ Public Class FormSelectDalbezoMillTool
 
             Dim FluteLen As Double = Val(TextBoxDrill_FluteLen.Text)
 
-            Dim nFlutes As Integer = CInt(TextBoxDrill_FlutesNum.Text)
-            Dim ToolNum As Integer = CInt(TextBoxDrill_ToolNum.Text)
-            Dim FirstReg As Integer = CInt(TextBoxDrill_LenAdjust.Text)
+            Dim nFlutes As Integer = CInt(Val(TextBoxDrill_FlutesNum.Text))
+            Dim ToolNum As Integer = CInt(Val(TextBoxDrill_ToolNum.Text))
+            Dim FirstReg As Integer = CInt(Val(TextBoxDrill_LenAdjust.Text))
 
             Dim XOffset As Double = Val(TextBoxDrill_XOffset.Text)
             Dim YZOffset As Double = Val(TextBoxDrill_YzOffset.Text)
@@ -490,10 +496,10 @@ Public Class FormSelectDalbezoMillTool
 
             Dim ToolFluteLen As Double = Val(TextBoxChmf_ToolFluteLen.Text)
 
-            Dim FlutesNum As Integer = CInt(TextBoxChmf_FlutesNum.Text)
-            Dim ToolNum As Integer = CInt(TextBoxChmf_ToolNum.Text)
-            Dim LenAdjust As Integer = CInt(TextBoxChmf_LenAdjust.Text)
-            Dim RadAdjust As Integer = CInt(TextBoxChmf_RadAdjust.Text)
+            Dim FlutesNum As Integer = CInt(Val(TextBoxChmf_FlutesNum.Text))
+            Dim ToolNum As Integer = CInt(Val(TextBoxChmf_ToolNum.Text))
+            Dim LenAdjust As Integer = CInt(Val(TextBoxChmf_LenAdjust.Text))
+            Dim RadAdjust As Integer = CInt(Val(TextBoxChmf_RadAdjust.Text))
 
             Dim zOffset As Double = Val(TextBoxChmf_ZOffset.Text)
 
@@ -533,6 +539,7 @@ Public Class FormSelectDalbezoMillTool
 
         ' This refreshes the navigator so the new tool appears.
         ufSess.UiOnt.Refresh()
+        LocalToolCreated = True
 
 
     End Sub
@@ -540,6 +547,7 @@ Public Class FormSelectDalbezoMillTool
 
     Private Sub BtnCreateTool_Click(sender As Object, e As EventArgs) Handles BtnCreateTool.Click
         BtnApply_Click(sender, e)
+        If Not LocalToolCreated Then Exit Sub
         Me.Close()
     End Sub
 
