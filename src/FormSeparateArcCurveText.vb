@@ -39,17 +39,17 @@ Public Class FormSeparateArcCurveText
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
             Else
                 If ufSess.Part.AskNumParts <= 0 Then
                     TheFlagForm.Dispose()
-                    Me.Dispose()
+                    Me.Close()
                 Else
                     If ufSess.Part.AskDisplayPart <> TheStartPartTag Then
                         TheNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error,
                                                        "圆弧文字程序是从名称为" + TheDisplayPartName + "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                         TheFlagForm.Close()
-                        Me.Dispose()
+                        Me.Close()
                     End If
                 End If
             End If
@@ -283,6 +283,11 @@ Public Class FormSeparateArcCurveText
             NewcRadius = IniRadius
         End If
 
+        If LocalNewRadiusType = 1 And NewcRadius = 0 Then
+            MsgBox("新排布半径不能为0，请更改！", vbExclamation + vbOKOnly + vbDefaultButton1 + vbMsgBoxSetForeground, "警告")
+            Exit Sub
+        End If
+
         '从相对于基准半径的距离确定排布半径
         If LocalNewRadiusType = 2 Then
             If TheTireSideFaceIndex < 0 Then
@@ -384,11 +389,12 @@ Public Class FormSeparateArcCurveText
                         End If
                     Catch ex As Exception
                         MsgBox(ex.Message & ControlChars.CrLf & ControlChars.CrLf & "相对于基准半径的模式出现错误！", vbExclamation + vbOKOnly + vbDefaultButton1 + vbMsgBoxSetForeground, "警告")
+                        Exit Sub
                     Finally
                         ' Temporary construction curves are deleted on success, on a message exit
                         ' and on an exception.
                         If ufSess.Obj.AskStatus(TheTempCopyCurveTag(0)) = 3 Then ufSess.Obj.DeleteObject(TheTempCopyCurveTag(0))
-                        If ufSess.Obj.AskStatus(TheTempProjectCurTag(0)) = 3 Then ufSess.Obj.DeleteObject(TheTempProjectCurTag(0))
+                        If TheTempProjectCurTag IsNot Nothing AndAlso TheTempProjectCurTag.Length > 0 AndAlso ufSess.Obj.AskStatus(TheTempProjectCurTag(0)) = 3 Then ufSess.Obj.DeleteObject(TheTempProjectCurTag(0))
                     End Try
 
                 End If
@@ -662,8 +668,8 @@ Public Class FormSeparateArcCurveText
                         ' Keeps each character's arc length from the anchor while the radius
                         ' changes. For example, 0.1 rad at radius 235 becomes 0.1 × 235 / 250 =
                         ' 0.094 rad at radius 250, and both give an arc of 23.5. A zero or empty
-                        ' new radius divides by zero here, so NewcRadius must be positive when
-                        ' type 1 or 2 reaches this point.
+                        ' new radius would divide by zero here; type 1 refuses it before the
+                        ' build starts.
                         NewTheta = RoateTheta * IniRadius / NewcRadius
 
                         TempVect_WCS(0) = Math.Cos(NewTheta)
