@@ -41,20 +41,20 @@ Public Class FormSeparateCurveText
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
             '***********************************
             If ufSess.Part.AskNumParts <= 0 Then
                 TheFlagForm.Dispose()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
             '****************************
             If ufSess.Part.AskDisplayPart <> TheStartPartTag Then
                 TheNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" & TheDisplayPartName & "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                 TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -580,6 +580,7 @@ Public Class FormSeparateCurveText
             nErrs1 = theCleanup1.DoCleanup()
             theCleanup1.Dispose()
         Catch ex As Exception
+            MsgBox(ex.ToString)
         Finally
             ' Runs even after a failure, so edits made before the exception are still applied.
             ufSess.Modl.Update()
