@@ -234,10 +234,10 @@ Partial Public Class FormSetup_Public
         End Select
         '中文, 重复偏置的次数限定，可以防止出现意外( 有时出现的意外现象是无法停止的,比如
         'UG的偏置函数就是如此 ), 但是偏置数量也与字符的笔画数、间距、圆孔大小、半径有关
-        OverlapCurveNum = TextBoxOverlapNum.Text
+        OverlapCurveNum = Val(TextBoxOverlapNum.Text)
 
         '中文, 角度数值小数点后数字个数,例如输入11,表示73.1234567890°
-        TheTotalAngleDecimalNum = TextBoxTotalAngleDecimalNum.Text
+        TheTotalAngleDecimalNum = Val(TextBoxTotalAngleDecimalNum.Text)
         ' The number of decimal digits is held between 0 and 15.
         If TheTotalAngleDecimalNum < 0 Then TheTotalAngleDecimalNum = 0
         If TheTotalAngleDecimalNum > 15 Then TheTotalAngleDecimalNum = 15
@@ -250,7 +250,7 @@ Partial Public Class FormSetup_Public
         If TheCurveStringRangeRadius < 10 Then TheCurveStringRangeRadius = 10
 
         '中文, 整圆圆周按照此数量的点刀路驱动加工
-        ToolPathDivPtNum = TextBoxPointDriveNum.Text
+        ToolPathDivPtNum = Val(TextBoxPointDriveNum.Text)
         ' A full circle is driven by at least 50 points.
         If ToolPathDivPtNum < 50 Then ToolPathDivPtNum = 50
         '中文, 排料加工程序中，将板料代入有些布尔运算时，将板料长宽扩大的幅度
@@ -258,7 +258,7 @@ Partial Public Class FormSetup_Public
         ' The stock enlargement is never below 0.2.
         If TheSolidFillBoolean3DStock < 0.2 Then TheSolidFillBoolean3DStock = 0.2
         '中文, 小数点后的小数个数:
-        TheRotAngleDecimalNum = TextBoxRotAngleDecimalNum.Text
+        TheRotAngleDecimalNum = Val(TextBoxRotAngleDecimalNum.Text)
         ' The rotation angle decimal digits are held between 0 and 15, like the total-angle
         ' setting.
         If TheRotAngleDecimalNum < 0 Then TheRotAngleDecimalNum = 0
@@ -334,10 +334,10 @@ Partial Public Class FormSetup_Public
         SideWallBackLayoutDia2 = Val(TextBoxLayoutD2.Text)
         SideWallBackLayoutOffsetAngleID = RdbAngleAlign0.Checked
 
-        ' CInt throws on text that is not a number, which stops Apply_Sub before the ini file is
-        ' saved. It also rounds halves to even, so "2.5" becomes 2. The hole count is never below
+        ' Val turns text that is not a number into 0. CInt rounds halves to even, so "2.5"
+        ' becomes 2. The hole count is never below
         ' 2.
-        SideWallBackLayoutHoleNum = CInt(TextBoxHoleNum.Text)
+        SideWallBackLayoutHoleNum = CInt(Val(TextBoxHoleNum.Text))
         If SideWallBackLayoutHoleNum < 2 Then
             SideWallBackLayoutHoleNum = 2
         End If
