@@ -14,9 +14,9 @@ Public Class FormTextBoxComput
     End Sub
 
     Private Sub BtnAdd_Click(sender As Object, e As EventArgs) Handles BtnAdd.Click
-        ' The text converts implicitly to Double, so non-numeric input throws here before the
-        ' field changes.
-        Dim TargData As Double = Me.TextBoxDate.Text                          '目标数据
+        ' Non-numeric input leaves the handler here before the field changes.
+        Dim TargData As Double                                                '目标数据
+        If Not Double.TryParse(Me.TextBoxDate.Text, TargData) Then Exit Sub
         ' The field is read again on each click, so results chain: 10 plus 2 clicked twice gives
         ' 14.
         ThisSourceDate = TheComputTextBox.Text                              '需要计算的数据
@@ -32,7 +32,8 @@ Public Class FormTextBoxComput
     End Sub
 
     Private Sub BtnMinus_Click(sender As Object, e As EventArgs) Handles BtnMinus.Click
-        Dim TargData As Double = Me.TextBoxDate.Text                          '目标数据
+        Dim TargData As Double                                                '目标数据
+        If Not Double.TryParse(Me.TextBoxDate.Text, TargData) Then Exit Sub
         ThisSourceDate = TheComputTextBox.Text                              '需要计算的数据
         TheComputTextBox.Text = Format(ThisSourceDate - TargData, "#0.0######")
 
@@ -45,7 +46,8 @@ Public Class FormTextBoxComput
     End Sub
 
     Private Sub BtnAdd2_Click(sender As Object, e As EventArgs) Handles BtnAdd2.Click
-        Dim TargData As Double = Me.TextBoxDate.Text                          '目标数据
+        Dim TargData As Double                                                '目标数据
+        If Not Double.TryParse(Me.TextBoxDate.Text, TargData) Then Exit Sub
         ThisSourceDate = TheComputTextBox.Text                              '需要计算的数据
         TheComputTextBox.Text = Format(ThisSourceDate * TargData, "#0.0######")
 
@@ -58,11 +60,12 @@ Public Class FormTextBoxComput
     End Sub
 
     Private Sub BtnDiv_Click(sender As Object, e As EventArgs) Handles BtnDiv.Click
-        Dim TargData As Double = Me.TextBoxDate.Text               '目标数据
+        Dim TargData As Double                                     '目标数据
+        If Not Double.TryParse(Me.TextBoxDate.Text, TargData) Then Exit Sub
         ThisSourceDate = TheComputTextBox.Text                                           '需要计算的数据
 
-        ' This also rejects zero and every negative divisor.
-        If TargData <= 0.00001 Then
+        ' This rejects zero and near-zero divisors of either sign.
+        If Math.Abs(TargData) <= 0.00001 Then
             MsgBox("B值太小！")
             Exit Sub
         End If
@@ -73,10 +76,11 @@ Public Class FormTextBoxComput
 
     Private Sub BtnDiv_Upd_Click(sender As Object, e As EventArgs) Handles BtnDiv_Upd.Click
         ' The division is repeated here so a rejected divisor also skips the arc text update.
-        Dim TargData As Double = Me.TextBoxDate.Text               '目标数据
+        Dim TargData As Double                                     '目标数据
+        If Not Double.TryParse(Me.TextBoxDate.Text, TargData) Then Exit Sub
         ThisSourceDate = TheComputTextBox.Text                                           '需要计算的数据
 
-        If TargData <= 0.00001 Then
+        If Math.Abs(TargData) <= 0.00001 Then
             MsgBox("B值太小！")
             Exit Sub
         End If
