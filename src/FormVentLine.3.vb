@@ -55,6 +55,7 @@ Partial Public Class FormVentLine
         Dim MemberNumber As Integer
         Dim IndexI, IndexK As Integer
         Dim MaxAngle, MinAngle, MaxHeight, MinHeight As Double
+        Dim Seeded As Boolean = False
         'Defining Search Parameter.
 
         For IndexI = 0 To ThisDivIndex
@@ -82,8 +83,9 @@ Partial Public Class FormVentLine
                     Xyz_array(2) = Xyz_array(2) - cPt_Wcs(2)
                     CADR_Angle_Arc(IndexI) = Atan2(Xyz_array(1), Xyz_array(0))
                     CADR_Radius_Arc(IndexI) = GetVectModLength(Xyz_array)   '模长
-                    ' The first sample of member 0 seeds the min/max values.
-                    If IndexK = 0 And IndexI = 0 Then
+                    ' The first sample of the first non-null member seeds the min/max values.
+                    If Not Seeded Then
+                        Seeded = True
                         MinAngle = CADR_Angle_Arc(0)
                         MaxAngle = CADR_Angle_Arc(0)
                         MinHeight = CADR_Angle_Arc(0)
