@@ -165,10 +165,10 @@ Partial Public Class FormVentLine
                             DeleteSpecifyNXObject(RevolveObjTag)
                             ufSess.Obj.DeleteObject(TmpArcTag)
                             ufSess.Obj.DeleteObject(TmpArc1Tag)
-                            DeleteDefinedUgCurve(TmpCurveTag, TheAirVentLineIndex)
                             ' Only when projection returned curves do they replace the vent line
                             ' list and get colour, name, layer and attribute.
                             If AdjustNewCurveIndex >= 0 Then  '表示排气线修正与不修正的长度不一致
+                                DeleteDefinedUgCurve(TmpCurveTag, TheAirVentLineIndex)
                                 TheAirVentLineIndex = AdjustNewCurveIndex
                                 ReDim TheAirVentLineTag(TheAirVentLineIndex)
                                 For k = 0 To TheAirVentLineIndex
@@ -185,6 +185,7 @@ Partial Public Class FormVentLine
                         End If
                     End If
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
                 Finally
                     ' Status 3 means the object is still alive. This check removes the circles
                     ' when an exception skipped the deletes above, and avoids deleting them a
@@ -306,6 +307,7 @@ Partial Public Class FormVentLine
             ''‘存储曲线参数
             SetCurveAttribute_VentLine(GroupObj)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
         End Try
 
         ' Lets the form process pending messages after the long update.
