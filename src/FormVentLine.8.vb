@@ -49,7 +49,7 @@ Partial Public Class FormVentLine
                     TheVentLineCurveBaseName = nXObject_2.Name.Replace("_Group", "")
                     GetCurveAttribute_VentLine(nXObject_2)
                     ' These are reset before the query so that a failing AskGroupData, whose
-                    ' exception is swallowed below, leaves no stale tags from the previously
+                    ' exception is reported below, leaves no stale tags from the previously
                     ' loaded group.
                     TheAirVentLineIndex = -1
                     TheAirVentLineTag = Nothing
@@ -86,14 +86,14 @@ Partial Public Class FormVentLine
                     End If
 
                 End If
-                GetAddCurveBoundaryByGroupObj(nXObject_2, "TheManuVentBoundaryTitle", LocalAddCurveTag, LocalAddCurveIndex)
+                If nXObject_2 IsNot Nothing Then GetAddCurveBoundaryByGroupObj(nXObject_2, "TheManuVentBoundaryTitle", LocalAddCurveTag, LocalAddCurveIndex)
                 SetObjectHighLight(TheAirVentLineTag, TheAirVentLineIndex, CurveKeepHighLight)
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
-        ' This runs after a pick, a cancel or a swallowed exception, so the form is shown again on
+        ' This runs after a pick, a cancel or a reported exception, so the form is shown again on
         ' those paths.
         Me.Visible = True
         Me.Enabled = True
