@@ -32,6 +32,7 @@ Partial Public Class Form_HZK_DesignForACAD
         Dim ConstPartName As String = "_"
         Dim SwapColorName As String = "\"
         Dim DgIndex As Integer = -1
+        Dim LastDataFile As String
         Try
             ThePartFilePath = System.IO.Path.GetDirectoryName(TheSess.Parts.Display.FullPath)
             ' Only rows 0 through RowCount - 21 are written. With exactly 20 rows the previous
@@ -39,7 +40,8 @@ Partial Public Class Form_HZK_DesignForACAD
             DgIndex = DataGridView.RowCount - 21
             If DgIndex = -1 Then Exit Sub
 
-            MyWriter = New StreamWriter(ThePartFilePath & "\LastHzkData_" & Path.GetFileNameWithoutExtension(TheDisplayPartName) & ".txt", False, System.Text.Encoding.Default)
+            LastDataFile = ThePartFilePath & "\LastHzkData_" & Path.GetFileNameWithoutExtension(TheDisplayPartName) & ".txt"
+            MyWriter = New StreamWriter(LastDataFile & ".tmp", False, System.Text.Encoding.Default)
 
             ' Written first because the reader sizes the hole-move array from it before any row
             ' data arrives.
@@ -52,13 +54,13 @@ Partial Public Class Form_HZK_DesignForACAD
                     ' Empty texts become placeholders so every line keeps four slash-separated
                     ' fields for the reader.
                     If ConstPartName = "" Then ConstPartName = "_"
-                    SwapColorName = DataGridView.Rows(RowIndex).Cells(CellIndex).Value.ToString
+                    SwapColorName = Convert.ToString(DataGridView.Rows(RowIndex).Cells(CellIndex).Value)
                     If SwapColorName = "" Then SwapColorName = "\"
                     MyWriter.WriteLine("CellIndex/" & CellIndex.ToString & "/" & SwapColorName & "/" & ConstPartName)
 
                 Next
                 ' Every saved row needs a hole-move entry. A missing one throws, and the catch
-                ' leaves the file cut short.
+                ' keeps the previous file.
                 MyWriter.WriteLine("HzkHoleMoveIndex/" & LocalHzkLinkHoleMoveParam(RowIndex).Index.ToString)
                 MyWriter.WriteLine("HzkMoveHole/" & LocalHzkLinkHoleMoveParam(RowIndex).MoveHole.ToString)
                 ' Index is the last hole index, so Index 2 writes three pairs, six lines; the
@@ -69,8 +71,13 @@ Partial Public Class Form_HZK_DesignForACAD
                 Next
                 MyWriter.WriteLine("HzkMoveHoleEnd/")
             Next
+            MyWriter.Close()
+            MyWriter = Nothing
+            File.Copy(LastDataFile & ".tmp", LastDataFile, True)
+            File.Delete(LastDataFile & ".tmp")
 
         Catch ex As Exception
+            MsgBox(ex.ToString)
         Finally
             If Not MyWriter Is Nothing Then MyWriter.Close()
         End Try
