@@ -46,9 +46,9 @@ Partial Public Class Form_HZK_DesignForACAD
 
 
             '--------------------------PART 01：处理Arc和line的开头和末尾的点的z坐标，并调整其在局部坐标下的投影位置--------------------
-            MapVectWCS_to_ACS(insPt)
-            MapVectWCS_to_ACS(midPt)
-            MapVectWCS_to_ACS(outPt)
+            MapWCS_to_ACS(insPt)
+            MapWCS_to_ACS(midPt)
+            MapWCS_to_ACS(outPt)
 
             Dim PointsNeedToProjectACS(2, 2), PointsProjectedOnTireSideFaceACS(2, 2) As Double
 
@@ -81,7 +81,7 @@ Partial Public Class Form_HZK_DesignForACAD
             Else
                 ' On a failed projection the sub returns before any cell of this row is
                 ' written.
-                MsgBox("活字块无法创建！注意是否漏选了曲面，或者活字块已经超出了曲面范围！", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.Question, "错误提示")
+                MsgBox("活字块无法创建！注意是否漏选了曲面，或者活字块已经超出了曲面范围！", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical, "错误提示")
                 Exit Sub
 
             End If
@@ -90,6 +90,9 @@ Partial Public Class Form_HZK_DesignForACAD
             MapACS_to_WCS(insPt_ProjectOnTireSideFace)
             MapACS_to_WCS(midPt_ProjectOnTireSideFace)
             MapACS_to_WCS(outPt_ProjectOnTireSideFace)
+            MapACS_to_WCS(insPt)
+            MapACS_to_WCS(midPt)
+            MapACS_to_WCS(outPt)
             '---------------------------------------------------------------------------------------------------------------------------------------
 
             Dim MaxZ As Double
@@ -382,7 +385,7 @@ Partial Public Class Form_HZK_DesignForACAD
 
                 DataGridView.Rows(ThisIndex).Cells(24).Value = Format(Val(ThisHzkTopCurve.GetUserAttribute("DranoTix_HzkHoleDepth", NXObject.AttributeType.String, -1).StringValue), "0.00")
                 If ThisHzkTopCurve.HasUserAttribute("DranoTix_HzkTapHoleRadMoveDist", NXObject.AttributeType.String, -1) Then
-                    DataGridView.Rows(ThisIndex).Cells(26).Value = Format(Val(ThisHzkTopCurve.GetUserAttribute("DranoTix_HzkTapHoleRadMoveDist", NXObject.AttributeType.String, -1).StringValue).ToString(), "0.00") '修改的时候，把这个关键字还原就好了
+                    DataGridView.Rows(ThisIndex).Cells(26).Value = Format(Val(ThisHzkTopCurve.GetUserAttribute("DranoTix_HzkTapHoleRadMoveDist", NXObject.AttributeType.String, -1).StringValue), "0.00") '修改的时候，把这个关键字还原就好了
                 End If
                 DataGridView.Rows(ThisIndex).Cells(27).Value = Format(Val(ThisHzkTopCurve.GetUserAttribute("DranoTix_HzkOffsetSideDist", NXObject.AttributeType.String, -1).StringValue), "0.00")
                 DataGridView.Rows(ThisIndex).Cells(28).Value = ThisHzkTopCurve.Tag.ToString()
