@@ -115,7 +115,7 @@ Partial Public Class Form_HZK_DesignForACAD
             For m = 0 To 30
                 If TheHzkOutToExcelItemStruct(m).ItemOutID = True Then
                     Table_Columm_Temp = Table_Columm_Temp + 1
-                    ExcelSheetWork.Cells(Data_Draw_Rows_Index, Table_Columm_Temp) = DataGridView.Rows(Row_Temp).Cells(TheHzkOutToExcelItemStruct(m).ItemIndex).Value.ToString
+                    ExcelSheetWork.Cells(Data_Draw_Rows_Index, Table_Columm_Temp) = Convert.ToString(DataGridView.Rows(Row_Temp).Cells(TheHzkOutToExcelItemStruct(m).ItemIndex).Value)
                 End If
             Next
             ExcelSheetWork.Range(ExcelSheetWork.Cells(Data_Draw_Rows_Index, 1), ExcelSheetWork.Cells(Data_Draw_Rows_Index, Table_Columm_Temp)).RowHeight = SubTitleLine
@@ -179,6 +179,7 @@ Partial Public Class Form_HZK_DesignForACAD
         MyImage = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(ThisPictureFile)))
         TempPictureWidth = MyImage.Width
         TempPictureHeight = MyImage.Height
+        MyImage.Dispose()
 
         Temp_set_Width = TempAreaWidth
         Temp_set_Height = TempAreaHeight
@@ -217,6 +218,7 @@ Partial Public Class Form_HZK_DesignForACAD
 
         ' ************************画表格边框线************************
         ' 设置所有单元格四面实心黑色细线为默认边框线
+        If Start_Row_Draw > Data_Line_Punch_Draw Then Data_Line_Punch_Draw = Start_Row_Draw
         ExcelSheetWork.Range(ExcelSheetWork.Cells(1, 1), ExcelSheetWork.Cells((Data_Line_Punch_Draw + 3) + End_Row_Draw, Table_Columm_Temp)).Borders(1).LineStyle = XlLineStyle.xlContinuous
         ExcelSheetWork.Range(ExcelSheetWork.Cells(1, 1), ExcelSheetWork.Cells((Data_Line_Punch_Draw + 3) + End_Row_Draw, Table_Columm_Temp)).Borders(2).LineStyle = XlLineStyle.xlContinuous
         ExcelSheetWork.Range(ExcelSheetWork.Cells(1, 1), ExcelSheetWork.Cells((Data_Line_Punch_Draw + 3) + End_Row_Draw, Table_Columm_Temp)).Borders(3).LineStyle = XlLineStyle.xlContinuous
@@ -312,7 +314,7 @@ Partial Public Class Form_HZK_DesignForACAD
     End Sub
 
     Private Sub BtnSelectBottomFace_Click(sender As Object, e As EventArgs) Handles BtnSelectBottomFace.Click
-        MsgBox("请从主窗口选择轮胎侧模底面。", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, "提示")
+        MsgBox("请从主窗口选择轮胎侧模底面。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "提示")
     End Sub
 
 
