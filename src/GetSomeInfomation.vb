@@ -75,6 +75,7 @@ Partial Module UG_Curve
                 ' A curve's start point is tested against both free ends before its end point is,
                 ' and the lowest index that matches wins. A distance equal to LinkTolerance still
                 ' counts as linked.
+                If InputCurveTag(i) = SpecifyCurveTag Then Continue For
                 ufSess.Modl.AskCurveProps(InputCurveTag(i), 0, ThisPoint, tDir, tBcs, tBnorm, tTorsion, tArcRad)
                 If Comput.DistOfTwoPt(ThisPoint, StartPt) <= LinkTolerance Then   '对于曲线的第一个位置端头
                     ThisStrIndex += 1
