@@ -140,10 +140,14 @@ Public Class MakeFontForm
                 DrawText.TheCharString = RichTextBox1.Text
                 ' Length counts UTF-16 units, so a character outside the BMP counts as two.
                 DrawText.TheCharCount = DrawText.TheCharString.Length
+                If DrawText.TheCharCount = 0 Then
+                    MsgBox("还没有输入有效字符！", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "提示")
+                    Exit Sub
+                End If
                 DrawText.StartCreatFont(Use10PolesSplineMenuItem.Checked)
             Else
                 ' Spaces are removed from the box itself, not just from the copy, so the user sees
-                ' the characters that were converted. Only this path rejects an empty result.
+                ' the characters that were converted. Both paths reject an empty result.
                 RichTextBox1.Text = RichTextBox1.Text.Replace(" ", "")
                 DrawText.TheCharString = RichTextBox1.Text
                 DrawText.TheCharCount = DrawText.TheCharString.Length
@@ -205,7 +209,8 @@ Public Class MakeFontForm
                 "2.选择<否>，向本字库追加数据" + vbCrLf + _
                 "3.选<取消>，不进行任何操作", MsgBoxStyle.YesNoCancel, "警告")
                 If tmpreply = MsgBoxResult.Yes Then
-                    If IO.File.Exists(DrawText.FontLibrary) Then
+                    Dim tmpText As String = If(tmpUseSystemFunction, RichTextBox1.Text, RichTextBox1.Text.Replace(" ", ""))
+                    If tmpText.Length > 0 AndAlso IO.File.Exists(DrawText.FontLibrary) Then
                         IO.File.Delete(DrawText.FontLibrary)
                     End If
                     SrartToGetFontLib(tmpUseSystemFunction)
