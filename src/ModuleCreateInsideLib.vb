@@ -107,10 +107,10 @@ Module ModuleCreateInsideLib
         Call GetValueOfLineEquationsSet(TheM, Theh, ThJ, Thk, [Then], ThQ, cPt(0), cPt(1))
         cPt(2) = 0.0
         ThisRadius = AskTwoPointDistance(sPt, cPt)
-        Call Vect1XtoVect2(sPt(0) - cPt(0), sPt(1) - cPt(1), 0.0, mPt(0) - cPt(0), mPt(1) - cPt(1), 0.0, theTmpVect(0), theTmpVect(1), theTmpVect(2))
-        ' The z of the cross product (s-c) x (m-c) is positive when s to m turns counterclockwise,
-        ' so the arc starts at sPt. Otherwise the counterclockwise arc starts at ePt, and the flag
-        ' tells the caller to swap the endpoints.
+        Call Vect1XtoVect2(mPt(0) - sPt(0), mPt(1) - sPt(1), 0.0, ePt(0) - mPt(0), ePt(1) - mPt(1), 0.0, theTmpVect(0), theTmpVect(1), theTmpVect(2))
+        ' The z of the cross product (m-s) x (e-m) is positive when s, m and e follow each other
+        ' counterclockwise on the circle, so the arc starts at sPt. Otherwise the counterclockwise
+        ' arc starts at ePt, and the flag tells the caller to swap the endpoints.
         If theTmpVect(2) > 0.0 Then
             stAngle = 180.0 / PI * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
             ThisSpt_Change_Ept = False
@@ -118,11 +118,16 @@ Module ModuleCreateInsideLib
             stAngle = 180.0 / PI * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
             ThisSpt_Change_Ept = True
         End If
-        TheAngle1 = VectAngle(sPt(0) - cPt(0), sPt(1) - cPt(1), 0.0, mPt(0) - cPt(0), mPt(1) - cPt(1), 0.0)
-        TheAngle2 = VectAngle(ePt(0) - cPt(0), ePt(1) - cPt(1), 0.0, mPt(0) - cPt(0), mPt(1) - cPt(1), 0.0)
-        ' The sweep is the angle from one endpoint to mPt plus the angle from mPt to the other
-        ' endpoint. VectAngle's result is converted from radians to degrees here.
-        edAngle = stAngle + Abs(TheAngle1 + TheAngle2) * 180.0 / PI
+        If ThisSpt_Change_Ept Then
+            TheAngle1 = 180.0 / PI * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
+        Else
+            TheAngle1 = 180.0 / PI * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
+        End If
+        ' The sweep is the counterclockwise turn from the start angle to the other endpoint, in
+        ' degrees, kept in the range (0, 360].
+        TheAngle2 = TheAngle1 - stAngle
+        If TheAngle2 <= 0.0 Then TheAngle2 += 360.0
+        edAngle = stAngle + TheAngle2
     End Sub
 
     ''' <summary>
@@ -152,8 +157,9 @@ Module ModuleCreateInsideLib
             ReDim Preserve ThisChar(Index).LineObj(TheCharLineNum)
         End If
         ThisChar(Index).NumLine = TheCharLineNum
-        ' Each block must end with a line starting with ten dashes. The loop has no other exit.
-        While (InStr(LineInformationReader, "----------", CompareMethod.Text) <> 1)
+        ' Each block must end with a line starting with ten dashes. The loop also ends at the end
+        ' of the file.
+        While LineInformationReader IsNot Nothing AndAlso (InStr(LineInformationReader, "----------", CompareMethod.Text) <> 1)
 
             LineInformationReader = TheLibReader.ReadLine()
             Select Case True
@@ -195,7 +201,7 @@ Module ModuleCreateInsideLib
             ReDim Preserve ThisChar(Index).ArcObj(TheCharArcNum)
         End If
         ThisChar(Index).NumArc = TheCharArcNum
-        While (InStr(LineInformationReader, "----------", CompareMethod.Text) <> 1)
+        While LineInformationReader IsNot Nothing AndAlso (InStr(LineInformationReader, "----------", CompareMethod.Text) <> 1)
             LineInformationReader = TheLibReader.ReadLine()
             Select Case True
                 Case InStr(LineInformationReader, "Color                ", CompareMethod.Text) = 1
@@ -249,7 +255,7 @@ Module ModuleCreateInsideLib
         End If
         ThisChar(Index).NumSpline = TheCharSplineNum
         ThisChar(Index).SplineObj(TheCharSplineNum).NewSpline = False
-        While (InStr(LineInformationReader, "----------", CompareMethod.Text) <> 1)
+        While LineInformationReader IsNot Nothing AndAlso (InStr(LineInformationReader, "----------", CompareMethod.Text) <> 1)
             LineInformationReader = TheLibReader.ReadLine()
             Select Case True
                 Case InStr(LineInformationReader, "Color                ", CompareMethod.Text) = 1
@@ -303,9 +309,10 @@ Module ModuleCreateInsideLib
                         Vy = Val(Mid(LineInformationReader, InStr(LineInformationReader, "JC", CompareMethod.Text) + 2))
                         Pz = Val(Mid(LineInformationReader, InStr(LineInformationReader, "ZC", CompareMethod.Text) + 2))
                         Vz = Val(Mid(LineInformationReader, InStr(LineInformationReader, "KC", CompareMethod.Text) + 2))
-                        ' Loop1 is always at least 2 here. A point equal to the last accepted
-                        ' middle point after rounding to 10 decimals is marked as a repeat.
-                        If Loop1 >= 2 Then
+                        ' Loop1 is 2 for the first middle point, which has nothing to compare
+                        ' with. A later point equal to the last accepted middle point after
+                        ' rounding to 10 decimals is marked as a repeat.
+                        If Loop1 > 2 Then
                             If Round(Theax, 10) = Round(Px, 10) And Round(Theay, 10) = Round(Py, 10) And Round(Theaz, 10) = Round(Pz, 10) Then
                                 IsReadNumPointNotOk = True
                             End If
@@ -611,7 +618,6 @@ Module ModuleCreateInsideLib
 
                                     IsSptChangeEpt = False
 
-                                    '下面这段应该是 不正确的
                                     GetArcDateBy3Point_On_2D_Plan(PointStruct2, PointStruct1, PointStruct4, VectorStruct, ThisChar(ThisAscW).ArcObj(NumArc1).Radius, ThisChar(ThisAscW).ArcObj(NumArc1).stAngle, ThisChar(ThisAscW).ArcObj(NumArc1).edAngle, IsSptChangeEpt)
                                     ' When the arc runs counterclockwise from the end point, start
                                     ' and end are exchanged so they match stAngle and edAngle.
@@ -622,10 +628,10 @@ Module ModuleCreateInsideLib
                                         ThisChar(ThisAscW).ArcObj(NumArc1).ePt_x = PointStruct2(0)
                                         ThisChar(ThisAscW).ArcObj(NumArc1).ePt_y = PointStruct2(1)
                                         ThisChar(ThisAscW).ArcObj(NumArc1).ePt_z = 0.0
-                                        ThisChar(ThisAscW).ArcObj(NumArc1).cPt_x = VectorStruct(0)
-                                        ThisChar(ThisAscW).ArcObj(NumArc1).cPt_y = VectorStruct(1)
-                                        ThisChar(ThisAscW).ArcObj(NumArc1).cPt_z = 0.0
                                     End If
+                                    ThisChar(ThisAscW).ArcObj(NumArc1).cPt_x = VectorStruct(0)
+                                    ThisChar(ThisAscW).ArcObj(NumArc1).cPt_y = VectorStruct(1)
+                                    ThisChar(ThisAscW).ArcObj(NumArc1).cPt_z = 0.0
                                 Case TheCurveType = 5
                                     NumArc1 += 1
                                     If NumArc1 > TheCharObjNumBoundary Then
@@ -810,10 +816,9 @@ Module ModuleCreateInsideLib
                             TheCharLineNum = 0
                             TheCharArcNum = 0
                             TheCharSplineNum = 0
-                            ' The block must end with a line starting with "End Letter Type". At
-                            ' the end of the file InStr on Nothing gives 0, so the loop would not
-                            ' stop.
-                            While (InStr(LineInformationReader, "End Letter Type", CompareMethod.Text) <> 1)
+                            ' The block must end with a line starting with "End Letter Type". The
+                            ' loop also stops at the end of the file.
+                            While LineInformationReader IsNot Nothing AndAlso (InStr(LineInformationReader, "End Letter Type", CompareMethod.Text) <> 1)
                                 LineInformationReader = TheLibReader.ReadLine
                                 If InStr(LineInformationReader, "Information on object", CompareMethod.Text) = 1 Then
                                     LineInformationReader = TheLibReader.ReadLine
@@ -1432,8 +1437,7 @@ Module ModuleCreateInsideLib
                                 Call Call_Grip_Program_By_step(SplineObjNum, SplineObjOutPut, SplineLineTypeOutPut, SplineColorOutPut_RGB_R, SplineColorOutPut_RGB_G, SplineColorOutPut_RGB_B, SplineColorOutPut_NX_Color)
                                 Dim ThisReaderToWriter As System.IO.StreamReader = Nothing
                                 ' If the GRIP run leaves no output file, opening it throws. The
-                                ' inner Catch swallows that, and this character's closing "$" line
-                                ' is not written.
+                                ' inner Catch then writes this character's closing "$" line.
                                 ThisReaderToWriter = New System.IO.StreamReader(TheFontPath + "\GripFontForVB.txt", System.Text.Encoding.Default)
                                 TheLibWriter.Write(ThisReaderToWriter.ReadToEnd())
                                 ThisReaderToWriter.Close()
@@ -1447,7 +1451,7 @@ Module ModuleCreateInsideLib
                                 ThisSpaceWidth = TheLength
                             End If
                         Catch ex As Exception
-
+                            TheLibWriter.WriteLine("$" + TheChar)
                         End Try
 
                     End If
@@ -1464,6 +1468,9 @@ Module ModuleCreateInsideLib
         Finally
             ' The original WCS is restored even when writing fails.
             ufSess.Csys.SetWcs(CurrentWcsTag)
+            If TheLibWriter IsNot Nothing Then
+                TheLibWriter.Close()
+            End If
         End Try
 
     End Sub
