@@ -372,11 +372,13 @@ Module ModuleDALBEZO_Mill
     ''' </summary>
     Public Sub CreateToolFromToolLib(ByVal ThisToolLibFile As String)
 
+        Dim GtRead As StreamReader = Nothing
+        Dim ToolParm_Write_Streamn As StreamWriter = Nothing
         Try
-            Dim GtRead As New StreamReader(ThisToolLibFile, Encoding.Default)
+            GtRead = New StreamReader(ThisToolLibFile, Encoding.Default)
             ' Passing False overwrites any earlier ToolParmFromLib.txt. Encoding.Default reads and
             ' writes in the system ANSI code page, not UTF-8.
-            Dim ToolParm_Write_Streamn As New StreamWriter(TheVBtoGripPathName + "\ToolParmFromLib.txt", False, Encoding.Default)
+            ToolParm_Write_Streamn = New StreamWriter(TheVBtoGripPathName + "\ToolParmFromLib.txt", False, Encoding.Default)
 
             While GtRead.EndOfStream = False
                 Dim GtToolListName1 As String = GtRead.ReadLine
@@ -419,7 +421,7 @@ Module ModuleDALBEZO_Mill
             ToolParm_Write_Streamn.WriteLine("EndToolLib")
             ToolParm_Write_Streamn.Close()
             ' The output file is closed before the GRIP program runs. A failure in the GRIP step
-            ' is swallowed, and the view is still switched and refreshed.
+            ' is shown to the user, and the view is still switched and refreshed.
             Try
                 Dim grFile As String = The_UGII_BASE_DIR_Path + "\GALROTEC_Soft\ArcText\Creat_Tool.grx"
                 ' The GRIP program gets one argument, the string "0".
@@ -427,9 +429,13 @@ Module ModuleDALBEZO_Mill
                 s(0) = "0"
                 TheSess.ExecuteGrip(grFile, s)
             Catch ex As Exception
+                Throw
             End Try
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "错误提示")
         Finally
+            If GtRead IsNot Nothing Then GtRead.Close()
+            If ToolParm_Write_Streamn IsNot Nothing Then ToolParm_Write_Streamn.Close()
             ' Finally runs on both success and failure, so the navigator view is updated even when
             ' the conversion stops partway.
             ufSess.UiOnt.SwitchView(3)
