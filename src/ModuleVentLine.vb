@@ -162,12 +162,13 @@ Module ModuleVentLine
   Public Sub ComputTotalCenLenAndHeight(ByVal ThisRad As Double, ByVal ThisAngle As Double, ByVal ThisCenLen As Double, ByVal ThisHeight As Double,
                                         ByRef IniRad As Double, ByRef IniAngle As Double, ByRef IniCenLen As Double, ByRef IniHeight As Double)
     ' 检查输入两组数据角度是否正负号一致
-    If ThisAngle > 0.0# And IniAngle < 0.0# Then
-      ' This brings both angles onto the same side of zero before their spans are compared. An
+    If ThisAngle > 0.0# And IniAngle < 0.0# And ThisAngle - IniAngle > PI Then
+      ' When the angles lie more than half a turn apart, this brings them onto the same side of
+      ' zero before their spans are compared. An
       ' IniAngle of exactly 0 counts as non-negative here.
       ThisAngle -= 2.0# * PI
     End If
-    If ThisAngle < 0.0# And IniAngle >= 0.0# Then
+    If ThisAngle < 0.0# And IniAngle >= 0.0# And IniAngle - ThisAngle > PI Then
       ThisAngle += 2.0# * PI
     End If
 
@@ -290,6 +291,7 @@ Module ModuleVentLine
       ' If no curve passes the length test, ThisOutIndex stays -1 and the array becomes empty.
       ReDim Preserve OutPutCurveTag(ThisOutIndex)
     Catch ex As Exception
+      Dim OldInterpartDelay As Boolean = TheSess.UpdateManager.InterpartDelay
       TheSess.UpdateManager.InterpartDelay = True
       Dim nErrs1 As Session.UndoMarkId
       nErrs1 = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "删除")
@@ -304,6 +306,7 @@ Module ModuleVentLine
         TheSess.UpdateManager.DoUpdate(nErrs1)
       Catch ex2 As Exception
       End Try
+      TheSess.UpdateManager.InterpartDelay = OldInterpartDelay
       Exit Sub
     End Try
   End Sub
@@ -369,6 +372,7 @@ Module ModuleVentLine
     Dim myChainTolerance As Double = 0.25
     Dim mySection As Section
     mySection = TheWorkPart.Sections.CreateSection(myTolerance, myTolerance, myChainTolerance)
+    Dim ExtrudeBuilderMade As Boolean = False
 
     Try
       CreateCurveSheetByExtrusionOnlyForVentHoleAndLine = True
@@ -380,6 +384,7 @@ Module ModuleVentLine
       End If
 
       extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(nullNXOpen_Features_Feature)
+      ExtrudeBuilderMade = True
       extrudeBuilderPublic.Section = mySection
       extrudeBuilderPublic.DistanceTolerance = myTolerance
       mySection.DistanceTolerance = myTolerance
@@ -505,6 +510,9 @@ Module ModuleVentLine
 
 Line4:
     Catch ex As Exception
+      If ExtrudeBuilderMade Then
+        extrudeBuilderPublic.Destroy()
+      End If
       CreateCurveSheetByExtrusionOnlyForVentHoleAndLine = False
       Exit Function
     End Try
@@ -523,6 +531,7 @@ Line4:
     Dim myChainTolerance As Double = 0.25
     Dim mySection As Section
     mySection = TheWorkPart.Sections.CreateSection(myTolerance, myTolerance, myChainTolerance)
+    Dim ExtrudeBuilderMade As Boolean = False
 
     Try
       CreateCurveSheetByExtrusion_Test = True
@@ -532,6 +541,7 @@ Line4:
       End If
 
       extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(nullNXOpen_Features_Feature)
+      ExtrudeBuilderMade = True
       extrudeBuilderPublic.Section = mySection
       extrudeBuilderPublic.DistanceTolerance = myTolerance
       mySection.DistanceTolerance = myTolerance
@@ -596,6 +606,9 @@ Line4:
 
 Line7:
     Catch ex As Exception
+      If ExtrudeBuilderMade Then
+        extrudeBuilderPublic.Destroy()
+      End If
       CreateCurveSheetByExtrusion_Test = False
       Exit Function
     End Try
