@@ -506,8 +506,8 @@ Partial Module Module_CreatCurve
             faces_tag_array(jj) = ThisProjFace(jj).Tag
         Next
 
-        ' Any failure is swallowed. OutPutCurveTag then keeps its old contents or is only partly
-        ' filled.
+        ' Any failure is passed on to the caller. OutPutCurveTag may then keep its old contents or
+        ' be only partly filled.
         Try
             ufSess.Curve.CreateProjCurves1(crvs_tags_count, ThisInputCurveTag, faces_count, faces_tag_array, identicalFaceFlag, projectionControl, projectedCurveGroupTag)
             ufSess.Group.AskGroupData(projectedCurveGroupTag, ThisOutputCurve, ThisTagSize)
@@ -551,7 +551,7 @@ Partial Module Module_CreatCurve
                 Call DeleteDefinedUgCurve(JoinCurveTag, ThisGroupOfCurve)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
