@@ -447,12 +447,13 @@ Partial Module Module_CreatCurve
         swBuilder.BodyPreference.BodyType = GeometricUtilities.FeatureOptions.BodyStyle.Auto
 
         Try
+            OutSolidBodyTag = Tag.Null
             swBuilder.Commit()
             Dim FeatureInst As NXOpen.Features.Swept = swBuilder.GetFeature
             Dim CreatBodies() As Body
             CreatBodies = FeatureInst.GetBodies
-            ' With no bodies, the array is empty and index 0 throws. The Catch then leaves
-            ' OutSolidBodyTag as it was.
+            ' With no bodies, the array is empty and index 0 throws. OutSolidBodyTag then
+            ' stays Tag.Null, which marks the failure to the caller.
             Dim ObjectIndex As Integer = CreatBodies.Length - 1
             Dim CreateObjectTag(ObjectIndex) As Tag
             For i = 0 To ObjectIndex
