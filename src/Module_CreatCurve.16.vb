@@ -387,12 +387,13 @@ Partial Module Module_CreatCurve
         dd1.Y = JoinCurve_Site(1)
         dd1.Z = JoinCurve_Site(2)
 
+        Try
         JoinCurveBuilder1.Section.AddToSection(abcd, nullNXObject, nullNXObject, _
                 nullNXObject, dd1, NXOpen.Section.Mode.Create, False)
 
         Dim Nx11Objs() As NXOpen.NXObject
         Dim ThisNx11Tag As Tag
-        ' Commit sits outside the Try, so its exceptions reach the caller.
+        ' Commit sits outside the inner Try, so its exceptions reach the caller.
         JoinCurveBuilder1.Commit()
         Try
             Nx11Objs = JoinCurveBuilder1.GetCommittedObjects()
@@ -418,7 +419,9 @@ Partial Module Module_CreatCurve
 
         End Try
 
+        Finally
         JoinCurveBuilder1.Destroy()
+        End Try
     End Sub
 
 End Module
