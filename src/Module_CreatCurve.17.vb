@@ -100,9 +100,9 @@ Partial Module Module_CreatCurve
             End If
 
 
-            Comput.MapVectWCS_to_ACS(DalbezoInsidePt_2D)
-            Comput.MapVectWCS_to_ACS(DalbezoMidPt_2D)
-            Comput.MapVectWCS_to_ACS(DalbezoOutPt_2D)
+            MapWCS_to_ACS(DalbezoInsidePt_2D)
+            MapWCS_to_ACS(DalbezoMidPt_2D)
+            MapWCS_to_ACS(DalbezoOutPt_2D)
 
 
             Dim DalbezoOutPt_t(2, 2) As Double
@@ -141,7 +141,7 @@ Partial Module Module_CreatCurve
                 DalbezoOutPt_2D(1) = LocationPt_t(2, 1)
                 DalbezoOutPt_2D(2) = LocationPt_t(2, 2)
             Else
-                MsgBox("剖面无法绘制！注意是否漏选了曲面，或者活字块已经超出了曲面范围！", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
+                MsgBox("剖面无法绘制！注意是否漏选了曲面，或者活字块已经超出了曲面范围！", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
                 Return False
             End If
 
@@ -527,7 +527,7 @@ Partial Module Module_CreatCurve
     ''' </summary>
     Public Sub SetFaceNameForGrip(ByVal ThisFaceTag() As Tag, ByVal ThisIndex As Integer)
         Dim i As Integer
-        Dim sw As StreamWriter
+        Dim sw As StreamWriter = Nothing
         Dim strString As String
         Dim tstrstring As String
         tstrstring = gate.SetNowTimeString()
@@ -565,6 +565,10 @@ Partial Module Module_CreatCurve
         Catch ex As System.Exception
 
 
+        Finally
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
         End Try
     End Sub
 
