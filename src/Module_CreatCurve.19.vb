@@ -172,8 +172,8 @@ Partial Module Module_CreatCurve
         End Try
 
         ' An exception in this block is swallowed. The bounds then keep the values from the curves
-        ' handled so far, and the add-back and the MidAngle assignment below are skipped, so
-        ' MinAngle and MaxAngle stay relative to the mean direction.
+        ' handled so far, and the handler still adds MidAngle1 back and sets MidAngle, so
+        ' MinAngle and MaxAngle are returned as WCS angles.
         Try
             ' Also search for max and min rad
             Index_ = -1
@@ -782,7 +782,9 @@ Partial Module Module_CreatCurve
             MinAngle = MinAngle + MidAngle1
             MidAngle = 0.5 * (MinAngle + MaxAngle)
         Catch ex As Exception
-
+            MaxAngle = MaxAngle + MidAngle1
+            MinAngle = MinAngle + MidAngle1
+            MidAngle = 0.5 * (MinAngle + MaxAngle)
         End Try
 
     End Sub
