@@ -37,18 +37,21 @@ Partial Module Module_CreatCurve
             arglist(0) = "0"
             TheSess.ExecuteGrip(The_UGII_BASE_DIR_Path & "\ValroNo\ArcText\Fillet3.grx", arglist)
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
-        ' Cleanup runs even when the GRIP call fails, because the Catch swallows the error.
+        ' Cleanup runs even when the GRIP call fails, because the Catch only reports the error.
         ufSess.Obj.DeleteObject(ThePtTag)
         ufSess.Obj.DeleteName(Curve1Tag)
+        ufSess.Obj.DeleteName(Curve2Tag)
         ufSess.Obj.DeleteName(Curve3Tag)
         FilletCurveTag = Nothing
         ' The tag must start as Nothing so the search begins at the first object with this name.
         ' It stays Nothing when no result exists.
         ufSess.Obj.CycleByName("ARCTEXT_FILLET3_R", FilletCurveTag)
         ' Removing the name keeps a later call from picking up this fillet again.
-        ufSess.Obj.DeleteName(FilletCurveTag)
+        If FilletCurveTag <> Tag.Null Then
+            ufSess.Obj.DeleteName(FilletCurveTag)
+        End If
     End Sub
 
     Private Sub GetHzkLeftSideTopCornerCenPt(ByVal topPt() As Double, ByVal botPt() As Double, _
