@@ -443,7 +443,7 @@ Partial Module Module_CreatCurve
             BoltHoleCenPt2 = New Double(2) {}
             BoltHoleCenPt2(0) = Line.end_point(0)
             BoltHoleCenPt2(1) = Line.end_point(1)
-            BoltHoleCenPt2(2) = Line.start_point(2)
+            BoltHoleCenPt2(2) = Line.end_point(2)
             BoltHoleCenPt1 = New Double(2) {}
             BoltHoleCenPt1(0) = Line.start_point(0)
             BoltHoleCenPt1(1) = Line.start_point(1)
