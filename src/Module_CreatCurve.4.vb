@@ -21,73 +21,79 @@ Partial Module Module_CreatCurve
         If ThisCurveObject.HasUserAttribute("DALBEZO_MESSAGE_X1", NXObject.AttributeType.String, -1) = True Then      '先判断属性是否存在
             ' Val reads only the leading numeric part of the stored text, so text that does not
             ' start with a number gives 0 for that coordinate.
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X1", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y1", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z1", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X1", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y1", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z1", NXObject.AttributeType.String, -1).StringValue)
             ' The length text is shown exactly as stored, with every digit that ToString produced
             ' when it was written.
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_LEN1", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
 
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X2", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y2", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z2", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X2", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y2", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z2", NXObject.AttributeType.String, -1).StringValue)
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_LEN2", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
 
 
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X3", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y3", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z3", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X3", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y3", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z3", NXObject.AttributeType.String, -1).StringValue)
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_LEN3", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
 
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X4", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y4", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z4", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X4", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y4", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z4", NXObject.AttributeType.String, -1).StringValue)
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_LEN4", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
 
 
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X5", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y5", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z5", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X5", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y5", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z5", NXObject.AttributeType.String, -1).StringValue)
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_LEN5", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
 
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X6", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y6", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z6", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X6", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y6", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z6", NXObject.AttributeType.String, -1).StringValue)
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_LEN6", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
 
 
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X7", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y7", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z7", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X7", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y7", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z7", NXObject.AttributeType.String, -1).StringValue)
             ' Slot 7 shows its display message instead of a length, and it is centred on its point
             ' rather than using the default anchor.
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_MESSAGE", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen, UFDisp.TextRef.Middlecenter)
         End If
         If ThisCurveObject.HasUserAttribute("DALBEZO_MESSAGE_X8", NXObject.AttributeType.String, -1) = True Then      '先判断属性是否存在
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X8", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y8", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z8", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X8", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y8", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z8", NXObject.AttributeType.String, -1).StringValue)
             ' Slot 8 also carries a message, anchored at its bottom-left corner.
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_2MESSAGE", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen, UFDisp.TextRef.Bottomleft)
         End If
 
         If ThisCurveObject.HasUserAttribute("DALBEZO_MESSAGE_X9", NXObject.AttributeType.String, -1) = True Then      '先判断属性是否存在
-            Px = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X9", NXObject.AttributeType.String, -1).StringValue)
-            Py = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y9", NXObject.AttributeType.String, -1).StringValue)
-            Pz = Val(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z9", NXObject.AttributeType.String, -1).StringValue)
+            Px = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_X9", NXObject.AttributeType.String, -1).StringValue)
+            Py = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Y9", NXObject.AttributeType.String, -1).StringValue)
+            Pz = ValStored(ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_Z9", NXObject.AttributeType.String, -1).StringValue)
             ' Slot 9's text is its length, already rounded to two places when it was written.
             plen = ThisCurveObject.GetUserAttribute("DALBEZO_MESSAGE_3MESSAGE", NXObject.AttributeType.String, -1).StringValue
             Call DisplayTempTextByAcsPoint(Px, Py, Pz, plen)
         End If
     End Sub
+
+    ' Stored coordinates come from Double.ToString, which uses a comma as the decimal
+    ' separator in some locales; Val only understands a dot.
+    Private Function ValStored(ByVal s As String) As Double
+        Return Val(Replace(s, ",", "."))
+    End Function
     '=====================================================================================
     '程序名：WriteMessageAttrib
     '功能: 将显示的尺寸信息，写入到了信息属性中，属性名为“DALBEZO_MESSAGE”
