@@ -99,9 +99,11 @@ Partial Module Module_CreatCurve
             ' Only the group is removed; the projected curves stay in the part.
             ufSess.Group.UngroupAll(ThisOutputGroup)
         Catch ex As Exception
+            OutPutCurveTag = New Tag(-1) {}
+            ThisOutIndex = -1
         End Try
         ' This runs even when the projection throws, because the exception is swallowed above. The
-        ' outputs then keep the values the caller passed in.
+        ' outputs are then emptied and ThisOutIndex is -1.
         If UseCustomTolearnce = True Then
             ufSess.Modl.SetDistanceTolerance(UG_Curve.NX_Tolerance)
         End If
@@ -194,13 +196,17 @@ Partial Module Module_CreatCurve
         direction1 = TheWorkPart.Directions.CreateDirection(point1, vector1,
         SmartObject.UpdateOption.WithinModeling)
         projectCurveBuilder1.ProjectionVector = direction1
-        projectCurveBuilder1.Commit()
-
-
-        Dim nXObject1 As NXObject()
-        nXObject1 = projectCurveBuilder1.GetCommittedObjects()
-        ' The committed objects outlive the builder and are read after it is destroyed.
-        projectCurveBuilder1.Destroy()
+        Dim nXObject1 As NXObject() = Nothing
+        Try
+            projectCurveBuilder1.Commit()
+            nXObject1 = projectCurveBuilder1.GetCommittedObjects()
+        Finally
+            ' The committed objects outlive the builder and are read after it is destroyed.
+            projectCurveBuilder1.Destroy()
+            For i = 0 To InputPointIndex
+                ufSess.Obj.DeleteObject(TempPoint(i).Tag)
+            Next
+        End Try
         Dim TempIndex As Integer
         Dim TempArray(3 - 1) As Double
         Dim OutPutInteger As Integer = nXObject1.Length - 1
