@@ -474,10 +474,10 @@ Partial Module Module_CreatCurve
                         TheHzkAttribInfo.Title = AttribLocalCptStr_Z + "0"
                         TheHzkAttribInfo.StringValue = Holecorrd(2).ToString
                         The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
+                        SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Hole_Layer, 0)
+                        SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Sink_Layer, 0)
+                        SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_HoleBolt_Layer, 0)
                     End If
-                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Hole_Layer, 0)
-                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Sink_Layer, 0)
-                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_HoleBolt_Layer, 0)
 
 
                     ' 底部增加孔
@@ -534,6 +534,12 @@ Partial Module Module_CreatCurve
                     Dim Top_Left_Dist(2) As Double
                     Dim Top_Right_Dist(2) As Double
                     If ThisHzk.HoleNumManu Then
+                        Top_Left_Dist(0) = CenPt(0) + ThisRadius * Math.Cos(MidAngle)
+                        Top_Left_Dist(1) = CenPt(1) + ThisRadius * Math.Sin(MidAngle)
+                        Top_Left_Dist(2) = CenPt(2)
+                        Top_Right_Dist(0) = Top_Left_Dist(0)
+                        Top_Right_Dist(1) = Top_Left_Dist(1)
+                        Top_Right_Dist(2) = Top_Left_Dist(2)
                         Hole_sDist = (HoleOffset + HoleRad) / ThisRadius
                         StartAngle = StartAngle + Hole_sDist
                         EndAngle = EndAngle - Hole_sDist
@@ -693,7 +699,6 @@ Partial Module Module_CreatCurve
                                 RoundPtByChordLenInWCS(Holecorrd, CenPt, ThisRadius - Bottom_a, StartAngle, EndAngle)
                             End If
 
-                            CreateCircleFromWcsPt(Holecorrd, HoleRad, ThisHzk.HzkLayer, 2, 1, ThisHzk.HzkDefaultLayerID, TheCircleTag)
                             CreateCircleFromWcsPt(Holecorrd, HoleRad, ThisHzk.HzkLayer, 0, 1, ThisHzk.HzkDefaultLayerID, TheCircleTag)
                             SaveHzkHoleLinkData(TheCircleTag, Two_Bottom_Hole_Layer, 1)
 
@@ -763,9 +768,9 @@ Partial Module Module_CreatCurve
                         End If
 
                     End If
-                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Hole_Layer, i - 1)
-                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Sink_Layer, i - 1)
-                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_HoleBolt_Layer, i - 1)
+                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Hole_Layer, HoleIndex)
+                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_Sink_Layer, HoleIndex)
+                    SaveHzkHoleAllIndexLinkDate(TheCircleTag, Two_Bottom_HoleBolt_Layer, HoleIndex)
 
                     If ThisHzk.HoleAddUsed And (HZK_Data_Index = 0) Then
                         AddIndex = 1
