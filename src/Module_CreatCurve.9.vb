@@ -380,12 +380,11 @@ Partial Module Module_CreatCurve
                         TheHzkAttribInfo.Title = AttribLocalCptStr_Z & "0"
                         TheHzkAttribInfo.StringValue = ThisP(2).ToString
                         The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
+                        ' The all-index record for the single-hole case is written with 0.
+                        SaveHzkHoleAllIndexLinkDate(tTag, HzkSinkCenLinkName, 0)
+                        SaveHzkHoleAllIndexLinkDate(tTag, HzkHoleCenLinkName, 0)
+                        SaveHzkHoleAllIndexLinkDate(tTag, HzkMholeCenLinkName, 0)
                     End If
-                    ' The all-index record for the single-hole case is written with 0, after
-                    ' either branch.
-                    SaveHzkHoleAllIndexLinkDate(tTag, HzkSinkCenLinkName, 0)
-                    SaveHzkHoleAllIndexLinkDate(tTag, HzkHoleCenLinkName, 0)
-                    SaveHzkHoleAllIndexLinkDate(tTag, HzkMholeCenLinkName, 0)
 
                     '追加一个孔，默认整圆
                     If ThisHzk.HoleAddUsed And (HZK_Data_Index = 0) Then '第一排这种圆弧槽有一个值为孔的特殊情况，需要追加一个孔
@@ -450,6 +449,12 @@ Partial Module Module_CreatCurve
                     Dim DbStickPt1(2) As Double
                     Dim DbStickPt2(2) As Double
                     If ThisHzk.HoleNumManu Then
+                        DbStickPt1(0) = mPt(0)
+                        DbStickPt1(1) = mPt(1)
+                        DbStickPt1(2) = mPt(2)
+                        DbStickPt2(0) = mPt(0)
+                        DbStickPt2(1) = mPt(1)
+                        DbStickPt2(2) = mPt(2)
                         RealLinkHoleSinkDist = RealEndDist + R1 '第一个孔与端头的距离
                         RealArcLength = RealArcLength - 2.0 * RealLinkHoleSinkDist
                         HzkMoveLinkHolePointIndex = ThisHzk.HoleNumCount - 1
