@@ -372,11 +372,16 @@ Partial Module Module_CreatCurve
 
     Public Sub CreateVirtualLine(ByVal sPt_Wcs() As Double, ByVal ePt_Wcs() As Double)
         If HzkOutlineToCreate Then CreateHzkOutlineLine(sPt_Wcs, ePt_Wcs) : Exit Sub
-        ' No copy is made here: the caller's own arrays are passed to MapWCS_to_ACS.
-        Comput.MapWCS_to_ACS(sPt_Wcs)
-        Comput.MapWCS_to_ACS(ePt_Wcs)
+        ' The points are copied so that the ACS mapping works on local arrays, never on the
+        ' caller's own arrays.
+        Dim LineSt(2) As Double
+        Dim LineEd(2) As Double
+        LineSt(0) = sPt_Wcs(0) : LineSt(1) = sPt_Wcs(1) : LineSt(2) = sPt_Wcs(2)
+        LineEd(0) = ePt_Wcs(0) : LineEd(1) = ePt_Wcs(1) : LineEd(2) = ePt_Wcs(2)
+        Comput.MapWCS_to_ACS(LineSt)
+        Comput.MapWCS_to_ACS(LineEd)
 
-        gate.ufSess.Disp.DisplayTemporaryLine(TheWorkViewTag, CType(4, UFDisp.ViewType), sPt_Wcs, ePt_Wcs, TheDisplayAttribute)
+        gate.ufSess.Disp.DisplayTemporaryLine(TheWorkViewTag, CType(4, UFDisp.ViewType), LineSt, LineEd, TheDisplayAttribute)
     End Sub
 
     Public Sub CreateVirtualSpline(ByVal InputSplineTag As Tag)
