@@ -213,7 +213,7 @@ Partial Module Module_NX_CAM
             MsgBox(McsGroupName & "：加工几何体不存在，请重新指定！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
             Exit Sub
         Else
-            If TopLevelGroup.GetParent() Is CamRootView Then
+            If TopLevelGroup Is CamRootView OrElse TopLevelGroup.GetParent() Is CamRootView Then
                 ParentTempGroup = TopLevelGroup
             Else
                 ParentTempGroup = TopLevelGroup.GetParent()
@@ -227,7 +227,7 @@ Partial Module Module_NX_CAM
         End If
         '判断今组的父亲的父亲的，系统告诉几何体的看法，看是否是mcs类型
         gate.ufSess.Obj.AskTypeAndSubtype(ParentTempGroup.Tag, McsGroupMcsMainAuxViewNormal_Type, McsGroupMcsMainAuxViewNormal_SubType)
-        If McsGroupMcsMainAuxViewNormal_Type <> 105 And
+        If McsGroupMcsMainAuxViewNormal_Type <> 105 Or
             McsGroupMcsMainAuxViewNormal_SubType <> 30 Then
             MsgBox("加工几何体的最高级别父几何体，应该是MCS类型。请重新正确设置加工几何体！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
             Exit Sub
@@ -246,6 +246,8 @@ Partial Module Module_NX_CAM
             gate.ufSess.Csys.SetWcs(WCSTagCsys)
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "错误警告")
+        Finally
+            If MillOrientGeomBuilder1 IsNot Nothing Then MillOrientGeomBuilder1.Destroy()
         End Try
 
     End Sub
@@ -272,7 +274,7 @@ Partial Module Module_NX_CAM
             GetTopMcsName = TopLevelName
             Exit Function
         Else
-            If TopLevelGroup.GetParent() Is CamRootView Then
+            If TopLevelGroup Is CamRootView OrElse TopLevelGroup.GetParent() Is CamRootView Then
                 ParentTempGroup = TopLevelGroup
             Else
                 ParentTempGroup = TopLevelGroup.GetParent()
@@ -284,7 +286,7 @@ Partial Module Module_NX_CAM
         End If
         TopLevelName = ParentTempGroup.Name
         gate.ufSess.Obj.AskTypeAndSubtype(ParentTempGroup.Tag, McsGroupMcsMainAuxViewNormal_Type, McsGroupMcsMainAuxViewNormal_SubType)
-        If McsGroupMcsMainAuxViewNormal_Type <> 105 And
+        If McsGroupMcsMainAuxViewNormal_Type <> 105 Or
             McsGroupMcsMainAuxViewNormal_SubType <> 30 Then
             MsgBox("加工几何体的最高级别父几何体，应该是MCS类型。请重新正确设置加工几何体！", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
             GetTopMcsName = TopLevelName
