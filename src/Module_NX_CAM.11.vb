@@ -110,6 +110,8 @@ Partial Module Module_NX_CAM
                         ' Only the first face of the feature is measured and used as a projection
                         ' target.
                         NewNSided_FaceTag(NewNSided_FaceTagIndex) = ThisFace_Arr(0).Tag
+                        ReDim Preserve ThisBodyObj(NewNSided_FaceTagIndex)
+                        ThisBodyObj(NewNSided_FaceTagIndex) = ThisFace_Arr(0).GetBody
                         '
                         Try
                             ' Errors in this check are swallowed; the face tag is already stored,
@@ -256,13 +258,15 @@ Partial Module Module_NX_CAM
             ReDim ThisBodyObj(NewNSided_FaceTagIndex)
             For BuildDate_Index = 0 To NewNSided_FaceTagIndex
                 ' Collects the patch bodies so Finally can delete them; if an exception occurs
-                ' before this point, ThisBodyObj is still Nothing.
+                ' before this point, ThisBodyObj holds the bodies gathered as each patch was made.
                 ThisBodyObj(BuildDate_Index) = CType(NXOpen.Utilities.NXObjectManager.Get(NewNSided_FaceTag(BuildDate_Index)), NXOpen.Face).GetBody
             Next
         Catch ex As Exception
             ThisSuccfull_Str = ex.ToString
         Finally
-            TheSess.UpdateManager.AddObjectsToDeleteList(ThisBodyObj)
+            If ThisBodyObj IsNot Nothing AndAlso ThisBodyObj.Length > 0 Then
+                TheSess.UpdateManager.AddObjectsToDeleteList(ThisBodyObj)
+            End If
             Call TheSess.UpdateManager.DoUpdate(Ktimek)
         End Try
         '
@@ -318,11 +322,14 @@ Partial Module Module_NX_CAM
         selectionIntentRuleOptionsOne(0) = faceRuleOne
         ScCollectorOne.ReplaceRules(selectionIntentRuleOptionsOne, False)
         projectCurveBuilderPublic.FaceToProjectTo.Add(ScCollectorOne)
-        projectCurveBuilderPublic.Commit()
-        '
-        ThisOutProjObj = projectCurveBuilderPublic.GetCommittedObjects
-        '
-        projectCurveBuilderPublic.Destroy()
+        Try
+            projectCurveBuilderPublic.Commit()
+            '
+            ThisOutProjObj = projectCurveBuilderPublic.GetCommittedObjects
+            '
+        Finally
+            projectCurveBuilderPublic.Destroy()
+        End Try
         '
     End Sub
     Public Function FoundCurveInMyselfTag(ByRef ThisCurveTag As Tag, ByVal ThisCurveTagGroup() As Tag, ByVal ThisCurveTagIndex As Integer) As Boolean
