@@ -122,6 +122,7 @@ Partial Module Module_NX_CAM
         dpmitpBuilder1.SelectionMethod = DPMItpBuilder.SelectionMethodOption.DirectionSelectionUsed
         dpmitpBuilder1.Commit()
         dpmitpBuilder1.Destroy()
+        surfaceContourBuilder3.Commit()
         surfaceContourBuilder3.Destroy()
         Dim surfaceContourBuilder4 As SurfaceContourBuilder
         surfaceContourBuilder4 = gate.TheWorkPart.CAMSetup.CAMOperationCollection.CreateSurfaceContourBuilder(ThisOperation)
