@@ -118,6 +118,7 @@ Partial Module Module_NX_CAM
 
         TheContourBuilder3.SetDriveMethod(NXOpen.CAM.SurfaceContourBuilder.DriveMethodTypes.FlowCut)
         TheContourBuilder3.CleanupType = NXOpen.CAM.SurfaceContourBuilder.CleanupTypes.None
+        TheContourBuilder3.Commit()
 
         '创建三面清根加工器：输入流曲线组
         tmpBuilder = TheWorkPart.CAMSetup.CAMOperationCollection.CreateDpmitpBuilder(ThisOperation)
@@ -359,7 +360,7 @@ Partial Module Module_NX_CAM
 
         PathName = TheVBtoGripPathName
         If PathName.EndsWith("\") Then
-            PathName.Remove(PathName.LastIndexOf("\"))
+            PathName = PathName.Remove(PathName.LastIndexOf("\"))
         End If
         '保存相关的信息
         SW = New StreamWriter(PathName + "\" + "NXCAMDrillSetup.txt", False, System.Text.Encoding.Default)
@@ -534,10 +535,12 @@ Partial Module Module_NX_CAM
             Try
                 Dim argument_string2(0) As Object
                 argument_string2(0) = "0"
-                ' Any failure of the script is ignored here, and the spindle speed and path
-                ' generation below still run.
+                ' A failure of the script is shown, and the spindle speed and path generation
+                ' below are then skipped.
                 TheSess.ExecuteGrip(The_UGII_BASE_DIR_Path + "\GALROTEC_Soft\ArcText\drill_hzk.grx", argument_string2)
             Catch ex As Exception
+                MsgBox(ex.ToString)
+                Exit Sub
             End Try
 
             '再重新设置一下主轴转速
@@ -589,7 +592,7 @@ Partial Module Module_NX_CAM
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
 
     End Sub
