@@ -289,22 +289,22 @@ Partial Module Module_NX_CAM
                             '尝试，如果组为空
                             If (MemberSubNum <= 0) Then
                                 ' A group named none, in any letter case, is never deleted. The
-                                ' root lookup and recursion below still run for it.
+                                ' root lookup and recursion below do not run for it.
                                 If Not (CType(NXObjectManager.Get(MemberTags(J)), NXOpen.CAM.NCGroup).Name.ToLower = "none") Then
                                     ufSess.Obj.DeleteObject(MemberTags(J))
                                     '删除空的刀具组。
                                     Refresh_CAM_UiOnt() '刷新树，否则还会保留原来那个刀具虽然名称重复，但是是原来那个刀的对象。
-                                End If
 
-                                MemberRoot = 0
-                                ' After an empty group is handled, its root is cleaned again from
-                                ' the top. That way parents emptied by this deletion are removed
-                                ' on a later pass.
-                                ufSess.Ncgroup.AskRootOfObject(MemberTags(J), MemberRoot)
-                                '删除空组后，寻找上级 组
-                                If (MemberRoot <> 0) Then
-                                    CleanEmptyCamGroup(MemberRoot)
-                                    ' 如果上级不是为0，可以删除自己。如果已经为顶层集，则不删除。
+                                    MemberRoot = 0
+                                    ' After an empty group is deleted, its root is cleaned again from
+                                    ' the top. That way parents emptied by this deletion are removed
+                                    ' on a later pass.
+                                    ufSess.Ncgroup.AskRootOfObject(MemberTags(J), MemberRoot)
+                                    '删除空组后，寻找上级 组
+                                    If (MemberRoot <> 0) Then
+                                        CleanEmptyCamGroup(MemberRoot)
+                                        ' 如果上级不是为0，可以删除自己。如果已经为顶层集，则不删除。
+                                    End If
                                 End If
 
                             Else
@@ -417,7 +417,7 @@ Partial Module Module_NX_CAM
         ' The plane is released only after Commit and Destroy, once the builder is finished with
         ' it.
         ThisPlanar.DestroyPlane()
-        ThisFloorPlanar.Evaluate()
+        ThisFloorPlanar.DestroyPlane()
     End Sub
 
     Public Sub SetDalbezoPlanMillOperationBoundaryAndToolAxis_OneBoundList(ByVal ThisPlanMillOperation As CAM.Operation,
