@@ -106,7 +106,7 @@ Partial Module Module_NX_CAM
                 ' is returned and coloured.
                 If CountSolidBody Then
                     TheSolidSinkTextIndex = TheSolidSinkTextIndex + 1
-                    If TheSolidTextBodyIndex > 65535 Then
+                    If TheSolidSinkTextIndex > 65535 Then
                         ReDim Preserve TheSolidSinkTextBody(TheSolidSinkTextIndex)
                     End If
                     TheSolidSinkTextBody(TheSolidSinkTextIndex) = ThisBodyTarget(I)
@@ -271,7 +271,7 @@ Partial Module Module_NX_CAM
         Dim NowStringTime As String
         NowStringTime = SetNowLongTimeString()
         If ThisPathName.EndsWith("\") Then
-            Dim str4 As String = ThisPathName.Remove(ThisPathName.LastIndexOf("\"))
+            ThisPathName = ThisPathName.Remove(ThisPathName.LastIndexOf("\"))
         End If
         ' The line order below is the file layout, so the reader depends on it. Encoding.Default
         ' writes in the system ANSI code page.
