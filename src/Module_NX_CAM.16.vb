@@ -237,12 +237,14 @@ Partial Module Module_NX_CAM
 
 
 
-            ' GRIP errors are swallowed, and the tool path is still generated.
+            ' GRIP errors are shown, and the tool path is then not generated.
             Try
                 Dim GripFuncargs(0) As Object
                 GripFuncargs(0) = TempGeomArr
                 gate.TheSess.ExecuteGrip(gate.The_UGII_BASE_DIR_Path & "\GALROTEC_Soft\ArcText\drill_Point.grx", GripFuncargs)
             Catch ex As Exception
+                MsgBox(ex.ToString)
+                Exit Sub
             End Try
 
             ThisNcOpers(0) = ThisNcOper
@@ -372,9 +374,9 @@ Partial Module Module_NX_CAM
         ' still committed.
         Try
             For SectionNum = 0 To ToolPathNum
-                ' Section tolerances come from TheLineTolearnce, not ProcessTolearnce. Chaining
+                ' Section tolerances come from ProcessTolearnce. Chaining
                 ' uses 95% of it, e.g. 0.01 gives 0.0095.
-                TheSections(SectionNum) = gate.TheWorkPart.Sections.CreateSection(0.95 * TheLineTolearnce, TheLineTolearnce, ProcessAngle)
+                TheSections(SectionNum) = gate.TheWorkPart.Sections.CreateSection(0.95 * ProcessTolearnce, ProcessTolearnce, ProcessAngle)
                 TheSections(SectionNum).SetAllowedEntityTypes(NXOpen.Section.AllowTypes.CurvesAndPoints)
                 TheSections(SectionNum).AllowSelfIntersection(True)
                 TheSections(SectionNum).SetInterpart(False)
