@@ -490,6 +490,8 @@ Partial Module Module_NX_CAM
             yAxisVect(1) = TmpVector2.Y
             yAxisVect(2) = TmpVector2.Z
 
+            scBuilder.Destroy()
+
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, "错误警告")
         End Try
