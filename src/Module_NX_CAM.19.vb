@@ -30,8 +30,8 @@ Partial Module Module_NX_CAM
             Exit Sub
         End If
 
-        ' The slot is claimed before any reading. An early exit or a swallowed exception leaves it
-        ' holding whatever it already had.
+        ' The slot is claimed before any reading. An early exit leaves it holding whatever it
+        ' already had.
         TheOperationInformationIndex = TheOperationInformationIndex + 1
         If TheOperationInformationIndex > TheOperationInformationBoundary Then
             ReDim Preserve TheOperationInformation(0 To TheOperationInformationIndex)
@@ -57,6 +57,13 @@ Partial Module Module_NX_CAM
             TheOperationInformation(TheOperationInformationIndex).PathName = ThisOperation.Name
             TheOperationInformation(TheOperationInformationIndex).ToolName = ThisToolName
         Catch Ex As Exception
+            MsgBox(Ex.ToString)
+            TheOperationInformationIndex = TheOperationInformationIndex - 1
+            Exit Sub
+        Finally
+            If ThisMillToolBuilder IsNot Nothing Then
+                ThisMillToolBuilder.Destroy()
+            End If
         End Try
 
         ufSess.Obj.AskTypeAndSubtype(ThisOperation.Tag, ThisOperationSubType, ThisOperationSubSubType)
