@@ -94,6 +94,7 @@ Partial Module Module_NX_CAM
             offsetCurvebuilder1.CommitFeature()
             FeatureObjects = offsetCurvebuilder1.GetCommittedObjects()
             offsetCurvebuilder1.Destroy()
+            offsetCurvebuilder1 = Nothing
 
 
             HzkOffsetCurveSTraceLength = 0
@@ -122,6 +123,7 @@ Partial Module Module_NX_CAM
         Finally
             ' The temporary UF point is deleted whether the offset succeeded or failed.
             ufSess.Obj.DeleteObject(TempInputPtTag)
+            If offsetCurvebuilder1 IsNot Nothing Then offsetCurvebuilder1.Destroy()
         End Try
 
         Return HzkOffsetCurveSTraceLength
@@ -222,6 +224,7 @@ Partial Module Module_NX_CAM
         ' radius of 120. The probe is then at about (117.6, 23.8, 15000). If no curve passed the
         ' status check, every extreme is 0 and the probe is (0, 0, 15000).
         Work_1stRv = 0.5 * (TempThe1stRvTmp + TempThe2ndRvTmp)
+        If TempThe2ndRvTmp - TempThe1stRvTmp > PI Then Work_1stRv = WrapMidAngleOfDriveCurves(TempThe1stRvTmp, TempThe2ndRvTmp)
         TempTheMidTgLpt = 0.5 * (TempThe2ndTgLpt + TempThe1stTgLpt)
         WorkDefaultInsertPt(0) = TempTheMidTgLpt * Cos(Work_1stRv)
         WorkDefaultInsertPt(1) = TempTheMidTgLpt * Sin(Work_1stRv)
@@ -309,6 +312,32 @@ Partial Module Module_NX_CAM
             ufSess.Obj.DeleteObject(ThemajorCurveTagTmp)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Mid angle of the drive curves sampled at the same parameters as above, with the angles taken
+    ''' from 0 to 2π, for curves that lie across the negative X axis. Where that range is not the
+    ''' narrower one, the mid of MinRv and MaxRv is returned.
+    ''' </summary>
+    Private Function WrapMidAngleOfDriveCurves(ByVal MinRv As Double, ByVal MaxRv As Double) As Double
+        Dim WrapMinRv As Double = 2 * PI
+        Dim WrapMaxRv As Double = 0
+        Dim WrapRv As Double
+        Dim WrapPt(2) As Double
+        For Each WrapTag As Tag In CamDriveCurveTag
+            If ufSess.Obj.AskStatus(WrapTag) = 3 Then
+                For Each WrapPar As Double In New Double() {0, 0.25, 0.5, 0.75, 1}
+                    Call AskCurvePt(WrapTag, WrapPar, WrapPt)
+                    Call MapACS_to_WCS(WrapPt)
+                    WrapRv = System.Math.Atan2(WrapPt(1), WrapPt(0))
+                    If WrapRv < 0 Then WrapRv = WrapRv + 2 * PI
+                    If WrapMinRv > WrapRv Then WrapMinRv = WrapRv
+                    If WrapMaxRv < WrapRv Then WrapMaxRv = WrapRv
+                Next
+            End If
+        Next
+        If WrapMaxRv - WrapMinRv < MaxRv - MinRv Then Return 0.5 * (WrapMinRv + WrapMaxRv)
+        Return 0.5 * (MinRv + MaxRv)
+    End Function
 
     ''' <summary>
     ''' Sets NXCAMSetup.InsertToolAxisAngle, and only in automatic mode. It uses a centre point and
@@ -446,6 +475,7 @@ Partial Module Module_NX_CAM
         If tp_AxisVectorFixedFound = False Then
 
             Work_1stRv = 0.5 * (TempThe1stRvTmp + TempThe2ndRvTmp)
+            If TempThe2ndRvTmp - TempThe1stRvTmp > PI Then Work_1stRv = WrapMidAngleOfDriveCurves(TempThe1stRvTmp, TempThe2ndRvTmp)
             TempTheMidTgLpt = 0.5 * (TempThe2ndTgLpt + TempThe1stTgLpt)
             WorkDefaultInsertPt(0) = TempTheMidTgLpt * Cos(Work_1stRv)
             WorkDefaultInsertPt(1) = TempTheMidTgLpt * Sin(Work_1stRv)
@@ -571,7 +601,7 @@ Partial Module Module_NX_CAM
                 If eline.StartsWith("GOTO/") = True Then
                     IShouldFindAfterLastGotoTag = True
                     elineGOTO = eline.Split(","c)
-                    If elineGOTO.Length >= 5 Then
+                    If elineGOTO.Length >= 6 Then
                         gotoline(0) = elineGOTO(3)
                         gotoline(1) = elineGOTO(4)
                         gotoline(2) = elineGOTO(5)
@@ -604,7 +634,7 @@ Partial Module Module_NX_CAM
                             If eline.StartsWith("GOTO/") = True Then
                                 IShouldFindAfterLastGotoTag = True
                                 elineGOTO = eline.Split(","c)
-                                If elineGOTO.Length >= 5 Then
+                                If elineGOTO.Length >= 6 Then
                                     gotoline(0) = elineGOTO(3)
                                     gotoline(1) = elineGOTO(4)
                                     gotoline(2) = elineGOTO(5)
