@@ -548,7 +548,7 @@ Partial Module Module_NX_CAM
         Rot_z(ThisToolAxis, ThisBottomAxisAngle)
         MapVectWCS_to_ACS(ThisToolAxis)
 
-        MapVectWCS_to_ACS(ThisToolPt)
+        MapWCS_to_ACS(ThisToolPt)
 
     End Sub
 
