@@ -61,7 +61,7 @@ Partial Module Module_NX_CAM
         Dim TempOperPath As String
         TempOperPath = TheVBtoGripPathName
         If TempOperPath.EndsWith("\") = True Then
-            TempOperPath.Remove(TempOperPath.LastIndexOf("\"))
+            TempOperPath = TempOperPath.Remove(TempOperPath.LastIndexOf("\"))
         End If
 
         ' The flag is cleared here so callers see True only when this run actually created
@@ -423,7 +423,7 @@ Partial Module Module_NX_CAM
                         ' from the prefix added further down.
                         Call Comput.Rot_z(TipPtToolAxisArr, Math.PI - (NXCAMSetup.ProgramStartAngle * 0.017453292519943295))
                     End If
-                    If NXCAMSetup.WholeCurveFirst = True Then
+                    If NXCAMSetup.WholeCurveFirst = True And NXCAMSetup.Circle_First <> 2 Then
                         CamDriveCurveObjStruct(i).StartPoint(0) = CamDriveCurveObjStruct(i).StartPtForRad_X
                         CamDriveCurveObjStruct(i).StartPoint(1) = CamDriveCurveObjStruct(i).StartPtForRad_Y
                         CamDriveCurveObjStruct(i).StartPoint(2) = CamDriveCurveObjStruct(i).StartPtForRad_Z
@@ -562,6 +562,7 @@ Partial Module Module_NX_CAM
                     If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = 3 Then
                         gate.ufSess.Obj.AskName(UG_Curve.ugCurve(i), TempName)
                         ManderString = ""      '清零
+                        TempOperName = ""
                         ' The tests run in order, so a name matching several markers ends as "LN"
                         ' over "ILN" over "OLN". All three contain "LN", which is what the
                         ' String.Contains checks further down look for.
@@ -913,16 +914,16 @@ Partial Module Module_NX_CAM
                                     ManuTypeWriteToAttaxisTitleZ2 = "NoneName"
                                 End Try
 
-                                ' Duplicate detection is a substring test on the "_"-joined list
-                                ' of names seen so far. The suffix counter is shared by all names.
+                                ' Duplicate detection looks for the whole name in the line-joined
+                                ' list of names seen so far. The suffix counter is shared by all names.
                                 ' For example, names A, A, B, B become A, A_1, B, B_2.
-                                If TheExistOperNameStr.Contains(ManuTypeWriteToAttaxisTitleZ2) Then   '若曾经已经有了操作名称，则重新命名！
+                                If (TheExistOperNameStr + vbLf).Contains(vbLf + ManuTypeWriteToAttaxisTitleZ2 + vbLf) Then   '若曾经已经有了操作名称，则重新命名！
                                     CanBeIDNum = CanBeIDNum + 1
                                     ManuTypeWriteToAttaxisTitleZ2 = ManuTypeWriteToAttaxisTitleZ2 + "_" + CanBeIDNum.ToString
                                     ModuleCreateInsideLib.TheAttribInfo.StringValue = ManuTypeWriteToAttaxisTitleZ2
                                     ManuTypeWriteToAttaxisTitleZ.SetUserAttribute(ModuleCreateInsideLib.TheAttribInfo, NXOpen.Update.Option.Later)
                                 End If
-                                TheExistOperNameStr = TheExistOperNameStr + "_" + ManuTypeWriteToAttaxisTitleZ2
+                                TheExistOperNameStr = TheExistOperNameStr + vbLf + ManuTypeWriteToAttaxisTitleZ2
 
                                 If NXCAMSetup.ProgramNameBase <> "" Then
                                     ManuTypeWriteToAttaxisTitleZ2 = NXCAMSetup.ProgramNameBase + "_" + ManuTypeWriteToAttaxisTitleZ2
@@ -1002,6 +1003,8 @@ Partial Module Module_NX_CAM
                                             Else
                                                 TheSubCAMGroup = TempNcGroupForFind
                                             End If
+                                        Else
+                                            TheSubCAMGroup = NewProgGroup
                                         End If
                                     Catch ex As Exception
                                     End Try
