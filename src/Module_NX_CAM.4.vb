@@ -121,10 +121,12 @@ Partial Module Module_NX_CAM
             MsgBox(ex.ToString())
         End Try
 
-        ' When ThisIndex is 0 this is the original again, and these values replace the ones
-        ' committed above.
+        ' When ThisIndex is 0 this is the original again; its approach height committed above is
+        ' kept.
         surfaceContourBuilder1 = TheWorkPart.CAMSetup.CAMOperationCollection.CreateSurfaceContourBuilder(AddSelObject(ThisIndex))
-        surfaceContourBuilder1.NonCuttingBuilder.TransferInitialFinalBuilder.ApproachHeightBuilder.Value = ThisDistBetweenRapid
+        If ThisIndex >= 1 Then
+            surfaceContourBuilder1.NonCuttingBuilder.TransferInitialFinalBuilder.ApproachHeightBuilder.Value = ThisDistBetweenRapid
+        End If
         surfaceContourBuilder1.NonCuttingBuilder.TransferInitialFinalBuilder.DepartureHeightBuilder.Value = NXCAMSetup.DistFirstLastRapid
         If NXCAMSetup.ThisMulitiCharID AndAlso NXCAMSetup.ThisCharOperationIndex <> 2 And ThisIndex >= 1 Then
             surfaceContourBuilder1.NonCuttingBuilder.TransferInitialFinalBuilder.DepartureHeightBuilder.Value = ThisDistBetweenRapid
