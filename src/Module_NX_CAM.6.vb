@@ -66,8 +66,8 @@ Partial Module Module_NX_CAM
         End If
 
 
+        Dim theBuilder As SurfaceContourBuilder = Nothing
         Try
-            Dim theBuilder As SurfaceContourBuilder
             theBuilder = workPart.CAMSetup.CAMOperationCollection.CreateSurfaceContourBuilder(ThisOperation)
 
             '设置进刀参数
@@ -226,12 +226,13 @@ Partial Module Module_NX_CAM
                 '提交并且销毁ProfileMillingOperationBuilder
                 '如果成功，则提交的对象不是Nothing
                 .Commit()
-                .Destroy()
             End With
 
 
         Catch Ex As Exception
             MsgBox("曲线驱动设置操作失败" & Ex.ToString)
+        Finally
+            If theBuilder IsNot Nothing Then theBuilder.Destroy()
         End Try
     End Sub
     ''####按照坐标角度数值排列数组
@@ -332,7 +333,7 @@ Partial Module Module_NX_CAM
 
     ''#####点选面法线的面
     Public Function SelectFaceForNormalLine(ByVal MessageStr As String) As Boolean
-        Dim WriteObj As IO.StreamWriter
+        Dim WriteObj As IO.StreamWriter = Nothing
         Dim EndFlag As Boolean = False
         Dim PointInt As Integer
         Dim TheSelectPoint(0) As Selection.MaskTriple
@@ -373,6 +374,8 @@ Partial Module Module_NX_CAM
             SelectFaceForNormalLine = True
         Catch ex As Exception
 
+        Finally
+            If WriteObj IsNot Nothing Then WriteObj.Close()
         End Try
 
     End Function
