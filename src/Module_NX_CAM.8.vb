@@ -159,6 +159,7 @@ Partial Module Module_NX_CAM
                     Dim theXV As NXOpen.Vector3d
                     Dim TheYv As NXOpen.Vector3d
                     TheMcsBuilder.Mcs.GetDirections(theXV, TheYv)
+                    TheMcsBuilder.Destroy()
                     TheXvector(0) = theXV.X
                     TheXvector(1) = theXV.Y
                     TheXvector(2) = theXV.Z
