@@ -220,9 +220,9 @@ Module Module_TransScaleCurve
             ' than edited: the new spline is added to ThisGroupTag and the old one is deleted.
             TheObjStatus = ufSess.Obj.AskStatus(ThisPointOrSplineTag)
             If TheObjStatus = 3 Then
+                ufSess.Curve.CreateSpline(TheSpline, NewSplineTag, TheNumStatu_For_B_Spline, TheState_For_B_Spline)
                 TheObjStatus = ufSess.Obj.AskStatus(ThisGroupTag)
                 If TheObjStatus = 3 Then
-                    ufSess.Curve.CreateSpline(TheSpline, NewSplineTag, TheNumStatu_For_B_Spline, TheState_For_B_Spline)
                     Call ufSess.Group.AddMemberToGroup(NewSplineTag, ThisGroupTag)
                 End If
                 ufSess.Obj.DeleteObject(ThisPointOrSplineTag)
@@ -888,8 +888,8 @@ Module Module_TransScaleCurve
         For TheRadIndex As Integer = 0 To MAXPtNum
             HasCreatePointID = False
             TheCreateRad = BaseRadius + TheRadIndex * ThisStepValue
-            ToolFacePt(0) = TheCreateRad * RadVecPt(0)
-            ToolFacePt(1) = TheCreateRad * RadVecPt(1)
+            ToolFacePt(0) = ThisCenPt(0) + TheCreateRad * RadVecPt(0)
+            ToolFacePt(1) = ThisCenPt(1) + TheCreateRad * RadVecPt(1)
             ToolFacePt(2) = 9000.0#
             Call MapWCS_to_ACS(ToolFacePt)
             Call CreateProjvectPoint(ToolFacePt, ProjVect, TheTireSideFaceTag, TheInValuePt, HasCreatePointID, DeleteProjPoint, TheDeleteIDnum)
@@ -916,8 +916,8 @@ Module Module_TransScaleCurve
         For TheRadIndex As Integer = 0 To MAXPtNum
             HasCreatePointID = False
             TheCreateRad = BaseRadius - TheRadIndex * ThisStepValue
-            ToolFacePt(0) = TheCreateRad * RadVecPt(0)
-            ToolFacePt(1) = TheCreateRad * RadVecPt(1)
+            ToolFacePt(0) = ThisCenPt(0) + TheCreateRad * RadVecPt(0)
+            ToolFacePt(1) = ThisCenPt(1) + TheCreateRad * RadVecPt(1)
             ToolFacePt(2) = 9000.0#
             Call MapWCS_to_ACS(ToolFacePt)
             Call CreateProjvectPoint(ToolFacePt, ProjVect, TheTireSideFaceTag, TheOutValuePt, HasCreatePointID, DeleteProjPoint, TheDeleteIDnum)
