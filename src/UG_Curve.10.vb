@@ -139,16 +139,19 @@ Partial Module UG_Curve
             ' One builder is reused. The section is cleared and committed once per curve, so each
             ' selected curve becomes its own cubic output instead of being chained with the
             ' others.
-            For i = 0 To ThisSelectObjs.Length - 1 Step 1
-                ' The help point is the curve point at parameter 0.
-                Comput.AskCurvePt(ThisSelectObjs(i).Tag, 0, TheCharPlace)
-                TheCharAcsPt = New Point3d(TheCharPlace(0), TheCharPlace(1), TheCharPlace(2))
-                TheJoinCurvesBuilder.Section.Clear()
-                CurveRuleArray(0) = CurvesSelListRule(i)
-                TheJoinCurvesBuilder.Section.AddToSection(CurveRuleArray, ThisFace, ThisFace, ThisFace, TheCharAcsPt, NXOpen.Section.Mode.Create, False)
-                TheJoinCurvesBuilder.Commit()
-            Next
-            TheJoinCurvesBuilder.Destroy()
+            Try
+                For i = 0 To ThisSelectObjs.Length - 1 Step 1
+                    ' The help point is the curve point at parameter 0.
+                    Comput.AskCurvePt(ThisSelectObjs(i).Tag, 0, TheCharPlace)
+                    TheCharAcsPt = New Point3d(TheCharPlace(0), TheCharPlace(1), TheCharPlace(2))
+                    TheJoinCurvesBuilder.Section.Clear()
+                    CurveRuleArray(0) = CurvesSelListRule(i)
+                    TheJoinCurvesBuilder.Section.AddToSection(CurveRuleArray, ThisFace, ThisFace, ThisFace, TheCharAcsPt, NXOpen.Section.Mode.Create, False)
+                    TheJoinCurvesBuilder.Commit()
+                Next
+            Finally
+                TheJoinCurvesBuilder.Destroy()
+            End Try
 
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -383,7 +386,7 @@ Partial Module UG_Curve
                             Comput.UnitVect(TempUp)
                         End If
                     End If
-                    If TestStepIndex >= TheTotalSize Then
+                    If TestStepIndex >= TheTotalSize OrElse ResPonse = False Then
                         Exit Do
                     End If
                 Loop
