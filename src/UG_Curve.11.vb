@@ -142,8 +142,8 @@ Partial Module UG_Curve
 
     ''' <summary>
     ''' Gets a face point and a direction for a character centre from the facepoint GRIP program,
-    ''' and returns both mapped from WCS to ACS. ResPonse turns False when the GRIP call throws or
-    ''' reports no point.
+    ''' and returns both mapped from WCS to ACS. ResPonse turns False when the GRIP call or reading
+    ''' its results throws, or it reports no point.
     ''' </summary>
     Public Sub GetCharNormalLineData(ByVal CharWcsCenPt() As Double, ByRef ResPonse As Boolean, ByRef ThisIniPt() As Double, ByRef ThisVect() As Double)
         Dim ThisIniPtWCS(2) As Double
@@ -198,6 +198,7 @@ Partial Module UG_Curve
             MapVectWCS_to_ACS(ThisVect)
 
         Catch ex As Exception
+            ResPonse = False
             MsgBox(ex.ToString)
         End Try
 
@@ -258,6 +259,7 @@ Partial Module UG_Curve
             ThisVect(2) = ThisVectWCS(2) - ThisIniPtWCS(2)
 
         Catch ex As Exception
+            ResPonse = False
             MsgBox(ex.ToString)
         End Try
         Try
@@ -275,8 +277,8 @@ Partial Module UG_Curve
     End Sub
 
     ''' <summary>
-    ''' Returns False only when the GRIP call throws. The point and direction come back in WCS,
-    ''' measured against the tire side faces.
+    ''' Returns False when the GRIP call or reading its results throws. The point and direction
+    ''' come back in WCS, measured against the tire side faces.
     ''' </summary>
     Public Function GetWcsFaceNormalByPoint(ByVal InputPt() As Double, ByRef ThisVect() As Double, ByRef StartPt() As Double) As Boolean
         Dim ThisIniPtWCS(2) As Double
@@ -315,6 +317,7 @@ Partial Module UG_Curve
             ThisVect(2) = ThisVectWCS(2) - ThisIniPtWCS(2)
 
         Catch ex As Exception
+            GetWcsFaceNormalByPoint = False
             MsgBox(ex.ToString)
         End Try
 
