@@ -118,19 +118,19 @@ Partial Module UG_Curve
         Dim bCurve As NXOpen.Curve
         bCurve = NXOpen.Utilities.NXObjectManager.Get(CurveTagTotrim)
         Dim nullNXOpen_Features_TrimCurve As NXOpen.Features.TrimCurve = Nothing
+        Dim trimCurveBuilder1 As NXOpen.Features.TrimCurveBuilder = Nothing
+        Dim section1 As NXOpen.Section = Nothing
+        Dim section2 As NXOpen.Section = Nothing
         Try
 
 
-            Dim trimCurveBuilder1 As NXOpen.Features.TrimCurveBuilder
             trimCurveBuilder1 = theWorkPart.Features.CreateTrimCurveBuilder(nullNXOpen_Features_TrimCurve)
 
-            Dim section1 As NXOpen.Section
             ' Modeling distance tolerance serves as both the chaining and the distance tolerance.
             section1 = theWorkPart.Sections.CreateSection(Mtol, Mtol, Atol)
 
             trimCurveBuilder1.FirstBoundingObject.Add(section1)
 
-            Dim section2 As NXOpen.Section
             section2 = theWorkPart.Sections.CreateSection(Mtol, Mtol, Atol)
 
             ' The second bounding section stays empty, so only the first bound limits the trim.
@@ -160,12 +160,13 @@ Partial Module UG_Curve
             trimCurveBuilder1.FirstBoundingObject.Add(NXObjectManager.Get(FirstBoundTag))
 
             trimCurveBuilder1.Commit()
-            trimCurveBuilder1.Destroy()
-
-            section1.Destroy()
-            section2.Destroy()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If trimCurveBuilder1 IsNot Nothing Then trimCurveBuilder1.Destroy()
+
+            If section1 IsNot Nothing Then section1.Destroy()
+            If section2 IsNot Nothing Then section2.Destroy()
         End Try
     End Sub
 
@@ -273,10 +274,13 @@ Partial Module UG_Curve
             OutPutObjTag(i) = Results1(i).Tag
         Next
 
-        ' The direction and axis only define the motion, so they are deleted once the move has
-        ' been committed.
+        moveObjectBuilder1.Destroy()
+
+        ' The direction, axis and point only define the motion, so they are deleted once the move
+        ' has been committed.
         ufSess.Obj.DeleteObject(direction1.Tag)
         ufSess.Obj.DeleteObject(axis1.Tag)
+        ufSess.Obj.DeleteObject(point1.Tag)
     End Sub
 
     Public Sub CloseObjHilight()
