@@ -390,11 +390,12 @@ Partial Module UG_Curve
                         CurveTag(0) = CurveTag(TagNum)
                         TagNum = TagNum - 1
                         ReDim Preserve SelectTag(SelectProc)
-                        ufSess.Obj.AskDisplayProperties(CurveTag(0), disp_props)
+                        ufSess.Obj.AskDisplayProperties(SelectTag(SelectProc), disp_props)
                         Try
                             '用存放连接线的数组中的线进行连接
                             ufSess.Curve.AutoJoinCurves(SelectTag, SelectProc + 1, JoinTypeNew, JoinreturnTag, JoinreturnTagNum)
                         Catch ex As Exception
+                            JoinreturnTagNum = 0
                             ' On a failed join, the midpoint (u = 0.5) of every curve in the chain
                             ' is logged, one-based after JoinedErrorNum and tagged with the
                             ' failure count. For example, JoinedErrorNum 4 and a chain of three
@@ -449,8 +450,8 @@ Partial Module UG_Curve
                         ReDim JoinreturnTag(0)
                         JoinreturnTagNum = 1
                         JoinreturnTag(0) = EntityTagArry(0)
-                        CurveTag(0) = CurveTag(TagNum)
                         ufSess.Obj.AskDisplayProperties(CurveTag(0), disp_props)
+                        CurveTag(0) = CurveTag(TagNum)
                         TagNum = TagNum - 1
                         ReDim SelectTag(TagNum)
                         SelectProc = -1
@@ -475,6 +476,7 @@ Partial Module UG_Curve
                     End If
                 End If
             End While
+            ufSess.Obj.AskDisplayProperties(CurveTag(0), disp_props)
             '重新处理存放连接线的数组中的线
             If SelectProc >= 0 Then     '不是第一条线，就是曲线了，可能已经找到一条或几条要连接的曲线了
                 SelectProc = SelectProc + 1
@@ -484,6 +486,7 @@ Partial Module UG_Curve
                     '用存放连接线的数组中的线进行连接
                     ufSess.Curve.AutoJoinCurves(SelectTag, SelectProc + 1, JoinTypeNew, JoinreturnTag, JoinreturnTagNum)
                 Catch ex As Exception
+                    JoinreturnTagNum = 0
                     JoinedCurveErrorOccur = True
                     JoinedCurveErrorOccurNum = JoinedCurveErrorOccurNum + 1
                     Dim errorPointPt(2) As Double
