@@ -259,6 +259,7 @@ Partial Module UG_Curve
         ' Finally.
         Dim shell2 As Session.UndoMarkId = gate.TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "实体文字残留")
         Dim OutLineOffsetExtensionLength As Double = -1.0
+        Dim OptimizeCurvePrefsSet As Boolean = False
         DrawSolidText = False
         Try
             ObjColor = NX_OBJ_DefaultColor
@@ -666,10 +667,11 @@ Partial Module UG_Curve
                 End If
                 ' These checks run after every record line, not only after a settings line.
                 ' DeleteInputCurve can never stay on while the outline offset is off. The
-                ' optimize-curve preferences set here are restored in Finally under the same
-                ' flags.
+                ' optimize-curve preferences set here are restored in Finally once they have
+                ' been set.
                 If OUTLineoffsetID = False Then DeleteInputCurve = False
                 If OUTLineoffsetID Or UseTextLineFill Then
+                    OptimizeCurvePrefsSet = True
                     gate.TheWorkPart.Preferences.Modeling.OptimizeCurve = True
                     gate.TheWorkPart.Preferences.Modeling.OptimizeCurveDistanceToleranceFactor = TheDistTolScale
                     gate.TheWorkPart.Preferences.Modeling.OptimizeCurveAngleToleranceFactor = TheAngleTolScale
@@ -705,11 +707,12 @@ Partial Module UG_Curve
                 If Not NXCAMSetup.CreatOperManul AndAlso srt.StartsWith("ProgName=") Then
                     srt = srt.Replace("ProgName=", "")
                     If LastOutIsLB Then
-                        If TheOutPutName.Contains(srt) Then  '程序名验证
+                        If (TheOutPutName & "/").Contains("/" & srt & "/") Then  '程序名验证
                             Valid_Oper_Name_index += 1
                             OperProgramName = srt & gate.TheStartTimeStr & "_" & Valid_Oper_Name_index.ToString
+                        Else
+                            OperProgramName = srt
                         End If
-                        OperProgramName = srt
                         ' The name is added to TheOutPutName with "/" as the separator.
                         TheOutPutName = TheOutPutName & "/" & OperProgramName
                     End If
@@ -852,8 +855,8 @@ Partial Module UG_Curve
                             Try
                                 ' Only the projected copies in LineArray are kept. The raw hatch
                                 ' lines are deleted in the Finally below.
+                                LineArrayIndex = -1
                                 If ReamLstStore >= 0 Then
-                                    LineArrayIndex = -1
                                     '将填充曲线投影到填充平面
                                     Call CreateFillProjectCurve(cTagArrayTextFillLine, TextFillCurve, LineArray)
                                     LineArrayIndex = LineArray.Length - 1
@@ -2368,7 +2371,7 @@ Partial Module UG_Curve
                         If flag Then
                             lststore1 = lststore1 + 1
                             If lststore1 > 50000 Then
-                                ReDim cTagArray11(lststore1)
+                                ReDim Preserve cTagArray11(lststore1)
                             End If
                             cTagArray11(lststore1) = cTagArray1(nCount1)
                         End If
@@ -2518,7 +2521,7 @@ Partial Module UG_Curve
                         If flag Then
                             lststore1 = lststore1 + 1
                             If lststore1 > 50000 Then
-                                ReDim cTagArray11(lststore1)
+                                ReDim Preserve cTagArray11(lststore1)
                             End If
                             cTagArray11(lststore1) = cTagArray1(nCount1)
                         End If
@@ -2669,7 +2672,7 @@ Partial Module UG_Curve
                         If flag Then
                             lststore1 = lststore1 + 1
                             If lststore1 > 50000 Then
-                                ReDim cTagArray11(lststore1)
+                                ReDim Preserve cTagArray11(lststore1)
                             End If
                             cTagArray11(lststore1) = cTagArray1(nCount1)
                         End If
@@ -2851,7 +2854,7 @@ Partial Module UG_Curve
                         If flag Then
                             lststore1 = lststore1 + 1
                             If lststore1 > 50000 Then
-                                ReDim cTagArray11(lststore1)
+                                ReDim Preserve cTagArray11(lststore1)
                             End If
                             cTagArray11(lststore1) = cTagArray1(nCount1)
                         End If
@@ -2943,8 +2946,8 @@ Partial Module UG_Curve
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "错误提示2")
         Finally
-            ' The preferences are restored when either flag is still on at the end.
-            If OUTLineoffsetID Or UseTextLineFill Then
+            ' The preferences are restored when they were set during the run.
+            If OptimizeCurvePrefsSet Then
                 gate.TheWorkPart.Preferences.Modeling.OptimizeCurve = gate.TheModlOptimize
                 gate.TheWorkPart.Preferences.Modeling.OptimizeCurveDistanceToleranceFactor = gate.TheModlOptimizeDistTolearnce
                 gate.TheWorkPart.Preferences.Modeling.OptimizeCurveAngleToleranceFactor = gate.TheModlOptimizeAngleTolearnce
