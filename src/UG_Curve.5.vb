@@ -305,7 +305,7 @@ Partial Module UG_Curve
             Dim ZeroOffsetPointValue(2) As Double
             ZeroOffsetPointValue(0) = 0
             ZeroOffsetPointValue(1) = 0
-            ZeroOffsetPointValue(2) = ThisOffsetPointValue(0)
+            ZeroOffsetPointValue(2) = OffsetPointValue(2)
             MapWCS_to_ACS(ZeroOffsetPointValue)
             helpPoint1 = New NXOpen.Point3d(ZeroOffsetPointValue(0), ZeroOffsetPointValue(1), ZeroOffsetPointValue(2))
             offsetCurveBuilder1.CurvesToOffset.AddToSection(selectionIntentRuleArray1, ThisCurve(0), nullTaggedObject, nullTaggedObject, helpPoint1, NXOpen.Section.Mode.Create, False)
@@ -342,6 +342,11 @@ Partial Module UG_Curve
             ' CreateObjects is still Nothing if CommitFeature failed. The inner Try absorbs a
             ' failure to delete it.
             ProgramRunContinue = False
+
+            Try
+                offsetCurveBuilder1.Destroy()
+            Catch
+            End Try
 
             Try
                 TheSess.UpdateManager.InterpartDelay = True
