@@ -642,16 +642,18 @@ Partial Module UG_Curve
         Dim nXObject1 As NXOpen.NXObject
         nXObject1 = Nothing
 
-        nXObject1 = projectCurveBuilderPublic.Commit()
-
         Dim nXObject2(0) As NXOpen.NXObject
         nXObject2 = Nothing
 
-        ' The committed objects are read before Destroy, which ends the builder.
-        nXObject2 = projectCurveBuilderPublic.GetCommittedObjects()
-        projectCurveBuilderPublic.SectionToProject.CleanMappingData()
+        Try
+            nXObject1 = projectCurveBuilderPublic.Commit()
 
-        projectCurveBuilderPublic.Destroy()
+            ' The committed objects are read before Destroy, which ends the builder.
+            nXObject2 = projectCurveBuilderPublic.GetCommittedObjects()
+            projectCurveBuilderPublic.SectionToProject.CleanMappingData()
+        Finally
+            projectCurveBuilderPublic.Destroy()
+        End Try
 
         Try
             TheProjCurveTextIndex = nXObject2.Length - 1
