@@ -338,13 +338,13 @@ Partial Module UG_Curve
                             ' The next seed is taken from the last candidate slot, which shrinks
                             ' the candidate range by one.
                             CurveTag(0) = CurveTag(CurveNum)
-                            Call ufSess.Obj.AskDisplayProperties(CurveTag(0), DispFit)
 
                             CurveNum = CurveNum - 1
 
                             ' The array is trimmed so the join sees only this chain; the ReDim
                             ' after the join restores the full size for the next chain.
                             ReDim Preserve ConnectCurveTag(ConnectedIndex)
+                            j = 0
                             Try
                                 Call ufSess.Curve.AutoJoinCurves(ConnectCurveTag, ConnectedIndex + 1, JoinTypeNew, OutputCurve, j)
                             Catch ex As Exception
@@ -417,6 +417,7 @@ Partial Module UG_Curve
                                 End If
                             Next
                             NewCurveNum = NewCurveNum + j
+                            Call ufSess.Obj.AskDisplayProperties(CurveTag(0), DispFit)
                         Else
                             ConnectedIndex = 0
                             ConnectCurveTag(0) = CurveTag(0)
@@ -435,7 +436,6 @@ Partial Module UG_Curve
                             OutputCurve(0) = ThisNewCsysTag(0)
 
                             CurveTag(0) = CurveTag(CurveNum)
-                            Call ufSess.Obj.AskDisplayProperties(CurveTag(0), DispFit)
 
                             CurveNum = CurveNum - 1
 
@@ -461,6 +461,7 @@ Partial Module UG_Curve
                                 End If
                             Next
                             NewCurveNum = NewCurveNum + j
+                            Call ufSess.Obj.AskDisplayProperties(CurveTag(0), DispFit)
                             ReDim OutputCurve(TagIndex)
 
                             Call ufSess.Modl.AskCurveProps(CurveTag(0), 0.0, ThisCurveStartPt, ThisCurveStartDir, CurveNormal, CurveBinormal, A1, A2)
@@ -490,6 +491,7 @@ Partial Module UG_Curve
                     ' An error in one pass stops the chaining, but the code after the loop still
                     ' emits whatever seed and chain remain.
                     ProgramRunContinue = False
+                    DeleteInputCurves = False
                     Exit While
                 End Try
             End While
@@ -503,6 +505,7 @@ Partial Module UG_Curve
 
                 ReDim Preserve ConnectCurveTag(ConnectedIndex)
 
+                j = 0
                 Try
                     Call ufSess.Curve.AutoJoinCurves(ConnectCurveTag, ConnectedIndex + 1, JoinTypeNew, OutputCurve, j)
                 Catch ex As Exception
