@@ -868,6 +868,11 @@ Partial Module UG_Curve
 
                 Catch ex As Exception
                     MsgBox(ex.ToString)
+                    DeleteCurveWhenError(ThisCurveTag, CurveTagIndex)
+                    If UserFillCurveNoTrans = False Then
+                        DeleteCurveWhenError(NewThisCurveTag, UserCurveIndex)
+                    End If
+                    CurveTagIndex = -1
                     CurveNum = -1
 
                 End Try
