@@ -739,13 +739,17 @@ Partial Module UG_Curve
     ''' <summary>
     ''' stPt, mdPt and edPt are overwritten with their ACS coordinates. ByVal still passes the array
     ''' reference, so the caller's arrays change. If start and end are closer than NX_Tolerance,
-    ''' flag 2 builds a full circle.
+    ''' edPt is replaced by the quarter-turn point, in the WCS XY plane, on the circle whose diameter
+    ''' runs from start to middle, and flag 2 builds that full circle.
     ''' </summary>
     Public Sub CreateArc3_ug_Curve(ByVal stPt() As Double, ByVal mdPt() As Double, ByVal edPt() As Double, ByRef ArcTag As Tag, ByVal ThisCharCenPt() As Double, ByVal ThisRad As Double)
         Dim ArcOK As Integer = 1
 
         If DistOfTwoPt(stPt, edPt) < NX_Tolerance Then
             ArcOK = 2
+            edPt(0) = 0.5 * (stPt(0) + mdPt(0)) - 0.5 * (mdPt(1) - stPt(1))
+            edPt(1) = 0.5 * (stPt(1) + mdPt(1)) + 0.5 * (mdPt(0) - stPt(0))
+            edPt(2) = 0.5 * (stPt(2) + mdPt(2))
         Else
             ArcOK = 1
         End If
