@@ -20,7 +20,7 @@ Partial Module gate
     ''' Builds solid lettering from single-line curves CurveTag(0) to CurveTag(CurveNum), so
     ''' CurveNum is the last index, not a count. Each curve is extruded, its ends are rounded, and
     ''' the bodies are trimmed, coloured and optionally tapered. Returns False and increments
-    ''' ThisExtrodeErrIndex if the outer block throws.
+    ''' ThisExtrodeErrIndex if the outer block throws; a committed object that throws is counted too.
     ''' </summary>
     Public Function CreateCombinSingleCurveSolidTextByExtrusion(ByRef CurveTag() As Tag, ByRef CurveNum As Integer, ByVal ThisStartValue As Double, ByVal ThisEndValue As Double, ByVal DistanceTolerance As Double, ByVal AngleTolearnce As Double, ByVal ExtrudeIniPt() As Double, ByVal ExtrudeDirVect() As Double, ByVal ExtendTapeAngle As Double, ByVal TextHeight As Double, ByVal MainTextHeight As Double, ByVal ThisObjColor As Integer, ByVal SingleLineWidth As Double, ByRef ThisExtrodeErrIndex As Integer, ByRef ThisTapeErrIndex As Integer, ByVal CreateSolidSinkText_ID As Boolean, ByVal SingleSinkLineToSolid As Boolean) As Boolean
         If CurveNum < 0 Then Return False
@@ -78,7 +78,13 @@ Partial Module gate
                 ' curve. A width of 0.8 gives ±0.4, so the stroke is 0.8 wide.
                 extrudeBuilderPublic.Offset.StartOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
                 extrudeBuilderPublic.Offset.EndOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
-                extrudeBuilderPublic.Commit()
+                Try
+                    extrudeBuilderPublic.Commit()
+                Catch
+                    extrudeBuilderPublic.Destroy()
+                    theCurveSection.Destroy()
+                    Throw
+                End Try
                 Dim bd() As NXObject = Nothing
                 bd = extrudeBuilderPublic.GetCommittedObjects
                 Dim Ig5 As Integer = bd.Length - 1
@@ -149,7 +155,7 @@ Partial Module gate
 
                         Next
                     Catch Exx As Exception
-
+                        ThisExtrodeErrIndex = ThisExtrodeErrIndex + 1
                     End Try
                 Next
                 extrudeBuilderPublic.Destroy()
@@ -289,7 +295,13 @@ Partial Module gate
                 ' curve.
                 extrudeBuilderPublic.Offset.StartOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
                 extrudeBuilderPublic.Offset.EndOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
-                extrudeBuilderPublic.Commit()
+                Try
+                    extrudeBuilderPublic.Commit()
+                Catch
+                    extrudeBuilderPublic.Destroy()
+                    theCurveSection.Destroy()
+                    Throw
+                End Try
                 'Find the side face of this extrude curve 
                 Dim bd() As NXObject = Nothing
                 bd = extrudeBuilderPublic.GetCommittedObjects
@@ -366,7 +378,7 @@ Partial Module gate
                             End If
                         Next
                     Catch Exx As Exception
-
+                        ThisExtrodeErrIndex = ThisExtrodeErrIndex + 1
                     End Try
                 Next
                 ' The builder and section are released per curve, after the bodies have been
