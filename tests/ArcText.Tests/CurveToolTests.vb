@@ -293,6 +293,24 @@ Public Class CurveToolTests
     End Sub
 
     <Fact>
+    Public Sub ArcTextAboutACentreOffTheOriginIsSplitAtItsCharactersAngles()
+        WithProgramStarted(
+            Sub(p)
+                ' The three characters going round the centre (40, 30) instead of (0, 0).
+                Dim chars As Tag() = ArcSquareCharacters(80, 90, 100).Select(Function(l) NewLine(l.StartPoint.X + 40, l.StartPoint.Y + 30, l.EndPoint.X + 40, l.EndPoint.Y + 30).Tag).ToArray()
+                Dim groups As Comput.SeparateCurveTextStruct() = Nothing, last As Integer
+                Comput.SeparateArcCurveText(chars, chars.Length - 1, 100, {40.0, 30, 0}, 0.2375, 0.5, 0.0254, 0, 0, groups, last, False)
+                ' One group a character (a slot without curves is left over); their angles about the centre, from the
+                ' middle of the text: -10, 0 and 10 degrees.
+                Dim mids As Double() = groups.Take(last + 1).Where(Function(g) g.CurveIndex >= 0).Select(Function(g) (g.xaMin + g.xaMax) / 2).OrderBy(Function(a) a).ToArray()
+                Assert.Equal(3, mids.Length)
+                Assert.Equal(-10.0, mids(0), 6)
+                Assert.Equal(0.0, mids(1), 6)
+                Assert.Equal(10.0, mids(2), 6)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CurvesFittedToTheFaceKeepTheirRadialDistancesAlongIt()
         WithProgramStarted(
             Sub(p)
