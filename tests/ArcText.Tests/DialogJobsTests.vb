@@ -193,6 +193,22 @@ Public Class DialogJobsTests
     End Sub
 
     <Fact>
+    Public Sub GlobalSettingsWithEmptyCountBoxesStillApplyTheOtherSettings()
+        WithProgramStarted("lastSideWallBackData.ini",
+            Sub(p)
+                Dim Main As FormMain = gate.TheMainForm
+                Main.SetUp_PublicToolStripMenuItem.PerformClick()
+                Dim setup As FormSetup_Public = Application.OpenForms.OfType(Of FormSetup_Public)().Single()
+                setup.ComboBox_SplitterWidth.SelectedIndex = 3
+                setup.TextBoxOverlapNum.Text = "" : setup.TextBoxHoleNum.Text = ""
+                setup.BtnOk.PerformClick()
+                Assert.Equal(4, Main.SplitRT12.SplitterWidth)
+                ' An empty hole count takes its least, 2.
+                Assert.Equal(2, gate.SideWallBackLayoutHoleNum)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GlobalSettingsCloseWhenAnotherPartIsDisplayed()
         WithProgramStarted(Nothing,
             Sub(p)
