@@ -359,6 +359,39 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     <Fact>
+    Public Sub OverwritingALibraryWithNoCharactersInNXModeKeepsTheLibrary()
+        Dim Flb As String = Path.Combine(Dir, "kept.flb")
+        File.Copy(MyFontFlb.Replace("\", "/"), Flb)
+        Main.MakeLibToolStripMenuItem.PerformClick()
+        Dim Maker As MakeFontForm = DrawText.TheMakeForm
+        Maker.RichTextBox1.Text = "  "
+        Maker.RichTextBox1.BackColor = Drawing.Color.Yellow
+        RunAnswering(Sub() Maker.MenuItem6.PerformClick(), Answer(Maker.SaveFileDialog1, Flb), "Yes")
+        Assert.Equal(File.ReadAllBytes(MyFontFlb.Replace("\", "/")), File.ReadAllBytes(Flb))
+        Maker.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ThreePointArcsOfALibraryKeepTheirCentreAndSweep()
+        ' On the circle of centre (2,3) and radius 1: a half turn from 0° to 180°, and three quarters from 0° to 270°
+        ' whose middle point lies at 260°, near the end.
+        Dim Flb As String = Path.Combine(Dir, "arcs.flb")
+        File.WriteAllLines(Flb, {"\Q", "5", "3,3,2,4,1,3", "3,3,1.82635182233307,2.01519224698779,2,2", "$Q"})
+        Dim Glyphs(65535) As Comput.UnitFontFormat
+        Dim Ready As Boolean
+        ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
+        Dim Q As Comput.UnitFontFormat = Glyphs(AscW("Q"c))
+        Assert.Equal(2, Q.NumArc)
+        For i As Integer = 1 To 2
+            Assert.Equal(2.0, Q.ArcObj(i).cPt_x, 6)
+            Assert.Equal(3.0, Q.ArcObj(i).cPt_y, 6)
+            Assert.Equal(0.0, Q.ArcObj(i).stAngle, 6)
+        Next
+        Assert.Equal(180.0, Q.ArcObj(1).edAngle, 6)
+        Assert.Equal(270.0, Q.ArcObj(2).edAngle, 6)
+    End Sub
+
+    <Fact>
     Public Sub LibraryViewerListsTheCharactersOfTheOpenedLibrary()
         WithModal(Of CheckFontLibForm)(Sub() Main.ChkLibToolStripMenuItem.PerformClick(),
             Sub(Viewer)
