@@ -347,6 +347,41 @@ Public Class CurveToolTests
     End Sub
 
     <Fact>
+    Public Sub CurvesFittedToTheFaceAboutACentreOffTheOriginKeepTheirRadialDistances()
+        WithProgramStarted(
+            Sub(p)
+                ' The same cone and strokes, moved to the centre (20, 0, 0).
+                Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame() With {.Origin = New NXOpen.Geom.V3(20, 0, 0)}, 50, 150, -100))
+                Dim outward As Line = NewLine(20, 100, 20, 110), inward As Line = NewLine(20, 95, 20, 90)
+                Comput.RotCenterPoint(0) = 20.0
+                Try
+                    Dim f As FormTransScaleCurve = ShowForm(New FormTransScaleCurve)
+                    f.RdbFace.Checked = True
+                    StandInDialogs.QueueSelection(Selection.Response.Ok, outward, inward)
+                    f.BtnSelectCurve.PerformClick()
+                    StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+                    f.BtnSelectFace.PerformClick()
+                    f.TextBoxBaseRadius.Text = "100" : f.TextBoxIniRadius.Text = "100" : f.TextBoxScaleFac.Text = "1" : f.TextBoxRotAngle.Text = "0"
+                    f.CheckBox2D.Checked = False
+                    Assert.Equal({"贴合完毕：2/2"}, RunAnswering(Sub() f.BtnOk.PerformClick()))
+                    Dim ends As New List(Of Double)
+                    For Each s As Spline In p.ObjectsOf(Of Spline)().Where(Function(x) x.Name = "ScaleCurve")
+                        For Each t As Double In {0.0, 1.0}
+                            Dim pt(2) As Double
+                            Comput.AskCurvePt(s.Tag, t, pt)
+                            Assert.Equal(20.0, pt(0), 6)
+                            ends.Add(Math.Round((pt(1) - 100) * Math.Sqrt(2), 3))
+                        Next
+                    Next
+                    Assert.Equal({-10.0, -5.0, 0.0, 10.0}, ends.OrderBy(Function(d) d))
+                    f.Close()
+                Finally
+                    Comput.RotCenterPoint(0) = 0.0
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CurveGapCheckFindsTheOpenEndsOfAChain()
         WithProgramStarted(
             Sub(p)
