@@ -282,6 +282,21 @@ Public Class CamDialogTests
     End Sub
 
     <Fact>
+    Public Sub CleanMethodsKeepsTheEmptyNoneMethodAndDeletesTheOtherEmptyOnes()
+        Dim dlg As FormAddNXOper = OpenEngravingDialog("engrave_clean_methods_test.prt")
+        Try
+            ' The setup's own NONE method is empty, and so is a method of the user's.
+            Dim groups As CAM.NCGroupCollection = gate.TheWorkPart.CAMSetup.CAMGroupCollection
+            groups.CreateMethod(gate.TheWorkPart.CAMSetup.GetRoot(CAM.CAMSetup.View.MachineMethod), "mill_planar", "MILL_METHOD", CAM.NCGroupCollection.UseDefaultName.False, "FINISH")
+            Assert.Equal({"确实要删除所有空的方法组吗？"}, RunAnswering(Sub() dlg.BtnCleanNth.PerformClick(), Choice:="Yes"))
+            Assert.NotNull(groups.FindObject("NONE"))
+            Assert.Null(groups.FindObject("FINISH"))
+        Finally
+            LeaveTheProgram()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MoreCamSettingsGoToTheCamSetupWithTheDriveToleranceKeptAboveTheFinalOne()
         Dim dlg As FormAddNXOper = OpenEngravingDialog("engrave_more_test.prt")
         Try
