@@ -562,6 +562,25 @@ Public Class TextAndDrawTests
     End Sub
 
     <Fact>
+    Public Sub BackAfterTwoMovesAlongTheRadiusPutsTheCentreBackOneMove()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Main.RdB_Arc.Checked = True
+        Draw()
+        Main.TextBox_TotalAngle.Text = "0"
+        Main.Label28.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.Label28, {EventArgs.Empty})
+        Dim Mover As FormMoveAlongRadial = Application.OpenForms.OfType(Of FormMoveAlongRadial)().Single()
+        Ctl(Of TextBox)(Mover, "TextBoxFirstDist").Text = "20"
+        Ctl(Of TextBox)(Mover, "TextBoxDelat").Text = "3"
+        RunAnswering(Sub() Press(Mover, "BtnApply"))
+        RunAnswering(Sub() Press(Mover, "BtnApply"))
+        Assert.Equal(66.0, Val(Main.TextBox_Y.Text), 9)
+        ' Back undoes the last move only, so the centre goes back to where that move began.
+        RunAnswering(Sub() Press(Mover, "Btn_Back"))
+        Assert.Equal(33.0, Val(Main.TextBox_Y.Text), 9)
+    End Sub
+
+    <Fact>
     Public Sub HelpShowsTheHelpText()
         Dim Shown As Integer = -1
         Dim Texts = RunAnswering(Sub() Main.SubHelpToolStripMenuItem.PerformClick(),
