@@ -104,6 +104,46 @@ Public Class CamDialogTests
     End Sub
 
     <Fact>
+    Public Sub CurvesOfACharacterMetAgainBeforeANewOneKeepEachCharacterInItsOwnGroup()
+        NewWorkPart()
+        ' Four curves in the order A, B, A, C, each carrying its character's centre and axis.
+        Dim Keys() As String = {"0_0_300_0_0_0_1", "1_10_300_0_0_0_1", "0_0_300_0_0_0_1", "2_20_300_0_0_0_1"}
+        Dim Curves(3) As Tag
+        For i As Integer = 0 To 3
+            gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {10.0 * i, 300, 0}, .end_point = {10.0 * i + 1, 305, 0}}, Curves(i))
+            CType(Utilities.NXObjectManager.Get(Curves(i)), NXObject).SetUserAttribute(New NXObject.AttributeInformation With {.Title = "SelbelixChar_CenPt_AxisVect", .Type = NXObject.AttributeType.String, .StringValue = Keys(i)}, Update.Option.Now)
+        Next
+        Using f As New FormAddNXOper
+            Dim Args() As Object = {Curves, 0, Nothing, 0}
+            GetType(FormAddNXOper).GetMethod("ClassifyCamDriveByCharVect", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Args)
+            Dim Groups = CType(Args(2), Module_NX_CAM.CamFinallyCharDriveStruct()).Select(Function(g) g.CurveTagCollection.Cast(Of Tag)().OrderBy(Function(t) t).ToArray()).ToArray()
+            Assert.Equal(2, CInt(Args(3)))
+            Assert.Equal(3, Groups.Length)
+            Assert.Contains({Curves(0), Curves(2)}.OrderBy(Function(t) t).ToArray(), Groups)
+            Assert.Contains({Curves(1)}, Groups)
+            Assert.Contains({Curves(3)}, Groups)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InnerCurvesListedAmongTheOuterOnesLeaveTheOtherOuterCurvesInTheDrive()
+        NewWorkPart()
+        Dim Curves(2) As Tag
+        For i As Integer = 0 To 2
+            gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {10.0 * i, 0, 0}, .end_point = {10.0 * i + 4, 0, 0}}, Curves(i))
+        Next
+        ' Outer boundary A, B, C; inner boundary C and A.
+        Module_NX_CAM.OutDriveCurve = Curves.Select(Function(t) New Module_NX_CAM.DriveCurve_Structure With {.CurveTag = t, .Name = "OUT"}).ToArray()
+        Module_NX_CAM.InDriveCurve = {Curves(2), Curves(0)}.Select(Function(t) New Module_NX_CAM.DriveCurve_Structure With {.CurveTag = t, .Name = "IN"}).ToArray()
+        Using f As New FormAddNXOper
+            Invoke(f, "DriveCurveTwoInOne")
+            Assert.Equal({Curves(1), Curves(2), Curves(0)}, Module_NX_CAM.CamDriveCurveTag)
+        End Using
+        Module_NX_CAM.OutDriveCurve = Nothing
+        Module_NX_CAM.InDriveCurve = Nothing
+    End Sub
+
+    <Fact>
     Public Sub ColourMenuItemGivesTheRowTheColourItNames()
         NewWorkPart()
         Using f As New FormSetUp
