@@ -593,6 +593,16 @@ Public Class TextAndDrawTests
     End Sub
 
     <Fact>
+    Public Sub ExpressionDialogListsTheProgramsOwnExpressionsOnlyAmongTheBuiltInOnes()
+        Main.ToolStripMenuItemExp.PerformClick()
+        Dim Exps As FormEditUserExpression = Application.OpenForms.OfType(Of FormEditUserExpression)().Single()
+        Ctl(Of RadioButton)(Exps, "RdbUserDefineExp").PerformClick()
+        Dim Names = Ctl(Of ListView)(Exps, "ListViewMain").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+        Assert.NotNull(ThePart.Expressions.FindObject("PL1"))
+        Assert.Empty(Names.Intersect({"L0", "H0", "PL1", "PL10"}))
+    End Sub
+
+    <Fact>
     Public Sub UserExpressionMadeInItsDialogSetsTheDrawnHeight()
         Main.ToolStripMenuItemExp.PerformClick()
         Dim Exps As FormEditUserExpression = Application.OpenForms.OfType(Of FormEditUserExpression)().Single()
