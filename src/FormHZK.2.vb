@@ -18,12 +18,12 @@ Partial Public Class FormHZK
         Try
             If gate.TheSess.Parts.Display Is Nothing Then
                 gate.TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
             If gate.ufSess.Part.AskNumParts <= 0 Then
                 gate.TheFlagForm.Dispose()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
 
@@ -33,7 +33,7 @@ Partial Public Class FormHZK
                 gate.TheNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" & gate.TheDisplayPartName & _
                                                     "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                 gate.TheFlagForm.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
 
