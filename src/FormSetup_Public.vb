@@ -15,7 +15,7 @@ Partial Public Class FormSetup_Public
                 ' the dialog stays open.
                 Dim myform As Form = TheFlagForm
                 myform.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
             ' Because Display can be set even with no real part loaded, the part count is checked
@@ -23,7 +23,7 @@ Partial Public Class FormSetup_Public
             If ufSess.Part.AskNumParts <= 0 Then
                 Dim myform As Form = TheFlagForm
                 myform.Dispose()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
 
@@ -33,7 +33,7 @@ Partial Public Class FormSetup_Public
                 theNXOpen_UI.NXMessageBox.Show("报警信息", NXOpen.NXMessageBox.DialogType.Error, "圆弧文字程序是从名称为" + TheDisplayPartName + "的文件中启动的，在当前的文件中无法使用，程序必须立即关闭！关闭后，可从当前文件中重新启动")
                 Dim myform As Form = TheFlagForm
                 myform.Close()
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
         Catch ex As Exception
