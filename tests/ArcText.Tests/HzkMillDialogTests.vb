@@ -116,6 +116,31 @@ Public Class HzkMillDialogTests
     End Sub
 
     <Fact>
+    Public Sub BlockOutlineKeepsTheDialogSettingsForReEditing()
+        gate.TheSess = NXOpen.Session.GetSession()
+        gate.ufSess = NXOpen.UF.UFSession.GetUFSession()
+        gate.TheWorkPart = gate.TheSess.Parts.NewPart(Path.Combine(Path.GetTempPath(), "hzk_outline_test.prt"))
+        ModuleCreateInsideLib.TheAttribInfo.Type = NXOpen.NXObject.AttributeType.String
+        Dim t As NXOpen.Tag
+        gate.ufSess.Curve.CreateLine(New NXOpen.UF.UFCurve.Line With {.start_point = {0, 0, 0}, .end_point = {10, 0, 0}}, t)
+        Dim outline() As NXOpen.Curve = {CType(NXOpen.Utilities.NXObjectManager.Get(t), NXOpen.Curve)}
+        Dim outlineField As FieldInfo = GetType(FormCreateSolid_Hzk_And_Operation).GetField("LocalHzkBoubdaryCurve", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim vectX As FieldInfo = GetType(FormCreateSolid_Hzk_And_Operation).GetField("LocalTransFormVectX", BindingFlags.Instance Or BindingFlags.NonPublic)
+        ' The settings of a block are stored on the first curve of its outline; an outline of one curve is enough.
+        Using f As New FormCreateSolid_Hzk_And_Operation
+            vectX.SetValue(f, New Double() {0.0, 1.0, 0.0})
+            f.TextBox_FinishedMill.Text = "BM6"
+            CallPrivate(f, "SetCamAttribOnFormToHzkBoundary", outline(0))
+        End Using
+        Using g As New FormCreateSolid_Hzk_And_Operation
+            outlineField.SetValue(g, outline)
+            CallPrivate(g, "GetHzkParamFromBoundary", outline(0))
+            Assert.Equal({0.0, 1.0, 0.0}, CType(vectX.GetValue(g), Double()))
+            Assert.Equal("BM6", g.TextBox_FinishedMill.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MillingWithNothingSelectedGetsTheProgramsMessages()
         gate.TheSess = NXOpen.Session.GetSession()
         gate.ufSess = NXOpen.UF.UFSession.GetUFSession()
