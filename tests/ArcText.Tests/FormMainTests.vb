@@ -202,6 +202,32 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub BlockShiftPickedAcrossTheNegativeXAxisIsTheSmallGap()
+        Dim f As FormMain = NewMainForm()
+        Dim before As FormMain = gate.TheMainForm
+        gate.TheMainForm = f
+        Try
+            Ctl(Of TextBox)(f, "TextBoxRadius").Text = "50"
+            Run(f, "Label_HZK_1_Click", f.Label_HZK_1, EventArgs.Empty)
+            Dim design As FormHZK = Application.OpenForms.OfType(Of FormHZK)().Single()
+            design.TextBoxArcArrayLen.Text = "0"
+            Dim r As Double = Comput.HZK_Data_Now.CenterRadius + Comput.GetValueFromExpression(Comput.HZK_Data_Now.RadiusDelat, 0)
+            ' 弧长偏移 by a reference and a target point just above and just below the negative X axis.
+            StandInDialogs.QueuePoint(-50, 1, 0)
+            StandInDialogs.QueuePoint(-50, -1, 0)
+            StandInDialogs.QueueCancel()
+            RunAnswering(Sub() design.GetType().GetMethod("Label24_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(design, {Nothing, EventArgs.Empty}))
+            Assert.Equal(2 * Math.Atan(1 / 50.0) * r, Val(design.TextBoxArcArrayLen.Text), 4)
+        Finally
+            For Each h In Application.OpenForms.OfType(Of FormHZK)().ToArray()
+                h.Close()
+            Next
+            gate.TheMainForm = before
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ResizedWindowsPanesFollowIt()
         Dim f As FormMain = NewMainForm()
         Try
