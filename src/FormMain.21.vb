@@ -1094,8 +1094,8 @@ Partial Public Class FormMain
                 FontPathForSearch(5) = Path.GetDirectoryName(gate.TheSess.Parts.Display.FullPath)
                 For JJ As Integer = 0 To 5
                     Dim Candidates As New List(Of String) From {FontPathForSearch(JJ) & "\" & FileName}
-                    If ThisFontFile.IndexOf(BridgeFoldOfFontLib) >= 0 Then Candidates.Add(FontPathForSearch(JJ) & "\" & ThisFontFile.Substring(ThisFontFile.IndexOf(BridgeFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase)))
-                    If ThisFontFile.IndexOf(LocalFoldOfFontLib) >= 0 Then Candidates.Add(FontPathForSearch(JJ) & "\" & ThisFontFile.Substring(ThisFontFile.IndexOf(LocalFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase)))
+                    If ThisFontFile.IndexOf(BridgeFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase) >= 0 Then Candidates.Add(FontPathForSearch(JJ) & "\" & ThisFontFile.Substring(ThisFontFile.IndexOf(BridgeFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase)))
+                    If ThisFontFile.IndexOf(LocalFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase) >= 0 Then Candidates.Add(FontPathForSearch(JJ) & "\" & ThisFontFile.Substring(ThisFontFile.IndexOf(LocalFoldOfFontLib, StringComparison.CurrentCultureIgnoreCase)))
                     Dim Hit As String = Candidates.Find(Function(p) File.Exists(p))
                     If Hit IsNot Nothing Then
                         ThisFontFile = Hit
