@@ -87,10 +87,10 @@ Partial Public Class FormMain
         Label49.Text = Cn & "区"
         CheckBoxPreview.Text = "预览字体实际形状" & N.ToString
 
-        SetInterFaceControlParm(TheTextFormatParam(N - 1))
-
         RTBoxMainColor1 = ThisColor1
         RTBoxMainColor2 = ThisColor2
+        SetInterFaceControlParm(TheTextFormatParam(N - 1))
+
         RTBBoxMainFont1 = ThisFont1
         RTBBoxMainFont2 = ThisFont2
         LabelColor1.BackColor = RTBoxMainColor1
