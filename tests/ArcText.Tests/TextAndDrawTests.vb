@@ -184,6 +184,25 @@ Public Class TextAndDrawTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceAllKeepsCaseWhenAskedAndFindsAWholeWordBeforeALineFeed()
+        Main.RtBox2_GotFocus(Nothing, Nothing)
+        Main.RtBox2.Text = "AB CAB ab" & vbLf & "cd ab"
+        Main.FindToolStripMenuItem.PerformClick()
+        Dim Finder As FindForm = Application.OpenForms.OfType(Of FindForm)().Single()
+        Ctl(Of TextBox)(Finder, "Text1").Text = "ab"
+        Ctl(Of TextBox)(Finder, "Text2").Text = "X"
+        ' 区分大小写 replaces only the lower-case "ab"; 全字匹配 then finds the word "cd" that ends a line.
+        Ctl(Of CheckBox)(Finder, "Chk1").Checked = True
+        RunAnswering(Sub() Press(Finder, "Btn5"))
+        Assert.Equal("AB CAB X" & vbLf & "cd X", Main.RtBox2.Text)
+        Main.RtBox2.Text = "ab cd" & vbLf & "abcd"
+        Ctl(Of TextBox)(Finder, "Text1").Text = "cd"
+        Ctl(Of CheckBox)(Finder, "Chk2").Checked = True
+        RunAnswering(Sub() Press(Finder, "Btn5"))
+        Assert.Equal("ab X" & vbLf & "abcd", Main.RtBox2.Text)
+    End Sub
+
+    <Fact>
     Public Sub CaseChangeTurnsTheSelectionToCapitals()
         Main.RtBox1_GotFocus(Nothing, Nothing)
         Main.RtBox1.Text = "tyre abc"
