@@ -124,6 +124,24 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub ZoneRemarkWithABlankLineKeepsItsLinesApartInTheSavedWorkspace()
+        Dim f As FormMain = NewMainForm()
+        Try
+            Focus(f, 2)
+            f.RtBox2.Text = "Zone2"
+            Comput.TheTextFormatParam(1).OtherModify = "A1" & vbCrLf & vbCrLf & "B2"
+            Dim file As String = Path.Combine(Module_NX_CAM.IniFilePath, "rem2.rtf")
+            Run(f, "SubSaveSourceFile", file)
+            Comput.TheTextFormatParam(1).OtherModify = ""
+            Run(f, "ReadSourceFile", file)
+            Assert.StartsWith("A1" & vbCrLf & "B2", Comput.TheTextFormatParam(1).OtherModify)
+        Finally
+            Comput.ShowExitTip = False
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ZonesFourToTenTakeFocusAndKeepTheirOwnValuesLikeZonesOneToThree()
         Dim f As FormMain = NewMainForm()
         Try
