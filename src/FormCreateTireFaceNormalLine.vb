@@ -1080,6 +1080,27 @@ Public Class FormCreateTireFaceNormalLine
     End Sub
 
     ''' <summary>
+    ''' Adds every circle, then every point, named "HOLE" and the ring's name to LocalArcPointTag.
+    ''' Each search resumes from the last tag found and stops when it returns Null. The array
+    ''' grows by one slot whenever the index passes its capacity.
+    ''' </summary>
+    Private Sub AddHoleCirclesAndPoints(ByVal WorkPartTag As Tag, ByVal HoleName As String)
+        Dim FoundObjTag As Tag
+        For Each ObjType As Integer In {UFConstants.UF_circle_type, UFConstants.UF_point_type}
+            FoundObjTag = NXOpen.Tag.Null
+            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, ObjType, False, FoundObjTag)
+            Do While FoundObjTag <> NXOpen.Tag.Null
+                LocalArcPointIndex += 1
+                If LocalArcPointIndex > TheDeleteCurveCount Then
+                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
+                End If
+                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
+                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, ObjType, False, FoundObjTag)
+            Loop
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Reloads the settings and all rings recorded on the first line of the set containing the
     ''' picked line.
     ''' </summary>
@@ -1166,31 +1187,8 @@ Public Class FormCreateTireFaceNormalLine
             ' -1 and the trim leaves an empty array.
             ReDim LocalArcPointTag(TheDeleteCurveCount)
             Dim FoundObjTag As Tag = NXOpen.Tag.Null
-            ' Collects every circle, then every point, carrying this ring's HOLE name. Each search
-            ' resumes from the last tag found and stops when it returns Null.
-            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
+            Call AddHoleCirclesAndPoints(WorkPartTag, FirstHoleName)
             Dim HoleName As String
-            Do While FoundObjTag <> NXOpen.Tag.Null
-                LocalArcPointIndex += 1
-                If LocalArcPointIndex > TheDeleteCurveCount Then
-                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
-                End If
-                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
-                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
-                If FoundObjTag = NXOpen.Tag.Null Then Exit Do
-            Loop
-
-            FoundObjTag = NXOpen.Tag.Null
-            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
-            Do While FoundObjTag <> NXOpen.Tag.Null
-                LocalArcPointIndex += 1
-                If LocalArcPointIndex > TheDeleteCurveCount Then
-                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
-                End If
-                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
-                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
-                If FoundObjTag = NXOpen.Tag.Null Then Exit Do
-            Loop
 
             FoundObjTag = NXOpen.Tag.Null
             ' Points and bodies from the earlier run are queued for deletion. The next update
@@ -1215,29 +1213,7 @@ Public Class FormCreateTireFaceNormalLine
             For i = 1 To M
                 HoleName = FirstLine.GetUserAttribute("HoleName_" & i.ToString, NXObject.AttributeType.String, -1).StringValue
 
-                FoundObjTag = NXOpen.Tag.Null
-                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_circle_type, False, FoundObjTag)
-                Do While FoundObjTag <> NXOpen.Tag.Null
-                    LocalArcPointIndex += 1
-                    If LocalArcPointIndex > TheDeleteCurveCount Then
-                        ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
-                    End If
-                    LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
-                    Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_circle_type, False, FoundObjTag)
-                    If FoundObjTag = NXOpen.Tag.Null Then Exit Do
-                Loop
-
-                FoundObjTag = NXOpen.Tag.Null
-                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_point_type, False, FoundObjTag)
-                Do While FoundObjTag <> NXOpen.Tag.Null
-                    LocalArcPointIndex += 1
-                    If LocalArcPointIndex > TheDeleteCurveCount Then
-                        ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
-                    End If
-                    LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
-                    Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & HoleName, UFConstants.UF_point_type, False, FoundObjTag)
-                    If FoundObjTag = NXOpen.Tag.Null Then Exit Do
-                Loop
+                Call AddHoleCirclesAndPoints(WorkPartTag, HoleName)
 
                 FoundObjTag = NXOpen.Tag.Null
                 Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "NORPT" & HoleName, UFConstants.UF_point_type, False, FoundObjTag)
@@ -1337,29 +1313,7 @@ Public Class FormCreateTireFaceNormalLine
             ReDim LocalArcPointTag(TheDeleteCurveCount)
 
             Dim FoundObjTag As Tag = NXOpen.Tag.Null
-            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
-
-            Do While FoundObjTag <> NXOpen.Tag.Null
-                LocalArcPointIndex += 1
-                If LocalArcPointIndex > TheDeleteCurveCount Then
-                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
-                End If
-                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
-                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_circle_type, False, FoundObjTag)
-                If FoundObjTag = NXOpen.Tag.Null Then Exit Do
-            Loop
-
-            FoundObjTag = NXOpen.Tag.Null
-            Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
-            Do While FoundObjTag <> NXOpen.Tag.Null
-                LocalArcPointIndex += 1
-                If LocalArcPointIndex > TheDeleteCurveCount Then
-                    ReDim Preserve LocalArcPointTag(LocalArcPointIndex)
-                End If
-                LocalArcPointTag(LocalArcPointIndex) = FoundObjTag
-                Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "HOLE" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
-                If FoundObjTag = NXOpen.Tag.Null Then Exit Do
-            Loop
+            Call AddHoleCirclesAndPoints(WorkPartTag, FirstHoleName)
 
             FoundObjTag = NXOpen.Tag.Null
             Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "NORPT" & FirstHoleName, UFConstants.UF_point_type, False, FoundObjTag)
