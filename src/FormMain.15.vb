@@ -80,8 +80,6 @@ Partial Public Class FormMain
 
         ' From here the shared colour and font fields hold area 3's values; the labels and font
         ' descriptions below read them.
-        RTBoxMainColor1 = RTBox3MainColor1
-        RTBoxMainColor2 = RTBox3MainColor2
         RTBBoxMainFont1 = RTBBox3MainFont1
         RTBBoxMainFont2 = RTBBox3MainFont2
 
