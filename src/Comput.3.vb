@@ -284,8 +284,6 @@ Partial Module Comput
             objStreamWriter.WriteLine("TheOutToExcelItemDalbezoTitle/" & TheOutToExcelItemDalbezoTitle)
             objStreamWriter.WriteLine("TheOutToExcelItemHzkCompanyName/" & TheOutToExcelItemHzkCompanyName)
 
-        Catch ex As Exception
-            Throw
         Finally
             If Not objStreamWriter Is Nothing Then
                 objStreamWriter.Close()

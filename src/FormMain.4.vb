@@ -2156,8 +2156,6 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                     ' Errors from writing the text curves pass on to the outer handler, which
                     ' reports them. The WCS is still restored.
                     Main_ug_Curve()
-                Catch ex As Exception
-                    Throw
                 Finally
                     If gate.MirrorTextByTotalAngleLine = True Then
                         gate.ufSess.Csys.SetWcs(TempReallyWcsTag)

@@ -422,15 +422,11 @@ Module ModuleDALBEZO_Mill
             ToolParm_Write_Streamn.Close()
             ' The output file is closed before the GRIP program runs. A failure in the GRIP step
             ' is shown to the user, and the view is still switched and refreshed.
-            Try
-                Dim grFile As String = The_UGII_BASE_DIR_Path + "\GALROTEC_Soft\ArcText\Creat_Tool.grx"
-                ' The GRIP program gets one argument, the string "0".
-                Dim s(0) As Object
-                s(0) = "0"
-                TheSess.ExecuteGrip(grFile, s)
-            Catch ex As Exception
-                Throw
-            End Try
+            Dim grFile As String = The_UGII_BASE_DIR_Path + "\GALROTEC_Soft\ArcText\Creat_Tool.grx"
+            ' The GRIP program gets one argument, the string "0".
+            Dim s(0) As Object
+            s(0) = "0"
+            TheSess.ExecuteGrip(grFile, s)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "错误提示")
         Finally
