@@ -1452,7 +1452,7 @@ Partial Module Comput
                 End If
             End If
         Next
-        If ((CurrentBox = 2) And (gate.DefaultModel <> 4)) Or (CurrentBox = 3) Or (CurrentBox = 4) Or (CurrentBox = 5) Or (CurrentBox = 6) Or (CurrentBox = 7) Or (CurrentBox = 8) Or (CurrentBox = 9) Or (CurrentBox = RoundRemain) Then
+        If ((CurrentBox = 2) And (gate.DefaultModel <> 4)) Or (CurrentBox >= 3) Then
             TheCurrentTopPos = TheCurrentTopPos + 0.5 * TotalLineHaigh
         End If
 

@@ -1523,7 +1523,7 @@ Line19790517:
 
         ' This adds the box's lower half, completing the centre-to-centre stacking begun before
         ' positioning.
-        If (CurrentBox = 2 And gate.DefaultModel <> 4) Or CurrentBox = 3 Or CurrentBox = 4 Or CurrentBox = 5 Or CurrentBox = 6 Or CurrentBox = 7 Or CurrentBox = 8 Or CurrentBox = 9 Or CurrentBox = RoundRemain Then
+        If (CurrentBox = 2 And gate.DefaultModel <> 4) Or CurrentBox >= 3 Then
             TheCurrentTopPos = (TheCurrentTopPos + PartLength1 / 2.0R)
         End If
 EndFlag:
