@@ -10,6 +10,12 @@ Public Class FindForm
     Private EndPos As Integer
     Private SweptColor As Boolean = False
     Private ThisIniBoxNum As Integer
+    ''' <summary>
+    ''' The comparison that 区分大小写 asks for: Binary when checked, so case counts, else Text.
+    ''' </summary>
+    Private Function CaseCompare() As CompareMethod
+        Return If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text)
+    End Function
     Private Sub Chk1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Chk1.CheckedChanged
         Clear()
         SelectTextClear()
@@ -265,7 +271,7 @@ Public Class FindForm
             Clear()
             SelectTextClear()
         End If
-        FirstPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
+        FirstPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", CaseCompare())
         If FirstPos = 1 Then
             TheCurrentRichBox.SelectionStart = 0
             TheCurrentRichBox.SelectionLength = Sel_Length
@@ -284,9 +290,9 @@ Public Class FindForm
         If Opt1.Checked = True Then
             ' Searching down, the last word before a line feed is taken. Searching up, only
             ' a word at position 1 is selected.
-            EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbLf, -1, If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
+            EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbLf, -1, CaseCompare())
         Else
-            EndPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
+            EndPos = InStr(TheCurrentRichBox.Text, Text1.Text & " ", CaseCompare())
         End If
         If EndPos <> 0 Then
             If Opt1.Checked = True Then
@@ -316,7 +322,7 @@ Public Class FindForm
             Clear()
             SelectTextClear()
         End If
-        EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbLf, -1, If(Chk1.Checked, CompareMethod.Binary, CompareMethod.Text))
+        EndPos = InStrRev(TheCurrentRichBox.Text, " " & Text1.Text & vbLf, -1, CaseCompare())
         If EndPos <> 0 Then
             TheCurrentRichBox.SelectionStart = EndPos
             TheCurrentRichBox.SelectionLength = Sel_Length
