@@ -9,8 +9,6 @@ Imports NXOpen.Annotations
 Partial Public Class FormAddNXOper
     Inherits System.Windows.Forms.Form
 
-    Private LastCloseBoundaryAccepted As Boolean = True
-
     Private Sub BtnAddCloseBoundary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddCloseBoundary.Click
         Dim ObjectSelectCancel As Boolean = False
         Dim Mask_61(0 To 5) As NXOpen.Selection.MaskTriple
@@ -172,9 +170,9 @@ Partial Public Class FormAddNXOper
 
             ' The angle argument comes from Comput.MaxSplineDivAngleOfCurve. Text-link curves are
             ' classified together with the boundary curves.
-            SetCloseBoubdary_All(TheTemplateCurveTag, CurveNum, LineTolearnce, Comput.MaxSplineDivAngleOfCurve, TextBox_Oper.Text)
+            Dim BoundaryAccepted As Boolean = SetCloseBoubdary_All(TheTemplateCurveTag, CurveNum, LineTolearnce, Comput.MaxSplineDivAngleOfCurve, TextBox_Oper.Text)
 
-            If CurvesSelected AndAlso LastCloseBoundaryAccepted Then
+            If CurvesSelected AndAlso BoundaryAccepted Then
                 Module_NX_CAM.NXCAMSetup.CurveNC_manu = True
             End If
 
@@ -195,11 +193,12 @@ Partial Public Class FormAddNXOper
     ''' Splits the curves into inside and outside groups and fills InDriveCurve and OutDriveCurve.
     ''' It recolours and renames every curve. TheOuterString decides the outcome. Empty means
     ''' success. "OpenedCurve" aborts before the drive arrays are touched. "NoTrim" keeps the
-    ''' results but warns. Any other text discards both arrays and shows that text.
+    ''' results but warns. Any other text discards both arrays and shows that text. Returns False
+    ''' for "OpenedCurve" and for that other text, when the curves are refused.
     ''' </summary>
-    Private Sub SetCloseBoubdary_All(ByVal ThisDirveCurveTag() As NXOpen.Tag, ByVal ThisIndex As Integer, ByVal ThisLineTolearnce As Double, ByVal ThisAngleTolearnce As Double, ByVal ThisOperationName As String)
+    Private Function SetCloseBoubdary_All(ByVal ThisDirveCurveTag() As NXOpen.Tag, ByVal ThisIndex As Integer, ByVal ThisLineTolearnce As Double, ByVal ThisAngleTolearnce As Double, ByVal ThisOperationName As String) As Boolean
         Dim TheOuterString As String
-        LastCloseBoundaryAccepted = True
+        SetCloseBoubdary_All = True
         If ThisIndex >= 0 Then
 
             Dim TheAllCurveString() As CurveObject_Structure = Nothing
@@ -220,8 +219,7 @@ Partial Public Class FormAddNXOper
                 OpenedMessageLines(2) = "可适当增加断点公差，尝试解决这个问题。比如将公差设置为0.0254或更大的值"
                 OpenedMessageLines(3) = "(目前的公差为：" & ThisLineTolearnce.ToString & ")"
                 ShowMultiNXMessage("出现严重错误", OpenedMessageLines, NXOpen.UF.UiMessageDialogType.UiMessageWarning, "确定", "返回", "取消", True, False, False)
-                LastCloseBoundaryAccepted = False
-                Exit Sub
+                Return False
             End If
 
             Dim NumOut_As_Drive As Integer = -1
@@ -333,7 +331,7 @@ Partial Public Class FormAddNXOper
                     ' classification is used.
                     OutDriveCurve = Nothing
                     InDriveCurve = Nothing
-                    LastCloseBoundaryAccepted = False
+                    SetCloseBoubdary_All = False
 
                     Dim ErrorMessageLines(6) As String
                     ErrorMessageLines(0) = "在程序" & ThisOperationName & "中：" & Chr(13) & Chr(10)
@@ -350,7 +348,7 @@ Partial Public Class FormAddNXOper
             End If
 
         End If
-    End Sub
+    End Function
 
     Private Sub Label13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelSelectRem.Click
         MsgBox("同时框选内外封闭边界时，注意避免以下几项错误：" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "1. 框选了无法组成封闭轮廓的单独曲线。例如单独直线段" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "2. 框选了长度小于NX所能识别的最小公差0.00001的曲线(考虑到可靠性，本软件设定为0.00003)" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "3. 框选了重合曲线" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "4. 框选了轮廓相互交叉的封闭曲线" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "位于同一图层内的曲线，才能进行串选。因此串选之前，请将曲线放置到同一图层内！" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "另外，请注意：" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "1.调整刻字顺序以及方向时， 如果已有的功能达不到目的， 可通过改变排布中心坐标来、拆分程序段或者修改参考点位置系数的办法来实现" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "2.将MCS反向放置，然后将投影矢量设置为默认的-ZM方向，可以创建反字程序" & Chr(13) & Chr(10) & Chr(13) & Chr(10), vbInformation + MsgBoxStyle.MsgBoxSetForeground, "提示")
