@@ -42,12 +42,11 @@ Public Class FormMoveAlongRadial
         gate.TheMainForm.TextBox_Y.Text = (CDbl(gate.TheMainForm.TextBox_Y.Text) + jThis * ThisDist).ToString()
     End Sub
 
-    Private Sub BtnApply_Click(sender As Object, e As EventArgs) Handles BtnApply.Click
-        ' Val turns unreadable text into 0 instead of throwing.
-        LocalDelatValue = Val(Me.TextBoxDelat.Text)
-        LocalFirstValue = Val(Me.TextBoxFirstDist.Text)
-        LocalNowFirstValue = LocalFirstValue
-        ModuleVentLine.ClearAllHilightObj()
+    ''' <summary>
+    ''' Sets the one undo mark that Back returns to, and keeps the centre boxes' text as it is at
+    ''' that mark.
+    ''' </summary>
+    Private Sub SetBackPoint()
         ' delete all undomarks
         gate.TheSess.DeleteAllUndoMarks()
         ' Add undomark
@@ -56,6 +55,15 @@ Public Class FormMoveAlongRadial
         ThisCenPt_X_Str = gate.TheMainForm.TextBox_X.Text
         ThisCenPt_Y_Str = gate.TheMainForm.TextBox_Y.Text
         ThisCenPt_Z_Str = gate.TheMainForm.TextBox_Z.Text
+    End Sub
+
+    Private Sub BtnApply_Click(sender As Object, e As EventArgs) Handles BtnApply.Click
+        ' Val turns unreadable text into 0 instead of throwing.
+        LocalDelatValue = Val(Me.TextBoxDelat.Text)
+        LocalFirstValue = Val(Me.TextBoxFirstDist.Text)
+        LocalNowFirstValue = LocalFirstValue
+        ModuleVentLine.ClearAllHilightObj()
+        SetBackPoint()
         ThisSign = 1
         SetTheMainFormText()
         gate.TheMainForm.StartTypeUpdateArcText()
@@ -66,14 +74,7 @@ Public Class FormMoveAlongRadial
         LocalFirstValue = Val(Me.TextBoxFirstDist.Text)
         LocalNowFirstValue = LocalFirstValue
         ModuleVentLine.ClearAllHilightObj()
-        ' delete all undomarks
-        gate.TheSess.DeleteAllUndoMarks()
-        ' Add undomark
-        OffsetMarkIdThis = gate.TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, ThisOffsetMarkName)
-        gate.TheSess.SetUndoMarkName(OffsetMarkIdThis, ThisOffsetMarkName)
-        ThisCenPt_X_Str = gate.TheMainForm.TextBox_X.Text
-        ThisCenPt_Y_Str = gate.TheMainForm.TextBox_Y.Text
-        ThisCenPt_Z_Str = gate.TheMainForm.TextBox_Z.Text
+        SetBackPoint()
         ThisSign = -1
         SetTheMainFormText()
         gate.TheMainForm.StartTypeUpdateArcText()
@@ -96,14 +97,7 @@ Public Class FormMoveAlongRadial
     Private Sub Copy_Sub()
         UG_Curve.ugCurveNum = -1
         ModuleVentLine.ClearAllHilightObj()
-        ' delete all undomarks
-        gate.TheSess.DeleteAllUndoMarks()
-        ' Add undomark
-        OffsetMarkIdThis = gate.TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, ThisOffsetMarkName)
-        gate.TheSess.SetUndoMarkName(OffsetMarkIdThis, ThisOffsetMarkName)
-        ThisCenPt_X_Str = gate.TheMainForm.TextBox_X.Text
-        ThisCenPt_Y_Str = gate.TheMainForm.TextBox_Y.Text
-        ThisCenPt_Z_Str = gate.TheMainForm.TextBox_Z.Text
+        SetBackPoint()
         Dim i As Integer
         Dim TotalNum As Integer = CInt(Val(TextBox_TotalNum.Text))
         If TotalNum < 2 Then
