@@ -102,6 +102,21 @@ Public Class CurveToolTests
         f.Close()
     End Sub
 
+    ' Fits the two strokes to the cone's face through the dialog (base and start radius 100, scale 1, no
+    ' turn, in 3D) and checks that both were fitted.
+    Private Shared Function FitToFace(ByVal cone As Body, ByVal outward As Line, ByVal inward As Line) As FormTransScaleCurve
+        Dim f As FormTransScaleCurve = ShowForm(New FormTransScaleCurve)
+        f.RdbFace.Checked = True
+        StandInDialogs.QueueSelection(Selection.Response.Ok, outward, inward)
+        f.BtnSelectCurve.PerformClick()
+        StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
+        f.BtnSelectFace.PerformClick()
+        f.TextBoxBaseRadius.Text = "100" : f.TextBoxIniRadius.Text = "100" : f.TextBoxScaleFac.Text = "1" : f.TextBoxRotAngle.Text = "0"
+        f.CheckBox2D.Checked = False
+        Assert.Equal({"贴合完毕：2/2"}, RunAnswering(Sub() f.BtnOk.PerformClick()))
+        Return f
+    End Function
+
     Private Shared Function Ring(ByVal x As Double, ByVal y As Double) As Double
         Return Math.Sqrt(x * x + y * y)
     End Function
@@ -318,15 +333,7 @@ Public Class CurveToolTests
                 Dim cone As Body = Body.Sheet(p, NXOpen.Geom.RevolvedSurf.Cone(New NXOpen.Geom.Frame(), 50, 150, -100))
                 ' Two radial strokes at 90°, one outside the base radius 100 and one inside it.
                 Dim outward As Line = NewLine(0, 100, 0, 110), inward As Line = NewLine(0, 95, 0, 90)
-                Dim f As FormTransScaleCurve = ShowForm(New FormTransScaleCurve)
-                f.RdbFace.Checked = True
-                StandInDialogs.QueueSelection(Selection.Response.Ok, outward, inward)
-                f.BtnSelectCurve.PerformClick()
-                StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
-                f.BtnSelectFace.PerformClick()
-                f.TextBoxBaseRadius.Text = "100" : f.TextBoxIniRadius.Text = "100" : f.TextBoxScaleFac.Text = "1" : f.TextBoxRotAngle.Text = "0"
-                f.CheckBox2D.Checked = False
-                Assert.Equal({"贴合完毕：2/2"}, RunAnswering(Sub() f.BtnOk.PerformClick()))
+                Dim f As FormTransScaleCurve = FitToFace(cone, outward, inward)
                 Dim fitted As Spline() = p.ObjectsOf(Of Spline)().Where(Function(s) s.Name = "ScaleCurve").ToArray()
                 Assert.Equal(2, fitted.Length)
                 ' Ends on the cone (Z = 50 - radius), as far from the base circle along the face as they were flat.
@@ -355,15 +362,7 @@ Public Class CurveToolTests
                 Dim outward As Line = NewLine(20, 100, 20, 110), inward As Line = NewLine(20, 95, 20, 90)
                 Comput.RotCenterPoint(0) = 20.0
                 Try
-                    Dim f As FormTransScaleCurve = ShowForm(New FormTransScaleCurve)
-                    f.RdbFace.Checked = True
-                    StandInDialogs.QueueSelection(Selection.Response.Ok, outward, inward)
-                    f.BtnSelectCurve.PerformClick()
-                    StandInDialogs.QueueSelection(Selection.Response.Ok, cone.GetFaces())
-                    f.BtnSelectFace.PerformClick()
-                    f.TextBoxBaseRadius.Text = "100" : f.TextBoxIniRadius.Text = "100" : f.TextBoxScaleFac.Text = "1" : f.TextBoxRotAngle.Text = "0"
-                    f.CheckBox2D.Checked = False
-                    Assert.Equal({"贴合完毕：2/2"}, RunAnswering(Sub() f.BtnOk.PerformClick()))
+                    Dim f As FormTransScaleCurve = FitToFace(cone, outward, inward)
                     Dim ends As New List(Of Double)
                     For Each s As Spline In p.ObjectsOf(Of Spline)().Where(Function(x) x.Name = "ScaleCurve")
                         For Each t As Double In {0.0, 1.0}

@@ -562,8 +562,8 @@ Public Class TextAndDrawTests
         Assert.Equal(180.0, Val(Main.TextBoxWrapBaseRadius.Text), 9)
     End Sub
 
-    <Fact>
-    Public Sub MovingAlongTheRadiusShiftsTheCentreByTheStepAndTheBlockHeight()
+    ' Draws "TYRE" on an arc at angle 0 and opens 沿径向移动 with a first distance of 20 and a step of 3.
+    Private Function OpenRadialMover() As FormMoveAlongRadial
         Main.RtBox1_GotFocus(Nothing, Nothing)
         Main.RtBox1.Text = "TYRE"
         Main.RdB_Arc.Checked = True
@@ -573,6 +573,12 @@ Public Class TextAndDrawTests
         Dim Mover As FormMoveAlongRadial = Application.OpenForms.OfType(Of FormMoveAlongRadial)().Single()
         Ctl(Of TextBox)(Mover, "TextBoxFirstDist").Text = "20"
         Ctl(Of TextBox)(Mover, "TextBoxDelat").Text = "3"
+        Return Mover
+    End Function
+
+    <Fact>
+    Public Sub MovingAlongTheRadiusShiftsTheCentreByTheStepAndTheBlockHeight()
+        Dim Mover As FormMoveAlongRadial = OpenRadialMover()
         ' The move redraws at once: behind the licence check on this copy.
         RunAnswering(Sub() Press(Mover, "BtnApply"))
         ' Along the zero angle, 90 degrees: 20 + 3 + the block's height, 10.
@@ -582,15 +588,7 @@ Public Class TextAndDrawTests
 
     <Fact>
     Public Sub BackAfterTwoMovesAlongTheRadiusPutsTheCentreBackOneMove()
-        Main.RtBox1_GotFocus(Nothing, Nothing)
-        Main.RtBox1.Text = "TYRE"
-        Main.RdB_Arc.Checked = True
-        Draw()
-        Main.TextBox_TotalAngle.Text = "0"
-        Main.Label28.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.Label28, {EventArgs.Empty})
-        Dim Mover As FormMoveAlongRadial = Application.OpenForms.OfType(Of FormMoveAlongRadial)().Single()
-        Ctl(Of TextBox)(Mover, "TextBoxFirstDist").Text = "20"
-        Ctl(Of TextBox)(Mover, "TextBoxDelat").Text = "3"
+        Dim Mover As FormMoveAlongRadial = OpenRadialMover()
         RunAnswering(Sub() Press(Mover, "BtnApply"))
         RunAnswering(Sub() Press(Mover, "BtnApply"))
         Assert.Equal(66.0, Val(Main.TextBox_Y.Text), 9)
