@@ -603,17 +603,11 @@ Public Class CurveToolTests
             Sub(p)
                 Dim f As FormCreateTireFaceNormalLine = ShowForm(New FormCreateTireFaceNormalLine)
                 Assert.False(gate.TheMainForm.Visible)
-                gate.TheSess.Parts.NewPart(Path.Combine(HostSession.TempFolder, "other_part.prt"))
-                Try
-                    RunAnswering(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty}))
-                    Assert.True(f.IsDisposed)
-                    ' Closed, not only disposed: its FormClosed shows and enables the main window again.
-                    Assert.True(gate.TheMainForm.Visible)
-                    Assert.True(gate.TheMainForm.Enabled)
-                Finally
-                    gate.TheSess.Parts.Display = p
-                    gate.TheSess.Parts.Work = p
-                End Try
+                ActivateWithAnotherPartDisplayed(p, f)
+                Assert.True(f.IsDisposed)
+                ' Closed, not only disposed: its FormClosed shows and enables the main window again.
+                Assert.True(gate.TheMainForm.Visible)
+                Assert.True(gate.TheMainForm.Enabled)
             End Sub)
     End Sub
 

@@ -213,16 +213,10 @@ Public Class DialogJobsTests
         WithProgramStarted(Nothing,
             Sub(p)
                 Dim setup As FormSetup_Public = ShowForm(New FormSetup_Public)
-                gate.TheSess.Parts.NewPart(Path.Combine(HostSession.TempFolder, "other_part.prt"))
-                Try
-                    Dim Texts = RunAnswering(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(setup, {EventArgs.Empty}))
-                    Assert.True(Texts.Any(Function(t) t.Contains("在当前的文件中无法使用，程序必须立即关闭")), String.Join(vbLf, Texts))
-                    Assert.True(setup.IsDisposed)
-                    Assert.True(gate.TheFlagForm.IsDisposed)
-                Finally
-                    gate.TheSess.Parts.Display = p
-                    gate.TheSess.Parts.Work = p
-                End Try
+                Dim Texts = ActivateWithAnotherPartDisplayed(p, setup)
+                Assert.True(Texts.Any(Function(t) t.Contains("在当前的文件中无法使用，程序必须立即关闭")), String.Join(vbLf, Texts))
+                Assert.True(setup.IsDisposed)
+                Assert.True(gate.TheFlagForm.IsDisposed)
             End Sub)
     End Sub
 

@@ -62,6 +62,20 @@ Public Module UiHelpers
         Return Result
     End Function
 
+    ''' <summary>
+    ''' Displays a new part, activates the form as a return to it does, then displays the first part
+    ''' again; gives back the messages the form showed.
+    ''' </summary>
+    Public Function ActivateWithAnotherPartDisplayed(ByVal p As NXOpen.Part, ByVal f As Form) As List(Of String)
+        gate.TheSess.Parts.NewPart(IO.Path.Combine(HostSession.TempFolder, "other_part.prt"))
+        Try
+            Return RunAnswering(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty}))
+        Finally
+            gate.TheSess.Parts.Display = p
+            gate.TheSess.Parts.Work = p
+        End Try
+    End Function
+
     Public Function ShowForm(Of T As Form)(ByVal ThisForm As T) As T
         ThisForm.Show()
         Application.DoEvents()
