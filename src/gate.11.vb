@@ -10,6 +10,7 @@ Partial Module gate
 
         Dim i As Integer
         Dim j As Integer
+        Dim BuilderMade As Boolean = False
         ' CurveNum is the last index, not a count, so CurveTag must hold CurveNum + 1 tags.
         Dim AllCurve(CurveNum) As NXOpen.Curve
         Dim NowCurveNum As Integer
@@ -52,6 +53,7 @@ Partial Module gate
             ' or feature is created.
             If NowCurveNum < 0 Then
                 CreateCurveSheetByExtrusion = False
+                nowSection.Destroy()
                 Exit Function
             End If
             ' The array is trimmed so that the dumb rule gets no empty slots.
@@ -60,6 +62,7 @@ Partial Module gate
             ' The builder is kept in a shared field and must be destroyed at the end, or the next
             ' call works on the same feature.
             UG_Curve.extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(UG_Curve.nullNXOpen_Features_Feature)
+            BuilderMade = True
             UG_Curve.extrudeBuilderPublic.Section = nowSection
             UG_Curve.extrudeBuilderPublic.DistanceTolerance = DistanceTolerance
             nowSection.DistanceTolerance = DistanceTolerance
@@ -158,15 +161,25 @@ Partial Module gate
             ReDim Preserve SheetFace(ThisFaceNum)
 
             UG_Curve.extrudeBuilderPublic.Destroy()
+            BuilderMade = False
             '完成后删除创建拉伸体对象，若不删除，会在此上进行参数更改。
             TheWorkPart.FacetedBodies.DeleteTemporaryFacesAndEdges()
             '删除无参数的面
         Catch ex As Exception
             CreateCurveSheetByExtrusion = False
             MsgBox(ex.ToString)
+            If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
         End Try
     End Function
 
+    ' A failed call destroys the shared extrude builder it made, or the next call works on the same
+    ' feature. An error here is dropped, as the caller already reports the failure.
+    Private Sub DestroyExtrudeBuilderAfterFailure()
+        Try
+            UG_Curve.extrudeBuilderPublic.Destroy()
+        Catch ex As Exception
+        End Try
+    End Sub
 
     Public Function CreateFillCurveSheetByExtrusionOnlyForAuto(ByVal CurveTag() As NXOpen.Tag, CurveNum As Integer, ByVal DistanceTolerance As Double, ByVal AngleTolearnce As Double,
                                                 ByVal TypeCheck As Boolean, ByRef SheetFace() As NXOpen.Face, ByRef ThisObj() As NXOpen.NXObject, ExtendValue As Double, IniOffsetValue As Double, ThisZ_OnWcs As Double,
@@ -179,6 +192,7 @@ Partial Module gate
         Dim i As Integer
         Dim j As Integer
         Dim thisCurve As NXOpen.Curve
+        Dim BuilderMade As Boolean = False
         Dim AllCurve(CurveNum) As NXOpen.Curve
         Dim NowCurveNum As Integer
         NowCurveNum = -1
@@ -191,9 +205,9 @@ Partial Module gate
 
             For i = 0 To CurveNum
 
-                thisCurve = NXOpen.Utilities.NXObjectManager.Get(CurveTag(i))
                 If TypeCheck Then
                     Try
+                        thisCurve = NXOpen.Utilities.NXObjectManager.Get(CurveTag(i))
                         ufSess.Obj.AskTypeAndSubtype(CurveTag(i), ThisObjType, ThisObjSubType)
                         ufSess.Obj.AskName(CurveTag(i), ThisCurveName(i))
                         If ThisCurveName(i).EndsWith("_ARC") Or ThisCurveName(i).EndsWith("_LINE") Or ThisCurveName(i).Contains("HZK") Then
@@ -207,17 +221,20 @@ Partial Module gate
                     End Try
 
                 Else
+                    thisCurve = NXOpen.Utilities.NXObjectManager.Get(CurveTag(i))
                     NowCurveNum = NowCurveNum + 1
                     AllCurve(NowCurveNum) = thisCurve
                 End If
             Next
             If NowCurveNum < 0 Then
                 CreateFillCurveSheetByExtrusionOnlyForAuto = False
+                nowSection.Destroy()
                 Exit Function
             End If
             ReDim Preserve AllCurve(NowCurveNum)
 
             UG_Curve.extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(UG_Curve.nullNXOpen_Features_Feature)
+            BuilderMade = True
             UG_Curve.extrudeBuilderPublic.Section = nowSection
             UG_Curve.extrudeBuilderPublic.DistanceTolerance = DistanceTolerance
             nowSection.DistanceTolerance = DistanceTolerance
@@ -320,6 +337,7 @@ Partial Module gate
 
             For i = 0 To ThisZKInvalidIndex
                 FeaExt = ThisObj(i)
+                ThisFaceNum1 = -1
                 Try
                     Dim Faces() As NXOpen.Face = DirectCast(FeaExt, NXOpen.Features.BodyFeature).GetFaces()
                     Dim ThisFaceNum2 As Integer = Faces.Length - 1
@@ -397,6 +415,7 @@ Partial Module gate
         Catch ex As Exception
             MsgBox(ex.ToString)
             CreateFillCurveSheetByExtrusionOnlyForAuto = False
+            If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
             ' This stops the caller's later steps after a failure outside the per-object loop.
             UG_Curve.ProgramRunContinue = False
         End Try
