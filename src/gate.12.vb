@@ -8,6 +8,8 @@ Partial Module gate
     '定义孔投影曲线单线直接相连的偏置由Extrude实现
     Public Sub CreateCurveDoubleOffsetByByExtrusionOnlyForAuto_Sub(ByVal CurveTag() As Tag, ByVal CurveIndex As Integer, ByVal DistanceTolerance As Double, ByVal AngleTolearnce As Double, ByVal TypeCheck As Boolean, ByVal NotchRadThis As Double, ByVal ThisZCenPtWcs As Double, ByRef OffsetCurveTag() As Tag, ByRef ThisOffsetIndex As Integer, ByVal BlendTextVert As Boolean, ByVal UseMaxNotchAngle As Boolean, ByVal MaxNotchAngle As Double, ByVal OffsetValueThis As Double)
         Dim theSection As Section = TheWorkPart.Sections.CreateSection(DistanceTolerance, DistanceTolerance, AngleTolearnce)
+        Dim ExtrudeCommitted() As NXObject = Nothing
+        Dim BuilderMade As Boolean = False
         Dim MaxIndex As Integer = 9000
         Dim i, j As Integer
         Dim TheCurve(CurveIndex) As Curve
@@ -53,12 +55,14 @@ Partial Module gate
             ' With no usable curve this returns without touching OffsetCurveTag or
             ' ThisOffsetIndex, so the caller keeps whatever values it passed in.
             If CurveIndexThis < 0 Then
+                theSection.Destroy()
                 Exit Sub
             Else
                 ' The array is trimmed so the dumb rule receives no Nothing entries.
                 ReDim Preserve TheCurve(CurveIndexThis)
             End If
             extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(UG_Curve.nullNXOpen_Features_Feature)
+            BuilderMade = True
             extrudeBuilderPublic.Section = theSection
             extrudeBuilderPublic.DistanceTolerance = DistanceTolerance
             theSection.DistanceTolerance = DistanceTolerance
@@ -110,6 +114,7 @@ Partial Module gate
             extrudeBuilderPublic.Commit()
             Dim CommitNowFace As Integer = -1
             Dim TheCommintedObject() As NXObject = extrudeBuilderPublic.GetCommittedObjects
+            ExtrudeCommitted = TheCommintedObject
             Dim CommantObjectIndexTotal As Integer = TheCommintedObject.Length - 1
             Dim ExtrdeFeatureThis As NXOpen.Features.Extrude
             Dim myFaces() As NXOpen.Face
@@ -191,18 +196,28 @@ Partial Module gate
             ReDim Preserve OffsetCurveTag(ThisOffsetIndex)
             ' The curves must be made before the extrude is deleted, because its edges go with it.
             extrudeBuilderPublic.Destroy()
+            BuilderMade = False
             TheWorkPart.FacetedBodies.DeleteTemporaryFacesAndEdges()
             DeleteSpecifyNXObject(TheCommintedObject)
         Catch ex As Exception
             MsgBox(ex.ToString)
-            ' Any failure clears ProgramRunContinue so later steps stop. The extrude is deleted
-            ' only on the success path.
+            ' Any failure clears ProgramRunContinue so later steps stop. Once committed, the
+            ' extrude is also deleted here.
             UG_Curve.ProgramRunContinue = False
+            If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
+            If ExtrudeCommitted IsNot Nothing Then
+                Try
+                    DeleteSpecifyNXObject(ExtrudeCommitted)
+                Catch ex3 As Exception
+                End Try
+            End If
         End Try
     End Sub
     '定义孔投影曲线单线直接相连的偏置由Extrude实现
     Public Sub CreateCurveSingleOffsetByByExtrusionOnlyForAuto_Sub(ByVal CurveTag() As Tag, ByVal CurveIndex As Integer, ByVal DistanceTolerance As Double, ByVal AngleTolearnce As Double, ByVal TypeCheck As Boolean, ByVal NotchRadThis As Double, ByVal ThisZCenPtWcs As Double, ByRef OffsetCurveTag() As Tag, ByRef ThisOffsetIndex As Integer, ByVal BlendTextVert As Boolean, ByVal UseMaxNotchAngle As Boolean, ByVal MaxNotchAngle As Double, ByVal OffsetValueThis As Double)
         Dim theSection As Section = TheWorkPart.Sections.CreateSection(DistanceTolerance, DistanceTolerance, AngleTolearnce)
+        Dim ExtrudeCommitted() As NXObject = Nothing
+        Dim BuilderMade As Boolean = False
         Dim MaxIndex As Integer = 9000
         Dim i, j As Integer
         Dim TheCurve(CurveIndex) As Curve
@@ -239,11 +254,13 @@ Partial Module gate
                 End If
             Next
             If CurveIndexThis < 0 Then
+                theSection.Destroy()
                 Exit Sub
             Else
                 ReDim Preserve TheCurve(CurveIndexThis)
             End If
             extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(UG_Curve.nullNXOpen_Features_Feature)
+            BuilderMade = True
             extrudeBuilderPublic.Section = theSection
             extrudeBuilderPublic.DistanceTolerance = DistanceTolerance
             theSection.DistanceTolerance = DistanceTolerance
@@ -284,6 +301,7 @@ Partial Module gate
             extrudeBuilderPublic.Commit()
             Dim CommitNowFace As Integer = -1
             Dim TheCommintedObject() As NXObject = extrudeBuilderPublic.GetCommittedObjects
+            ExtrudeCommitted = TheCommintedObject
             Dim CommantObjectIndexTotal As Integer = TheCommintedObject.Length - 1
             Dim ExtrdeFeatureThis As NXOpen.Features.Extrude
             ' myFaces gathers plane faces across all committed features, and CommitNowFace is not
@@ -398,6 +416,9 @@ Partial Module gate
                         CreateSingleEdgeBlend(EdgesOfBody, NotchRadThis, DistanceTolerance, UseMaxNotchAngle, MaxNotchAngle)
                     End If
                 Catch ex As Exception
+                    CommitNowFace = -1
+                    UG_Curve.ProgramRunContinue = False
+                    Exit For
                 End Try
             Next
             ReDim Preserve myFaces(CommitNowFace)
@@ -424,11 +445,19 @@ Partial Module gate
             Next
             ReDim Preserve OffsetCurveTag(ThisOffsetIndex)
             extrudeBuilderPublic.Destroy()
+            BuilderMade = False
             TheWorkPart.FacetedBodies.DeleteTemporaryFacesAndEdges()
             DeleteSpecifyNXObject(TheCommintedObject)
         Catch ex As Exception
 
             UG_Curve.ProgramRunContinue = False
+            If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
+            If ExtrudeCommitted IsNot Nothing Then
+                Try
+                    DeleteSpecifyNXObject(ExtrudeCommitted)
+                Catch ex3 As Exception
+                End Try
+            End If
         End Try
     End Sub
     ''' <summary>
