@@ -98,8 +98,8 @@ Partial Module gate
         '第二步，对第二个面做同样的计算
 
         ThisSegmentLen = GetFaceSegmentLen(TheFaces(1), UVMinMax4(0), UVMinMax4(1), UVMinMax4(2), 9)
-        ' If the second face is 1.0 long or shorter, DeltaTanUnit keeps the value set for the
-        ' first face and does not go back to 0.05.
+        ' If the second face is 1.0 long or shorter, DeltaTanUnit goes back to 0.05.
+        DeltaTanUnit = 0.05
         If ThisSegmentLen > MaxTestSegmentLen Then
             DeltaTanUnit = AskRadAngleDeltaU_Rate / ThisSegmentLen
         End If
@@ -519,9 +519,9 @@ Partial Module gate
             TheShowTempMessage = ThisMessage
 
             NXOpenUI.FormUtilities.ReparentForm(FormShowMeg)
+            FormShowMeg.StartPosition = FormStartPosition.CenterScreen
             FormShowMeg.Show(TheMainForm)
 
-            FormShowMeg.StartPosition = FormStartPosition.CenterScreen
             FormShowMeg.Timer1.Interval = 1000 * (ThisShowTime)
             FormShowMeg.Timer1.Enabled = True
             FormShowMeg.Timer2.Enabled = True
