@@ -406,6 +406,7 @@ Partial Module gate
         Dim RadiusMax As Double, RadiusMin As Double, Radius As Double, ptWcs(2) As Double, AngleMax As Double, AngleMin As Double, Angle As Double
         Dim RevoAngle As Double = PI / 180 * Module_NX_CAM.NXCAMSetup.InsertToolAxisAngle
         Dim RevoPlaneVect(2) As Double
+        Dim AngleMin2 As Double, AngleMax2 As Double
         Dim ICount As Int32 = -1
         For i = 0 To ThisCurveIndex
             ' Only curves whose status is 3 are sampled. If none qualify, the minima and maxima
@@ -419,11 +420,15 @@ Partial Module gate
                 If ICount = 0 Then
                     AngleMin = Angle
                     AngleMax = Angle
+                    AngleMin2 = Angle0To2PI(Angle)
+                    AngleMax2 = AngleMin2
                     RadiusMax = Radius
                     RadiusMin = Radius
                 Else
                     If AngleMin > Angle Then AngleMin = Angle
                     If AngleMax < Angle Then AngleMax = Angle
+                    If AngleMin2 > Angle0To2PI(Angle) Then AngleMin2 = Angle0To2PI(Angle)
+                    If AngleMax2 < Angle0To2PI(Angle) Then AngleMax2 = Angle0To2PI(Angle)
                     If RadiusMax < Radius Then RadiusMax = Radius
                     If RadiusMin > Radius Then RadiusMin = Radius
                 End If
@@ -434,6 +439,8 @@ Partial Module gate
                 Angle = Atan2(CurveFitArray(1), CurveFitArray(0))
                 If AngleMin > Angle Then AngleMin = Angle
                 If AngleMax < Angle Then AngleMax = Angle
+                If AngleMin2 > Angle0To2PI(Angle) Then AngleMin2 = Angle0To2PI(Angle)
+                If AngleMax2 < Angle0To2PI(Angle) Then AngleMax2 = Angle0To2PI(Angle)
                 Radius = Sqrt(CurveFitArray(0) * CurveFitArray(0) + CurveFitArray(1) * CurveFitArray(1))
                 If RadiusMax < Radius Then RadiusMax = Radius
                 If RadiusMin > Radius Then RadiusMin = Radius
@@ -442,6 +449,8 @@ Partial Module gate
                 Angle = Atan2(CurveFitArray(1), CurveFitArray(0))
                 If AngleMin > Angle Then AngleMin = Angle
                 If AngleMax < Angle Then AngleMax = Angle
+                If AngleMin2 > Angle0To2PI(Angle) Then AngleMin2 = Angle0To2PI(Angle)
+                If AngleMax2 < Angle0To2PI(Angle) Then AngleMax2 = Angle0To2PI(Angle)
                 Radius = Sqrt(CurveFitArray(0) * CurveFitArray(0) + CurveFitArray(1) * CurveFitArray(1))
                 If RadiusMax < Radius Then RadiusMax = Radius
                 If RadiusMin > Radius Then RadiusMin = Radius
@@ -450,6 +459,8 @@ Partial Module gate
                 Angle = Atan2(CurveFitArray(1), CurveFitArray(0))
                 If AngleMin > Angle Then AngleMin = Angle
                 If AngleMax < Angle Then AngleMax = Angle
+                If AngleMin2 > Angle0To2PI(Angle) Then AngleMin2 = Angle0To2PI(Angle)
+                If AngleMax2 < Angle0To2PI(Angle) Then AngleMax2 = Angle0To2PI(Angle)
                 Radius = Sqrt(CurveFitArray(0) * CurveFitArray(0) + CurveFitArray(1) * CurveFitArray(1))
                 If RadiusMax < Radius Then RadiusMax = Radius
                 If RadiusMin > Radius Then RadiusMin = Radius
@@ -458,11 +469,20 @@ Partial Module gate
                 Angle = Atan2(CurveFitArray(1), CurveFitArray(0))
                 If AngleMin > Angle Then AngleMin = Angle
                 If AngleMax < Angle Then AngleMax = Angle
+                If AngleMin2 > Angle0To2PI(Angle) Then AngleMin2 = Angle0To2PI(Angle)
+                If AngleMax2 < Angle0To2PI(Angle) Then AngleMax2 = Angle0To2PI(Angle)
                 Radius = Sqrt(CurveFitArray(0) * CurveFitArray(0) + CurveFitArray(1) * CurveFitArray(1))
                 If RadiusMax < Radius Then RadiusMax = Radius
                 If RadiusMin > Radius Then RadiusMin = Radius
             End If
         Next i
+        ' Atan2 jumps from π to −π at the −X axis, so the spread is also taken with the angles
+        ' moved into 0 to 2π, and the narrower one is used: samples at 170 and −170 degrees give
+        ' 180, not 0.
+        If AngleMax2 - AngleMin2 < AngleMax - AngleMin Then
+            AngleMin = AngleMin2
+            AngleMax = AngleMax2
+        End If
         ' The reference point uses the mid angle and mid radius, e.g. angles 0.2 and 0.6 give 0.4,
         ' and radii 40 and 60 give 50.
         Angle = 0.5 * (AngleMin + AngleMax)
@@ -557,6 +577,11 @@ Partial Module gate
             ufSess.Obj.DeleteObject(RevoCoordSys)
         End Try
     End Sub
+    ' Returns an angle from Atan2 moved into 0 to 2π, e.g. −π/2 gives 3π/2.
+    Private Function Angle0To2PI(ByVal ThisAngle As Double) As Double
+        If ThisAngle < 0 Then Return ThisAngle + 2 * PI
+        Return ThisAngle
+    End Function
     Public Sub CreateDatumPlanByVectAndPoint(ByVal IniPoint() As Double, ByVal NormalVect() As Double, ByRef ThisDatumPlan As DatumPlane)
         Dim nullFeatures_Feature As NXOpen.Features.Feature = Nothing
         Dim datumPlaneBuilder1 As NXOpen.Features.DatumPlaneBuilder = Nothing
@@ -677,16 +702,15 @@ Public Class GZip
             If System.IO.Directory.Exists(str) = False Then
                 Dim Bytes() As Byte = System.IO.File.ReadAllBytes(str)
                 ' The relative name drops Root plus one separator, e.g. Root "C:\a" with entry
-                ' "C:\a\b\c.txt" gives "c.txt" at the top and "b\c.txt" one level down. This
-                ' assumes Root has no trailing backslash; with one, the first character of the
-                ' name is cut off.
-                str = str.Remove(0, Root.Length + 1)
+                ' "C:\a\b\c.txt" gives "c.txt" at the top and "b\c.txt" one level down. A
+                ' trailing backslash on Root is not counted as part of Root.
+                str = str.Remove(0, Root.TrimEnd("\"c).Length + 1)
                 str = SubRoot + str
                 Dim info As New GZip.SerializeFileInfo(str, Bytes)
                 GetList.Add(info)
             Else
                 Dim Root_s As String = str
-                str = str.Remove(0, Root.Length + 1)
+                str = str.Remove(0, Root.TrimEnd("\"c).Length + 1)
                 ' Folder prefixes end in "\" so nested names concatenate as "b\c.txt". A folder
                 ' with no files adds no entry, so empty folders are not restored.
                 str = str + "\"
