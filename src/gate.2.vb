@@ -393,21 +393,21 @@ Partial Module gate
         ' searches for, character for character, or the value is ignored on the next read.
         Stream = New IO.StreamWriter(ThisFile, False, System.Text.Encoding.Default)
 
-        Stream.WriteLine("TextColorRgb_0/" + TextColorRgb(0).ToString)
-        Stream.WriteLine("TextColorRgb_1/" + TextColorRgb(1).ToString)
-        Stream.WriteLine("TextColorRgb_2/" + TextColorRgb(2).ToString)
-        Stream.WriteLine("CenLineColorRgb_0/" + CenLineColorRgb(0).ToString)
-        Stream.WriteLine("CenLineColorRgb_1/" + CenLineColorRgb(1).ToString)
-        Stream.WriteLine("CenLineColorRgb_2/" + CenLineColorRgb(2).ToString)
-        Stream.WriteLine("FillColorRgb_0/" + FillColorRgb(0).ToString)
-        Stream.WriteLine("FillColorRgb_1/" + FillColorRgb(1).ToString)
-        Stream.WriteLine("FillColorRgb_2/" + FillColorRgb(2).ToString)
-        Stream.WriteLine("BoundaryColorRgb_0/" + BoundaryColorRgb(0).ToString)
-        Stream.WriteLine("BoundaryColorRgb_1/" + BoundaryColorRgb(1).ToString)
-        Stream.WriteLine("BoundaryColorRgb_2/" + BoundaryColorRgb(2).ToString)
-        Stream.WriteLine("Text3DColorRgb_0/" + Text3DColorRgb(0).ToString)
-        Stream.WriteLine("Text3DColorRgb_1/" + Text3DColorRgb(1).ToString)
-        Stream.WriteLine("Text3DColorRgb_2/" + Text3DColorRgb(2).ToString)
+        Stream.WriteLine("TextColorRgb_0/" + TextColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextColorRgb_1/" + TextColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextColorRgb_2/" + TextColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("CenLineColorRgb_0/" + CenLineColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("CenLineColorRgb_1/" + CenLineColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("CenLineColorRgb_2/" + CenLineColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("FillColorRgb_0/" + FillColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("FillColorRgb_1/" + FillColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("FillColorRgb_2/" + FillColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("BoundaryColorRgb_0/" + BoundaryColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("BoundaryColorRgb_1/" + BoundaryColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("BoundaryColorRgb_2/" + BoundaryColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("Text3DColorRgb_0/" + Text3DColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("Text3DColorRgb_1/" + Text3DColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("Text3DColorRgb_2/" + Text3DColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
         Stream.WriteLine("TextColorLabel/" + TextColorLabel.ToString)
         Stream.WriteLine("CenLineColorLabel/" + CenLineColorLabel.ToString)
@@ -415,34 +415,34 @@ Partial Module gate
         Stream.WriteLine("BoundaryColorLabel/" + BoundaryColorLabel.ToString)
         Stream.WriteLine("Text3DColorLabel/" + Text3DColorLabel.ToString)
 
-        Stream.WriteLine("TextOutSideColorRgb_0/" + TextOutSideColorRgb(0).ToString)
-        Stream.WriteLine("TextOutSideColorRgb_1/" + TextOutSideColorRgb(1).ToString)
-        Stream.WriteLine("TextOutSideColorRgb_2/" + TextOutSideColorRgb(2).ToString)
+        Stream.WriteLine("TextOutSideColorRgb_0/" + TextOutSideColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextOutSideColorRgb_1/" + TextOutSideColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextOutSideColorRgb_2/" + TextOutSideColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
-        Stream.WriteLine("TextInsideColorRgb_0/" + TextInsideColorRgb(0).ToString)
-        Stream.WriteLine("TextInsideColorRgb_1/" + TextInsideColorRgb(1).ToString)
-        Stream.WriteLine("TextInsideColorRgb_2/" + TextInsideColorRgb(2).ToString)
+        Stream.WriteLine("TextInsideColorRgb_0/" + TextInsideColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextInsideColorRgb_1/" + TextInsideColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextInsideColorRgb_2/" + TextInsideColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
-        Stream.WriteLine("TextOpenColorRgb_0/" + TextOpenColorRgb(0).ToString)
-        Stream.WriteLine("TextOpenColorRgb_1/" + TextOpenColorRgb(1).ToString)
-        Stream.WriteLine("TextOpenColorRgb_2/" + TextOpenColorRgb(2).ToString)
+        Stream.WriteLine("TextOpenColorRgb_0/" + TextOpenColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextOpenColorRgb_1/" + TextOpenColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("TextOpenColorRgb_2/" + TextOpenColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
 
-        Stream.WriteLine("SinkHoleColorRgb_0/" + SinkHoleColorRgb(0).ToString)
-        Stream.WriteLine("SinkHoleColorRgb_1/" + SinkHoleColorRgb(1).ToString)
-        Stream.WriteLine("SinkHoleColorRgb_2/" + SinkHoleColorRgb(2).ToString)
-        Stream.WriteLine("HoleColorRgb_0/" + HoleColorRgb(0).ToString)
-        Stream.WriteLine("HoleColorRgb_1/" + HoleColorRgb(1).ToString)
-        Stream.WriteLine("HoleColorRgb_2/" + HoleColorRgb(2).ToString)
-        Stream.WriteLine("MHoleColorRgb_0/" + MHoleColorRgb(0).ToString)
-        Stream.WriteLine("MHoleColorRgb_1/" + MHoleColorRgb(1).ToString)
-        Stream.WriteLine("MHoleColorRgb_2/" + MHoleColorRgb(2).ToString)
-        Stream.WriteLine("VentHoleColorRgb_0/" + VentHoleColorRgb(0).ToString)
-        Stream.WriteLine("VentHoleColorRgb_1/" + VentHoleColorRgb(1).ToString)
-        Stream.WriteLine("VentHoleColorRgb_2/" + VentHoleColorRgb(2).ToString)
-        Stream.WriteLine("VentLineColorRgb_0/" + VentLineColorRgb(0).ToString)
-        Stream.WriteLine("VentLineColorRgb_1/" + VentLineColorRgb(1).ToString)
-        Stream.WriteLine("VentLineColorRgb_2/" + VentLineColorRgb(2).ToString)
+        Stream.WriteLine("SinkHoleColorRgb_0/" + SinkHoleColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("SinkHoleColorRgb_1/" + SinkHoleColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("SinkHoleColorRgb_2/" + SinkHoleColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("HoleColorRgb_0/" + HoleColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("HoleColorRgb_1/" + HoleColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("HoleColorRgb_2/" + HoleColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("MHoleColorRgb_0/" + MHoleColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("MHoleColorRgb_1/" + MHoleColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("MHoleColorRgb_2/" + MHoleColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("VentHoleColorRgb_0/" + VentHoleColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("VentHoleColorRgb_1/" + VentHoleColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("VentHoleColorRgb_2/" + VentHoleColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("VentLineColorRgb_0/" + VentLineColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("VentLineColorRgb_1/" + VentLineColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        Stream.WriteLine("VentLineColorRgb_2/" + VentLineColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
 
         Stream.WriteLine("OutSideColorLabel/" + OutSideColorLabel.ToString)
@@ -466,9 +466,9 @@ Partial Module gate
         ' Writes 16 colours as bare R, G, B lines, 48 in all, in the same order ReadIniColorFile
         ' reads them back.
         For i As Integer = 0 To 15
-            Stream.WriteLine(TheKnownColor(i).R)
-            Stream.WriteLine(TheKnownColor(i).G)
-            Stream.WriteLine(TheKnownColor(i).B)
+            Stream.WriteLine(TheKnownColor(i).R.ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Stream.WriteLine(TheKnownColor(i).G.ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Stream.WriteLine(TheKnownColor(i).B.ToString(System.Globalization.CultureInfo.InvariantCulture))
         Next
         Stream.Close()
     End Sub
@@ -476,12 +476,12 @@ Partial Module gate
     Public Sub MacroPlayBack(ByVal MacroFileName As String)
         Try
             ' A missing file is skipped without notice, and any exception raised during playback
-            ' is discarded.
+            ' is passed on to the caller.
             If System.IO.File.Exists(MacroFileName) Then
                 MacroPlayBackFromUserTool(MacroFileName)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 End Module
