@@ -12,9 +12,9 @@ Partial Module gate
     ''' Writes the current settings to lastSet.ini, one "Key/Value" line each, and replaces the
     ''' whole file. The file stores only the key text before the "/", never the field name. A field
     ''' can be renamed without changing the file, but changing a key string or dropping a line means
-    ''' an earlier file no longer carries that setting under the new key. No Try or Using surrounds
-    ''' the writer. If any line throws, the file has already been truncated, it keeps only the lines
-    ''' written so far, and Close is never reached.
+    ''' an earlier file no longer carries that setting under the new key. A Try/Finally closes
+    ''' the writer. If any line throws, the file has already been truncated and it keeps only the
+    ''' lines written so far.
     ''' </summary>
     Public Sub SaveIniFile()
         Dim FileWriter As StreamWriter
@@ -24,6 +24,7 @@ Partial Module gate
         ' machine's ANSI code page. Characters outside that page are written as replacements, and
         ' a file read on a machine with another code page can come back with different text.
         FileWriter = New StreamWriter(IniFilePath & "\iniFile\lastSet.ini", False, System.Text.Encoding.Default)
+        Try
         ' Values are written with no escaping. A value that itself contains "/" still makes a
         ' single line, but only a reader that splits at the first "/" gets it back whole. A value
         ' holding a line break would spill onto a second line.
@@ -412,7 +413,9 @@ Partial Module gate
         ' Close flushes the writer's buffer and releases the file. Lines still in the buffer are
         ' lost without it, and the handle stays open so another attempt to write this file can
         ' fail.
+        Finally
         FileWriter.Close()
+        End Try
     End Sub
 
 
