@@ -80,6 +80,7 @@ Partial Module gate
                 ' "ab=cd" gives CombinChar "ab" and AllInOne "cd". Any text after a second "=" is
                 ' dropped.
                 ValueArray = PtValueSAk(i).Split("=")
+                If ValueArray.Length < 2 Then Continue For
                 If (ValueArray(0) = "" Or ValueArray(1) = "") Then Continue For
                 TheCombinChar(i).CombinChar = ValueArray(0)
                 TheCombinChar(i).AllInOne = ValueArray(1)
@@ -335,27 +336,29 @@ Partial Module gate
     Public Function SetNowTimeString() As String
         Dim TempStr As String = ""
         Dim SetNowYear As Integer
-        SetNowYear = System.DateTime.Now.Year
+        Dim ThisNow As System.DateTime = System.DateTime.Now
+        SetNowYear = ThisNow.Year
         ' Two-digit year only for years 2000 to 2099. Earlier years keep all four digits.
         If SetNowYear >= 2000 Then SetNowYear = SetNowYear - 2000
         Dim StrYear As String = Format(SetNowYear, "00")
-        TempStr = StrYear + Format(System.DateTime.Now.Month, "00") + Format(System.DateTime.Now.Day, "00")
+        TempStr = StrYear + Format(ThisNow.Month, "00") + Format(ThisNow.Day, "00")
         ' The last field is Millisecond / 10 rounded to two digits. For 14:07:09.456 the time part
         ' is "140709" + "46", giving 14 characters in total.
-        TempStr = TempStr + Format(System.DateTime.Now.Hour, "00") + Format(System.DateTime.Now.Minute, "00") + Format(System.DateTime.Now.Second, "00") + Format(System.Math.Round(0.1 * System.DateTime.Now.Millisecond, 2), "00")
+        TempStr = TempStr + Format(ThisNow.Hour, "00") + Format(ThisNow.Minute, "00") + Format(ThisNow.Second, "00") + Format(System.Math.Round(0.1 * ThisNow.Millisecond, 2), "00")
         SetNowTimeString = TempStr
     End Function
 
     Public Function SetNowLongTimeString() As String
         Dim TempStr As String = ""
         Dim SetNowYear As Integer
-        SetNowYear = System.DateTime.Now.Year
+        Dim ThisNow As System.DateTime = System.DateTime.Now
+        SetNowYear = ThisNow.Year
         If SetNowYear >= 2000 Then SetNowYear = SetNowYear - 2000
         Dim StrYear As String = Format(SetNowYear, "00")
-        TempStr = StrYear + Format(System.DateTime.Now.Month, "00") + Format(System.DateTime.Now.Day, "00")
+        TempStr = StrYear + Format(ThisNow.Month, "00") + Format(ThisNow.Day, "00")
         ' Same layout as SetNowTimeString but with three-digit milliseconds. For example, .045
         ' gives "045", for 15 characters in total.
-        TempStr = TempStr + Format(System.DateTime.Now.Hour, "00") + Format(System.DateTime.Now.Minute, "00") + Format(System.DateTime.Now.Second, "00") + Format(System.DateTime.Now.Millisecond, "000")
+        TempStr = TempStr + Format(ThisNow.Hour, "00") + Format(ThisNow.Minute, "00") + Format(ThisNow.Second, "00") + Format(ThisNow.Millisecond, "000")
         SetNowLongTimeString = TempStr
     End Function
 
