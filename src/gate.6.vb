@@ -137,7 +137,11 @@ Partial Module gate
                     If TheSelectGroup.HasUserAttribute("SinkSolidTextBooleanJournal", NXObject.AttributeType.String, -1) Then
                         TempFillBaseString = TheSelectGroup.GetUserAttribute("SinkSolidTextBooleanJournal", NXObject.AttributeType.String, -1).StringValue
                         '查找这个Journal依托的布尔体对象
-                        TheSinkTextBooleanFeature = TheWorkPart.Features.FindObject(TempFillBaseString)
+                        Try
+                            TheSinkTextBooleanFeature = TheWorkPart.Features.FindObject(TempFillBaseString)
+                        Catch ex As Exception
+                            TheSinkTextBooleanFeature = Nothing
+                        End Try
                     End If
 
                     If TheSelectGroup.HasUserAttribute("GroupHandleString_Melbeto1968", NXObject.AttributeType.String, -1) Then
