@@ -87,6 +87,7 @@ Partial Module gate
                     Call SetWcsByTwoVect(ThisWcs_sVect, ThisWcs_mVect, TheNewArcCurve_cPt)
 
                     Dim TheWcsXPt(2) As Double, TheWcsYPt(2) As Double, TheWcsoPt(2) As Double
+                    Try
                     TheWcsXPt(0) = Val(ThisTextCenterArc.GetUserAttribute("RelativeToTextCenterArc_xPt_0", NXObject.AttributeType.String, -1).StringValue)
                     TheWcsXPt(1) = Val(ThisTextCenterArc.GetUserAttribute("RelativeToTextCenterArc_xPt_1", NXObject.AttributeType.String, -1).StringValue)
                     TheWcsXPt(2) = Val(ThisTextCenterArc.GetUserAttribute("RelativeToTextCenterArc_xPt_2", NXObject.AttributeType.String, -1).StringValue)
@@ -105,8 +106,10 @@ Partial Module gate
                     MapWCS_to_ACS(TheWcsYPt)
                     MapWCS_to_ACS(TheWcsoPt)
 
+                    Finally
                     '恢复原来的坐标系=====================
                     ufSess.Csys.SetWcs(ThisWcsTag)
+                    End Try
                     ' Stored as vectors from the mapped origin to the mapped X and Y points, plus
                     ' the origin itself. RepositionArcTextWcs_ID = True tells callers these are
                     ' current.
@@ -532,9 +535,10 @@ Partial Module gate
             preferencesBuilder1.AnnotationStyle.LineArrowStyle.LeaderOrientation = NXOpen.Annotations.LeaderSide.Right
             preferencesBuilder1.AnnotationStyle.LineArrowStyle.SecondJogOrientation = NXOpen.Annotations.JogOrientation.Left
             preferencesBuilder1.Commit()
-            preferencesBuilder1.Destroy()
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            preferencesBuilder1.Destroy()
         End Try
 
     End Sub
