@@ -467,6 +467,7 @@ Partial Module gate
             ufSess.Obj.AskName(CurrentGroupTag, ThisGroupName)
             ThisTextBox.Text = ThisGroupName
         Catch ex As Exception
+            CurrentGroupTag = 0
 
         End Try
     End Sub
@@ -509,6 +510,7 @@ Partial Module gate
             ' input to the offset.
             ThisGetTrimedFace = CType(trimbody2Builder1.GetFeature(), NXOpen.Features.TrimBody2).GetFaces()
             trimbody2Builder1.Destroy()
+            trimbody2Builder1 = Nothing
             offsetfaceBuilder1 = TheWorkPart.Features.CreateOffsetFaceBuilder(nullNXOpen_Features_Feature)
             faceDumbRule6(0) = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleFaceDumb(ThisGetTrimedFace)
 
@@ -518,8 +520,16 @@ Partial Module gate
             offsetfaceBuilder1.Distance.RightHandSide = OffsetValue.ToString
             offsetfaceBuilder1.Commit()
             offsetfaceBuilder1.Destroy()
+            offsetfaceBuilder1 = Nothing
         Catch ex As Exception
-
+            Throw
+        Finally
+            If trimbody2Builder1 IsNot Nothing Then
+                trimbody2Builder1.Destroy()
+            End If
+            If offsetfaceBuilder1 IsNot Nothing Then
+                offsetfaceBuilder1.Destroy()
+            End If
         End Try
     End Sub
 
