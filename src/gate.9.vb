@@ -21,6 +21,7 @@ Partial Module gate
         Dim i As Integer
         ' CurveObject must hold at least CurveNum + 1 curves.
         Dim curves1() As NXOpen.Curve = New NXOpen.Curve(CurveNum) {}
+        Dim LiveExtrudeBuilder As NXOpen.Features.ExtrudeBuilder = Nothing
 
         Try
             ' True is set before any modelling. Exceptions are swallowed below, so a failed
@@ -31,6 +32,7 @@ Partial Module gate
                 curves1(i) = CurveObject(i)
             Next
             extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(nullNXOpen_Features_Feature)
+            LiveExtrudeBuilder = extrudeBuilderPublic
             extrudeBuilderPublic.Section = section1
             extrudeBuilderPublic.DistanceTolerance = DistanceTolerance
             section1.DistanceTolerance = DistanceTolerance
@@ -88,6 +90,7 @@ Partial Module gate
                 End Try
             Next
             extrudeBuilderPublic.Destroy()
+            LiveExtrudeBuilder = Nothing
             ReDim ThisSideFace(MaxBodyQuantity)
             Dim ThisSideFaceIndex As Integer = -1
             ' Side faces are collected only for these modes. Mode 2 never fills ThisSideFace, and
@@ -124,14 +127,14 @@ Partial Module gate
                         If AngleValue <= 70.0 Then
                             MateRtFaceIndex = MateRtFaceIndex + 1
                             If MateRtFaceIndex > MaxBodyQuantity Then
-                                ReDim Preserve MateRtFace(ExtrudeBodyIndex)
+                                ReDim Preserve MateRtFace(MateRtFaceIndex)
                             End If
                             MateRtFace(MateRtFaceIndex) = NXObjectManager.Get(BodyFaceArray(BodyCountTerminus))
                         End If
                         If AngleValue >= 75.0 And AngleValue <= 105.0 Then
                             ThisSideFaceIndex = ThisSideFaceIndex + 1
                             If ThisSideFaceIndex > MaxBodyQuantity Then
-                                ReDim Preserve ThisSideFace(ExtrudeBodyIndex)
+                                ReDim Preserve ThisSideFace(ThisSideFaceIndex)
                             End If
                             ThisSideFace(ThisSideFaceIndex) = NXObjectManager.Get(BodyFaceArray(BodyCountTerminus))
                         End If
@@ -209,6 +212,7 @@ Partial Module gate
             ufSess.Modl.DeleteObjectParms(ThisBodyTag)
 
         Catch ex As Exception
+            If LiveExtrudeBuilder IsNot Nothing Then LiveExtrudeBuilder.Destroy()
         End Try
 
 
@@ -231,6 +235,7 @@ Partial Module gate
         Dim i As Integer
         Dim curves1(CurveNum) As NXOpen.Curve
         Dim IniPt As Integer
+        Dim LiveExtrudeBuilder As NXOpen.Features.ExtrudeBuilder = Nothing
         Try
             section1 = TheWorkPart.Sections.CreateSection(DistanceTolerance, DistanceTolerance, AngleTolearnce)
             ' True is set before any modelling. Failures after this point only increase
@@ -241,6 +246,7 @@ Partial Module gate
                 curves1(i) = NXObjectManager.Get(CurveTag(i))
             Next
             extrudeBuilderPublic = TheWorkPart.Features.CreateExtrudeBuilder(nullNXOpen_Features_Feature)
+            LiveExtrudeBuilder = extrudeBuilderPublic
             extrudeBuilderPublic.Section = section1
             extrudeBuilderPublic.DistanceTolerance = DistanceTolerance
             section1.DistanceTolerance = DistanceTolerance
@@ -310,6 +316,7 @@ Partial Module gate
                 End Try
             Next
             extrudeBuilderPublic.Destroy()
+            LiveExtrudeBuilder = Nothing
 
             ReDim Preserve ThisBody(ExtrudeBodyIndex)
             '----拉伸多余的地方倒圆
@@ -366,6 +373,7 @@ Partial Module gate
             Next
             ufSess.Modl.DeleteObjectParms(ThisBodyTag)
         Catch ex As Exception
+            If LiveExtrudeBuilder IsNot Nothing Then LiveExtrudeBuilder.Destroy()
             ThisExtrudeErrIndex = ThisExtrudeErrIndex + 1
         End Try
 
@@ -392,12 +400,15 @@ Partial Module gate
         rules1(0) = faceDumbRule1
         ThickenBuilder1.FaceCollector.ReplaceRules(rules1, False)
         ThickenBuilder1.RemoveGashes = True
-        ThickenBuilder1.Commit()
-        Dim thicken1 As NXOpen.Features.Thicken
-        thicken1 = ThickenBuilder1.GetFeature()
-        '获取实体
-        ThisBody = thicken1.GetBodies()(0)
-        ThickenBuilder1.Destroy()
+        Try
+            ThickenBuilder1.Commit()
+            Dim thicken1 As NXOpen.Features.Thicken
+            thicken1 = ThickenBuilder1.GetFeature()
+            '获取实体
+            ThisBody = thicken1.GetBodies()(0)
+        Finally
+            ThickenBuilder1.Destroy()
+        End Try
     End Sub
 
     '========================================================================
