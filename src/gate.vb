@@ -29,9 +29,9 @@ Partial Module gate
     Public Const USE_NO_SYSTEM_LIBNAME1 As String = "selbelixnonelib1", USE_NO_SYSTEM_LIBNAME2 As String = "selbelixnonelib2"
     Public InputExpressString As String, InputExpressTitle As String
     ''' <summary>
-    ''' The alias must match the exported entry point in libugui exactly. The name is passed ByRef.
+    ''' The alias must match the exported entry point in libugui exactly. The name is passed ByVal.
     ''' </summary>
-    Private Declare Sub MacroPlayBackFromUserTool Lib "libugui" Alias "?MACRO_playback_from_usertool@@YAXPEBD@Z" (ByRef MacroFileName As String)
+    Private Declare Sub MacroPlayBackFromUserTool Lib "libugui" Alias "?MACRO_playback_from_usertool@@YAXPEBD@Z" (ByVal MacroFileName As String)
     Public Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Long,
                 ByVal hWndInsertAfter As Long, ByVal x As Long, ByVal y As Long,
                 ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long) As Long
