@@ -635,10 +635,17 @@ Partial Module UG_Curve
             ' The angle tolerance arrives in degrees and is converted to radians; 5 becomes about
             ' 0.0873.
             ufSess.Curve.SmoothSplineData(ThisSplineData, status, ThisChordTol, ThisAngTol * Math.PI / 180, ThisKnotsNum, theKnots)
-            ' The input spline is kept; the smoothed result is a new curve, and only the input
-            ' gets the marker name.
+            ' The smoothed result is a new curve. The input gets the marker name and is kept
+            ' unless DeleteInputSpline is set; then it is deleted, and the new curve takes its
+            ' place in both arrays and gets the marker name.
             ufSess.Curve.CreateSpline(ThisSplineData, ThisNewSplineTag, ThisKnotsNum, theKnots)
             ufSess.Obj.SetName(SplineToSmoothTag(ThiseI), "AlreadyBeenSmoothed" + JoinType.ToString)
+            If DeleteInputSpline Then
+                ufSess.Obj.DeleteObject(SplineToSmoothTag(ThiseI))
+                SplineToSmoothTag(ThiseI) = ThisNewSplineTag
+                SplineToSmoothObj(ThiseI) = NXObjectManager.Get(ThisNewSplineTag)
+                ufSess.Obj.SetName(ThisNewSplineTag, "AlreadyBeenSmoothed" + JoinType.ToString)
+            End If
 
         Next
 
