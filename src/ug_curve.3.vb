@@ -310,6 +310,7 @@ Partial Module UG_Curve
                     ' ProgramRunContinue is cleared.
                     MsgBox("偏置出错，注意删除出错的遗留曲线：" & vbCrLf & ex.Message)
                     ProgramRunContinue = False
+                    InputCurveDelete = False
                     Exit While
 
                 End Try
