@@ -802,6 +802,42 @@ Public Class CurveToolTests
     End Sub
 
     <Fact>
+    Public Sub SurfaceTextAcrossTheMinusXAxisIsUnwrappedWhereItStands()
+        WithProgramStarted(
+            Sub(p)
+                PickConeAsTheTyreFace(p)
+                ' The same character as above, but between 178° and 182°, where Atan2 jumps from π to −π.
+                Dim chars As New List(Of Curve)
+                For Each r As Double In {95.0, 105.0}
+                    Dim t As Tag
+                    gate.ufSess.Curve.CreateArc(New UFCurve.Arc With {.arc_center = {0, 0, 50 - r}, .radius = r, .start_angle = 178 * Math.PI / 180, .end_angle = 182 * Math.PI / 180, .matrix_tag = Tag.Null}, t)
+                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
+                Next
+                For Each deg As Double In {178.0, 182.0}
+                    Dim c As Double = Math.Cos(deg * Math.PI / 180), s As Double = Math.Sin(deg * Math.PI / 180), t As Tag
+                    gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {95 * c, 95 * s, -45}, .end_point = {105 * c, 105 * s, -55}}, t)
+                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
+                Next
+                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
+                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "UnWrapCurveToolStripMenuItem_Click"),
+                                          Function(box)
+                                              box.Controls.Find("TextBox_ZC", True).Single().Text = "-60"
+                                              box.Controls.Find("BtnOk", True).Cast(Of Button)().Single().PerformClick()
+                                              Return True
+                                          End Function))
+                ' Flat on the plane, the circles' middles either side of the character's centre (-100, 0).
+                Dim mids As New List(Of Double())
+                For Each c As Curve In p.ObjectsOf(Of Curve)().Where(Function(k) Not chars.Contains(k) AndAlso TypeOf k IsNot Line)
+                    Dim q(2) As Double
+                    Comput.AskCurvePt(c.Tag, 0.5, q)
+                    mids.Add(q)
+                Next
+                Assert.Equal(2, mids.Count)
+                Assert.Equal({-100.0, 0.0}, {(mids(0)(0) + mids(1)(0)) / 2, (mids(0)(1) + mids(1)(1)) / 2}.Select(Function(v) Math.Round(v, 6)))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SolidTextStandsOnTheFaceAlongItsNormal()
         WithProgramStarted(
             Sub(p)
