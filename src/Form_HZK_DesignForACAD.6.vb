@@ -278,12 +278,13 @@ Partial Public Class Form_HZK_DesignForACAD
 
         ' 标题行最后一行填写日期和时间
         ' 标题行从 最上边体第 10 行开始 右边第2 列开始
-        TempDateTimeYear = Format(DateTime.Now.Year, "0000")
-        TempDateTimeMonth = Format(DateTime.Now.Month, "00")
-        TempDateTimeDay = Format(DateTime.Now.Day, "00")
-        TempDateTimeHour = Format(DateTime.Now.Hour, "00")
-        TempDateTimeMinute = Format(DateTime.Now.Minute, "00")
-        TempDateTimeSecond = Format(DateTime.Now.Second, "00")
+        Dim ThisNow As DateTime = DateTime.Now
+        TempDateTimeYear = Format(ThisNow.Year, "0000")
+        TempDateTimeMonth = Format(ThisNow.Month, "00")
+        TempDateTimeDay = Format(ThisNow.Day, "00")
+        TempDateTimeHour = Format(ThisNow.Hour, "00")
+        TempDateTimeMinute = Format(ThisNow.Minute, "00")
+        TempDateTimeSecond = Format(ThisNow.Second, "00")
         ' Row 10 column 2 shows this timestamp, not an eighth sub-attribute.
         ExcelSheetWork.Cells(10, 2) = TempDateTimeYear + "年" + TempDateTimeMonth + "月" + TempDateTimeDay + "日   " + TempDateTimeHour + ":" + TempDateTimeMinute + ":" + TempDateTimeSecond
         ' ************************标题行从 最上边体第 1 行开始 左边第1 列开始************************
