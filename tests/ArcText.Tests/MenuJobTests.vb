@@ -237,6 +237,15 @@ Public Class MenuJobTests
     End Sub
 
     <Fact>
+    Public Sub CombinationTableLineWithoutEqualsSignIsPassedOverByTheFinalCombination()
+        RunAnswering(Sub() Main.CombinCharToolStripMenuItem.PerformClick())
+        Main.RtBox1.Text = "ABCD"
+        Main.RtBox3.Text = "AB=X" & vbLf & "轮胎" & vbLf & "CD=Y"
+        Main.TransToolStripMenuItem.PerformClick()
+        Assert.Equal("XY", Main.RtBox2.Text)
+    End Sub
+
+    <Fact>
     Public Sub ShortCurvesAreDeleted()
         Dim LongOne = Line(0, 0, 10, 0), ShortOne = Line(10, 0, 10, 0.2)
         StandInDialogs.QueueSelection(Selection.Response.Ok, LongOne, ShortOne)
