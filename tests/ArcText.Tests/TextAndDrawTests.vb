@@ -483,6 +483,23 @@ Public Class TextAndDrawTests
         AssertPlacedAsBefore(Drawn, Again)
     End Sub
 
+    <Fact>
+    Public Sub TextBlockWhoseSinkBooleanWasDeletedIsStillLoadedBackIntoItsZoneAndDrawnAgain()
+        Main.LinkTextToolStripMenuItem.PerformClick()
+        Main.RtBox1_GotFocus(Nothing, Nothing)
+        Main.RtBox1.Text = "TYRE"
+        Draw()
+        Dim Drawn = Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius).ToList()
+        ' The group still names the sink boolean of an earlier update, which has since been deleted from the part.
+        Dim Block As Group = ThePart.ObjectsOf(Of Group)().Last()
+        Block.SetUserAttribute(New NXObject.AttributeInformation With {.Title = "SinkSolidTextBooleanJournal", .Type = NXObject.AttributeType.String, .StringValue = "BOOLEAN(1)"}, Update.Option.Now)
+        Main.RtBox1.Text = ""
+        RunAnswering(Sub() Main.PickTextToolStripMenuItem.PerformClick(), PickFromSelectionList(Block))
+        Assert.Equal("TYRE", Main.RtBox1.Text)
+        Draw()
+        AssertPlacedAsBefore(Drawn, Characters(Function(p) Math.Atan2(p(1), p(0))).Select(AddressOf OnRadius).ToList())
+    End Sub
+
     ' Each character drawn again at its angle and its span along the radius as before. (Mono's RTF writer keeps the
     ' font's 8.25 points as 8, and its hinted outlines make the characters a little narrower: the angles move by less
     ' than 0.002.)
