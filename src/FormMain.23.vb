@@ -206,14 +206,14 @@ Partial Public Class FormMain
             sw.WriteLine(CopyFontLibToLocal.ToString)
             sw.WriteLine("TheParentUseID")
             sw.WriteLine(TheParentCurveUseID.ToString)
-            sw.WriteLine(CurveClearnceDist.ToString)
-            sw.WriteLine(CurveClearnceTrimDist.ToString)
+            sw.WriteLine(CurveClearnceDist.ToString(System.Globalization.CultureInfo.InvariantCulture))
+            sw.WriteLine(CurveClearnceTrimDist.ToString(System.Globalization.CultureInfo.InvariantCulture))
             sw.WriteLine("HzkMainToolDia")
-            sw.WriteLine(HzkMainToolDia.ToString)
+            sw.WriteLine(HzkMainToolDia.ToString(System.Globalization.CultureInfo.InvariantCulture))
             sw.WriteLine("HzkDalbezoFloorSideWidth")
-            sw.WriteLine(HzkDalbezoFloorSideWidth.ToString)
+            sw.WriteLine(HzkDalbezoFloorSideWidth.ToString(System.Globalization.CultureInfo.InvariantCulture))
             sw.WriteLine("HzkDalbezoFloorSlotWidth")
-            sw.WriteLine(HzkDalbezoFloorSlotWidth.ToString)
+            sw.WriteLine(HzkDalbezoFloorSlotWidth.ToString(System.Globalization.CultureInfo.InvariantCulture))
         End Using
     End Sub
 
