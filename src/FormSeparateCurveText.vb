@@ -537,22 +537,22 @@ Public Class FormSeparateCurveText
                 TheAttribInfo.StringValue = CheckBoxUseNormalAngle.Checked.ToString
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "LocalLineVect_X"
-                TheAttribInfo.StringValue = LocalLineVect(0).ToString
+                TheAttribInfo.StringValue = LocalLineVect(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "LocalLineVect_Y"
-                TheAttribInfo.StringValue = LocalLineVect(1).ToString
+                TheAttribInfo.StringValue = LocalLineVect(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "LocalLineVect_Z"
-                TheAttribInfo.StringValue = LocalLineVect(2).ToString
+                TheAttribInfo.StringValue = LocalLineVect(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "LocalLinePt_X"
-                TheAttribInfo.StringValue = LocalLinePt(0).ToString
+                TheAttribInfo.StringValue = LocalLinePt(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "LocalLinePt_Y"
-                TheAttribInfo.StringValue = LocalLinePt(1).ToString
+                TheAttribInfo.StringValue = LocalLinePt(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "LocalLinePt_Z"
-                TheAttribInfo.StringValue = LocalLinePt(2).ToString
+                TheAttribInfo.StringValue = LocalLinePt(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheSeparationTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TextBoxLineTextSlantAngle"
                 TheAttribInfo.StringValue = TextBoxLineTextSlantAngle.Text
@@ -1184,12 +1184,12 @@ Public Class FormSeparateCurveText
         sw.WriteLine("TextBoxStepLen/" & TextBoxStepLen.Text)
         sw.WriteLine("TextBoxRadius/" & TextBoxRadius.Text)
         sw.WriteLine("TextBoxAngle/" & TextBoxAngle.Text)
-        sw.WriteLine("LocalLineVect_0/" & LocalLineVect(0).ToString)
-        sw.WriteLine("LocalLineVect_1/" & LocalLineVect(1).ToString)
-        sw.WriteLine("LocalLineVect_2/" & LocalLineVect(2).ToString)
-        sw.WriteLine("LocalLinePt_0/" & LocalLinePt(0).ToString)
-        sw.WriteLine("LocalLinePt_1/" & LocalLinePt(1).ToString)
-        sw.WriteLine("LocalLinePt_2/" & LocalLinePt(2).ToString)
+        sw.WriteLine("LocalLineVect_0/" & LocalLineVect(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        sw.WriteLine("LocalLineVect_1/" & LocalLineVect(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        sw.WriteLine("LocalLineVect_2/" & LocalLineVect(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        sw.WriteLine("LocalLinePt_0/" & LocalLinePt(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        sw.WriteLine("LocalLinePt_1/" & LocalLinePt(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        sw.WriteLine("LocalLinePt_2/" & LocalLinePt(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
         sw.WriteLine("CheckBoxUseNormalAngle/" & CheckBoxUseNormalAngle.Checked.ToString)
         sw.WriteLine("TextBoxLineTextSlantAngle/" & TextBoxLineTextSlantAngle.Text)
         sw.WriteLine("RdbSpecify/" & RdbSpecify.Checked.ToString)
