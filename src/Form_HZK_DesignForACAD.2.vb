@@ -66,7 +66,7 @@ Partial Public Class Form_HZK_DesignForACAD
                 ' Index is the last hole index, so Index 2 writes three pairs, six lines; the
                 ' reader expects exactly this count.
                 For ArcIndex = 0 To LocalHzkLinkHoleMoveParam(RowIndex).Index
-                    MyWriter.WriteLine(LocalHzkLinkHoleMoveParam(RowIndex).MoveArcLen(ArcIndex).ToString)
+                    MyWriter.WriteLine(LocalHzkLinkHoleMoveParam(RowIndex).MoveArcLen(ArcIndex).ToString(System.Globalization.CultureInfo.InvariantCulture))
                     MyWriter.WriteLine(LocalHzkLinkHoleMoveParam(RowIndex).DeleteThisHole(ArcIndex).ToString)
                 Next
                 MyWriter.WriteLine("HzkMoveHoleEnd/")
