@@ -583,23 +583,23 @@ Partial Module Module_NX_CAM
         ' key as written.
         CoordinateFile.WriteLine("WholeCurveTolearnce/" & NXCAMSetup.WholeCurveSegmentMinLen.ToString)
         CoordinateFile.WriteLine("RightTopStart/" & NXCAMSetup.RightTopStart.ToString)
-        CoordinateFile.WriteLine("TextOutSideColorRgb_0/" & Comput.TextOutSideColorRgb(0).ToString)
-        CoordinateFile.WriteLine("TextOutSideColorRgb_1/" & Comput.TextOutSideColorRgb(1).ToString)
-        CoordinateFile.WriteLine("TextOutSideColorRgb_2/" & Comput.TextOutSideColorRgb(2).ToString)
-        CoordinateFile.WriteLine("TextInsideColorRgb_0/" & Comput.TextInsideColorRgb(0).ToString)
-        CoordinateFile.WriteLine("TextInsideColorRgb_1/" & Comput.TextInsideColorRgb(1).ToString)
-        CoordinateFile.WriteLine("TextInsideColorRgb_2/" & Comput.TextInsideColorRgb(2).ToString)
-        CoordinateFile.WriteLine("TextOpenColorRgb_0/" & Comput.TextOpenColorRgb(0).ToString)
-        CoordinateFile.WriteLine("TextOpenColorRgb_1/" & Comput.TextOpenColorRgb(1).ToString)
-        CoordinateFile.WriteLine("TextOpenColorRgb_2/" & Comput.TextOpenColorRgb(2).ToString)
+        CoordinateFile.WriteLine("TextOutSideColorRgb_0/" & Comput.TextOutSideColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextOutSideColorRgb_1/" & Comput.TextOutSideColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextOutSideColorRgb_2/" & Comput.TextOutSideColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextInsideColorRgb_0/" & Comput.TextInsideColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextInsideColorRgb_1/" & Comput.TextInsideColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextInsideColorRgb_2/" & Comput.TextInsideColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextOpenColorRgb_0/" & Comput.TextOpenColorRgb(0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextOpenColorRgb_1/" & Comput.TextOpenColorRgb(1).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        CoordinateFile.WriteLine("TextOpenColorRgb_2/" & Comput.TextOpenColorRgb(2).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
         CoordinateFile.WriteLine("OutSideColorLabel/" & Comput.OutSideColorLabel.ToString)
         CoordinateFile.WriteLine("InsideColorLabel/" & Comput.InsideColorLabel.ToString)
         CoordinateFile.WriteLine("OpenColorLabel/" & Comput.OpenColorLabel.ToString)
-        ' Booleans are written as "True" or "False". Numbers are written by ToString in the
-        ' current culture, so the decimal separator follows the machine settings.
+        ' Booleans are written as "True" or "False". The colours and the delay are written with
+        ' the invariant culture, as Val reads them back with a dot.
         CoordinateFile.WriteLine("OneCharOneOperation/" & OneCharOneOperation.ToString)
-        CoordinateFile.WriteLine("OneCharOneOperDelay/" & OneCharOneOperDelay.ToString)
+        CoordinateFile.WriteLine("OneCharOneOperDelay/" & OneCharOneOperDelay.ToString(System.Globalization.CultureInfo.InvariantCulture))
         CoordinateFile.WriteLine("TheReadCutterLibXlsFile/" & TheReadCutterLibXlsFile)
         CoordinateFile.WriteLine("TheReadCutterLibXlsExt/" & TheReadCutterLibXlsExt)
         CoordinateFile.WriteLine("--------------------------------")
