@@ -120,28 +120,28 @@ Partial Module gate
         ' not round-trip.
         writer = New StreamWriter(ThisFileName, False, System.Text.Encoding.Default)
         writer.WriteLine("SideWallBackLayoutIndex/" & SideWallBackLayoutIndex.ToString)
-        writer.WriteLine("SideWallBackLayoutDia0/" & SideWallBackLayoutDia0.ToString)
-        writer.WriteLine("SideWallBackLayoutDia1/" & SideWallBackLayoutDia1.ToString)
-        writer.WriteLine("SideWallBackLayoutDia2/" & SideWallBackLayoutDia2.ToString)
+        writer.WriteLine("SideWallBackLayoutDia0/" & SideWallBackLayoutDia0.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        writer.WriteLine("SideWallBackLayoutDia1/" & SideWallBackLayoutDia1.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        writer.WriteLine("SideWallBackLayoutDia2/" & SideWallBackLayoutDia2.ToString(System.Globalization.CultureInfo.InvariantCulture))
         ' Boolean.ToString writes "True" or "False". The reader only looks for "true", ignoring
         ' case.
         writer.WriteLine("SideWallBackLayoutOffsetAngleID/" & SideWallBackLayoutOffsetAngleID.ToString)
         writer.WriteLine("SideWallBackLayoutHoleNum/" & SideWallBackLayoutHoleNum.ToString)
-        writer.WriteLine("SideWallBackLayoutHoleDia/" & SideWallBackLayoutHoleDia.ToString)
+        writer.WriteLine("SideWallBackLayoutHoleDia/" & SideWallBackLayoutHoleDia.ToString(System.Globalization.CultureInfo.InvariantCulture))
         writer.WriteLine("SideWallBackLayoutZeroDefineID/" & SideWallBackLayoutZeroDefineID.ToString)
-        writer.WriteLine("SideWallBackLayoutZeroAngle/" & SideWallBackLayoutZeroAngle.ToString)
+        writer.WriteLine("SideWallBackLayoutZeroAngle/" & SideWallBackLayoutZeroAngle.ToString(System.Globalization.CultureInfo.InvariantCulture))
         writer.WriteLine("SideWallBackLayoutFileName/" & SideWallBackLayoutFileName)
         writer.WriteLine("TextPartSplitterWidth/" & TextPartSplitterWidth.ToString)
-        writer.WriteLine("TheEnvelopeOffsetValue/" & TheEnvelopeOffsetValue.ToString)
+        writer.WriteLine("TheEnvelopeOffsetValue/" & TheEnvelopeOffsetValue.ToString(System.Globalization.CultureInfo.InvariantCulture))
         writer.WriteLine("TheEnvelopePointNumIndex/" & TheEnvelopePointNumIndex.ToString)
-        writer.WriteLine("ProfileOffsetValue/" & ProfileOffsetValue.ToString)
+        writer.WriteLine("ProfileOffsetValue/" & ProfileOffsetValue.ToString(System.Globalization.CultureInfo.InvariantCulture))
         writer.WriteLine("DrawToLayerType/" & DrawToLayerType.ToString)
         writer.WriteLine("CustomLayerToDraw/" & CustomLayerToDraw.ToString)
-        writer.WriteLine("TheUGNXFontZoomScale/" & TheUGNXFontZoomScale.ToString)
+        writer.WriteLine("TheUGNXFontZoomScale/" & TheUGNXFontZoomScale.ToString(System.Globalization.CultureInfo.InvariantCulture))
         writer.WriteLine("TheUGNXFontPreviewText/" & TheUGNXFontPreviewText)
-        writer.WriteLine("CurveThinkToLineLen/" & CurveThinkToLineLen.ToString)
-        writer.WriteLine("CurveThinkToArcLen/" & CurveThinkToArcLen.ToString)
-        writer.WriteLine("UnWrapCurvePlan_ZC/" & UnWrapCurvePlan_ZC.ToString)
+        writer.WriteLine("CurveThinkToLineLen/" & CurveThinkToLineLen.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        writer.WriteLine("CurveThinkToArcLen/" & CurveThinkToArcLen.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        writer.WriteLine("UnWrapCurvePlan_ZC/" & UnWrapCurvePlan_ZC.ToString(System.Globalization.CultureInfo.InvariantCulture))
         writer.Close()
 
         ' Only these layout values go into the part. These are the keys that ReadIniSideWallData
@@ -149,25 +149,25 @@ Partial Module gate
         ' it on each call.
         TheAttribInfo.Title = "SideWallBackLayoutIndex" : TheAttribInfo.StringValue = SideWallBackLayoutIndex.ToString
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-        TheAttribInfo.Title = "SideWallBackLayoutDia0" : TheAttribInfo.StringValue = SideWallBackLayoutDia0.ToString
+        TheAttribInfo.Title = "SideWallBackLayoutDia0" : TheAttribInfo.StringValue = SideWallBackLayoutDia0.ToString(System.Globalization.CultureInfo.InvariantCulture)
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-        TheAttribInfo.Title = "SideWallBackLayoutDia1" : TheAttribInfo.StringValue = SideWallBackLayoutDia1.ToString
+        TheAttribInfo.Title = "SideWallBackLayoutDia1" : TheAttribInfo.StringValue = SideWallBackLayoutDia1.ToString(System.Globalization.CultureInfo.InvariantCulture)
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-        TheAttribInfo.Title = "SideWallBackLayoutDia2" : TheAttribInfo.StringValue = SideWallBackLayoutDia2.ToString
+        TheAttribInfo.Title = "SideWallBackLayoutDia2" : TheAttribInfo.StringValue = SideWallBackLayoutDia2.ToString(System.Globalization.CultureInfo.InvariantCulture)
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
         TheAttribInfo.Title = "SideWallBackLayoutOffsetAngleID" : TheAttribInfo.StringValue = SideWallBackLayoutOffsetAngleID.ToString
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
         TheAttribInfo.Title = "SideWallBackLayoutHoleNum" : TheAttribInfo.StringValue = SideWallBackLayoutHoleNum.ToString
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-        TheAttribInfo.Title = "SideWallBackLayoutHoleDia" : TheAttribInfo.StringValue = SideWallBackLayoutHoleDia.ToString
+        TheAttribInfo.Title = "SideWallBackLayoutHoleDia" : TheAttribInfo.StringValue = SideWallBackLayoutHoleDia.ToString(System.Globalization.CultureInfo.InvariantCulture)
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
         TheAttribInfo.Title = "SideWallBackLayoutZeroDefineID" : TheAttribInfo.StringValue = SideWallBackLayoutZeroDefineID.ToString
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-        TheAttribInfo.Title = "SideWallBackLayoutZeroAngle" : TheAttribInfo.StringValue = SideWallBackLayoutZeroAngle.ToString
+        TheAttribInfo.Title = "SideWallBackLayoutZeroAngle" : TheAttribInfo.StringValue = SideWallBackLayoutZeroAngle.ToString(System.Globalization.CultureInfo.InvariantCulture)
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
         TheAttribInfo.Title = "SideWallBackLayoutFileName" : TheAttribInfo.StringValue = SideWallBackLayoutFileName.ToString
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-        TheAttribInfo.Title = "ProfileOffsetValue" : TheAttribInfo.StringValue = ProfileOffsetValue.ToString
+        TheAttribInfo.Title = "ProfileOffsetValue" : TheAttribInfo.StringValue = ProfileOffsetValue.ToString(System.Globalization.CultureInfo.InvariantCulture)
         TheWorkPart.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
     End Sub
 
