@@ -147,7 +147,7 @@ Partial Public Class FormAddNXOper
     Private Sub SetFormParamDataConfigToCamObject(ByVal ThisObject As CAMObject)
         Dim ThisCamObject As CAMObject = ThisObject
         Dim Param As List(Of KeyValuePair(Of String, String)) = CommonFormParams()
-        Dim Add = Sub(ThisTitle As String, ThisValue As Object) Param.Add(New KeyValuePair(Of String, String)(ThisTitle, ThisValue.ToString))
+        Dim Add = Sub(ThisTitle As String, ThisValue As Object) Param.Add(New KeyValuePair(Of String, String)(ThisTitle, Convert.ToString(ThisValue, System.Globalization.CultureInfo.InvariantCulture)))
 
         Add("TextBoxProg", TextBoxProg.Text)
         Add("TextBoxMcs", TextBoxMcs.Text)
@@ -345,7 +345,7 @@ Partial Public Class FormAddNXOper
                         LetterNormalOffset = TheOperationInformation(i).LetterNormalOffset
                     End If
                 Next
-                ShowWriter.WriteLine("LetterDepthInfo/" & ThisOperation.Name & "/" & LetterDepth.ToString & "/" & LetterLayerDepth.ToString & "/" & LetterNormalOffset.ToString)
+                ShowWriter.WriteLine("LetterDepthInfo/" & ThisOperation.Name & "/" & LetterDepth.ToString(System.Globalization.CultureInfo.InvariantCulture) & "/" & LetterLayerDepth.ToString(System.Globalization.CultureInfo.InvariantCulture) & "/" & LetterNormalOffset.ToString(System.Globalization.CultureInfo.InvariantCulture))
             Next
             Using ClsReader As New StreamReader(ClsFile, System.Text.Encoding.Default)
                 While Not ClsReader.EndOfStream
@@ -416,7 +416,7 @@ Partial Public Class FormAddNXOper
     ''' </summary>
     Private Sub SaveInterfaceData(ByVal ThisFileName As String)
         Using sw As New StreamWriter(ThisFileName, False, System.Text.Encoding.Default)
-            Dim W = Sub(ThisTitle As String, ThisValue As Object) sw.WriteLine(ThisTitle & "/" & ThisValue.ToString)
+            Dim W = Sub(ThisTitle As String, ThisValue As Object) sw.WriteLine(ThisTitle & "/" & Convert.ToString(ThisValue, System.Globalization.CultureInfo.InvariantCulture))
             For Each ThisParam As KeyValuePair(Of String, String) In CommonFormParams()
                 W(ThisParam.Key, ThisParam.Value)
             Next
@@ -445,7 +445,7 @@ Partial Public Class FormAddNXOper
     ''' </summary>
     Private Function CommonFormParams() As List(Of KeyValuePair(Of String, String))
         Dim Param As New List(Of KeyValuePair(Of String, String))
-        Dim Add = Sub(ThisTitle As String, ThisValue As Object) Param.Add(New KeyValuePair(Of String, String)(ThisTitle, ThisValue.ToString))
+        Dim Add = Sub(ThisTitle As String, ThisValue As Object) Param.Add(New KeyValuePair(Of String, String)(ThisTitle, Convert.ToString(ThisValue, System.Globalization.CultureInfo.InvariantCulture)))
         Add("CheckBoxBufferOper", CheckBoxBufferOper.Checked)
         Add("TextBoxBufferOper", TextBoxBufferOper.Text)
         Add("CheckBoxSparateChar", CheckBoxSparateChar.Checked)
