@@ -454,9 +454,9 @@ Partial Public Class FormHZK_PlanMill
         Me.Visible = False
         Try
             If SelectAcsPosition("指定预钻孔点", ThisPt) Then
-                LocalPreDrillPt(0) = ThisPt(0).ToString
-                LocalPreDrillPt(1) = ThisPt(1).ToString
-                LocalPreDrillPt(2) = ThisPt(2).ToString
+                LocalPreDrillPt(0) = ThisPt(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                LocalPreDrillPt(1) = ThisPt(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                LocalPreDrillPt(2) = ThisPt(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 Rdb_PreDrillDef.Checked = True
                 Rdb_PreDrillCen.Checked = False
             End If
