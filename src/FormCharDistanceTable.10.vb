@@ -62,7 +62,7 @@ Partial Public Class FormCharDistanceTable
         Try
             For i = 0 To ThePairOfCharBoundary
                 For j = 0 To ThePairOfCharBoundary
-                    If Math.Round(ThisTable(i, j), 12) <> 0 Then Writer.WriteLine(KeyName & ChrW(i) & ChrW(j) & "/" & Format(ThisTable(i, j), ""))
+                    If Math.Round(ThisTable(i, j), 12) <> 0 Then Writer.WriteLine(KeyName & ChrW(i) & ChrW(j) & "/" & ThisTable(i, j).ToString(System.Globalization.CultureInfo.InvariantCulture))
                 Next
             Next
         Finally
