@@ -322,8 +322,8 @@ Partial Public Class FormMain
 
         TheSaveStrATFile.Append("-------------------------" & vbCrLf)
         TheSaveStrATFile.Append("*线条宽度：" & vbCrLf)
-        TheSaveStrATFile.Append(" 线宽1/" & TheTextFormatParam(ThisBoxNum - 1).LineWidth(0).ToString & vbCrLf)
-        TheSaveStrATFile.Append(" 线宽2/" & TheTextFormatParam(ThisBoxNum - 1).LineWidth(1).ToString & vbCrLf)
+        TheSaveStrATFile.Append(" 线宽1/" & TheTextFormatParam(ThisBoxNum - 1).LineWidth(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+        TheSaveStrATFile.Append(" 线宽2/" & TheTextFormatParam(ThisBoxNum - 1).LineWidth(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf)
 
         TheSaveStrATFile.Append("-------------------------" & vbCrLf)
         TheSaveStrATFile.Append("*空格与行间距" & vbCrLf)

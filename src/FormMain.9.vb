@@ -123,8 +123,9 @@ Partial Public Class FormMain
 
         '------缩放比例
         sbARC.Append("*缩放比例/" + vbCrLf)
-        ' ZoomFactor and every other number in this text go through ToString with the current
-        ' culture. The text therefore has to be read back under the same number format.
+        ' ZoomFactor and the other numbers in this text go through ToString with the current
+        ' culture, save the line widths, written with the invariant culture for Val. The text
+        ' therefore has to be read back under the same number format.
         sbARC.Append(" 一区/" + Me.RtBox1.ZoomFactor.ToString + vbCrLf)
         sbARC.Append(" 二区/" + Me.RtBox2.ZoomFactor.ToString + vbCrLf)
         sbARC.Append(" 三区/" + Me.RtBox3.ZoomFactor.ToString + vbCrLf)
