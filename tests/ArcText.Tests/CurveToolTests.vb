@@ -753,32 +753,38 @@ Public Class CurveToolTests
             End Sub)
     End Sub
 
+    ''' <summary>Picks the cone as the tyre face, makes a character on it between radius 95 and 105 and between the
+    ''' two angles (two circles and two lines down the cone), and unwraps it onto the plane ZC -60, which is asked for first.</summary>
+    Private Function UnwrapCharacterOnTheCone(p As Part, fromDeg As Double, toDeg As Double) As List(Of Curve)
+        PickConeAsTheTyreFace(p)
+        Dim chars As New List(Of Curve)
+        For Each r As Double In {95.0, 105.0}
+            Dim t As Tag
+            gate.ufSess.Curve.CreateArc(New UFCurve.Arc With {.arc_center = {0, 0, 50 - r}, .radius = r, .start_angle = fromDeg * Math.PI / 180, .end_angle = toDeg * Math.PI / 180, .matrix_tag = Tag.Null}, t)
+            chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
+        Next
+        For Each deg As Double In {fromDeg, toDeg}
+            Dim c As Double = Math.Cos(deg * Math.PI / 180), s As Double = Math.Sin(deg * Math.PI / 180), t As Tag
+            gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {95 * c, 95 * s, -45}, .end_point = {105 * c, 105 * s, -55}}, t)
+            chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
+        Next
+        StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
+        Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "UnWrapCurveToolStripMenuItem_Click"),
+                                  Function(box)
+                                      box.Controls.Find("TextBox_ZC", True).Single().Text = "-60"
+                                      box.Controls.Find("BtnOk", True).Cast(Of Button)().Single().PerformClick()
+                                      Return True
+                                  End Function))
+        Return chars
+    End Function
+
     <Fact>
     Public Sub SurfaceTextIsUnwrappedFlatKeepingItsLengths()
         WithProgramStarted(
             Sub(p)
-                PickConeAsTheTyreFace(p)
                 ' A character on the cone between radius 95 and 105 and between 88° and 92°: two circles and two lines
                 ' down the cone.
-                Dim chars As New List(Of Curve)
-                For Each r As Double In {95.0, 105.0}
-                    Dim t As Tag
-                    gate.ufSess.Curve.CreateArc(New UFCurve.Arc With {.arc_center = {0, 0, 50 - r}, .radius = r, .start_angle = 88 * Math.PI / 180, .end_angle = 92 * Math.PI / 180, .matrix_tag = Tag.Null}, t)
-                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
-                Next
-                For Each deg As Double In {88.0, 92.0}
-                    Dim c As Double = Math.Cos(deg * Math.PI / 180), s As Double = Math.Sin(deg * Math.PI / 180), t As Tag
-                    gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {95 * c, 95 * s, -45}, .end_point = {105 * c, 105 * s, -55}}, t)
-                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
-                Next
-                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
-                ' The plane is asked for first.
-                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "UnWrapCurveToolStripMenuItem_Click"),
-                                          Function(box)
-                                              box.Controls.Find("TextBox_ZC", True).Single().Text = "-60"
-                                              box.Controls.Find("BtnOk", True).Cast(Of Button)().Single().PerformClick()
-                                              Return True
-                                          End Function))
+                Dim chars As List(Of Curve) = UnwrapCharacterOnTheCone(p, 88.0, 92.0)
                 Dim flat As Curve() = p.ObjectsOf(Of Curve)().Where(Function(c) Not chars.Contains(c)).ToArray()
                 Assert.Equal(4, flat.Length)
                 Dim lengths = flat.Select(Function(c)
@@ -805,26 +811,8 @@ Public Class CurveToolTests
     Public Sub SurfaceTextAcrossTheMinusXAxisIsUnwrappedWhereItStands()
         WithProgramStarted(
             Sub(p)
-                PickConeAsTheTyreFace(p)
                 ' The same character as above, but between 178° and 182°, where Atan2 jumps from π to −π.
-                Dim chars As New List(Of Curve)
-                For Each r As Double In {95.0, 105.0}
-                    Dim t As Tag
-                    gate.ufSess.Curve.CreateArc(New UFCurve.Arc With {.arc_center = {0, 0, 50 - r}, .radius = r, .start_angle = 178 * Math.PI / 180, .end_angle = 182 * Math.PI / 180, .matrix_tag = Tag.Null}, t)
-                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
-                Next
-                For Each deg As Double In {178.0, 182.0}
-                    Dim c As Double = Math.Cos(deg * Math.PI / 180), s As Double = Math.Sin(deg * Math.PI / 180), t As Tag
-                    gate.ufSess.Curve.CreateLine(New UFCurve.Line With {.start_point = {95 * c, 95 * s, -45}, .end_point = {105 * c, 105 * s, -55}}, t)
-                    chars.Add(CType(Utilities.NXObjectManager.Get(t), Curve))
-                Next
-                StandInDialogs.QueueSelection(Selection.Response.Ok, chars.ToArray())
-                Assert.Empty(RunAnswering(Sub() Invoke(gate.TheMainForm, "UnWrapCurveToolStripMenuItem_Click"),
-                                          Function(box)
-                                              box.Controls.Find("TextBox_ZC", True).Single().Text = "-60"
-                                              box.Controls.Find("BtnOk", True).Cast(Of Button)().Single().PerformClick()
-                                              Return True
-                                          End Function))
+                Dim chars As List(Of Curve) = UnwrapCharacterOnTheCone(p, 178.0, 182.0)
                 ' Flat on the plane, the circles' middles either side of the character's centre (-100, 0).
                 Dim mids As New List(Of Double())
                 For Each c As Curve In p.ObjectsOf(Of Curve)().Where(Function(k) Not chars.Contains(k) AndAlso TypeOf k IsNot Line)
