@@ -1683,7 +1683,7 @@ Partial Module Module_CreatCurve
 
                         For i = 0 To HzkLinkHoleMoveIndex
                             TheHzkAttribInfo.Title = "LINKHOLE_MOVE_LEN_" + i.ToString()
-                            TheHzkAttribInfo.StringValue = HzkLinkHoleMoveArcLen(i).MoveArcLen.ToString
+                            TheHzkAttribInfo.StringValue = HzkLinkHoleMoveArcLen(i).MoveArcLen.ToString(System.Globalization.CultureInfo.InvariantCulture)
                             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
                             TheHzkAttribInfo.Title = "LINKHOLE_MOVE_DEL_" + i.ToString()
@@ -1707,11 +1707,11 @@ Partial Module Module_CreatCurve
 
 
             TheHzkAttribInfo.Title = "DranoTix_HzkBottomHoleDia"
-            TheHzkAttribInfo.StringValue = (2 * HoleRad).ToString
+            TheHzkAttribInfo.StringValue = (2 * HoleRad).ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
             TheHzkAttribInfo.Title = "DranoTix_HzkBottomSinkHoleDia"
-            TheHzkAttribInfo.StringValue = (2 * SinkRad).ToString
+            TheHzkAttribInfo.StringValue = (2 * SinkRad).ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
             ' k is 0 in the two shorter bands and HoleIndex in the others.
@@ -1739,17 +1739,17 @@ Partial Module Module_CreatCurve
             If HoleIndex = 0 Then
                 TheHzkAttribInfo.StringValue = "0.0"
             Else
-                TheHzkAttribInfo.StringValue = TwoHoleDist.ToString
+                TheHzkAttribInfo.StringValue = TwoHoleDist.ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
 
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
             TheHzkAttribInfo.Title = "DranoTix_HzkHoleDepth"
-            TheHzkAttribInfo.StringValue = ThisHzk.HoleTipDepth.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.HoleTipDepth.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
             TheHzkAttribInfo.Title = "DranoTix_HzkThreadDepth"
-            TheHzkAttribInfo.StringValue = ThisHzk.HoleThreadDepth.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.HoleThreadDepth.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
 
@@ -1760,12 +1760,12 @@ Partial Module Module_CreatCurve
             End If
 
             TheHzkAttribInfo.Title = "DranoTix_HzkTapHoleRadMoveDist"
-            TheHzkAttribInfo.StringValue = Bottom_b.ToString
+            TheHzkAttribInfo.StringValue = Bottom_b.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
 
             TheHzkAttribInfo.Title = "DranoTix_HzkOffsetSideDist"
-            TheHzkAttribInfo.StringValue = ThisHzk.OffsetSideDistance.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.OffsetSideDistance.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Now)
 
             If HzkHoleDistRoundID Then
