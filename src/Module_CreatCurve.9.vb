@@ -1147,7 +1147,7 @@ Partial Module Module_CreatCurve
                         ' HzkLinkHoleMoveIndex + 1 entries.
                         For HzkHoleIndex = 0 To HzkLinkHoleMoveIndex
                             TheHzkAttribInfo.Title = "LINKHOLE_MOVE_LEN_" & HzkHoleIndex.ToString
-                            TheHzkAttribInfo.StringValue = HzkLinkHoleMoveArcLen(HzkHoleIndex).MoveArcLen.ToString
+                            TheHzkAttribInfo.StringValue = HzkLinkHoleMoveArcLen(HzkHoleIndex).MoveArcLen.ToString(System.Globalization.CultureInfo.InvariantCulture)
                             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
                             TheHzkAttribInfo.Title = "LINKHOLE_MOVE_DEL_" & HzkHoleIndex.ToString
                             TheHzkAttribInfo.StringValue = HzkLinkHoleMoveArcLen(HzkHoleIndex).DeleteThisHole.ToString
@@ -1167,10 +1167,10 @@ Partial Module Module_CreatCurve
             TheHzkAttribInfo.StringValue = ThisBoltName
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
             TheHzkAttribInfo.Title = "DranoTix_HzkBottomHoleDia"
-            TheHzkAttribInfo.StringValue = (2.0 * R1).ToString
+            TheHzkAttribInfo.StringValue = (2.0 * R1).ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
             TheHzkAttribInfo.Title = "DranoTix_HzkBottomSinkHoleDia"
-            TheHzkAttribInfo.StringValue = (2.0 * R2).ToString
+            TheHzkAttribInfo.StringValue = (2.0 * R2).ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
             ' This is 0 for the brackets under 46 and equals N from 46 upward, matching the
             ' number of extra holes.
@@ -1197,20 +1197,20 @@ Partial Module Module_CreatCurve
             If HzkMoveLinkHolePointIndex = 0 Then
                 TheHzkAttribInfo.StringValue = "0.0"
             Else
-                TheHzkAttribInfo.StringValue = TheHoleDist.ToString
+                TheHzkAttribInfo.StringValue = TheHoleDist.ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
 
             TheHzkAttribInfo.Title = "DranoTix_HzkHoleDepth"
-            TheHzkAttribInfo.StringValue = ThisHzk.HoleTipDepth.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.HoleTipDepth.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
 
             TheHzkAttribInfo.Title = "DranoTix_HzkThreadDepth"
-            TheHzkAttribInfo.StringValue = ThisHzk.HoleThreadDepth.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.HoleThreadDepth.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
 
             TheHzkAttribInfo.Title = "DranoTix_HoleDalbezoLinkDepth"
-            TheHzkAttribInfo.StringValue = ThisHzk.HoleDalbezoLinkDepth.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.HoleDalbezoLinkDepth.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
 
             If ThisHzk.HoleMove Then
@@ -1220,11 +1220,11 @@ Partial Module Module_CreatCurve
             End If
 
             TheHzkAttribInfo.Title = "DranoTix_HzkTapHoleRadMoveDist"
-            TheHzkAttribInfo.StringValue = TapHoleRadMoveDist.ToString
+            TheHzkAttribInfo.StringValue = TapHoleRadMoveDist.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
 
             TheHzkAttribInfo.Title = "DranoTix_HzkOffsetSideDist"
-            TheHzkAttribInfo.StringValue = ThisHzk.OffsetSideDistance.ToString
+            TheHzkAttribInfo.StringValue = ThisHzk.OffsetSideDistance.ToString(System.Globalization.CultureInfo.InvariantCulture)
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, Update.Option.Later)
 
             ' HzkHoleDistRoundID is a module-level flag. Only when it is set is the mid angle
