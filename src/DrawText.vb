@@ -221,7 +221,7 @@ Module DrawText
                         ' flipped, the middle of "H" lands on 0. For example, top 2 and bottom 12
                         ' give 7, so y = 2 maps to 5 and y = 12 to -5 before scaling.
                         Origin(1) = (Theheigth2 + Theheigth1) / 2
-                        TheWriter.WriteLine(Math.Round(ScaleHeigth * Width, 15))
+                        TheWriter.WriteLine(Math.Round(ScaleHeigth * Width, 15).ToString(System.Globalization.CultureInfo.InvariantCulture))
                         If TheChar = " "c Then
                             BeFindSpace = True
                         End If
@@ -305,7 +305,7 @@ Module DrawText
                     TheSpaceCharWidth = ScaleHeigth * TheSpaceWidth
                 End If
                 TheWriter.WriteLine("\ ")
-                TheWriter.WriteLine(Math.Round(TheSpaceCharWidth, 15))
+                TheWriter.WriteLine(Math.Round(TheSpaceCharWidth, 15).ToString(System.Globalization.CultureInfo.InvariantCulture))
                 TheWriter.WriteLine("$ ")
                 TheWriter.Close()
             End If
@@ -357,7 +357,7 @@ Module DrawText
                         TheWriter.WriteLine("\" & TheChar)
                         ' Widths and outlines here are not scaled by ScaleHeigth.
                         CreatFontOnline.GetCharDataByUGNX(TheCurFont, TheChar, TheWidth, newSplineTag, thenewSplineIndex, newLineTag, thenewLineIndex)  '不用标准化，这个高度是1个单位的长度
-                        TheWriter.WriteLine(TheWidth)
+                        TheWriter.WriteLine(TheWidth.ToString(System.Globalization.CultureInfo.InvariantCulture))
                         ' These hold the highest index, not a count, to match the 0-to-N loops in
                         ' SaveFontData.
                         SplineNum = thenewSplineIndex
@@ -397,7 +397,7 @@ Module DrawText
                     gate.TheSess.UpdateManager.DoUpdate(TheUndoMarkName2)
                 End If
                 TheWriter.WriteLine("\ ")
-                TheWriter.WriteLine(Math.Round(TheSpaceCharWidth, 15))
+                TheWriter.WriteLine(Math.Round(TheSpaceCharWidth, 15).ToString(System.Globalization.CultureInfo.InvariantCulture))
                 TheWriter.WriteLine("$ ")
                 TheWriter.Close()
             End If
@@ -444,8 +444,8 @@ Module DrawText
         Dim a1 As Double = 0
         Dim heta As Double = 0
         For i = 0 To LineNum   '将Line数据存入Library
-            TheWriter.WriteLine(TheLine(i).sPt_x.ToString & "," & TheLine(i).sPt_y.ToString & "," &
-            TheLine(i).ePt_x.ToString & "," & TheLine(i).ePt_y.ToString)
+            TheWriter.WriteLine(TheLine(i).sPt_x.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheLine(i).sPt_y.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+            TheLine(i).ePt_x.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheLine(i).ePt_y.ToString(System.Globalization.CultureInfo.InvariantCulture))
         Next
 
         ' Each curve is written as one line of 13 values: start x,y, then the A, B and C points,
@@ -459,23 +459,23 @@ Module DrawText
                 b(1) = B_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
                 c(1) = C_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
 
-                myStr = TheSpline(i).SplPt(0, 0).ToString & "," & TheSpline(i).SplPt(0, 1).ToString & "," &
-                            a(0).ToString & "," & a(1).ToString & "," & b(0).ToString & "," & b(1).ToString & "," &
-                            c(0).ToString & "," & c(1).ToString & ","
-                myStr = myStr & TheSpline(i).SplPt(3, 0).ToString & "," & TheSpline(i).SplPt(3, 1).ToString & ","
+                myStr = TheSpline(i).SplPt(0, 0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheSpline(i).SplPt(0, 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                            a(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & a(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & b(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & b(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                            c(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & c(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+                myStr = myStr & TheSpline(i).SplPt(3, 0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheSpline(i).SplPt(3, 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
 
                 ' Start tangent angle from P0 to P1, in degrees, in the range -180 to 180. If the
                 ' two points are equal, Atan2 returns 0.
                 heta = 180 / Math.PI * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
-                myStr = myStr & heta.ToString & ","
+                myStr = myStr & heta.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
 
                 a0 = Vu_Value(TheSpline(i).SplPt(0, 0), TheSpline(i).SplPt(1, 0), TheSpline(i).SplPt(2, 0), TheSpline(i).SplPt(3, 0))
                 a1 = Vu_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
 
                 heta = 180 / Math.PI * Math.Atan2(a1, a0)
-                myStr = myStr & heta.ToString & ","
+                myStr = myStr & heta.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
                 heta = 180 / Math.PI * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
-                myStr = myStr & heta.ToString
+                myStr = myStr & heta.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheWriter.WriteLine(myStr)
             Next
         Else    '使用4个控制点的字符曲线数据
@@ -483,10 +483,10 @@ Module DrawText
             ' an end point with z 0 and the vector P3-P2, between "2SplineStart" and "SplineEnd".
             For i = 0 To SplineNum
                 myStr = "2SplineStart" & vbCrLf
-                myStr = myStr & TheSpline(i).SplPt(0, 0).ToString & "," & TheSpline(i).SplPt(0, 1).ToString & "," &
-                       0 & "," & (TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0)).ToString & "," & (TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1)).ToString & "," & 0 & vbCrLf
-                myStr = myStr & TheSpline(i).SplPt(3, 0).ToString & "," & TheSpline(i).SplPt(3, 1).ToString & "," &
-                       0 & "," & (TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0)).ToString & "," & (TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1)).ToString & "," & 0
+                myStr = myStr & TheSpline(i).SplPt(0, 0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheSpline(i).SplPt(0, 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                       0 & "," & (TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0)).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & (TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1)).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & 0 & vbCrLf
+                myStr = myStr & TheSpline(i).SplPt(3, 0).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheSpline(i).SplPt(3, 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                       0 & "," & (TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0)).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & (TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1)).ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & 0
 
                 TheWriter.WriteLine(myStr)
                 TheWriter.WriteLine("SplineEnd")
