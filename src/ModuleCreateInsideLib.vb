@@ -20,9 +20,9 @@ Module ModuleCreateInsideLib
     Public TheLibReader As System.IO.StreamReader
     Public Const TheDefaultLibChars = "0123456789()-=+_@#$%^&*{}[]:;'<,>.?/\ |abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLMNOPQRSTUVWXYZ"
     ''' <summary>
-    ''' Writes at least one decimal and at most twelve, so 3 becomes "3.0". Format follows the
-    ''' current culture, and the comma-separated output lines assume a point as the decimal
-    ''' separator.
+    ''' Writes at least one decimal and at most twelve, so 3 becomes "3.0". WriteOutSideFontLib
+    ''' formats with the invariant culture, so the comma-separated output lines always have a
+    ''' point as the decimal separator.
     ''' </summary>
     Public FormatStrInsideFont As String = "0.0###########"
     Public TheWcsOption As Integer = 1
@@ -1255,7 +1255,7 @@ Module ModuleCreateInsideLib
 
                     ' The space character gets only its width, with no curves.
                     If Loop1 = 32 Then
-                        TheLibWriter.WriteLine("\ " & vbCrLf & TheLength.ToString & vbCrLf + "$ ")
+                        TheLibWriter.WriteLine("\ " & vbCrLf & TheLength.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf + "$ ")
                         SpaceReady = True
                     Else
                         Dim TheAskDistanceTolerane As Double
@@ -1275,7 +1275,7 @@ Module ModuleCreateInsideLib
                                 TheLength = 0.0#
                             End If
                         End If
-                        TheLibWriter.WriteLine(TheLength.ToString)
+                        TheLibWriter.WriteLine(TheLength.ToString(System.Globalization.CultureInfo.InvariantCulture))
 
                         Try
 
@@ -1284,7 +1284,7 @@ Module ModuleCreateInsideLib
                             For Loop2 = 0 To InsideCharCurve(Loop1).PointIndex
                                 ufSess.Curve.AskPointData(InsideCharCurve(Loop1).PointTag(Loop2), VectorStruct2)
                                 Call MapACS_to_WCS(VectorStruct2)
-                                TheLibWriter.WriteLine(Format(VectorStruct2(0), FormatStrInsideFont) + "," + Format(VectorStruct2(1), FormatStrInsideFont))
+                                TheLibWriter.WriteLine(VectorStruct2(0).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + VectorStruct2(1).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture))
                             Next
                             For Loop4 = 0 To InsideCharCurve(Loop1).LineIndex
                                 Call AskCurveColorFont(InsideCharCurve(Loop1).LineTag(Loop4), SplineReadNXColor, SplineReadFont)
@@ -1324,7 +1324,7 @@ Module ModuleCreateInsideLib
                                 ufSess.Curve.AskLineData(InsideCharCurve(Loop1).LineTag(Loop4), UFCurveLineStruct)
                                 Call MapACS_to_WCS(UFCurveLineStruct.start_point)
                                 Call MapACS_to_WCS(UFCurveLineStruct.end_point)
-                                TheLibWriter.WriteLine(Format(UFCurveLineStruct.start_point(0), FormatStrInsideFont) + "," + Format(UFCurveLineStruct.start_point(1), FormatStrInsideFont) + "," + Format(UFCurveLineStruct.end_point(0), FormatStrInsideFont) + "," + Format(UFCurveLineStruct.end_point(1), FormatStrInsideFont) + TheColorReproAuxText)
+                                TheLibWriter.WriteLine(UFCurveLineStruct.start_point(0).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + UFCurveLineStruct.start_point(1).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + UFCurveLineStruct.end_point(0).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + UFCurveLineStruct.end_point(1).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + TheColorReproAuxText)
                             Next
                             For Loop3 = 0 To InsideCharCurve(Loop1).ArcIndex
                                 Call GetArcDateToWCS(InsideCharCurve(Loop1).ArcTag(Loop3), VectorStruct1, Arc_cPt_and_Dist_for_PointB_PointE(0), Arc_cPt_and_Dist_for_PointB_PointE(1), Arc_cPt_and_Dist_for_PointB_PointE(2))
@@ -1358,7 +1358,7 @@ Module ModuleCreateInsideLib
                                 ' The reader's type-5 arc takes its five values as start angle in
                                 ' radians, center x, center y, end angle in radians and radius.
                                 ' The fields here are written in that order.
-                                TheLibWriter.WriteLine(Format(Arc_cPt_and_Dist_for_PointB_PointE(0), FormatStrInsideFont) + "," + Format(VectorStruct1(0), FormatStrInsideFont) + "," + Format(VectorStruct1(1), FormatStrInsideFont) + "," + Format(Arc_cPt_and_Dist_for_PointB_PointE(1), FormatStrInsideFont) + "," + Format(Arc_cPt_and_Dist_for_PointB_PointE(2), FormatStrInsideFont) + TheColorReproAuxText)
+                                TheLibWriter.WriteLine(Arc_cPt_and_Dist_for_PointB_PointE(0).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + VectorStruct1(0).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + VectorStruct1(1).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + Arc_cPt_and_Dist_for_PointB_PointE(1).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + "," + Arc_cPt_and_Dist_for_PointB_PointE(2).ToString(FormatStrInsideFont, System.Globalization.CultureInfo.InvariantCulture) + TheColorReproAuxText)
                             Next
                             For Loop5 = 0 To InsideCharCurve(Loop1).SplineIndex
                                 ' Each spline is named with the prefix, the character code, its
@@ -1459,7 +1459,7 @@ Module ModuleCreateInsideLib
             Next
             ' When the part has no space character, one is written with ThisSpaceWidth.
             If Not SpaceReady Then
-                TheLibWriter.WriteLine("\ " & vbCrLf & ThisSpaceWidth.ToString & vbCrLf & "$ ")
+                TheLibWriter.WriteLine("\ " & vbCrLf & ThisSpaceWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & "$ ")
             End If
             '输出空格
             TheLibWriter.Close()
