@@ -337,76 +337,76 @@ Partial Public Class FormMain
                 Dim TheObject As Curve = DirectCast(NXObjectManager.Get(TheTextCenterArcTag), Curve)
 
                 ' Values are stored as strings under fixed titles, so anything reading them later
-                ' must use the same titles. ToString follows the current culture, so the reader
-                ' must parse with the same culture.
+                ' must use the same titles. They are written with the invariant culture, so Val
+                ' reads them back.
                 TheAttribInfo.Title = "TheTextCenterArcLast_sPt_x"
-                TheAttribInfo.StringValue = TypeStartPoint(0).ToString
+                TheAttribInfo.StringValue = TypeStartPoint(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_sPt_y"
-                TheAttribInfo.StringValue = TypeStartPoint(1).ToString
+                TheAttribInfo.StringValue = TypeStartPoint(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_sPt_z"
-                TheAttribInfo.StringValue = TypeStartPoint(2).ToString
+                TheAttribInfo.StringValue = TypeStartPoint(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "TheTextCenterArcLast_mPt_x"
-                TheAttribInfo.StringValue = TypeMiddlePoint(0).ToString
+                TheAttribInfo.StringValue = TypeMiddlePoint(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_mPt_y"
-                TheAttribInfo.StringValue = TypeMiddlePoint(1).ToString
+                TheAttribInfo.StringValue = TypeMiddlePoint(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_mPt_z"
-                TheAttribInfo.StringValue = TypeMiddlePoint(2).ToString
+                TheAttribInfo.StringValue = TypeMiddlePoint(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "TheTextCenterArcLast_ePt_x"
-                TheAttribInfo.StringValue = TypeEndPoint(0).ToString
+                TheAttribInfo.StringValue = TypeEndPoint(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_ePt_y"
-                TheAttribInfo.StringValue = TypeEndPoint(1).ToString
+                TheAttribInfo.StringValue = TypeEndPoint(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_ePt_z"
-                TheAttribInfo.StringValue = TypeEndPoint(2).ToString
+                TheAttribInfo.StringValue = TypeEndPoint(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "TheTextCenterArcLast_cPt_x"
-                TheAttribInfo.StringValue = TypeCentrePoint(0).ToString
+                TheAttribInfo.StringValue = TypeCentrePoint(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_cPt_y"
-                TheAttribInfo.StringValue = TypeCentrePoint(1).ToString
+                TheAttribInfo.StringValue = TypeCentrePoint(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "TheTextCenterArcLast_cPt_z"
-                TheAttribInfo.StringValue = TypeCentrePoint(2).ToString
+                TheAttribInfo.StringValue = TypeCentrePoint(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "RelativeToTextCenterArc_xPt_0"
-                TheAttribInfo.StringValue = TempX1(0).ToString
+                TheAttribInfo.StringValue = TempX1(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "RelativeToTextCenterArc_xPt_1"
-                TheAttribInfo.StringValue = TempX1(1).ToString
+                TheAttribInfo.StringValue = TempX1(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "RelativeToTextCenterArc_xPt_2"
-                TheAttribInfo.StringValue = TempX1(2).ToString
+                TheAttribInfo.StringValue = TempX1(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "RelativeToTextCenterArc_yPt_0"
-                TheAttribInfo.StringValue = TempY1(0).ToString
+                TheAttribInfo.StringValue = TempY1(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "RelativeToTextCenterArc_yPt_1"
-                TheAttribInfo.StringValue = TempY1(1).ToString
+                TheAttribInfo.StringValue = TempY1(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "RelativeToTextCenterArc_yPt_2"
-                TheAttribInfo.StringValue = TempY1(2).ToString
+                TheAttribInfo.StringValue = TempY1(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
                 TheAttribInfo.Title = "RelativeToTextCenterArc_cPt_0"
-                TheAttribInfo.StringValue = TempO1(0).ToString
+                TheAttribInfo.StringValue = TempO1(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "RelativeToTextCenterArc_cPt_1"
-                TheAttribInfo.StringValue = TempO1(1).ToString
+                TheAttribInfo.StringValue = TempO1(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
                 TheAttribInfo.Title = "RelativeToTextCenterArc_cPt_2"
-                TheAttribInfo.StringValue = TempO1(2).ToString
+                TheAttribInfo.StringValue = TempO1(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheObject.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
 
             End If
