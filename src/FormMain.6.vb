@@ -861,15 +861,15 @@ Partial Public Class FormMain
                             TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                             If iCount >= 0 Then
                                 TheAttribInfo.Title = "OtherFillBaseX1_" & i.ToString
-                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt1(0).ToString
+                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt1(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                 TheAttribInfo.Title = "OtherFillBaseY1_" & i.ToString
-                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt1(1).ToString
+                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt1(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                 TheAttribInfo.Title = "OtherFillBaseZ1_" & i.ToString
-                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt1(2).ToString
+                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt1(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                 For index1 = 0 To iCount
@@ -887,15 +887,15 @@ Partial Public Class FormMain
                             TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                             If iCount >= 0 Then
                                 TheAttribInfo.Title = "OtherFillBaseX2_" & i.ToString
-                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt2(0).ToString
+                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt2(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                 TheAttribInfo.Title = "OtherFillBaseY2_" & i.ToString
-                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt2(1).ToString
+                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt2(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                 TheAttribInfo.Title = "OtherFillBaseZ2_" & i.ToString
-                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt2(2).ToString
+                                TheAttribInfo.StringValue = TheTextFormatParam(i).OtherFillCurveBasePt2(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
                                 For index1 = 0 To iCount
@@ -1056,17 +1056,17 @@ Partial Public Class FormMain
                         If Hzk_09_ToDraw Then Call ComputTotalCenLenAndHeight(HZK_Data_Local(8).CenterRadius, HZK_Data_Local(8).CenterAngle, HZK_Data_Local(8).Final_ArcLengthOfCenLine, HZK_Data_Local(8).Width, TheTotalRadiusForArc, TotalPhaseRadians, TheTotalArcLen, TheTotalPartHeight)
                         If Hzk_10_ToDraw Then Call ComputTotalCenLenAndHeight(HZK_Data_Local(9).CenterRadius, HZK_Data_Local(9).CenterAngle, HZK_Data_Local(9).Final_ArcLengthOfCenLine, HZK_Data_Local(9).Width, TheTotalRadiusForArc, TotalPhaseRadians, TheTotalArcLen, TheTotalPartHeight)
                         TheAttribInfo.Title = "TheTextTotalRadius"
-                        TheAttribInfo.StringValue = TheTotalRadiusForArc.ToString
+                        TheAttribInfo.StringValue = TheTotalRadiusForArc.ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TheTextTotalAngle"
-                        TheAttribInfo.StringValue = (TotalPhaseRadians * (180.0 / PI)).ToString
+                        TheAttribInfo.StringValue = (TotalPhaseRadians * (180.0 / PI)).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TheTotalTextCenLen"
-                        TheAttribInfo.StringValue = TheTotalArcLen.ToString
+                        TheAttribInfo.StringValue = TheTotalArcLen.ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TotalPartHeight"
                         ' The stored height already includes the auto normal scale.
-                        TheAttribInfo.StringValue = (AutoNormalScale * TheTotalPartHeight).ToString
+                        TheAttribInfo.StringValue = (AutoNormalScale * TheTotalPartHeight).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         ' The WCS origin and X/Y axes are stored in absolute coordinates, so a
                         ' later update can restore the frame the text was laid out in.
@@ -1084,31 +1084,31 @@ Partial Public Class FormMain
                         MapVectWCS_to_ACS(XVect_ACS)
                         MapVectWCS_to_ACS(YVect_ACS)
                         TheAttribInfo.Title = "OriAcsX"
-                        TheAttribInfo.StringValue = ORI_ACS(0).ToString
+                        TheAttribInfo.StringValue = ORI_ACS(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "OriAcsY"
-                        TheAttribInfo.StringValue = ORI_ACS(1).ToString
+                        TheAttribInfo.StringValue = ORI_ACS(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "OriAcsZ"
-                        TheAttribInfo.StringValue = ORI_ACS(2).ToString
+                        TheAttribInfo.StringValue = ORI_ACS(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "xVect_X"
-                        TheAttribInfo.StringValue = XVect_ACS(0).ToString
+                        TheAttribInfo.StringValue = XVect_ACS(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "xVect_Y"
-                        TheAttribInfo.StringValue = XVect_ACS(1).ToString
+                        TheAttribInfo.StringValue = XVect_ACS(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "xVect_Z"
-                        TheAttribInfo.StringValue = XVect_ACS(2).ToString
+                        TheAttribInfo.StringValue = XVect_ACS(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "yVect_X"
-                        TheAttribInfo.StringValue = YVect_ACS(0).ToString
+                        TheAttribInfo.StringValue = YVect_ACS(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "yVect_Y"
-                        TheAttribInfo.StringValue = YVect_ACS(1).ToString
+                        TheAttribInfo.StringValue = YVect_ACS(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "yVect_Z"
-                        TheAttribInfo.StringValue = YVect_ACS(2).ToString
+                        TheAttribInfo.StringValue = YVect_ACS(2).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         ' The rotation center is stored as the raw box text, in WCS values.
                         TheAttribInfo.Title = "RotCenPt_X"

@@ -124,8 +124,8 @@ Partial Public Class FormMain
         '------缩放比例
         sbARC.Append("*缩放比例/" + vbCrLf)
         ' ZoomFactor and the other numbers in this text go through ToString with the current
-        ' culture, save the line widths, written with the invariant culture for Val. The text
-        ' therefore has to be read back under the same number format.
+        ' culture, so the text has to be read back under the same number format. The line
+        ' widths are the exception: they are written with the invariant culture for Val.
         sbARC.Append(" 一区/" + Me.RtBox1.ZoomFactor.ToString + vbCrLf)
         sbARC.Append(" 二区/" + Me.RtBox2.ZoomFactor.ToString + vbCrLf)
         sbARC.Append(" 三区/" + Me.RtBox3.ZoomFactor.ToString + vbCrLf)
