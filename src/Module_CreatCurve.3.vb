@@ -695,11 +695,11 @@ Partial Module Module_CreatCurve
             Temp_BoltHoleCenPt4(2) = 0.5 * (Line.start_point(2) + Line.end_point(2))
 
             ' Distance from the sink-level midpoint to the bottom-face midpoint, less the link
-            ' depth. For example, 25.0 − 1.0 gives 24.0. ToString uses the current culture, so the
-            ' stored decimal separator follows the machine settings.
+            ' depth. For example, 25.0 − 1.0 gives 24.0. ToString uses the invariant culture, so the
+            ' stored decimal separator is always a dot, as Val reads it.
             LinearDim = DistOfTwoPt(BoltHoleCenPt3, Temp_BoltHoleCenPt4) - ThisHzk.HoleDalbezoLinkDepth
             TheHzkAttribInfo.Title = "DranoTix_DalbezoBackSinkDepth"
-            TheHzkAttribInfo.StringValue = LinearDim.ToString
+            TheHzkAttribInfo.StringValue = LinearDim.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
             The_Top_Hzk_Arc.SetUserAttribute(TheHzkAttribInfo, CType(1, NXOpen.Update.Option))
 
