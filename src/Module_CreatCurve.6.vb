@@ -392,26 +392,26 @@ Partial Module Module_CreatCurve
 
     ''' <summary>
     ''' The titles are fixed keys, and code that reads these attributes back must use the same
-    ''' strings. Values are stored through ToString, so numbers follow the current culture's number
-    ''' format.
+    ''' strings. Values are stored through ToString; non-integer numbers use the invariant culture,
+    ''' so Val reads them back.
     ''' </summary>
     Private Sub SaveHzkAttributeToHzkTopArc(ByVal ThisTopHzkArc As NXObject, ByVal ThisHzk As HZK_Struct)
         SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkName", ThisHzk.Hzk_Name)
         SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkType", ThisHzk.Type.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_Left_Right_Angle", ThisHzk.Left_Right_Angle.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_ArcLengthOfCenLine", ThisHzk.ArcLengthOfCenLine.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkCornerRadius", ThisHzk.CornerRadius.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkCornerRadius2", ThisHzk.CornerRadius2.ToString)
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_Left_Right_Angle", ThisHzk.Left_Right_Angle.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_ArcLengthOfCenLine", ThisHzk.ArcLengthOfCenLine.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkCornerRadius", ThisHzk.CornerRadius.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkCornerRadius2", ThisHzk.CornerRadius2.ToString(System.Globalization.CultureInfo.InvariantCulture))
         SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkThickType", ThisHzk.HzkThickType.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkMiddleThick", ThisHzk.HzkThickValue.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkBandWidth", ThisHzk.BandWidth.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkWidth", ThisHzk.Width.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkCenRad", ThisHzk.CenterRadius.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_OffsetSideDistUsed", ThisHzk.OffsetSideDistUsed.ToString)
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkMiddleThick", ThisHzk.HzkThickValue.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkBandWidth", ThisHzk.BandWidth.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkWidth", ThisHzk.Width.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkCenRad", ThisHzk.CenterRadius.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_OffsetSideDistUsed", ThisHzk.OffsetSideDistUsed.ToString(System.Globalization.CultureInfo.InvariantCulture))
         SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkBoundaryCount", ThisHzk.BoundaryCount.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HoleDalbezoLinkDepth", ThisHzk.HoleDalbezoLinkDepth.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkHoleDepth", ThisHzk.HoleTipDepth.ToString)
-        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkThreadDepth", ThisHzk.HoleThreadDepth.ToString)
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HoleDalbezoLinkDepth", ThisHzk.HoleDalbezoLinkDepth.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkHoleDepth", ThisHzk.HoleTipDepth.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(ThisTopHzkArc, "DranoTix_HzkThreadDepth", ThisHzk.HoleThreadDepth.ToString(System.Globalization.CultureInfo.InvariantCulture))
     End Sub
 
     Private Sub SetObjectStringAttribute_Sub(ByVal ThisTopHzkArc As NXObject, ByVal ThisTitle As String, _
