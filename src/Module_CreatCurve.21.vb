@@ -55,10 +55,10 @@ Partial Module Module_CreatCurve
         HZK_Now.OffsetSideDistUsed = HZK_Now.OffsetSideDistance
         SaveHzkAttributeToHzkTopArc(The_Top_Hzk_Arc, HZK_Now)
         ' The block's centre line, which the HZK drawing dialog reads back from the top arc.
-        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterRadius, ThisRadius.ToString)
-        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterAngle, HZK_Now.CenterAngle.ToString)
-        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkWidthValue, HZK_Now.Width.ToString)
-        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, "TheHzk_Perimeter", OutlineLoopLength(HzkOutlineCurves).ToString)
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterRadius, ThisRadius.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkCenterAngle, HZK_Now.CenterAngle.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, AttribHzkWidthValue, HZK_Now.Width.ToString(System.Globalization.CultureInfo.InvariantCulture))
+        SetObjectStringAttribute_Sub(The_Top_Hzk_Arc, "TheHzk_Perimeter", OutlineLoopLength(HzkOutlineCurves).ToString(System.Globalization.CultureInfo.InvariantCulture))
         SetHzkCenterValue(HzkOutlineCurves(0))
 
         If Draw_Bot_Hole AndAlso HZK_Now.HzkToLine = False AndAlso Comput.DrawTextReallyNow Then
