@@ -204,14 +204,19 @@ Partial Module gate
             ' Any failure clears ProgramRunContinue so later steps stop. Once committed, the
             ' extrude is also deleted here.
             UG_Curve.ProgramRunContinue = False
-            If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
-            If ExtrudeCommitted IsNot Nothing Then
-                Try
-                    DeleteSpecifyNXObject(ExtrudeCommitted)
-                Catch ex3 As Exception
-                End Try
-            End If
+            DropFailedOffsetExtrude(BuilderMade, ExtrudeCommitted)
         End Try
+    End Sub
+    ' A failed offset destroys the extrude builder it made and deletes the extrude it committed.
+    ' An error here is dropped, as the caller already stops on ProgramRunContinue.
+    Private Sub DropFailedOffsetExtrude(ByVal BuilderMade As Boolean, ByVal ExtrudeCommitted() As NXObject)
+        If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
+        If ExtrudeCommitted IsNot Nothing Then
+            Try
+                DeleteSpecifyNXObject(ExtrudeCommitted)
+            Catch ex As Exception
+            End Try
+        End If
     End Sub
     '定义孔投影曲线单线直接相连的偏置由Extrude实现
     Public Sub CreateCurveSingleOffsetByByExtrusionOnlyForAuto_Sub(ByVal CurveTag() As Tag, ByVal CurveIndex As Integer, ByVal DistanceTolerance As Double, ByVal AngleTolearnce As Double, ByVal TypeCheck As Boolean, ByVal NotchRadThis As Double, ByVal ThisZCenPtWcs As Double, ByRef OffsetCurveTag() As Tag, ByRef ThisOffsetIndex As Integer, ByVal BlendTextVert As Boolean, ByVal UseMaxNotchAngle As Boolean, ByVal MaxNotchAngle As Double, ByVal OffsetValueThis As Double)
@@ -451,13 +456,7 @@ Partial Module gate
         Catch ex As Exception
 
             UG_Curve.ProgramRunContinue = False
-            If BuilderMade Then DestroyExtrudeBuilderAfterFailure()
-            If ExtrudeCommitted IsNot Nothing Then
-                Try
-                    DeleteSpecifyNXObject(ExtrudeCommitted)
-                Catch ex3 As Exception
-                End Try
-            End If
+            DropFailedOffsetExtrude(BuilderMade, ExtrudeCommitted)
         End Try
     End Sub
     ''' <summary>
