@@ -78,13 +78,7 @@ Partial Module gate
                 ' curve. A width of 0.8 gives ±0.4, so the stroke is 0.8 wide.
                 extrudeBuilderPublic.Offset.StartOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
                 extrudeBuilderPublic.Offset.EndOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
-                Try
-                    extrudeBuilderPublic.Commit()
-                Catch
-                    extrudeBuilderPublic.Destroy()
-                    theCurveSection.Destroy()
-                    Throw
-                End Try
+                CommitStrokeExtrude(theCurveSection)
                 Dim bd() As NXObject = Nothing
                 bd = extrudeBuilderPublic.GetCommittedObjects
                 Dim Ig5 As Integer = bd.Length - 1
@@ -228,6 +222,18 @@ Partial Module gate
 
     End Function
 
+    ' Commits the stroke's extrude. If the commit throws, the builder and the section are
+    ' destroyed before the error goes on to the caller.
+    Private Sub CommitStrokeExtrude(ByVal theCurveSection As Section)
+        Try
+            extrudeBuilderPublic.Commit()
+        Catch
+            extrudeBuilderPublic.Destroy()
+            theCurveSection.Destroy()
+            Throw
+        End Try
+    End Sub
+
     ''' <summary>
     ''' This is the same stroke pipeline with a fixed 0.2 second trim offset and no main text
     ''' height. Sink bodies are also recorded in TheSolidSinkTextBody.
@@ -295,13 +301,7 @@ Partial Module gate
                 ' curve.
                 extrudeBuilderPublic.Offset.StartOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
                 extrudeBuilderPublic.Offset.EndOffset.RightHandSide = (0.5 * SingleLineWidth).ToString
-                Try
-                    extrudeBuilderPublic.Commit()
-                Catch
-                    extrudeBuilderPublic.Destroy()
-                    theCurveSection.Destroy()
-                    Throw
-                End Try
+                CommitStrokeExtrude(theCurveSection)
                 'Find the side face of this extrude curve 
                 Dim bd() As NXObject = Nothing
                 bd = extrudeBuilderPublic.GetCommittedObjects
