@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports NXOpen
 Imports NXOpen.UF
 
-' The curve tools, vent features and solid text (JOBS §7, §8), through their dialogs' own handlers.
+' The curve tools, vent features and solid text, through their dialogs' own handlers.
 Public Class CurveToolTests
 
     ''' <summary>Starts the program on a new part as the host does; the forms are closed afterwards.</summary>

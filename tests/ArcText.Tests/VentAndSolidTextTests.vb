@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports NXOpen
 Imports NXOpen.UF
 
-' The vent-hole solids and the normal solid text (JOBS §8 H2, H3), started behind the licence check through the
+' The vent-hole solids and the normal solid text, started behind the licence check through the
 ' dialogs' own handlers.
 <Collection("ArcText globals")>
 Public Class VentAndSolidTextTests
