@@ -91,12 +91,12 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub TwoFontSweptToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwoFontSweptToolStripMenuItem.Click
-        Dim Bemm As Boolean
+        Dim NextIsFont1 As Boolean
         Dim i As Integer
         Dim A As MsgBoxResult
         Dim k As Integer
 
-        Bemm = True
+        NextIsFont1 = True
 
         If TheCurrentRichBox.SelectionLength = 0 Then
             MsgBox("还没有选取任何字符！", MsgBoxStyle.OkOnly + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "说明")
@@ -111,10 +111,10 @@ Partial Public Class FormMain
                              "3. 取消 -不做任何改动" & vbCrLf & vbCrLf, _
                  MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.MsgBoxSetForeground, "请确认")
             If A = MsgBoxResult.Yes Then
-                Bemm = True
+                NextIsFont1 = True
             End If
             If A = MsgBoxResult.No Then
-                Bemm = False
+                NextIsFont1 = False
             End If
             If A <> MsgBoxResult.Cancel Then
                 k = TheCurrentRichBox.SelectionStart
@@ -128,14 +128,14 @@ Partial Public Class FormMain
                 For i = k To iEnd
                     TheCurrentRichBox.SelectionStart = i
                     TheCurrentRichBox.SelectionLength = 1
-                    If Bemm = True Then
+                    If NextIsFont1 = True Then
                         TheCurrentRichBox.SelectionColor = RTBoxMainColor1
                         TheCurrentRichBox.SelectionFont = RTBBoxMainFont1
-                        Bemm = False
+                        NextIsFont1 = False
                     Else
                         TheCurrentRichBox.SelectionColor = RTBoxMainColor2
                         TheCurrentRichBox.SelectionFont = RTBBoxMainFont2
-                        Bemm = True
+                        NextIsFont1 = True
                     End If
                     ' Called after each one-character restyle, so it works on that character with
                     ' its new color and font already set.
@@ -233,12 +233,12 @@ Partial Public Class FormMain
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Try
-            Dim strform As New FormAbout
+            Dim AboutForm As New FormAbout
             ' The form is reparented under the NX main window before it is shown. Any error here
             ' is swallowed, and then no window appears.
-            FormUtilities.ReparentForm(strform)
-            strform.Show(Me)
-            strform.BringToFront()
+            FormUtilities.ReparentForm(AboutForm)
+            AboutForm.Show(Me)
+            AboutForm.BringToFront()
         Catch ex As Exception
         End Try
     End Sub

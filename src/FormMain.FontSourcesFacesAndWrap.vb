@@ -488,11 +488,11 @@ Partial Public Class FormMain
 
     Private Sub InputScaleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InputScaleToolStripMenuItem.Click
         Dim strGetVa As String
-        Dim myValue, myPhase As Double
+        Dim myValue, DefaultFactor As Double
         ' The compression factor is the cosine of the normal angle, and it is offered as the
         ' default. For example, 60 degrees shows 0.5.
-        myPhase = Math.Cos(Val(TextBoxNormalAngle.Text) * (Math.PI / 180))
-        strGetVa = InputBox("请输入压缩系数", "法向角输入", myPhase.ToString, Label_NormalAngle.Left, Label_NormalAngle.Top)
+        DefaultFactor = Math.Cos(Val(TextBoxNormalAngle.Text) * (Math.PI / 180))
+        strGetVa = InputBox("请输入压缩系数", "法向角输入", DefaultFactor.ToString, Label_NormalAngle.Left, Label_NormalAngle.Top)
         ' Cancelling the InputBox returns an empty string and leaves the angle unchanged.
         If strGetVa = "" Then Exit Sub
         myValue = Val(strGetVa)
@@ -532,10 +532,10 @@ Partial Public Class FormMain
         Dim ArcRad As Double
         Dim center(0 To 2) As Double
         Dim arcValue1, arcValue2 As Double
-        Dim Aaaction As Selection.SelectionAction
+        Dim SelectAction As Selection.SelectionAction
 
         ' Only circle-type objects can be picked, and earlier selection is cleared first.
-        Aaaction = NXOpen.Selection.SelectionAction.ClearAndEnableSpecific
+        SelectAction = NXOpen.Selection.SelectionAction.ClearAndEnableSpecific
         Dim mask_array(0) As NXOpen.Selection.MaskTriple
         With mask_array(0)
             .Type = NXOpen.UF.UFConstants.UF_circle_type
@@ -553,7 +553,7 @@ Partial Public Class FormMain
                strPrompt1, _
                title, _
                scope, _
-               Aaaction, _
+               SelectAction, _
                includeFeatures, _
                keepHighlighted, _
                mask_array, _

@@ -24,8 +24,8 @@ Partial Public Class FormMain
         TheFilePath_TXT = ""
         ' Captured before saving so the same panel can take focus again at the end.
         Dim TheBox As Integer = Comput.CurrentBox
-        Dim aaa As System.Object = Nothing
-        Dim bbb As System.EventArgs = Nothing
+        Dim sender As System.Object = Nothing
+        Dim e As System.EventArgs = Nothing
 
         Try
             '保存源文件路径
@@ -126,16 +126,16 @@ Partial Public Class FormMain
             gate.TheMainSourcePath = gate.TheLinkSourceFileName
 
             '跳转回去
-            If TheBox = 1 Then RtBox1_GotFocus(aaa, bbb)
-            If TheBox = 2 Then RtBox2_GotFocus(aaa, bbb)
-            If TheBox = 3 Then RtBox3_GotFocus(aaa, bbb)
-            If TheBox = 4 Then RtBox4_GotFocus(aaa, bbb)
-            If TheBox = 5 Then RtBox5_GotFocus(aaa, bbb)
-            If TheBox = 6 Then RtBox6_GotFocus(aaa, bbb)
-            If TheBox = 7 Then RtBox7_GotFocus(aaa, bbb)
-            If TheBox = 8 Then RtBox8_GotFocus(aaa, bbb)
-            If TheBox = 9 Then RtBox9_GotFocus(aaa, bbb)
-            If TheBox = 10 Then RtBox10_GotFocus(aaa, bbb)
+            If TheBox = 1 Then RtBox1_GotFocus(sender, e)
+            If TheBox = 2 Then RtBox2_GotFocus(sender, e)
+            If TheBox = 3 Then RtBox3_GotFocus(sender, e)
+            If TheBox = 4 Then RtBox4_GotFocus(sender, e)
+            If TheBox = 5 Then RtBox5_GotFocus(sender, e)
+            If TheBox = 6 Then RtBox6_GotFocus(sender, e)
+            If TheBox = 7 Then RtBox7_GotFocus(sender, e)
+            If TheBox = 8 Then RtBox8_GotFocus(sender, e)
+            If TheBox = 9 Then RtBox9_GotFocus(sender, e)
+            If TheBox = 10 Then RtBox10_GotFocus(sender, e)
             ' Stays unchanged if any step above throws.
             DeleteLaseLinkSourcefile = False
 

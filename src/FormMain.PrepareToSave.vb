@@ -436,18 +436,18 @@ Partial Public Class FormMain
         sbARC.Append(" Split90Pos/" + Split90Pos.ToString + vbCrLf)
 
         '-----------------原点坐标定位
-        Dim TheArrayData_7() As Double
+        Dim WcsOrigin() As Double
         ' AskCsysInfo writes the origin into this array, so it must already have three elements.
-        ReDim TheArrayData_7(2)
-        Dim TheAcsSave_6 As Tag = CType(0, Tag)
-        Dim TheCsys_2 As Tag = CType(0, Tag)
+        ReDim WcsOrigin(2)
+        Dim WcsTag As Tag = CType(0, Tag)
+        Dim WcsMatrixTag As Tag = CType(0, Tag)
         ' This reads the work coordinate system that is current at save time. Its origin is
         ' written below, separately from the axis directions worked out at the top.
-        ufSess.Csys.AskWcs(TheAcsSave_6)
-        ufSess.Csys.AskCsysInfo(TheAcsSave_6, TheCsys_2, TheArrayData_7)
-        sbARC.Append(" OriAcsX/" + TheArrayData_7(0).ToString + vbCrLf)
-        sbARC.Append(" OriAcsY/" + TheArrayData_7(1).ToString + vbCrLf)
-        sbARC.Append(" OriAcsZ/" + TheArrayData_7(2).ToString + vbCrLf)
+        ufSess.Csys.AskWcs(WcsTag)
+        ufSess.Csys.AskCsysInfo(WcsTag, WcsMatrixTag, WcsOrigin)
+        sbARC.Append(" OriAcsX/" + WcsOrigin(0).ToString + vbCrLf)
+        sbARC.Append(" OriAcsY/" + WcsOrigin(1).ToString + vbCrLf)
+        sbARC.Append(" OriAcsZ/" + WcsOrigin(2).ToString + vbCrLf)
 
         ' Six numbers, separated by ", ": the X axis direction followed by the Y axis direction.
         ' The Z axis is not written; it follows as the cross product of X and Y.

@@ -17,10 +17,10 @@ Partial Public Class FormMain
     ''' it.
     ''' </summary>
     Private Function SubProgramPrepareToSave(ThisRichText As RichTextBox, ThisBoxNum As Integer) As String
-        Dim CharLib_L As Boolean
+        Dim Font2Found As Boolean
         ' FindFont2 decides whether the second library path is saved. When it returns False, the
         ' key is still written with an empty value, so that line is always present.
-        CharLib_L = FindFont2(ThisRichText)
+        Font2Found = FindFont2(ThisRichText)
         Dim i, m, j As Integer
         Dim TheSaveStrATFile As Text.StringBuilder
         TheSaveStrATFile = New Text.StringBuilder
@@ -28,7 +28,7 @@ Partial Public Class FormMain
 
         TheSaveStrATFile.Append("*字库文件及路径： " & vbCrLf)
         TheSaveStrATFile.Append(" 完整名称/" & TextBoxLib1.Text & vbCrLf)
-        If CharLib_L = True Then
+        If Font2Found = True Then
             TheSaveStrATFile.Append(" 二类字库/" & TextBoxLib2.Text & vbCrLf)
         Else
             TheSaveStrATFile.Append(" 二类字库/" & vbCrLf)

@@ -32,7 +32,7 @@ Partial Public Class FormMain
         Dim IndexStart As Integer
         Dim Rembak As String
         Dim ExpStr() As String
-        Dim CaoCan As Boolean = False
+        Dim HasSingleLineProfile As Boolean = False
         ' String.Contains and IndexOf are ordinal, so Option Compare Text does not make this
         ' marker match case-insensitive. Without the marker the input is returned unchanged.
         If InputString.Contains("ExampleUser0000RemStrSpliter") = True Then
@@ -52,7 +52,7 @@ Partial Public Class FormMain
             ExpStr = ExpString.Split("_"c)
             ' Field 12 decides whether the single-line section (fields 9, 4 and 11) is added for
             ' the hollow and raised profile types.
-            CaoCan = ExpStr(12).ToLower.Contains("true")
+            HasSingleLineProfile = ExpStr(12).ToLower.Contains("true")
             If ExpStr(0).ToLower.Contains("true") Then
                 ' CInt throws on non-numeric text; values outside the listed cases add nothing.
                 Select Case CInt(ExpStr(1))
@@ -71,7 +71,7 @@ Partial Public Class FormMain
                     Case 2
                         ExplodeRemString = ExplodeRemString & vbLf & "轮廓类型：空心轮廓"
                         ExplodeRemString = ExplodeRemString & vbLf & "轮廓剖面：单侧斜度" & ExpStr(5) & "<$s>，线宽" & ExpStr(10) & "，深度" & ExpStr(6)
-                        If CaoCan Then
+                        If HasSingleLineProfile Then
                             ExplodeRemString = ExplodeRemString & vbLf & "单线剖面：单侧斜度" & ExpStr(9) & "<$s>，线宽" & ExpStr(4) & "，深度" & ExpStr(11)
                         Else
                             'Do Nothing
@@ -79,7 +79,7 @@ Partial Public Class FormMain
                     Case 3
                         ExplodeRemString = ExplodeRemString & vbLf & "轮廓类型：实心凸字"
                         ExplodeRemString = ExplodeRemString & vbLf & "轮廓剖面：单侧斜度" & ExpStr(5) & "<$s>，高度" & ExpStr(6)
-                        If CaoCan Then
+                        If HasSingleLineProfile Then
                             ExplodeRemString = ExplodeRemString & vbLf & "单线剖面：单侧斜度" & ExpStr(9) & "<$s>，线宽" & ExpStr(4) & "，深度" & ExpStr(11)
                         Else
                             'Do Nothing

@@ -624,15 +624,15 @@ Partial Public Class FormMain
                             ' The sink boolean is made only when the selected tire face belongs to
                             ' a solid body.
                             If (TheSolidSinkTextIndex >= 0) And TheSinkSolidTextBooleanID Then
-                                Dim TempxObje As NXOpen.Tag
-                                Dim thetag1, theclass1 As Integer
-                                ufSess.Modl.AskFaceBody(TheTireSideFace(0).Tag, TempxObje)
-                                ufSess.Obj.AskTypeAndSubtype(TempxObje, thetag1, theclass1)
-                                If thetag1 = UFConstants.UF_solid_type Then
+                                Dim FaceBodyTag As NXOpen.Tag
+                                Dim BodyType, BodySubtype As Integer
+                                ufSess.Modl.AskFaceBody(TheTireSideFace(0).Tag, FaceBodyTag)
+                                ufSess.Obj.AskTypeAndSubtype(FaceBodyTag, BodyType, BodySubtype)
+                                If BodyType = UFConstants.UF_solid_type Then
                                     ' ReDim Preserve resizes the array to exactly the used count,
                                     ' so the boolean gets only the sink bodies from this update.
                                     ReDim Preserve TheSolidSinkTextBody(TheSolidSinkTextIndex)
-                                    TheTireSideSolid = NXObjectManager.Get(TempxObje)
+                                    TheTireSideSolid = NXObjectManager.Get(FaceBodyTag)
                                     Call CreateSolidBoolean(TheTireSideSolid, TheSolidSinkTextBody, NX_Tolerance, TheSinkTextBooleanFeature)
                                     TheAttribInfo.Title = "SinkSolidTextBooleanJournal"
                                     ' The feature's journal identifier is kept on the group. The
