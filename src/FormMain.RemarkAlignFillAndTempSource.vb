@@ -262,9 +262,9 @@ Partial Public Class FormMain
                     ' Parts that are not drawn are left out of the comparison.
                     If ThisPartIsUseThisLine(J) = True Then
                         If J = 0 Then
-                            IsAlignMove = CBool(Math.Round(PartalLen(J) - PL_ArcLenght(J), 6) = 0)
+                            IsAlignMove = Math.Round(PartalLen(J) - PL_ArcLenght(J), 6) = 0
                         Else
-                            IsAlignMove = IsAlignMove And CBool(Math.Round(PartalLen(J) - PL_ArcLenght(J), 6) = 0)
+                            IsAlignMove = IsAlignMove And Math.Round(PartalLen(J) - PL_ArcLenght(J), 6) = 0
                         End If
                         If IsAlignMove = False Then
                             Exit For

@@ -252,7 +252,7 @@ Partial Public Class FormMain
             ' A new one may be made at 522.
             Try
                 If TheSinkTextBooleanFeature IsNot Nothing Then
-                    If ufSess.Obj.AskStatus(TheSinkTextBooleanFeature.Tag) = CInt(UFConstants.UF_OBJ_ALIVE) Then
+                    If ufSess.Obj.AskStatus(TheSinkTextBooleanFeature.Tag) = UFConstants.UF_OBJ_ALIVE Then
                         ufSess.Obj.DeleteObject(TheSinkTextBooleanFeature.Tag)
                     End If
                 End If
@@ -557,7 +557,7 @@ Partial Public Class FormMain
                                     ufSess.Group.AddMemberToGroup(ugCurve(i), TheTextGroupTag)
                                 Next
                                 If Update_ReplaceFirst Then
-                                    If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
+                                    If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = UFConstants.UF_OBJ_ALIVE) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
                                 End If
                             End If
                             If (StartWithProjectText) AndAlso (TheProjCurveTextIndex >= 0) Then
@@ -984,7 +984,7 @@ Partial Public Class FormMain
                 TextBox_AllRadius.Text = Radius_0.ToString
                 ' The center line is moved between the two coordinate systems only for line layout
                 ' without a cylinder, and only while the line is alive.
-                If DrawTextToLine And (Not DrawTextToCylinder) And (ufSess.Obj.AskStatus(TheTextCenterLineTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then
+                If DrawTextToLine And (Not DrawTextToCylinder) And (ufSess.Obj.AskStatus(TheTextCenterLineTag) = UFConstants.UF_OBJ_ALIVE) Then
                     Dim TheTempTagTemp(0) As NXOpen.Tag
                     TheTempTagTemp(0) = TheTextCenterLineTag
                     Call MoveObjByTwoCsys(TheTransFromPt, TheTransFromVectX, TheTransFromVectY, TheTransToPt, TheTransToVectX, TheTransToVectY, TheTempTagTemp, 0)
@@ -1126,7 +1126,7 @@ Partial Public Class FormMain
                 End Try
             End If
             If Update_ReplaceFirst Then
-                If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = CInt(UFConstants.UF_OBJ_ALIVE)) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
+                If (ufSess.Obj.AskStatus(HzkLinkedRefCurveTag) = UFConstants.UF_OBJ_ALIVE) Then ufSess.Obj.DeleteObject(HzkLinkedRefCurveTag)
             End If
         End Try
 
