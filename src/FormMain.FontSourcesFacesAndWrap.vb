@@ -432,7 +432,7 @@ Partial Public Class FormMain
             ' Point on the base arc at the rotation angle plus the phase, both in degrees. For
             ' example, center (0,0,0), radius 10, rotation 30 and phase 60 give 90 degrees and the
             ' point (0,10,0).
-            AngleTemp = (Val(TextBox_RotAngle.Text) + Val(TextBoxPhase.Text)) * (Math.PI / 180)
+            AngleTemp = (Val(TextBox_RotAngle.Text) + Val(TextBoxPhase.Text)) * PiDivBy180
             myPoint1(0) = myPoint(0) + myRad * Math.Cos(AngleTemp)
             myPoint1(1) = myPoint(1) + myRad * Math.Sin(AngleTemp)
             myPoint1(2) = myPoint(2)
@@ -464,7 +464,7 @@ Partial Public Class FormMain
                 ' Angle between the face normal and +Z, in degrees. It is folded into 0..90 so a
                 ' flipped normal gives the same value: a normal of (0,0,-1) gives 180, which
                 ' becomes 0.
-                myNormalAngle = VectAngle(0, 0, 1, theFaceZDirect(0), theFaceZDirect(1), theFaceZDirect(2)) * (180.0 / Math.PI)
+                myNormalAngle = VectAngle(0, 0, 1, theFaceZDirect(0), theFaceZDirect(1), theFaceZDirect(2)) * EndOfPi
                 If myNormalAngle > 90.0 Then
                     myNormalAngle = 180.0 - myNormalAngle
                 End If
@@ -491,7 +491,7 @@ Partial Public Class FormMain
         Dim myValue, DefaultFactor As Double
         ' The compression factor is the cosine of the normal angle, and it is offered as the
         ' default. For example, 60 degrees shows 0.5.
-        DefaultFactor = Math.Cos(Val(TextBoxNormalAngle.Text) * (Math.PI / 180))
+        DefaultFactor = Math.Cos(Val(TextBoxNormalAngle.Text) * PiDivBy180)
         strGetVa = InputBox("请输入压缩系数", "法向角输入", DefaultFactor.ToString, Label_NormalAngle.Left, Label_NormalAngle.Top)
         ' Cancelling the InputBox returns an empty string and leaves the angle unchanged.
         If strGetVa = "" Then Exit Sub
@@ -500,7 +500,7 @@ Partial Public Class FormMain
         ' so Acos below always gets a value in its domain.
         If myValue <= 0.0 Or myValue > 1.0 Then MsgBox("压缩系数错误！取值范围应该在0和1之间！", CType(vbCritical + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), "输入数据出错") : Exit Sub
         ' Inverse of the default above: a factor of 0.5 gives 60 degrees, and 1 gives 0.
-        TextBoxNormalAngle.Text = (180.0 / Math.PI * Math.Acos((myValue))).ToString
+        TextBoxNormalAngle.Text = (EndOfPi * Math.Acos((myValue))).ToString
     End Sub
 
     Private Sub ScaleTransCurveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScaleTransCurveToolStripMenuItem.Click

@@ -451,7 +451,7 @@ Partial Public Class FormMain
         Dim Pt4(2) As Double
         Dim DispProps As New UFObj.DispProps
         Dim WorkView As Tag = 0
-        Dim SlantAngleRadian As Double = ThisSlantAngle * (Math.PI / 180)
+        Dim SlantAngleRadian As Double = ThisSlantAngle * PiDivBy180
         '获取当前视图
         ufSess.View.AskWorkView(WorkView)
         Try

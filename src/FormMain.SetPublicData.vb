@@ -81,13 +81,13 @@ Partial Public Class FormMain
 
         ' Degrees become radians; for example, 30 becomes 0.5236. Val reads only the leading
         ' number, so "12abc" gives 12 and empty text gives 0.
-        LocationRotAngle_Ini = PI / 180 * Val(TextBox_RotAngle.Text)
+        LocationRotAngle_Ini = PiDivBy180 * Val(TextBox_RotAngle.Text)
         ' The text angle follows the rotation angle unless TotalRotAngleOn supplies its own angle.
         LocationTransLineTextAngle = LocationRotAngle_Ini
         If TotalRotAngleOn Then
-            LocationTransLineTextAngle = PI / 180 * Val(TextBox_TotalAngle.Text)
+            LocationTransLineTextAngle = PiDivBy180 * Val(TextBox_TotalAngle.Text)
         End If
-        LocationRotPhase = PI / 180 * Val(TextBoxPhase.Text)
+        LocationRotPhase = PiDivBy180 * Val(TextBoxPhase.Text)
 
         RotCenterPoint(0) = Val(TextBox_X.Text)
         RotCenterPoint(1) = Val(TextBox_Y.Text)

@@ -467,7 +467,7 @@ Partial Public Class FormMain
             CreateNXOperToolStripButton.Enabled = True
             AcadTextOutHasBeenDone = False
             If RadialScaleOpen And DrawTextToIni And (Not StartWidthIniText) And (Not RadialScaleUseCharHeight) Then
-                Call CreateVirtualArc(RotCenterPoint, 0.0, 2 * PI, ScaleRadialValue)
+                Call CreateVirtualArc(RotCenterPoint, 0.0, PI_2, ScaleRadialValue)
             End If
 
             ' For a linked-arc add computation, the update stops after layout. The Finally block
@@ -690,7 +690,7 @@ Partial Public Class FormMain
 
                             ' The total angle and phase are in degrees and are converted here. The
                             ' shift from above is already in radians.
-                            Phase = ((Val(TextBox_TotalAngle.Text) + TextPhase) * (PI / 180.0)) + TextStartLocation
+                            Phase = ((Val(TextBox_TotalAngle.Text) + TextPhase) * PiDivBy180) + TextStartLocation
                             If (TheLinkedArcIndex >= 0.000) AndAlso (Radius_1 < 0.0) Then
                                 Phase = Phase
                             End If
@@ -747,7 +747,7 @@ Partial Public Class FormMain
                                     MapWCS_to_ACS(TempPoint_ACS2)
 
                                     If DraftLabelTextRot Then
-                                        SetDraftDate(TheTextGenAngle * (180.0 / PI) - TextPhase, TheFillColor)
+                                        SetDraftDate(TheTextGenAngle * EndOfPi - TextPhase, TheFillColor)
                                     Else
                                         SetDraftDate(0.000, TheFillColor)
                                     End If
@@ -792,9 +792,9 @@ Partial Public Class FormMain
                             ' A is the label angle in degrees. Amax and Amin add and subtract half
                             ' the text arc angle. For example, Phase 0.5 rad, length 100 and
                             ' radius 200 give ±0.25 rad, so Amax is 42.972 and Amin is 14.324.
-                            TheLabeText(1) = "R=" + Round(Abs(Radius_0), 3).ToString + " A=" + Round(Phase * (180.0 / PI), 3).ToString + "<$s>"
-                            TheLabeText(2) = "Rmax=" + Round(Abs(Radius_Max), 3).ToString + " Amax=" + Round((Phase + 0.5 * TheAllTextLen / Radius_0) * (180.0 / PI), 3).ToString + "<$s>"
-                            TheLabeText(3) = "Rmin=" + Round(Abs(Radius_Min), 3).ToString + " Amin=" + Round((Phase - 0.5 * TheAllTextLen / Radius_0) * (180.0 / PI), 3).ToString + "<$s>"
+                            TheLabeText(1) = "R=" + Round(Abs(Radius_0), 3).ToString + " A=" + Round(Phase * EndOfPi, 3).ToString + "<$s>"
+                            TheLabeText(2) = "Rmax=" + Round(Abs(Radius_Max), 3).ToString + " Amax=" + Round((Phase + 0.5 * TheAllTextLen / Radius_0) * EndOfPi, 3).ToString + "<$s>"
+                            TheLabeText(3) = "Rmin=" + Round(Abs(Radius_Min), 3).ToString + " Amin=" + Round((Phase - 0.5 * TheAllTextLen / Radius_0) * EndOfPi, 3).ToString + "<$s>"
 
                             ArrowPoint_ACS(0) = RotCenterPoint(0) + Abs(Radius_0) * Cos(Phase)
                             ArrowPoint_ACS(1) = RotCenterPoint(1) + Abs(Radius_0) * Sin(Phase)
@@ -807,7 +807,7 @@ Partial Public Class FormMain
                             MapWCS_to_ACS(TextAreaPoint_ACS)
 
                             If DraftLabelTextRot Then
-                                SetDraftDate(Phase * (180.0 / PI) - TextPhase, TheFillColor)
+                                SetDraftDate(Phase * EndOfPi - TextPhase, TheFillColor)
                             Else
                                 SetDraftDate(0.000, TheFillColor)
                             End If
@@ -1000,7 +1000,7 @@ Partial Public Class FormMain
                     ThisCpt(1) = Val(TextBox_Y.Text)
                     ThisCpt(2) = Val(TextBox_Z.Text)
                     ThisTotalRadial = Abs(Val(TextBox_AllRadius.Text))
-                    ThisTotalAngle = PI / 180.0 * (Val(TextBoxPhase.Text) + Val(TextBox_TotalAngle.Text))
+                    ThisTotalAngle = PiDivBy180 * (Val(TextBoxPhase.Text) + Val(TextBox_TotalAngle.Text))
                     EndPointToDraw(0) = ThisCpt(0) + ThisTotalRadial * Cos(ThisTotalAngle)
                     EndPointToDraw(1) = ThisCpt(1) + ThisTotalRadial * Sin(ThisTotalAngle)
                     EndPointToDraw(2) = ThisCpt(2)
@@ -1021,7 +1021,7 @@ Partial Public Class FormMain
                 End If
 
                 ' Total angle plus phase, in radians. For example, 30 + 90 degrees gives 2.0944.
-                Dim TotalPhaseRadians As Double = PI / 180.0 * (Val(TextBox_TotalAngle.Text) + Val(TextBoxPhase.Text))
+                Dim TotalPhaseRadians As Double = PiDivBy180 * (Val(TextBox_TotalAngle.Text) + Val(TextBoxPhase.Text))
 
                 Try
                     If DrawTextToArc Then
@@ -1059,7 +1059,7 @@ Partial Public Class FormMain
                         TheAttribInfo.StringValue = TheTotalRadiusForArc.ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TheTextTotalAngle"
-                        TheAttribInfo.StringValue = (TotalPhaseRadians * (180.0 / PI)).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                        TheAttribInfo.StringValue = (TotalPhaseRadians * EndOfPi).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TheTotalTextCenLen"
                         TheAttribInfo.StringValue = TheTotalArcLen.ToString(System.Globalization.CultureInfo.InvariantCulture)

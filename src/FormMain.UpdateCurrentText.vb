@@ -1437,17 +1437,17 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                         ' reference plus phase 0 and Angle_2 -0.3 rad give A2 = 17.19. A block
                         ' that is empty in this run keeps its earlier Angle_n, so its A and PL
                         ' values repeat the old numbers.
-                        gate.ufSess.Modl.EditExp("A0=" & ((LocationTransLineTextAngle + ThePhase) * (180 / PI)).ToString)
-                        gate.ufSess.Modl.EditExp("A1=" & (180 / PI * (TheAngleRot + ThePhase - Angle_1)).ToString)
-                        gate.ufSess.Modl.EditExp("A2=" & (180 / PI * (TheAngleRot + ThePhase - Angle_2)).ToString)
-                        gate.ufSess.Modl.EditExp("A3=" & (180 / PI * (TheAngleRot + ThePhase - Angle_3)).ToString)
-                        gate.ufSess.Modl.EditExp("A4=" & (180 / PI * (TheAngleRot + ThePhase - Angle_4)).ToString)
-                        gate.ufSess.Modl.EditExp("A5=" & (180 / PI * (TheAngleRot + ThePhase - Angle_5)).ToString)
-                        gate.ufSess.Modl.EditExp("A6=" & (180 / PI * (TheAngleRot + ThePhase - Angle_6)).ToString)
-                        gate.ufSess.Modl.EditExp("A7=" & (180 / PI * (TheAngleRot + ThePhase - Angle_7)).ToString)
-                        gate.ufSess.Modl.EditExp("A8=" & (180 / PI * (TheAngleRot + ThePhase - Angle_8)).ToString)
-                        gate.ufSess.Modl.EditExp("A9=" & (180 / PI * (TheAngleRot + ThePhase - Angle_9)).ToString)
-                        gate.ufSess.Modl.EditExp("A10=" & (180 / PI * (TheAngleRot + ThePhase - Angle_10)).ToString)
+                        gate.ufSess.Modl.EditExp("A0=" & ((LocationTransLineTextAngle + ThePhase) * EndOfPi).ToString)
+                        gate.ufSess.Modl.EditExp("A1=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_1)).ToString)
+                        gate.ufSess.Modl.EditExp("A2=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_2)).ToString)
+                        gate.ufSess.Modl.EditExp("A3=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_3)).ToString)
+                        gate.ufSess.Modl.EditExp("A4=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_4)).ToString)
+                        gate.ufSess.Modl.EditExp("A5=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_5)).ToString)
+                        gate.ufSess.Modl.EditExp("A6=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_6)).ToString)
+                        gate.ufSess.Modl.EditExp("A7=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_7)).ToString)
+                        gate.ufSess.Modl.EditExp("A8=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_8)).ToString)
+                        gate.ufSess.Modl.EditExp("A9=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_9)).ToString)
+                        gate.ufSess.Modl.EditExp("A10=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_10)).ToString)
                     Catch ex As Exception
 
                     End Try
@@ -1532,7 +1532,7 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
 
                         ' This is the counted blocks' centre relative to the user rotation, in
                         ' degrees, folded once into -180 to 180. For example, 200 becomes -160.
-                        Dim TempRadAngle As Double = 180 / PI * (TotalRotAngle - ThePhase) - USERangel
+                        Dim TempRadAngle As Double = EndOfPi * (TotalRotAngle - ThePhase) - USERangel
 
                         If TempRadAngle > 180 Then TempRadAngle = TempRadAngle - 360
                         If TempRadAngle < -180 Then TempRadAngle = TempRadAngle + 360
@@ -1540,9 +1540,9 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                         ' The line midpoint X is minus the arc length of that offset: -160 degrees
                         ' on radius 100 gives about 279.25.
                         If TotalRadiusOn = True Then
-                            TheDrawTextLineMidPoint_X = -Radius_0 * TempRadAngle * (PI / 180)
+                            TheDrawTextLineMidPoint_X = -Radius_0 * TempRadAngle * PiDivBy180
                         Else
-                            TheDrawTextLineMidPoint_X = -Radius_1 * TempRadAngle * (PI / 180)
+                            TheDrawTextLineMidPoint_X = -Radius_1 * TempRadAngle * PiDivBy180
                         End If
 
                     End If

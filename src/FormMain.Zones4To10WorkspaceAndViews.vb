@@ -1312,7 +1312,7 @@ Partial Public Class FormMain
             FocusZone(N)
             ' Zones 2 to 10 stand at their offset to zone 1: an angle in degrees, or an arc taken on zone 1's radius.
             If N >= 2 Then GetType(Comput).GetField("Angle" & N.ToString & "ToOne").SetValue(Nothing, If(UseAngleToOne(N),
-                Math.PI / 180 * GetValueFromExpression(NamedControl("Ang" & N.ToString & "ToOneTextBox").Text, 0.0),
+                PiDivBy180 * GetValueFromExpression(NamedControl("Ang" & N.ToString & "ToOneTextBox").Text, 0.0),
                 GetValueFromExpression(NamedControl("Arc" & N.ToString & "ToOneTextBox").Text, 0.0) / Radius_1))
             GetType(Comput).GetField("AlignMth_" & N.ToString).SetValue(Nothing, AlignMth)
             GetValueFromTxt()
