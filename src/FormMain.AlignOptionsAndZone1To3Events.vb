@@ -439,7 +439,7 @@ Partial Public Class FormMain
         ' Copies all 65536 entries, one per UTF-16 code unit, field by field into DistHideChar.
         ' This lets the double-click handlers index the table directly with AscW of any character
         ' and get this zone's values.
-        For TempIndex = 0 To 65535
+        For TempIndex = 0 To TheWindowsCharUpBoundary
             DistHideChar(TempIndex).CharName = TheDistHideChar1(TempIndex).CharName
             DistHideChar(TempIndex).CharWidth = TheDistHideChar1(TempIndex).CharWidth
             DistHideChar(TempIndex).HideCharID = TheDistHideChar1(TempIndex).HideCharID
@@ -602,7 +602,7 @@ Partial Public Class FormMain
         TextBox_B.Text = GetFontInformation(RTBBoxMainFont1, RTBoxMainColor1)
         TextBox_B2.Text = GetFontInformation(RTBBoxMainFont2, RTBoxMainColor2)
         Dim TempIndex As Integer
-        For TempIndex = 0 To 65535
+        For TempIndex = 0 To TheWindowsCharUpBoundary
             DistHideChar(TempIndex).CharName = TheDistHideChar2(TempIndex).CharName
             DistHideChar(TempIndex).CharWidth = TheDistHideChar2(TempIndex).CharWidth
             DistHideChar(TempIndex).HideCharID = TheDistHideChar2(TempIndex).HideCharID

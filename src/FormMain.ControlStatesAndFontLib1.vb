@@ -356,7 +356,7 @@ Partial Class FormMain
                 If CurrentBox = 1 Then
                     If TheTextFormatParam(0).UseSystemFont1 = 1 Then  '系统“自定义字体1”选中
                         CharAlreadyRead1 = False
-                        For JJ = 0 To 65535
+                        For JJ = 0 To TheWindowsCharUpBoundary
                             MyCharPart1_1(JJ).BeInput = False
                             MyCharPart1_1(JJ).NumPoint = 0
                             MyCharPart1_1(JJ).NumArc = 0
@@ -378,7 +378,7 @@ Partial Class FormMain
 
                 If CurrentBox = 2 Then
                     CharAlreadyRead2 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart2_1(JJ).BeInput = False
                         MyCharPart2_1(JJ).NumPoint = 0
                         MyCharPart2_1(JJ).NumArc = 0
@@ -395,7 +395,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 3 Then
                     CharAlreadyRead3 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart3_1(JJ).BeInput = False
                         MyCharPart3_1(JJ).NumPoint = 0
                         MyCharPart3_1(JJ).NumArc = 0
@@ -412,7 +412,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 4 Then
                     CharAlreadyRead4 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart4_1(JJ).BeInput = False
                         MyCharPart4_1(JJ).NumPoint = 0
                         MyCharPart4_1(JJ).NumArc = 0
@@ -429,7 +429,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 5 Then
                     CharAlreadyRead5 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart5_1(JJ).BeInput = False
                         MyCharPart5_1(JJ).NumPoint = 0
                         MyCharPart5_1(JJ).NumArc = 0
@@ -446,7 +446,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 6 Then
                     CharAlreadyRead6 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart6_1(JJ).BeInput = False
                         MyCharPart6_1(JJ).NumPoint = 0
                         MyCharPart6_1(JJ).NumArc = 0
@@ -463,7 +463,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 7 Then
                     CharAlreadyRead7 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart7_1(JJ).BeInput = False
                         MyCharPart7_1(JJ).NumPoint = 0
                         MyCharPart7_1(JJ).NumArc = 0
@@ -480,7 +480,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 8 Then
                     CharAlreadyRead8 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart8_1(JJ).BeInput = False
                         MyCharPart8_1(JJ).NumPoint = 0
                         MyCharPart8_1(JJ).NumArc = 0
@@ -497,7 +497,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 9 Then
                     CharAlreadyRead9 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart9_1(JJ).BeInput = False
                         MyCharPart9_1(JJ).NumPoint = 0
                         MyCharPart9_1(JJ).NumArc = 0
@@ -514,7 +514,7 @@ Partial Class FormMain
                 End If
                 If CurrentBox = 10 Then
                     CharAlreadyRead10 = False
-                    For JJ = 0 To 65535
+                    For JJ = 0 To TheWindowsCharUpBoundary
                         MyCharPart10_1(JJ).BeInput = False
                         MyCharPart10_1(JJ).NumPoint = 0
                         MyCharPart10_1(JJ).NumArc = 0

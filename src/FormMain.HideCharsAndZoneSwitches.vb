@@ -32,70 +32,70 @@ Partial Public Class FormMain
             ' table field by field, one entry per UTF-16 code from 0 to 65535. Both tables need at
             ' least 65536 entries. A CurrentBox outside 1 to 10 leaves DistHideChar as it was.
             If CurrentBox = 1 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar1(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar1(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar1(N).HideCharID
                 Next
             End If
             If CurrentBox = 2 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar2(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar2(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar2(N).HideCharID
                 Next
             End If
             If CurrentBox = 3 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar3(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar3(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar3(N).HideCharID
                 Next
             End If
             If CurrentBox = 4 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar4(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar4(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar4(N).HideCharID
                 Next
             End If
             If CurrentBox = 5 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar5(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar5(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar5(N).HideCharID
                 Next
             End If
             If CurrentBox = 6 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar6(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar6(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar6(N).HideCharID
                 Next
             End If
             If CurrentBox = 7 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar7(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar7(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar7(N).HideCharID
                 Next
             End If
             If CurrentBox = 8 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar8(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar8(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar8(N).HideCharID
                 Next
             End If
             If CurrentBox = 9 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar9(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar9(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar9(N).HideCharID
                 Next
             End If
             If CurrentBox = 10 Then
-                For N = 0 To 65535
+                For N = 0 To TheWindowsCharUpBoundary
                     DistHideChar(N).CharName = TheDistHideChar10(N).CharName
                     DistHideChar(N).CharWidth = TheDistHideChar10(N).CharWidth
                     DistHideChar(N).HideCharID = TheDistHideChar10(N).HideCharID
@@ -118,7 +118,7 @@ Partial Public Class FormMain
         ' The list starts at 32 to leave out the control characters below space, and leaves out
         ' the surrogates U+D800 to U+DFFF, which are no characters alone: 65504 - 2048 = 63456
         ' entries, each a single UTF-16 unit, so only codes up to U+FFFF are listed.
-        For i As Integer = 32 To 65535
+        For i As Integer = 32 To TheWindowsCharUpBoundary
             If i < &HD800 Or i > &HDFFF Then sb.Append(ChrW(i))
         Next
 
@@ -748,8 +748,8 @@ Partial Public Class FormMain
 
         ' This clears both tables at indices 0 to 126 in each dimension, 127 x 127 = 16129 entries
         ' each.
-        For N = 0 To 126
-            For Nm = 0 To 126
+        For N = 0 To ThePairOfCharBoundary
+            For Nm = 0 To ThePairOfCharBoundary
                 CombStrValue(N, Nm) = 0
                 TheCombStrValue2(N, Nm) = 0
             Next

@@ -117,7 +117,7 @@ Partial Public Class FormMain
         ' ValueChangedID is True are written, as three spaces, the code, "/" and the value. The
         ' Start and End marker lines are written even when nothing lies between them, so an empty
         ' list is still bracketed.
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             If TheTextFormatParam(ThisBoxNum - 1).OutLineExtensionSingleValue1(m).ValueChangedID = True Then
                 TheSaveStrATFile.Append("   " & m.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).OutLineExtensionSingleValue1(m).Value.ToString & vbCrLf)
             End If
@@ -134,7 +134,7 @@ Partial Public Class FormMain
         TheSaveStrATFile.Append(" OutLineExtensionSingleStart2/" & vbCrLf)
         ' The second character class uses the same layout. The trailing "2" on every key keeps its
         ' lists apart from the first class.
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             If TheTextFormatParam(ThisBoxNum - 1).OutLineExtensionSingleValue2(m).ValueChangedID = True Then
                 TheSaveStrATFile.Append("   " & m.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).OutLineExtensionSingleValue2(m).Value.ToString & vbCrLf)
             End If
@@ -160,7 +160,7 @@ Partial Public Class FormMain
         TheSaveStrATFile.Append(" CharFontLibWidthName2/" & TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthName2 & vbCrLf)
 
         TheSaveStrATFile.Append(" CharFillDelatStart1/" & vbCrLf)
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             ' An entry is kept when its Delat is more than 0.001 away from 0 or its Scale is more
             ' than 0.001 away from 1. For example, Delat 0.0005 with Scale 1.0008 is left out.
             ' Delat 0 with Scale 1.002 is written as code, Delat and Scale separated by "/".
@@ -168,13 +168,13 @@ Partial Public Class FormMain
         Next
         TheSaveStrATFile.Append(" CharFillDelatEnd1/" & vbCrLf)
         TheSaveStrATFile.Append(" CharFillDelatStart2/" & vbCrLf)
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             If Math.Abs(TheTextFormatParam(ThisBoxNum - 1).CharFillLineStartDelat2(m).Delat) > 0.001 Or Math.Abs(TheTextFormatParam(ThisBoxNum - 1).CharFillLineStartDelat2(m).Scale - 1) > 0.001 Then TheSaveStrATFile.Append("   " & m.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).CharFillLineStartDelat2(m).Delat.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).CharFillLineStartDelat2(m).Scale.ToString & vbCrLf)
         Next
         TheSaveStrATFile.Append(" CharFillDelatEnd2/" & vbCrLf)
 
         TheSaveStrATFile.Append(" CharFontLibWidthScaleStart1/" & vbCrLf)
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             ' A width scale counts as set only when it is more than 0.001 away from 1. For
             ' example, 0.9995 is left out and 0.998 is written. These lines start with the code
             ' itself, with no leading spaces, unlike the delta lists above.
@@ -182,7 +182,7 @@ Partial Public Class FormMain
         Next
         TheSaveStrATFile.Append(" CharFontLibWidthScaleEnd1/" & vbCrLf)
         TheSaveStrATFile.Append(" CharFontLibWidthValueStart1/" & vbCrLf)
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             ' The string "-1" marks a width value that was never set. Every other entry is written
             ' as code, "/" and value, with no leading spaces.
             If TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthValue1(m) <> "-1" Then TheSaveStrATFile.Append(m.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthValue1(m) & vbCrLf)
@@ -190,12 +190,12 @@ Partial Public Class FormMain
         TheSaveStrATFile.Append(" CharFontLibWidthValueEnd1/" & vbCrLf)
 
         TheSaveStrATFile.Append(" CharFontLibWidthScaleStart2/" & vbCrLf)
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             If Math.Abs(TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthScale2(m) - 1) > 0.001 Then TheSaveStrATFile.Append(m.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthScale2(m).ToString & vbCrLf)
         Next
         TheSaveStrATFile.Append(" CharFontLibWidthScaleEnd2/" & vbCrLf)
         TheSaveStrATFile.Append(" CharFontLibWidthValueStart2/" & vbCrLf)
-        For m = 0 To 65535
+        For m = 0 To TheWindowsCharUpBoundary
             If TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthValue2(m) <> "-1" Then TheSaveStrATFile.Append(m.ToString & "/" & TheTextFormatParam(ThisBoxNum - 1).CharFontLibWidthValue2(m) & vbCrLf)
         Next
         TheSaveStrATFile.Append(" CharFontLibWidthValueEnd2/" & vbCrLf)
@@ -722,8 +722,8 @@ Partial Public Class FormMain
         ' CurrentBox, not by ThisBoxNum. These sections therefore describe the zone named by
         ' ThisBoxNum only when the two numbers are equal.
         If CurrentBox = 1 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     ' Every pair of character codes from 0 to 126 is checked. A kept pair is
                     ' stored under "Delat" followed by the two characters, so i = 65 and j = 86
                     ' give the key "DelatAV". Rounding to 12 decimal places treats magnitudes
@@ -734,64 +734,64 @@ Partial Public Class FormMain
             Next
         End If
         If CurrentBox = 2 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue2(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue2(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 3 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue3(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue3(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 4 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue4(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue4(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 5 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue5(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue5(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 6 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue6(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue6(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 7 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue7(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue7(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 8 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue8(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue8(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 9 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue9(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue9(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 10 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombStrValue10(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" Delat" & ChrW(i) & ChrW(j) & "/" & Format(TheCombStrValue10(i, j), "") & vbCrLf)
                 Next
             Next
@@ -800,7 +800,7 @@ Partial Public Class FormMain
 
         TheSaveStrATFile.Append("*隐形字符调整量" & vbCrLf)
         If CurrentBox = 1 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 ' Hidden-character widths cover every code from 0 to 65535. Each is keyed by
                 ' "Hide_" followed by the character itself, and the same zero test at 12 decimal
                 ' places applies.
@@ -808,47 +808,47 @@ Partial Public Class FormMain
             Next
         End If
         If CurrentBox = 2 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar2(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar2(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 3 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar3(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar3(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 4 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar4(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar4(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 5 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar5(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar5(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 6 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar6(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar6(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 7 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar7(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar7(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 8 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar8(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar8(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 9 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar9(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar9(i).CharWidth, "") & vbCrLf)
             Next
         End If
         If CurrentBox = 10 Then
-            For i = 0 To 65535
+            For i = 0 To TheWindowsCharUpBoundary
                 If Math.Round(TheDistHideChar10(i).CharWidth, 12) <> 0 Then TheSaveStrATFile.Append(" Hide_" & ChrW(i) & "/" & Format(TheDistHideChar10(i).CharWidth, "") & vbCrLf)
             Next
         End If
@@ -856,8 +856,8 @@ Partial Public Class FormMain
 
         TheSaveStrATFile.Append("*ComboSpaceCharWidth" & vbCrLf)
         If CurrentBox = 1 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     ' This uses the same pair layout and zero test as the kerning table, with
                     ' "SpChr" as the key prefix.
                     If Math.Round(TheCombSpaceValue1(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue1(i, j), "") & vbCrLf)
@@ -865,64 +865,64 @@ Partial Public Class FormMain
             Next
         End If
         If CurrentBox = 2 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue2(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue2(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 3 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue3(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue3(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 4 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue4(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue4(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 5 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue5(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue5(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 6 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue6(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue6(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 7 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue7(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue7(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 8 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue8(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue8(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 9 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue9(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue9(i, j), "") & vbCrLf)
                 Next
             Next
         End If
         If CurrentBox = 10 Then
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     If Math.Round(TheCombSpaceValue10(i, j), 12) <> 0 Then TheSaveStrATFile.Append(" SpChr" & ChrW(i) & ChrW(j) & "/" & Format(TheCombSpaceValue10(i, j), "") & vbCrLf)
                 Next
             Next

@@ -8,7 +8,7 @@ Partial Public Class FormMain
     Private Sub ReadInsideFontLib(ByRef ThisCharLib() As Comput.UnitFontFormat, ByVal ThisInsideFontName As String)
         ' Clears all 65536 slots, so ThisCharLib must hold at least that many entries or this
         ' throws.
-        For II As Integer = 0 To 65535
+        For II As Integer = 0 To TheWindowsCharUpBoundary
             ThisCharLib(II).BeInput = False
             ThisCharLib(II).NumPoint = 0
             ThisCharLib(II).NumArc = 0

@@ -138,8 +138,8 @@ Partial Public Class FormMain
 
             ' This clears 127 x 127 = 16,129 entries in each of the ten TheCombStrValue tables.
             ' Both dimensions must allow index 126, or the outer Catch ends the load here.
-            For BoxID = 0 To 126  '清除HideCharID数据
-                For CharID = 0 To 126
+            For BoxID = 0 To ThePairOfCharBoundary  '清除HideCharID数据
+                For CharID = 0 To ThePairOfCharBoundary
                     TheCombStrValue1(BoxID, CharID) = 0.0#
                     TheCombStrValue2(BoxID, CharID) = 0.0#
                     TheCombStrValue3(BoxID, CharID) = 0.0#
@@ -156,7 +156,7 @@ Partial Public Class FormMain
             ' and DistHideChar needs at least 65536 elements. A smaller array throws, and the
             ' outer Catch aborts the whole load. All ten region tables and the shared DistHideChar
             ' are cleared together.
-            For CharID = 0 To 65535
+            For CharID = 0 To TheWindowsCharUpBoundary
                 'Cs13: 为了最大限度的减少改动，暂时把隐藏的字符宽度数据同步为原先的。
                 'Cs20：两个都要改，万一没有换。
                 TheDistHideChar1(CharID).CharWidth = 0.0#

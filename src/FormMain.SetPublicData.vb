@@ -189,7 +189,7 @@ Partial Public Class FormMain
                 ' ReDim without Preserve throws away the previous table. The new one has 65536
                 ' slots, indexes 0 to 65535, one for every UTF-16 code unit value. So a dynamic
                 ' library is rebuilt on every run.
-                ReDim MyCharPart1_1(65535)
+                ReDim MyCharPart1_1(TheWindowsCharUpBoundary)
                 ' The index here is CurrentBox - 1. The zone's own index, 0, is used only for the
                 ' mode checks.
                 CreatFontOnline.StartCreatFontOnline(MyCharPart1_1, RtBox1, RTBox1MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
@@ -224,7 +224,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(0).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：一区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart1_2(65535)
+                ReDim MyCharPart1_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart1_2, RtBox1, RTBox1MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_1 = True
                 FontLib12ReadAgain = True
@@ -285,7 +285,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(1).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：二区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart2_1(65535)
+                ReDim MyCharPart2_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart2_1, RtBox2, RTBox2MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead2 = True
                 NewLib2 = False
@@ -308,7 +308,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(1).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：二区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart2_2(65535)
+                ReDim MyCharPart2_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart2_2, RtBox2, RTBox2MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_2 = True
                 FontLib22ReadAgain = True
@@ -357,7 +357,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(2).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：三区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart3_1(65535)
+                ReDim MyCharPart3_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart3_1, RtBox3, RTBox3MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead3 = True
                 NewLib3 = False
@@ -379,7 +379,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(2).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：三区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart3_2(65535)
+                ReDim MyCharPart3_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart3_2, RtBox3, RTBox3MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_3 = True
                 FontLib32ReadAgain = True
@@ -425,7 +425,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(3).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：四区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart4_1(65535)
+                ReDim MyCharPart4_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart4_1, RtBox4, RTBox4MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead4 = True
                 NewLib4 = False
@@ -447,7 +447,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(3).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：四区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart4_2(65535)
+                ReDim MyCharPart4_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart4_2, RtBox4, RTBox4MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_4 = True
                 FontLib42ReadAgain = True
@@ -494,7 +494,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(4).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：五区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart5_1(65535)
+                ReDim MyCharPart5_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart5_1, RtBox5, RTBox5MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead5 = True
                 NewLib5 = False
@@ -516,7 +516,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(4).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：五区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart5_2(65535)
+                ReDim MyCharPart5_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart5_2, RtBox5, RTBox5MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_5 = True
                 FontLib52ReadAgain = True
@@ -564,7 +564,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(5).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：六区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart6_1(65535)
+                ReDim MyCharPart6_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart6_1, RtBox6, RTBox6MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead6 = True
                 NewLib6 = False
@@ -586,7 +586,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(5).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：六区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart6_2(65535)
+                ReDim MyCharPart6_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart6_2, RtBox6, RTBox6MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_6 = True
                 FontLib62ReadAgain = True
@@ -632,7 +632,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(6).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：七区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart7_1(65535)
+                ReDim MyCharPart7_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart7_1, RtBox7, RTBox7MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead7 = True
                 NewLib7 = False
@@ -653,7 +653,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(6).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：七区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart7_2(65535)
+                ReDim MyCharPart7_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart7_2, RtBox7, RTBox7MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_7 = True
                 FontLib72ReadAgain = True
@@ -702,7 +702,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(7).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：八区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart8_1(65535)
+                ReDim MyCharPart8_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart8_1, RtBox8, RTBox8MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead8 = True
                 NewLib8 = False
@@ -724,7 +724,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(7).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：八区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart8_2(65535)
+                ReDim MyCharPart8_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart8_2, RtBox8, RTBox8MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_8 = True
                 FontLib82ReadAgain = True
@@ -772,7 +772,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(8).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：九区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart9_1(65535)
+                ReDim MyCharPart9_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart9_1, RtBox9, RTBox9MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead9 = True
                 NewLib9 = False
@@ -794,7 +794,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(8).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：九区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart9_2(65535)
+                ReDim MyCharPart9_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart9_2, RtBox9, RTBox9MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_9 = True
                 FontLib92ReadAgain = True
@@ -843,7 +843,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(9).UseSystemFont1 = 0 Then
                 messageToShow = "正在创建动态字库：十区一类字..."
                 RefreshSystemFont(0)
-                ReDim MyCharPart10_1(65535)
+                ReDim MyCharPart10_1(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart10_1, RtBox10, RTBox10MainColor1, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont1)
                 CharAlreadyRead10 = True
                 NewLib10 = False
@@ -864,7 +864,7 @@ Partial Public Class FormMain
             If TheTextFormatParam(9).UseSystemFont2 = 0 Then
                 messageToShow = "正在创建动态字库：十区二类字..."
                 RefreshSystemFont(1)
-                ReDim MyCharPart10_2(65535)
+                ReDim MyCharPart10_2(TheWindowsCharUpBoundary)
                 CreatFontOnline.StartCreatFontOnline(MyCharPart10_2, RtBox10, RTBox10MainColor2, TheTextFormatParam(CurrentBox - 1).UseUGNX_SystemFont2)
                 FontLibRead2_10 = True
                 FontLib102ReadAgain = True

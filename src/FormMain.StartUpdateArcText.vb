@@ -57,8 +57,8 @@ Partial Public Class FormMain
         ' The 127 x 127 combination tables are cleared on every update in model 4, so values from
         ' an earlier layout cannot carry over.
         If DefaultModel = 4 Then '和字等组合文字初始化
-            For i = 0 To 126
-                For j = 0 To 126
+            For i = 0 To ThePairOfCharBoundary
+                For j = 0 To ThePairOfCharBoundary
                     Comput.CombStrValue(i, j) = 0.000
                     Comput.CombSpaceValue(i, j) = 0.000
                     Comput.TheCombStrValue2(i, j) = 0.000

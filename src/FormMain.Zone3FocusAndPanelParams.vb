@@ -93,7 +93,7 @@ Partial Public Class FormMain
         I = 0
         ' Copies 65536 entries, one per char code 0 to 65535; both arrays need at least that many
         ' elements.
-        While I <= 65535
+        While I <= TheWindowsCharUpBoundary
             DistHideChar(I).CharName = TheDistHideChar3(I).CharName
             DistHideChar(I).CharWidth = TheDistHideChar3(I).CharWidth
             DistHideChar(I).HideCharID = TheDistHideChar3(I).HideCharID

@@ -98,7 +98,7 @@ Partial Public Class FormMain
         TextBox_B.Text = GetFontInformation(RTBBoxMainFont1, RTBoxMainColor1)
         TextBox_B2.Text = GetFontInformation(RTBBoxMainFont2, RTBoxMainColor2)
 
-        For I As Integer = 0 To 65535
+        For I As Integer = 0 To TheWindowsCharUpBoundary
             DistHideChar(I).CharName = ThisHideTable(I).CharName
             DistHideChar(I).CharWidth = ThisHideTable(I).CharWidth
             DistHideChar(I).HideCharID = ThisHideTable(I).HideCharID
@@ -381,15 +381,15 @@ Partial Public Class FormMain
             If .CharFontLibWidthName1 Is Nothing Then .CharFontLibWidthName1 = "A"
             If .CharFontLibWidthName2 Is Nothing Then .CharFontLibWidthName2 = "A"
             If ResetLists OrElse .OutLineExtensionSingleValue1 Is Nothing Then
-                ReDim .OutLineExtensionSingleValue1(65535)
-                ReDim .OutLineExtensionSingleValue2(65535)
-                ReDim .CharFillLineStartDelat1(65535)
-                ReDim .CharFillLineStartDelat2(65535)
-                ReDim .CharFontLibWidthScale1(65535)
-                ReDim .CharFontLibWidthScale2(65535)
-                ReDim .CharFontLibWidthValue1(65535)
-                ReDim .CharFontLibWidthValue2(65535)
-                For m As Integer = 0 To 65535
+                ReDim .OutLineExtensionSingleValue1(TheWindowsCharUpBoundary)
+                ReDim .OutLineExtensionSingleValue2(TheWindowsCharUpBoundary)
+                ReDim .CharFillLineStartDelat1(TheWindowsCharUpBoundary)
+                ReDim .CharFillLineStartDelat2(TheWindowsCharUpBoundary)
+                ReDim .CharFontLibWidthScale1(TheWindowsCharUpBoundary)
+                ReDim .CharFontLibWidthScale2(TheWindowsCharUpBoundary)
+                ReDim .CharFontLibWidthValue1(TheWindowsCharUpBoundary)
+                ReDim .CharFontLibWidthValue2(TheWindowsCharUpBoundary)
+                For m As Integer = 0 To TheWindowsCharUpBoundary
                     .CharFillLineStartDelat1(m).Scale = 1.0
                     .CharFillLineStartDelat2(m).Scale = 1.0
                     .CharFontLibWidthScale1(m) = 1.0
@@ -531,7 +531,7 @@ Partial Public Class FormMain
     Private Sub ReadFormatListLine(ByVal Z As Integer, ByVal ThisListEnd As String, ByVal ThisEntry As String)
         Dim Parts() As String = ThisEntry.Split("/"c)
         Dim m As Integer = CInt(Val(Parts(0)))
-        If m < 0 Or m > 65535 Or Parts.Length < 2 Then Exit Sub
+        If m < 0 Or m > TheWindowsCharUpBoundary Or Parts.Length < 2 Then Exit Sub
         Dim Cls As Integer = CInt(Val(ThisListEnd.Substring(ThisListEnd.Length - 1)))
         With TheTextFormatParam(Z)
             If ThisListEnd.StartsWith("OutLineExtensionSingleEnd") Then
@@ -664,7 +664,7 @@ Partial Public Class FormMain
             If RawLine.Length >= 10 AndAlso RawLine.Substring(8, 1) = "/" Then
                 Dim i As Integer = AscW(RawLine.Chars(6))
                 Dim j As Integer = AscW(RawLine.Chars(7))
-                If i <= 126 And j <= 126 Then
+                If i <= ThePairOfCharBoundary And j <= ThePairOfCharBoundary Then
                     Dim TableName As String = If(Section.StartsWith("*特殊"), "TheCombStrValue", "TheCombSpaceValue") & N.ToString
                     Dim Table(,) As Double = CType(GetType(Comput).GetField(TableName).GetValue(Nothing), Double(,))
                     Table(i, j) = CDbl(RawLine.Substring(9))
@@ -1131,7 +1131,7 @@ Partial Public Class FormMain
         Dim CharField As FieldInfo = GetType(Comput).GetField("MyCharPart" & N.ToString & "_2")
         Dim ReadyField As FieldInfo = GetType(Comput).GetField("FontLibRead2_" & N.ToString)
         Dim ThisChar() As UnitFontFormat = CType(CharField.GetValue(Nothing), UnitFontFormat())
-        For JJ As Integer = 0 To 65535
+        For JJ As Integer = 0 To TheWindowsCharUpBoundary
             ThisChar(JJ).BeInput = False
             ThisChar(JJ).NumPoint = 0
             ThisChar(JJ).NumArc = 0
@@ -1257,13 +1257,13 @@ Partial Public Class FormMain
         Dim StrTable(,) As Double = CType(GetType(Comput).GetField("TheCombStrValue" & N.ToString).GetValue(Nothing), Double(,))
         Dim SpaceTable(,) As Double = CType(GetType(Comput).GetField("TheCombSpaceValue" & N.ToString).GetValue(Nothing), Double(,))
         Dim HideTable() As DistHideCharType = CType(GetType(Comput).GetField("TheDistHideChar" & N.ToString).GetValue(Nothing), DistHideCharType())
-        For i As Integer = 0 To 126
-            For j As Integer = 0 To 126
+        For i As Integer = 0 To ThePairOfCharBoundary
+            For j As Integer = 0 To ThePairOfCharBoundary
                 TheTransCombStrValue(i, j) = StrTable(i, j)
                 TheTransCombSpaceValue(i, j) = SpaceTable(i, j)
             Next
         Next
-        For i As Integer = 0 To 65535
+        For i As Integer = 0 To TheWindowsCharUpBoundary
             TheTransDistHideChar(i).CharName = HideTable(i).CharName
             TheTransDistHideChar(i).CharWidth = HideTable(i).CharWidth
             TheTransDistHideChar(i).HideCharID = HideTable(i).HideCharID
