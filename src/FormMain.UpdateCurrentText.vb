@@ -1880,7 +1880,7 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                             ' The array is grown only past index 100000, and then by one slot per
                             ' curve. It must already hold at least 100001 entries for the lower
                             ' indices.
-                            If ugCurveNum > 100000 Then
+                            If ugCurveNum > CurveBoundary Then
                                 ReDim Preserve ugCurve(ugCurveNum)
                             End If
 
@@ -2056,7 +2056,7 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
 
                             ugCurveNum = ugCurveNum + 1
 
-                            If ugCurveNum > 100000 Then
+                            If ugCurveNum > CurveBoundary Then
                                 ReDim Preserve ugCurve(ugCurveNum)
                             End If
 
