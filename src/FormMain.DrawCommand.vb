@@ -205,7 +205,7 @@ Partial Public Class FormMain
             Case 1
                 ObjLayer = CustomLayerToDraw
             Case 2
-                If ufSess.Obj.AskStatus(TheTextCenterArcTag) = 3 Then
+                If ufSess.Obj.AskStatus(TheTextCenterArcTag) = UFConstants.UF_OBJ_ALIVE Then
                     Dim TheDispProps As UFObj.DispProps
                     Call ufSess.Obj.AskDisplayProperties(TheFirstCurveTag, TheDispProps)
                     ObjOwnerLayer = TheDispProps.layer
@@ -265,11 +265,11 @@ Partial Public Class FormMain
 
 
         ' Geometry is stored only on a status 3, type 5 centre arc that is not linked.
-        If ufSess.Obj.AskStatus(TheTextCenterArcTag) = 3 And TheLinkedArcIndex < 0 Then
+        If ufSess.Obj.AskStatus(TheTextCenterArcTag) = UFConstants.UF_OBJ_ALIVE And TheLinkedArcIndex < 0 Then
             Dim TheObjType As Integer
             Dim TheObjSubType As Integer
             Call ufSess.Obj.AskTypeAndSubtype(TheTextCenterArcTag, TheObjType, TheObjSubType)
-            If TheObjType = 5 Then
+            If TheObjType = UFConstants.UF_circle_type Then
                 '设置这个圆弧上面的自定义参数
                 Dim TypeStartPoint(0 To 2) As Double
                 Dim TypeMiddlePoint(0 To 2) As Double

@@ -1256,7 +1256,7 @@ Partial Public Class FormMain
         End If
         For Each f As Tag In ThisFaces
             Try
-                ufSess.Disp.SetHighlight(f, 1)
+                ufSess.Disp.SetHighlight(f, UFConstants.UF_DISP_HIGHLIGHT)
             Catch ex As Exception
             End Try
         Next

@@ -60,7 +60,7 @@ Partial Public Class FormMain
                         ufSess.Obj.AskTypeAndSubtype(ThisObject.Tag, TheObjType, TheObjSubType)
                         ' An object of type 15 is stored as it is. Any other object is replaced by
                         ' the group that owns it, and objects with no group are ignored.
-                        If TheObjType = 15 Then
+                        If TheObjType = UFConstants.UF_group_type Then
                             ' ThisSelectObjCount holds the last index, not the count. It starts at
                             ' -1, and the array grows by one for each accepted pick. Picking the
                             ' same group twice stores its tag twice.
@@ -457,7 +457,7 @@ Partial Public Class FormMain
         Try
             If ThisCharStruct.CenterLineTag <> 0 Then
                 ' When the object status is 0 this character gets no arrows, frame or label.
-                If ufSess.Obj.AskStatus(ThisCharStruct.CenterLineTag) = 0 Then
+                If ufSess.Obj.AskStatus(ThisCharStruct.CenterLineTag) = UFConstants.UF_OBJ_DELETED Then
                     Exit Try
                 End If
                 ' The length is measured again from the curve itself, so the frame follows the
