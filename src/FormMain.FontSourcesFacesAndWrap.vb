@@ -30,9 +30,8 @@ Partial Public Class FormMain
 
             ' CurrentBox 1..10 selects TheTextFormatParam(CurrentBox - 1). Any other value stores
             ' nothing but still updates the visible controls.
-            Dim intSelect As Integer = CurrentBox
 
-            Select Case intSelect
+            Select Case CurrentBox
 
                 Case 1
                     ' Font source code 1 is the outside library, and 2 is the inside library
@@ -62,8 +61,7 @@ Partial Public Class FormMain
 
             ' Select Case True runs the branch of the first radio button whose Checked is True.
             ' Only one button in the group is checked at a time, so exactly one layout is shown.
-            Dim judge As Boolean = True
-            Select Case judge
+            Select Case True
 
                 Case RdbWinFont1.Checked
                     TextBoxLib1.Visible = False
@@ -102,8 +100,7 @@ Partial Public Class FormMain
 
     Private Sub RdbInFont1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbInFont1.CheckedChanged
         If RdbInFont1.Checked = True Then
-            Dim intSelect As Integer = CurrentBox
-            Select Case intSelect
+            Select Case CurrentBox
 
                 Case 1
                     TheTextFormatParam(0).UseSystemFont1 = 2
@@ -128,8 +125,7 @@ Partial Public Class FormMain
 
             End Select
 
-            Dim judge As Boolean = True
-            Select Case judge
+            Select Case True
 
                 Case RdbWinFont1.Checked
                     TextBoxLib1.Visible = False
@@ -166,8 +162,7 @@ Partial Public Class FormMain
 
     Private Sub RdbWinFont2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbWinFont2.CheckedChanged
         If RdbWinFont2.Checked = True Then
-            Dim intSelect As Integer = CurrentBox
-            Select Case intSelect
+            Select Case CurrentBox
 
                 Case 1
                     ' Font source codes for the second font are 0 for Windows, 1 for the outside
@@ -194,8 +189,7 @@ Partial Public Class FormMain
 
             End Select
 
-            Dim judge As Boolean = True
-            Select Case judge
+            Select Case True
 
                 Case RdbWinFont2.Checked
                     TextBoxLib2.Visible = False
@@ -232,8 +226,7 @@ Partial Public Class FormMain
     End Sub
     Private Sub RdbOutFont2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbOutFont2.CheckedChanged
         If RdbOutFont2.Checked = True Then
-            Dim intSelect As Integer = CurrentBox
-            Select Case intSelect
+            Select Case CurrentBox
 
                 Case 1
                     TheTextFormatParam(0).UseSystemFont2 = 1
@@ -258,8 +251,7 @@ Partial Public Class FormMain
 
             End Select
 
-            Dim judge As Boolean = True
-            Select Case judge
+            Select Case True
 
                 Case RdbWinFont2.Checked
                     TextBoxLib2.Visible = False
@@ -294,8 +286,7 @@ Partial Public Class FormMain
     End Sub
     Private Sub RdbInFont2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbInFont2.CheckedChanged
         If RdbInFont2.Checked = True Then
-            Dim intSelect As Integer = CurrentBox
-            Select Case intSelect
+            Select Case CurrentBox
 
                 Case 1
                     TheTextFormatParam(0).UseSystemFont2 = 2
@@ -320,8 +311,7 @@ Partial Public Class FormMain
 
             End Select
 
-            Dim judge As Boolean = True
-            Select Case judge
+            Select Case True
 
                 Case RdbWinFont2.Checked
                     TextBoxLib2.Visible = False

@@ -561,9 +561,7 @@ Partial Public Class FormMain
         If DrawPart1 = False AndAlso DrawPart2 = False AndAlso DrawPart3 = False AndAlso DrawPart4 = False AndAlso DrawPart5 = False AndAlso DrawPart6 = False AndAlso DrawPart7 = False AndAlso DrawPart8 = False AndAlso DrawPart9 = False AndAlso DrawPart10 = False Then
             DrawPart1 = False
             Me.ChkPart1.Checked = True
-            Dim sender As Object = Nothing
-            Dim e As EventArgs = Nothing
-            Me.ChkPart1_CheckedChanged(sender, e)
+            Me.ChkPart1_CheckedChanged(Nothing, Nothing)
         End If
     End Sub
 

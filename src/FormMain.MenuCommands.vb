@@ -262,8 +262,7 @@ Partial Public Class FormMain
     ' 偏置轮廓: each picked outline spline is offset by the amount asked for (the panel's outline offset first).
     Private Sub OffsetCurveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OffsetCurveToolStripMenuItem.Click
         ClearWorkShopSpace()
-        Dim ValueStr As String = InputBox("请输入偏置量", "偏置轮廓", TextBoxProfileOffset.Text)
-        Dim OffsetValue As Double = Val(ValueStr)
+        Dim OffsetValue As Double = Val(InputBox("请输入偏置量", "偏置轮廓", TextBoxProfileOffset.Text))
         If OffsetValue = 0 Then Exit Sub
         Dim Curves() As Tag = Nothing
         If Not PickCurves("选择要偏置的轮廓曲线", Curves, True) Then Exit Sub

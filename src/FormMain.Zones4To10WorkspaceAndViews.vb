@@ -564,8 +564,7 @@ Partial Public Class FormMain
             If Key = "完整名称" Then TheTextFormatParam(Z).FontLibName(0) = Value
             If Key = "二类字库" Then TheTextFormatParam(Z).FontLibName(1) = Value
         ElseIf Section.StartsWith("*一类字二类字颜色") Then
-            Dim f As FieldInfo = GetType(Comput).GetField("RTBox" & N.ToString & "MainColor" & If(Key.Contains("二类字"), "2", "1"))
-            f.SetValue(Nothing, ParseColorText(Value))
+            GetType(Comput).GetField("RTBox" & N.ToString & "MainColor" & If(Key.Contains("二类字"), "2", "1")).SetValue(Nothing, ParseColorText(Value))
         ElseIf Section.StartsWith("*输出目标") Then
             If Key = "圆弧排列" Then RdB_Arc.Checked = True
             If Key = "还原字库" Then Rdb_Ini.Checked = True
@@ -665,8 +664,7 @@ Partial Public Class FormMain
                 Dim i As Integer = AscW(RawLine.Chars(6))
                 Dim j As Integer = AscW(RawLine.Chars(7))
                 If i <= ThePairOfCharBoundary And j <= ThePairOfCharBoundary Then
-                    Dim TableName As String = If(Section.StartsWith("*特殊"), "TheCombStrValue", "TheCombSpaceValue") & N.ToString
-                    Dim Table(,) As Double = CType(GetType(Comput).GetField(TableName).GetValue(Nothing), Double(,))
+                    Dim Table(,) As Double = CType(GetType(Comput).GetField(If(Section.StartsWith("*特殊"), "TheCombStrValue", "TheCombSpaceValue") & N.ToString).GetValue(Nothing), Double(,))
                     Table(i, j) = CDbl(RawLine.Substring(9))
                 End If
             End If
