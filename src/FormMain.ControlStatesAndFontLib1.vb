@@ -172,9 +172,7 @@ Partial Class FormMain
     End Sub
 
     Private Sub RdB_Arc_CheckedChanged(sender As Object, e As EventArgs) Handles RdB_Arc.CheckedChanged
-        Dim ThisTrue_Or_False As Boolean
-        ThisTrue_Or_False = RdB_Arc.Checked
-        Call ControlsEnable(ThisTrue_Or_False, False, Rdb_Ini.Checked)
+        Call ControlsEnable(RdB_Arc.Checked, False, Rdb_Ini.Checked)
     End Sub
 
     ''' <summary>
@@ -182,17 +180,13 @@ Partial Class FormMain
     ''' LineArray is True on the way out of line mode as well.
     ''' </summary>
     Private Sub RdB_Line_CheckedChanged(sender As Object, e As EventArgs) Handles RdB_Line.CheckedChanged
-        Dim ThisTrue_Or_False As Boolean
         ' All three handlers pass the arc button's state, whichever button raised the event.
-        ThisTrue_Or_False = RdB_Arc.Checked
-        Call ControlsEnable(ThisTrue_Or_False, True, Rdb_Ini.Checked)
+        Call ControlsEnable(RdB_Arc.Checked, True, Rdb_Ini.Checked)
 
     End Sub
 
     Private Sub Rdb_Ini_CheckedChanged(sender As Object, e As EventArgs) Handles Rdb_Ini.CheckedChanged
-        Dim ThisTrue_Or_False As Boolean
-        ThisTrue_Or_False = RdB_Arc.Checked
-        Call ControlsEnable(ThisTrue_Or_False, False, Rdb_Ini.Checked)
+        Call ControlsEnable(RdB_Arc.Checked, False, Rdb_Ini.Checked)
     End Sub
 
 #End Region
