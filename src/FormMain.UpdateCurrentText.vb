@@ -22,7 +22,7 @@ Partial Public Class FormMain
 
         Dim Line_ArcTag As Integer
         Dim TheAngleRot, TheAngle1, TheAngle2, ThePhase As Double
-        Dim CopyMusicCuveName As String = ""
+        Dim LinkSourceTxtFile As String = ""
         Dim TextInsertCol As Integer
         Dim AdjustValue As Double
 
@@ -41,7 +41,7 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                 ' The numbered copies instead append 2 to 10 after the full name, so a source
                 ' part.dat gives part.txt and part.dat2 to part.dat10. The base file itself counts
                 ' as the first.
-                CopyMusicCuveName = System.IO.Path.GetDirectoryName(gate.TheLinkSourceFileName) & "\" & System.IO.Path.GetFileNameWithoutExtension(gate.TheLinkSourceFileName) & ".txt"
+                LinkSourceTxtFile = System.IO.Path.GetDirectoryName(gate.TheLinkSourceFileName) & "\" & System.IO.Path.GetFileNameWithoutExtension(gate.TheLinkSourceFileName) & ".txt"
 
                 If File.Exists(gate.TheLinkSourceFileName) Then
                     File.Delete(gate.TheLinkSourceFileName)
@@ -74,8 +74,8 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                     File.Delete(gate.TheLinkSourceFileName & "10")
                 End If
 
-                If File.Exists(CopyMusicCuveName) Then
-                    File.Delete(CopyMusicCuveName)
+                If File.Exists(LinkSourceTxtFile) Then
+                    File.Delete(LinkSourceTxtFile)
                 End If
 
                 DeleteUgCurve()
