@@ -168,18 +168,18 @@ Partial Public Class FormMain
 
 
     Private Sub Split_UP_SizeChanged(sender As Object, e As EventArgs) Handles Split_UP.SizeChanged
-        Dim loopint As Integer
+        Dim NewDistance As Integer
 
         ' Keeps the right panel as wide as GroupBoxOut plus the scrollbar; 800 - 300 - 17 gives
         ' 483.
-        loopint = Me.Width - GroupBoxOut.Width - LocalScrollWith
+        NewDistance = Me.Width - GroupBoxOut.Width - LocalScrollWith
         ' Under 36 pixels the splitter is left where it is.
-        If loopint < (3 * 12) Then
-            loopint = 36
+        If NewDistance < (3 * 12) Then
+            NewDistance = 36
             Exit Sub
         End If
 
-        Split_UP.SplitterDistance = loopint
+        Split_UP.SplitterDistance = NewDistance
 
         Split_UP_Fill()
     End Sub
@@ -191,17 +191,17 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub SplitTotal_SizeChanged(sender As Object, e As EventArgs) Handles SplitTotal.SizeChanged
-        Dim loopint As Integer
+        Dim NewDistance As Integer
 
         ' The upper panel ends 8 pixels below TextBox8; height 400, top 200, box height 22 gives
         ' 170, plus the splitter width.
-        loopint = SplitTotal.Height - TextBox8.Top - TextBox8.Height - 8
-        If loopint < 30 Then
-            loopint = 30
+        NewDistance = SplitTotal.Height - TextBox8.Top - TextBox8.Height - 8
+        If NewDistance < 30 Then
+            NewDistance = 30
             Exit Sub
         End If
 
-        SplitTotal.SplitterDistance = loopint + SplitTotal.SplitterWidth
+        SplitTotal.SplitterDistance = NewDistance + SplitTotal.SplitterWidth
 
         SplitTotal_Fill()
     End Sub
