@@ -256,7 +256,7 @@ Partial Public Class FormMain
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
                 ' All zones test the same TextBoxNormalAngle. Rounding to 10 decimals lets a
                 ' residue such as 1E-12 count as zero, and Val turns text it cannot read into 0.
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第一区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -331,7 +331,7 @@ Partial Public Class FormMain
             End If
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第二区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -400,7 +400,7 @@ Partial Public Class FormMain
             End If
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第三区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -469,7 +469,7 @@ Partial Public Class FormMain
 
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第四区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -538,7 +538,7 @@ Partial Public Class FormMain
 
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第五区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -607,7 +607,7 @@ Partial Public Class FormMain
             End If
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第六区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -675,7 +675,7 @@ Partial Public Class FormMain
 
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第七区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -746,7 +746,7 @@ Partial Public Class FormMain
 
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第八区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -816,7 +816,7 @@ Partial Public Class FormMain
 
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第九区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
@@ -887,7 +887,7 @@ Partial Public Class FormMain
 
 
             If (StartWidthWrap Or (DrawTextToLine And DrawTextToCylinder)) And Not TransformWarningHasBeenShow Then
-                If Not Round(Val(TextBoxNormalAngle.Text), 10) = 0 Or CheckBoxAutoNormalAngle.Checked Then
+                If Not Round(Val(TextBoxNormalAngle.Text), RoundRemain) = 0 Or CheckBoxAutoNormalAngle.Checked Then
                     ShowSingleWarningNXMessage("警告", "请注意！第十区法向角不为零或者自动法向角已打开。" & vbCrLf & vbCrLf & "创建贴合文字或者圆柱面文字时，法向角自动失效，不起作用！")
                     TransformWarningHasBeenShow = True
                 End If
