@@ -215,12 +215,12 @@ Partial Public Class FormMain
 
         ' Double(300) holds 301 values, indices 0 to 300. The arrays are new on each draw so no
         ' points carry over.
-        xTemp = New Double(300) {}
-        yTemp = New Double(300) {}
-        zTemp = New Double(300) {}
-        VectX = New Double(300) {}
-        VectY = New Double(300) {}
-        VectZ = New Double(300) {}
+        xTemp = New Double(TheSplinePtNumBoundary) {}
+        yTemp = New Double(TheSplinePtNumBoundary) {}
+        zTemp = New Double(TheSplinePtNumBoundary) {}
+        VectX = New Double(TheSplinePtNumBoundary) {}
+        VectY = New Double(TheSplinePtNumBoundary) {}
+        VectZ = New Double(TheSplinePtNumBoundary) {}
 
         ' The linked pass forces profile-only drawing and puts the user's checkbox state back
         ' afterwards.
