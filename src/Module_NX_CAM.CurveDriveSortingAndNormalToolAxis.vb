@@ -238,28 +238,28 @@ Partial Module Module_NX_CAM
     ''####按照坐标角度数值排列数组
     Public Sub IndexObjByAngle(ByRef ThisCamObj() As CurveObject_Structure)
         Dim i As Integer = 0
-        Dim masterlength As Integer = ThisCamObj.Length() - 1
-        Dim tempAng(masterlength) As Double
-        Dim tempIndex(masterlength) As Integer
-        Dim tempObj(masterlength) As CurveObject_Structure
+        Dim LastIndex As Integer = ThisCamObj.Length() - 1
+        Dim tempAng(LastIndex) As Double
+        Dim tempIndex(LastIndex) As Integer
+        Dim tempObj(LastIndex) As CurveObject_Structure
 
         ' The copy is required because ThisCamObj is overwritten below while elements are still
         ' read by their old positions.
         ThisCamObj.CopyTo(tempObj, 0)
 
-        For i = 0 To masterlength
+        For i = 0 To LastIndex
             tempIndex(i) = i
         Next
 
         Try
-            For i = 0 To masterlength
+            For i = 0 To LastIndex
                 tempAng(i) = ThisCamObj(i).Angle
             Next
             ' Sorts the angle keys and their original indexes together. Array.Sort is not stable,
             ' so entries with equal angles may come out in any order.
-            Array.Sort(Of Double, Integer)(tempAng, tempIndex, 0, masterlength + 1)
+            Array.Sort(Of Double, Integer)(tempAng, tempIndex, 0, LastIndex + 1)
 
-            For i = 0 To masterlength
+            For i = 0 To LastIndex
                 ThisCamObj(i) = tempObj(tempIndex(i))
             Next
         Catch ex As Exception
@@ -272,24 +272,24 @@ Partial Module Module_NX_CAM
     '#####按照复合字符串进行排列
     Public Sub IndexObjByComplexStr(ByRef ThisCamObj() As CurveObject_Structure)
         Dim i As Integer = 0
-        Dim masterlength As Integer = ThisCamObj.Length() - 1
-        Dim tempAng(masterlength) As String
-        Dim tempIndex(masterlength) As Integer
-        Dim tempObj(masterlength) As CurveObject_Structure
+        Dim LastIndex As Integer = ThisCamObj.Length() - 1
+        Dim tempKey(LastIndex) As String
+        Dim tempIndex(LastIndex) As Integer
+        Dim tempObj(LastIndex) As CurveObject_Structure
 
         ThisCamObj.CopyTo(tempObj, 0)
 
-        For i = 0 To masterlength
+        For i = 0 To LastIndex
             tempIndex(i) = i
         Next
 
         Try
-            For i = 0 To masterlength
-                tempAng(i) = ThisCamObj(i).Complex_String
+            For i = 0 To LastIndex
+                tempKey(i) = ThisCamObj(i).Complex_String
             Next
-            Array.Sort(Of String, Integer)(tempAng, tempIndex, 0, masterlength + 1)
+            Array.Sort(Of String, Integer)(tempKey, tempIndex, 0, LastIndex + 1)
 
-            For i = 0 To masterlength
+            For i = 0 To LastIndex
                 ThisCamObj(i) = tempObj(tempIndex(i))
             Next
         Catch ex As Exception
@@ -304,24 +304,24 @@ Partial Module Module_NX_CAM
     ''' </summary>
     Public Sub IndexObjByAngle(ByRef ThisCamObj() As CamFinallyCharDriveStruct)
         Dim i As Integer = 0
-        Dim masterlength As Integer = ThisCamObj.Length() - 1
-        Dim tempAng(masterlength) As Double
-        Dim tempIndex(masterlength) As Integer
-        Dim tempObj(masterlength) As CamFinallyCharDriveStruct
+        Dim LastIndex As Integer = ThisCamObj.Length() - 1
+        Dim tempAng(LastIndex) As Double
+        Dim tempIndex(LastIndex) As Integer
+        Dim tempObj(LastIndex) As CamFinallyCharDriveStruct
 
         ThisCamObj.CopyTo(tempObj, 0)
 
-        For i = 0 To masterlength
+        For i = 0 To LastIndex
             tempIndex(i) = i
         Next
 
         Try
-            For i = 0 To masterlength
+            For i = 0 To LastIndex
                 tempAng(i) = ThisCamObj(i).Angle
             Next
-            Array.Sort(Of Double, Integer)(tempAng, tempIndex, 0, masterlength + 1)
+            Array.Sort(Of Double, Integer)(tempAng, tempIndex, 0, LastIndex + 1)
 
-            For i = 0 To masterlength
+            For i = 0 To LastIndex
                 ThisCamObj(i) = tempObj(tempIndex(i))
             Next
         Catch ex As Exception

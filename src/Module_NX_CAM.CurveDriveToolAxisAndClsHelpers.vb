@@ -472,11 +472,11 @@ NextDo:
         ' height 0.1 give 2·acos(0.99) ≈ 0.283 rad, so a half circle takes round(3.14 / 0.283) =
         ' 11 segments. ThisChordHeight must be above 0 and at most 2·Radius; otherwise Acos or the
         ' division below is undefined.
-        Dim sunAng As Double = 2.0 * Math.Acos((Radius - ThisChordHeight) / Radius)
+        Dim SegmentAngle As Double = 2.0 * Math.Acos((Radius - ThisChordHeight) / Radius)
 
-        Dim ArcNum As Integer = CType(TitaAng / sunAng, Integer)
+        Dim ArcNum As Integer = CType(TitaAng / SegmentAngle, Integer)
         ' The angle is re-spread so the ArcNum segments cover the sweep exactly.
-        sunAng = TitaAng / ArcNum
+        SegmentAngle = TitaAng / ArcNum
         Dim i As Integer
 
         Dim SubMidPt(2) As Double
@@ -495,8 +495,8 @@ NextDo:
         ' ArcNum segments need ArcNum - 1 intermediate vertices. The last segment ends on ePt
         ' itself, so rounding leaves no gap at the end.
         For i = 1 To ArcNum
-            SubEndPt(0) = Radius * Math.Cos(i * sunAng)
-            SubEndPt(1) = Radius * Math.Sin(i * sunAng)
+            SubEndPt(0) = Radius * Math.Cos(i * SegmentAngle)
+            SubEndPt(1) = Radius * Math.Sin(i * SegmentAngle)
             Comput.WcsGetOldFromNew(MidPt, SubEndPt, Pv2, vecy, cPt)
             DisplayTempLine(SubMidPt, MidPt, ThisDispProp)
             SubMidPt(0) = MidPt(0)
@@ -514,9 +514,9 @@ NextDo:
     Sub Create_5_Param_Tool(ByVal ToolName As String, ByVal ToolNum As Integer, ByVal ToolDia As Double, ByVal ToolCornerRad As Double, ByVal ToolLength As Double, ByVal FlLength As Double, ByVal HalfAngle As Double, ByVal TipAngle As Double)
         ' TheGroupToolParent must be set before this is called. The tool gets the given name
         ' rather than a default one.
-        Dim ti0 As NXOpen.CAM.NCGroup = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateTool(TheGroupToolParent, "mill_contour", "MILL", NXOpen.CAM.NCGroupCollection.UseDefaultName.False, ToolName)
+        Dim NewTool As NXOpen.CAM.NCGroup = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateTool(TheGroupToolParent, "mill_contour", "MILL", NXOpen.CAM.NCGroupCollection.UseDefaultName.False, ToolName)
 
-        Dim millToolBuilder1 As NXOpen.CAM.MillToolBuilder = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateMillToolBuilder(ti0)
+        Dim millToolBuilder1 As NXOpen.CAM.MillToolBuilder = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateMillToolBuilder(NewTool)
 
         millToolBuilder1.TlDiameterBuilder.Value = ToolDia
         millToolBuilder1.TlCor1RadBuilder.Value = ToolCornerRad
@@ -533,8 +533,8 @@ NextDo:
     ''' An operation's parent in the machine tool view is its tool. The builder is only read here.
     ''' </summary>
     Function GetToolNumberFromOperation(ByVal ThisOperation As Operation) As Integer
-        Dim ti0 As NXOpen.CAM.NCGroup = ThisOperation.GetParent(NXOpen.CAM.CAMSetup.View.MachineTool)
-        Dim millToolBuilder1 As NXOpen.CAM.MillToolBuilder = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateMillToolBuilder(ti0)
+        Dim OperationTool As NXOpen.CAM.NCGroup = ThisOperation.GetParent(NXOpen.CAM.CAMSetup.View.MachineTool)
+        Dim millToolBuilder1 As NXOpen.CAM.MillToolBuilder = gate.TheWorkPart.CAMSetup.CAMGroupCollection.CreateMillToolBuilder(OperationTool)
         GetToolNumberFromOperation = millToolBuilder1.TlNumberBuilder.Value
         millToolBuilder1.Commit()
         millToolBuilder1.Destroy()
@@ -547,35 +547,35 @@ NextDo:
     ''' sibling is Null and NcPoistion is left as passed in.
     ''' </summary>
     Sub GetCamObjSibling(ByVal ThisCamObjTag As NXOpen.Tag, ByRef ThisSibingTag As NXOpen.Tag, ByRef ReLocatePosition As Boolean, ByRef NcPoistion As NXOpen.UF.UFNcgroup.Position)
-        Dim ti0 As NXOpen.CAM.NCGroup
-        Dim ag1() As NXOpen.Tag = Nothing
-        Dim AddToolNum As Integer = 0
+        Dim ParentGroup As NXOpen.CAM.NCGroup
+        Dim MemberTags() As NXOpen.Tag = Nothing
+        Dim MemberCount As Integer = 0
         Dim isGroup As Boolean = False
         gate.ufSess.Ncgroup.IsGroup(ThisCamObjTag, isGroup)
         ThisSibingTag = NXOpen.Tag.Null
         If (isGroup) Then
             Dim ThisGroup As NXOpen.CAM.NCGroup = DirectCast(NXOpen.Utilities.NXObjectManager.Get(ThisCamObjTag), NXOpen.CAM.NCGroup)
-            ti0 = ThisGroup.GetParent()
+            ParentGroup = ThisGroup.GetParent()
         Else
-            Dim ThisGroup As NXOpen.CAM.Operation = DirectCast(NXOpen.Utilities.NXObjectManager.Get(ThisCamObjTag), NXOpen.CAM.Operation)
-            ti0 = ThisGroup.GetParent(NXOpen.CAM.CAMSetup.View.ProgramOrder)
+            Dim ThisOper As NXOpen.CAM.Operation = DirectCast(NXOpen.Utilities.NXObjectManager.Get(ThisCamObjTag), NXOpen.CAM.Operation)
+            ParentGroup = ThisOper.GetParent(NXOpen.CAM.CAMSetup.View.ProgramOrder)
         End If
 
 
         ReLocatePosition = False
-        gate.ufSess.Ncgroup.AskMemberList(ti0.Tag, AddToolNum, ag1)
-        If AddToolNum >= 2 Then
+        gate.ufSess.Ncgroup.AskMemberList(ParentGroup.Tag, MemberCount, MemberTags)
+        If MemberCount >= 2 Then
             Dim itIsMember As Integer
             Dim isMemberBol As Boolean = False
-            gate.ufSess.Ncgroup.IsAMember(ti0.Tag, ThisCamObjTag, isMemberBol, itIsMember)
+            gate.ufSess.Ncgroup.IsAMember(ParentGroup.Tag, ThisCamObjTag, isMemberBol, itIsMember)
             If isMemberBol Then
                 ReLocatePosition = True
                 If (itIsMember = 0) Then
                     NcPoistion = NXOpen.UF.UFNcgroup.Position.After
-                    gate.ufSess.Ncgroup.AskMemberInList(ti0.Tag, 1, ThisSibingTag)
+                    gate.ufSess.Ncgroup.AskMemberInList(ParentGroup.Tag, 1, ThisSibingTag)
                 Else
                     NcPoistion = NXOpen.UF.UFNcgroup.Position.Before
-                    gate.ufSess.Ncgroup.AskMemberInList(ti0.Tag, itIsMember - 1, ThisSibingTag)
+                    gate.ufSess.Ncgroup.AskMemberInList(ParentGroup.Tag, itIsMember - 1, ThisSibingTag)
                 End If
             Else
                 ReLocatePosition = False

@@ -576,9 +576,9 @@ Partial Module Module_NX_CAM
         Try
             Dim markId3 As Session.UndoMarkId
             markId3 = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "Delete")
-            Dim ZEROSTAGE(0) As CAM.CAMObject
-            ZEROSTAGE(0) = ThisCAMObject
-            TheSess.UpdateManager.AddObjectsToDeleteList(ZEROSTAGE)
+            Dim ObjectsToDelete(0) As CAM.CAMObject
+            ObjectsToDelete(0) = ThisCAMObject
+            TheSess.UpdateManager.AddObjectsToDeleteList(ObjectsToDelete)
             Dim nErrs1 As Integer
             nErrs1 = TheSess.UpdateManager.DoUpdate(markId3)
         Catch ex As Exception

@@ -36,7 +36,7 @@ Partial Module Module_NX_CAM
         TheSess.UpdateManager.InterpartDelay = True
         ' Invisible undo mark; Finally passes it to DoUpdate so the deletions of patch bodies and
         ' projected objects run in one update.
-        Dim Ktimek = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "Delete")
+        Dim DeleteMarkId = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "Delete")
         Try
             Dim TheSuccfull_Str As String = ""
             '
@@ -267,7 +267,7 @@ Partial Module Module_NX_CAM
             If ThisBodyObj IsNot Nothing AndAlso ThisBodyObj.Length > 0 Then
                 TheSess.UpdateManager.AddObjectsToDeleteList(ThisBodyObj)
             End If
-            Call TheSess.UpdateManager.DoUpdate(Ktimek)
+            Call TheSess.UpdateManager.DoUpdate(DeleteMarkId)
         End Try
         '
     End Sub

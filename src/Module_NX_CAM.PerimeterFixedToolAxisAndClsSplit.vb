@@ -363,7 +363,7 @@ Partial Module Module_NX_CAM
         Dim drivecurve As NXOpen.Curve = Nothing
 
         Dim tp_AxisVectorFixedFound As Boolean = False
-        Dim chtmp3() As String
+        Dim AxisAttribFields() As String
         '这步为了避免是5轴五联动工序
         Dim TempWorkingCoordTag As Tag = 0
         ufSess.Csys.AskWcs(TempWorkingCoordTag)
@@ -383,25 +383,25 @@ Partial Module Module_NX_CAM
                         ' read. Example: "p_10_20_30_0_0_1" gives centre (10, 20, 30) and vector
                         ' (0, 0, 1). Val turns non-numeric text into 0, and fewer than seven
                         ' fields throws.
-                        chtmp3 = drivecurve.GetUserAttribute("SelbelixChar_CenPt_AxisVect", NXObject.AttributeType.[String], -1).StringValue.Split(New Char() {"_"c})
-                        tp_AxisCenterPt(0) = Val(chtmp3(1))
-                        tp_AxisCenterPt(1) = Val(chtmp3(2))
-                        tp_AxisCenterPt(2) = Val(chtmp3(3))
-                        tp_AxisVect(0) = Val(chtmp3(4))
-                        tp_AxisVect(1) = Val(chtmp3(5))
-                        tp_AxisVect(2) = Val(chtmp3(6))
+                        AxisAttribFields = drivecurve.GetUserAttribute("SelbelixChar_CenPt_AxisVect", NXObject.AttributeType.[String], -1).StringValue.Split(New Char() {"_"c})
+                        tp_AxisCenterPt(0) = Val(AxisAttribFields(1))
+                        tp_AxisCenterPt(1) = Val(AxisAttribFields(2))
+                        tp_AxisCenterPt(2) = Val(AxisAttribFields(3))
+                        tp_AxisVect(0) = Val(AxisAttribFields(4))
+                        tp_AxisVect(1) = Val(AxisAttribFields(5))
+                        tp_AxisVect(2) = Val(AxisAttribFields(6))
                         tp_AxisVectorFixedFound = True
                         ' The first curve carrying either attribute wins. On one curve, the Char
                         ' attribute is checked before the Wrap one.
                         Exit For
                     ElseIf drivecurve.HasUserAttribute("SelbelixWrapChar_CenPt_AxisVect", NXObject.AttributeType.[String], -1) Then
-                        chtmp3 = drivecurve.GetUserAttribute("SelbelixWrapChar_CenPt_AxisVect", NXObject.AttributeType.[String], -1).StringValue.Split(New Char() {"_"c})
-                        tp_AxisCenterPt(0) = Val(chtmp3(1))
-                        tp_AxisCenterPt(1) = Val(chtmp3(2))
-                        tp_AxisCenterPt(2) = Val(chtmp3(3))
-                        tp_AxisVect(0) = Val(chtmp3(4))
-                        tp_AxisVect(1) = Val(chtmp3(5))
-                        tp_AxisVect(2) = Val(chtmp3(6))
+                        AxisAttribFields = drivecurve.GetUserAttribute("SelbelixWrapChar_CenPt_AxisVect", NXObject.AttributeType.[String], -1).StringValue.Split(New Char() {"_"c})
+                        tp_AxisCenterPt(0) = Val(AxisAttribFields(1))
+                        tp_AxisCenterPt(1) = Val(AxisAttribFields(2))
+                        tp_AxisCenterPt(2) = Val(AxisAttribFields(3))
+                        tp_AxisVect(0) = Val(AxisAttribFields(4))
+                        tp_AxisVect(1) = Val(AxisAttribFields(5))
+                        tp_AxisVect(2) = Val(AxisAttribFields(6))
                         tp_AxisVectorFixedFound = True
                         Exit For
                     End If

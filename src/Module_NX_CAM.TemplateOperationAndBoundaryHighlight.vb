@@ -77,13 +77,13 @@ Partial Module Module_NX_CAM
                 '使用每个被继承刀路中所使用的刀具
                 Dim TheOldOperations(0) As CAM.CAMObject
                 Dim DoSameTypeNxCamObj As CAM.Operation = TheWorkPart.CAMSetup.CAMOperationCollection.FindObject(NXCAMSetup.TemplateOperationName)
-                Dim OSU As Integer
-                Dim ONU As Integer
-                NXOpen.UF.UFSession.GetUFSession.Obj.AskTypeAndSubtype(DoSameTypeNxCamObj.Tag, OSU, ONU)
+                Dim TemplateType As Integer
+                Dim TemplateSubtype As Integer
+                NXOpen.UF.UFSession.GetUFSession.Obj.AskTypeAndSubtype(DoSameTypeNxCamObj.Tag, TemplateType, TemplateSubtype)
                 ' Copying is allowed only when OperationType 0 meets subtype 210, or a nonzero
                 ' OperationType meets subtype 211. Any other pairing falls back to the template
                 ' path after the message.
-                If (NXCAMSetup.OperationType = 0 And ONU = 210) Or (NXCAMSetup.OperationType <> 0 And ONU = 211) Then
+                If (NXCAMSetup.OperationType = 0 And TemplateSubtype = 210) Or (NXCAMSetup.OperationType <> 0 And TemplateSubtype = 211) Then
                     TheOldOperations(0) = DoSameTypeNxCamObj
                     TheWorkPart.CAMSetup.BufferObjects(SetupView, TheOldOperations)
                     Dim objects1(0) As CAM.CAMObject
