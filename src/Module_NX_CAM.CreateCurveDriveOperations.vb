@@ -205,7 +205,7 @@ Partial Module Module_NX_CAM
                     TempPtCurveStart(0) = TempPtCurveStart(0) - NXCAMSetup.xCenterPoint
                     TempPtCurveStart(1) = TempPtCurveStart(1) - NXCAMSetup.yCenterPoint
                     TempPtCurveStart(2) = TempPtCurveStart(2) - NXCAMSetup.zCenterPoint
-                    NXCAMSetup.ProgramStartAngle = (57.29577951308232 * System.Math.Atan2(TempPtCurveStart(1), TempPtCurveStart(0))) + 180
+                    NXCAMSetup.ProgramStartAngle = (EndOfPi * System.Math.Atan2(TempPtCurveStart(1), TempPtCurveStart(0))) + 180
                 End If
 
                 ModuleCreateInsideLib.TheAttribInfo.Title = DriveCurveConnectAttrib
@@ -421,7 +421,7 @@ Partial Module Module_NX_CAM
                         ' angle onto Atan2's ±180° seam. The sorted order therefore begins just
                         ' past the start angle. Per-character modes skip this and get their order
                         ' from the prefix added further down.
-                        Call Comput.Rot_z(TipPtToolAxisArr, Math.PI - (NXCAMSetup.ProgramStartAngle * 0.017453292519943295))
+                        Call Comput.Rot_z(TipPtToolAxisArr, Math.PI - (NXCAMSetup.ProgramStartAngle * PiDivBy180))
                     End If
                     If NXCAMSetup.WholeCurveFirst = True And NXCAMSetup.Circle_First <> 2 Then
                         CamDriveCurveObjStruct(i).StartPoint(0) = CamDriveCurveObjStruct(i).StartPtForRad_X
@@ -492,7 +492,7 @@ Partial Module Module_NX_CAM
                     For i = 0 To WholeTempCurveNum
 
                         '全部改为360°
-                        CamDriveCurveObjStruct(i).Angle = 57.29577951308232 * (CamDriveCurveObjStruct(i).Angle + 6.283185307179586)
+                        CamDriveCurveObjStruct(i).Angle = EndOfPi * (CamDriveCurveObjStruct(i).Angle + PI_2)
                         If NXCAMSetup.Circle_CW = False Then
                             ' For counter-clockwise order the key is mirrored as 3600 minus the
                             ' angle. That reverses the ascending sort and stays positive, since
@@ -1358,7 +1358,7 @@ Partial Module Module_NX_CAM
 
                 ' The middle of the smallest and largest start-point angle, in degrees. For
                 ' example, -1.0 and 2.0 rad give 0.5 rad, about 28.65°.
-                FileForOperNameID.WriteLine(NowCurveRange * 57.29577951308232)
+                FileForOperNameID.WriteLine(NowCurveRange * EndOfPi)
                 FileForOperNameID.WriteLine(NXCAMSetup.ToolTaperAngle)
                 FileForOperNameID.WriteLine(NXCAMSetup.MillToolTipAngle)
 

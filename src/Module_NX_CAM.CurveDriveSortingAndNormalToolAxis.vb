@@ -158,10 +158,10 @@ Partial Module Module_NX_CAM
                 MoveLength = 0.25 * DistOfTwoPt(endPt1, startPt1)
                 Rot_z(startPt1, -RotZAng)
                 Rot_z(endPt1, -RotZAng)
-                ' 57.29577951308232 is 180/π. StartPER holds endPt1's angle and EndPER holds
+                ' EndOfPi is 180/π. StartPER holds endPt1's angle and EndPER holds
                 ' startPt1's angle, both in degrees.
-                StartPER = 57.29577951308232 * Atan2(endPt1(1), endPt1(0))
-                EndPER = 57.29577951308232 * Atan2(startPt1(1), startPt1(0))
+                StartPER = EndOfPi * Atan2(endPt1(1), endPt1(0))
+                EndPER = EndOfPi * Atan2(startPt1(1), startPt1(0))
 
                 ' CurveIndex is the last valid index into CurvTag, so CurveList holds CurveIndex +
                 ' 1 curves.
