@@ -272,7 +272,7 @@ Module ModuleDALBEZO_Mill
                 ' state.
                 Try
                     For TempNum = 0 To ObjIndex
-                        If ufSess.Obj.AskStatus(ObjThis(TempNum)) = 3 Then ''Ask Status of an object, (3) means active
+                        If ufSess.Obj.AskStatus(ObjThis(TempNum)) = UFConstants.UF_OBJ_ALIVE Then ''Ask Status of an object, (3) means active
                             ufSess.Disp.SetHighlight(ObjThis(TempNum), IdFlag)
                         End If
                     Next
@@ -287,7 +287,7 @@ Module ModuleDALBEZO_Mill
             If ObjThis Is Nothing = False Then
                 Try
                     For TempNum = 0 To ObjIndex
-                        If ufSess.Obj.AskStatus(ObjThis(TempNum).Tag) = 3 Then ''Ask Status of an object, (3) means active
+                        If ufSess.Obj.AskStatus(ObjThis(TempNum).Tag) = UFConstants.UF_OBJ_ALIVE Then ''Ask Status of an object, (3) means active
                             ufSess.Disp.SetHighlight(ObjThis(TempNum).Tag, IdFlag)
                         End If
                     Next
@@ -302,7 +302,7 @@ Module ModuleDALBEZO_Mill
             If ObjThis Is Nothing = False Then
                 Try
                     For TempNum = 0 To ObjIndex
-                        If ufSess.Obj.AskStatus(ObjThis(TempNum).Tag) = 3 Then ''Ask Status of an object, (3) means active
+                        If ufSess.Obj.AskStatus(ObjThis(TempNum).Tag) = UFConstants.UF_OBJ_ALIVE Then ''Ask Status of an object, (3) means active
                             ufSess.Disp.SetHighlight(ObjThis(TempNum).Tag, IdFlag)
                         End If
                     Next
@@ -319,7 +319,7 @@ Module ModuleDALBEZO_Mill
             If ObjThis Is Nothing = False Then
                 Try
                     For TempNum = 0 To ObjIndex
-                        If ufSess.Obj.AskStatus(ObjThis(TempNum).Tag) = 3 Then ''Ask Status of an object, (3) means active
+                        If ufSess.Obj.AskStatus(ObjThis(TempNum).Tag) = UFConstants.UF_OBJ_ALIVE Then ''Ask Status of an object, (3) means active
                             ufSess.Disp.SetHighlight(ObjThis(TempNum).Tag, IdFlag)
                         End If
                     Next

@@ -536,7 +536,7 @@ Partial Module Module_NX_CAM
                     For k = 0 To TempCurveLastIndex
                         ' Only curves with status 3 are copied into the flat list, in sorted
                         ' string order.
-                        If gate.ufSess.Obj.AskStatus(CamDriveCurveObjStruct(j).CurvTag(k)) = 3 Then
+                        If gate.ufSess.Obj.AskStatus(CamDriveCurveObjStruct(j).CurvTag(k)) = UFConstants.UF_OBJ_ALIVE Then
                             TempTotalClsIndex = TempTotalClsIndex + 1
                             UG_Curve.ugCurve(TempTotalClsIndex) = CamDriveCurveObjStruct(j).CurvTag(k)
                             ' The last curve of each string is marked "NoJoined" and all others
@@ -559,7 +559,7 @@ Partial Module Module_NX_CAM
                 Next j
 
                 For i = 0 To UG_Curve.ugCurveNum
-                    If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = 3 Then
+                    If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then
                         gate.ufSess.Obj.AskName(UG_Curve.ugCurve(i), TempName)
                         ManderString = ""      '清零
                         TempOperName = ""
@@ -890,7 +890,7 @@ Partial Module Module_NX_CAM
                 Catch ex As Exception
 
                 End Try
-                If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = 3 Then
+                If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then
                     Try
                         gate.ufSess.Obj.AskTypeAndSubtype(UG_Curve.ugCurve(i), CurveType, CurveSubType)
                         If CurveType <> 15 Then

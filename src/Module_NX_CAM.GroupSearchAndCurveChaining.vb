@@ -168,7 +168,7 @@ Partial Module Module_NX_CAM
                         CurvTag = ufSess.Tag.AskTagOfHandle(CurvHandleStr)
                         ' Only tags whose status is 3 are kept, packed from index 0, so positions
                         ' can shift against the stored order.
-                        If ufSess.Obj.AskStatus(CurvTag) = 3 Then
+                        If ufSess.Obj.AskStatus(CurvTag) = UFConstants.UF_OBJ_ALIVE Then
                             ThisCurveNowIndex = ThisCurveNowIndex + 1
                             ThisCurveTag(ThisCurveNowIndex) = CurvTag
                         End If

@@ -464,7 +464,7 @@ Partial Module Module_NX_CAM
             Dim ss As String = str1.Substring(id + 1)
             Dim noop As String = "RM" & TheDisplayPartName & " " & ss
             plantag0 = ufSess.Tag.AskTagOfHandle(noop)
-            If ufSess.Obj.AskStatus(plantag0) = 3 Then
+            If ufSess.Obj.AskStatus(plantag0) = UFConstants.UF_OBJ_ALIVE Then
                 ufSess.Obj.DeleteObject(plantag0)
             End If
         End If

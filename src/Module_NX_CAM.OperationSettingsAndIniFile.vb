@@ -489,7 +489,7 @@ Partial Module Module_NX_CAM
         Dim ThisSubType As Integer
         If NXCAMSetup.ChangeOperationGemID Then
             ' Reattachment runs only when the status of the stored tag is 3.
-            If gate.ufSess.Obj.AskStatus(NXCAMSetup.ChangeOperationGemTag) = 3 Then
+            If gate.ufSess.Obj.AskStatus(NXCAMSetup.ChangeOperationGemTag) = UFConstants.UF_OBJ_ALIVE Then
                 Dim TheRootCAMGroup As NXOpen.CAM.NCGroup '该操作的父节点，从下往上找到父亲节点的坐标；
                 Dim TheMillOrientGeomBuilder As NXOpen.CAM.NCGroup '该操作的父节点，从下往上找到父亲节点的坐标；
                 TheRootCAMGroup = gate.TheWorkPart.CAMSetup.GetRoot(NXOpen.CAM.CAMSetup.View.Geometry)

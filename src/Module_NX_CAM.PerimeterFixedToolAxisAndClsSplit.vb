@@ -158,7 +158,7 @@ Partial Module Module_NX_CAM
         For WorkCamDriveCurveTagIndex = 0 To WorkCamDriveCurveTagMaxIndex
             ' Only tags whose status is 3 are sampled. Other tags do not touch the extremes, and
             ' the first passing tag seeds them, whatever its array position.
-            If ufSess.Obj.AskStatus(CamDriveCurveTag(WorkCamDriveCurveTagIndex)) = 3 Then
+            If ufSess.Obj.AskStatus(CamDriveCurveTag(WorkCamDriveCurveTagIndex)) = UFConstants.UF_OBJ_ALIVE Then
                 TheDefaultInsertPtNxmlComputFaceNormalModuleIndex = TheDefaultInsertPtNxmlComputFaceNormalModuleIndex + 1
                 Call AskCurvePt(CamDriveCurveTag(WorkCamDriveCurveTagIndex), 0, WorkDefaultInsertPt)
                 Call MapACS_to_WCS(WorkDefaultInsertPt)
@@ -324,7 +324,7 @@ Partial Module Module_NX_CAM
         Dim WrapRv As Double
         Dim WrapPt(2) As Double
         For Each WrapTag As Tag In CamDriveCurveTag
-            If ufSess.Obj.AskStatus(WrapTag) = 3 Then
+            If ufSess.Obj.AskStatus(WrapTag) = UFConstants.UF_OBJ_ALIVE Then
                 For Each WrapPar As Double In New Double() {0, 0.25, 0.5, 0.75, 1}
                     Call AskCurvePt(WrapTag, WrapPar, WrapPt)
                     Call MapACS_to_WCS(WrapPt)
@@ -373,7 +373,7 @@ Partial Module Module_NX_CAM
 
 
         For WorkCamDriveCurveTagIndex = 0 To WorkCamDriveCurveTagMaxIndex
-            If ufSess.Obj.AskStatus(CamDriveCurveTag(WorkCamDriveCurveTagIndex)) = 3 Then
+            If ufSess.Obj.AskStatus(CamDriveCurveTag(WorkCamDriveCurveTagIndex)) = UFConstants.UF_OBJ_ALIVE Then
 
                 If tp_AxisVectorFixedFound = False Then
 
