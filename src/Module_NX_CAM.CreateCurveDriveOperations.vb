@@ -893,7 +893,7 @@ Partial Module Module_NX_CAM
                 If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then
                     Try
                         gate.ufSess.Obj.AskTypeAndSubtype(UG_Curve.ugCurve(i), CurveType, CurveSubType)
-                        If CurveType <> 15 Then
+                        If CurveType <> UFConstants.UF_group_type Then
                             gate.ufSess.Obj.AskName(UG_Curve.ugCurve(i), TempName)
 
                             If ThePeriostiumPtID = False Then
