@@ -34,10 +34,10 @@ Partial Module Module_NX_CAM
                                                                             NCGroupCollection.UseDefaultName.False,
                                                                             ToolName)
 
-            Dim nullNXOpen_CAM_Tool As NXOpen.CAM.Tool
+            Dim NewDrillTool As NXOpen.CAM.Tool
             Dim DrillToolBuilder As DrillStdToolBuilder
-            nullNXOpen_CAM_Tool = MyDrillTool
-            DrillToolBuilder = TheWorkPart.CAMSetup.CAMGroupCollection.CreateDrillStdToolBuilder(nullNXOpen_CAM_Tool)
+            NewDrillTool = MyDrillTool
+            DrillToolBuilder = TheWorkPart.CAMSetup.CAMGroupCollection.CreateDrillStdToolBuilder(NewDrillTool)
 
             ' The tool was already created above. If a setting or Commit throws, the error goes to
             ' a message box and the tool stays in the tree, but Finally still destroys the
@@ -90,10 +90,10 @@ Partial Module Module_NX_CAM
                                                                           NCGroupCollection.UseDefaultName.False,
                                                                           ToolName)
 
-            Dim nullNXOpen_CAM_Tool As NXOpen.CAM.Tool
+            Dim NewMillTool As NXOpen.CAM.Tool
             Dim MillToolBuilder As MillToolBuilder
-            nullNXOpen_CAM_Tool = MyMillTool
-            MillToolBuilder = TheWorkPart.CAMSetup.CAMGroupCollection.CreateMillToolBuilder(nullNXOpen_CAM_Tool)
+            NewMillTool = MyMillTool
+            MillToolBuilder = TheWorkPart.CAMSetup.CAMGroupCollection.CreateMillToolBuilder(NewMillTool)
 
             MillToolBuilder.TlDiameterBuilder.Value = ToolDiameter
             MillToolBuilder.TlCor1RadBuilder.Value = ToolCornerRad
@@ -139,13 +139,13 @@ Partial Module Module_NX_CAM
             NCGroupCollection.UseDefaultName.False,
             GroupName)
 
-        Dim nullNXOpen_CAM_Method As NXOpen.CAM.Method
+        Dim NewMethod As NXOpen.CAM.Method
 
-        nullNXOpen_CAM_Method = TempObj
+        NewMethod = TempObj
 
         Dim BuilderTempObj As NXOpen.CAM.MillMethodBuilder
         BuilderTempObj = workPart.CAMSetup.CAMGroupCollection.
-            CreateMillMethodBuilder(nullNXOpen_CAM_Method)
+            CreateMillMethodBuilder(NewMethod)
 
         BuilderTempObj.Commit()
         BuilderTempObj.Destroy()
