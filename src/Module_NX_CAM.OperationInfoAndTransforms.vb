@@ -462,8 +462,7 @@ Partial Module Module_NX_CAM
             ' returns 3.
             Dim id As Integer = str1.LastIndexOf(" "c)
             Dim ss As String = str1.Substring(id + 1)
-            Dim noop As String = "RM" & TheDisplayPartName & " " & ss
-            plantag0 = ufSess.Tag.AskTagOfHandle(noop)
+            plantag0 = ufSess.Tag.AskTagOfHandle("RM" & TheDisplayPartName & " " & ss)
             If ufSess.Obj.AskStatus(plantag0) = UFConstants.UF_OBJ_ALIVE Then
                 ufSess.Obj.DeleteObject(plantag0)
             End If
@@ -600,8 +599,7 @@ Partial Module Module_NX_CAM
 
         TheMillContourCreater = TheWorkPart.CAMSetup.CAMOperationCollection.CreateSurfaceContourBuilder(ThisOperation)
         Dim theOperation As NXOpen.CAM.CAMObject() = New NXOpen.CAM.CAMObject() {ThisOperation}
-        Dim theTarget As NXOpen.CAM.OrientGeometry = ThisMcs
-        TheWorkPart.CAMSetup.MoveObjects(NXOpen.CAM.CAMSetup.View.Geometry, theOperation, theTarget, NXOpen.CAM.CAMSetup.Paste.After)
+        TheWorkPart.CAMSetup.MoveObjects(NXOpen.CAM.CAMSetup.View.Geometry, theOperation, ThisMcs, NXOpen.CAM.CAMSetup.Paste.After)
         TheMillContourCreater.Commit()
         'Remeber to reGenerate the partGeomSet
         TheMillContourCreater.PartGeometry.InitializeData(False)
@@ -635,8 +633,7 @@ Partial Module Module_NX_CAM
         ''Plane
         TheMillPlaneCreater.Commit()
         Dim theOperation As NXOpen.CAM.CAMObject() = New NXOpen.CAM.CAMObject() {ThisOperation}
-        Dim theTarget As NXOpen.CAM.OrientGeometry = ThisMcs
-        TheWorkPart.CAMSetup.MoveObjects(NXOpen.CAM.CAMSetup.View.Geometry, theOperation, theTarget, NXOpen.CAM.CAMSetup.Paste.After)
+        TheWorkPart.CAMSetup.MoveObjects(NXOpen.CAM.CAMSetup.View.Geometry, theOperation, ThisMcs, NXOpen.CAM.CAMSetup.Paste.After)
         TheMillPlaneCreater.Commit()
         TheMillPlaneCreater.Destroy()
 

@@ -128,9 +128,6 @@ Partial Module Module_NX_CAM
         ' this throws InvalidCastException.
         MillMethodTest = ParentGroup
 
-        Dim nullNXOpen_CAM_NCGroup As NXOpen.CAM.NCGroup
-        nullNXOpen_CAM_NCGroup = Nothing
-
         Dim TempObj As NXOpen.CAM.NCGroup
         TempObj = workPart.CAMSetup.CAMGroupCollection.CreateMethod(
             MillMethodTest,
