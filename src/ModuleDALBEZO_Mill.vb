@@ -372,42 +372,42 @@ Module ModuleDALBEZO_Mill
     ''' </summary>
     Public Sub CreateToolFromToolLib(ByVal ThisToolLibFile As String)
 
-        Dim GtRead As StreamReader = Nothing
+        Dim ToolLibReader As StreamReader = Nothing
         Dim ToolParm_Write_Streamn As StreamWriter = Nothing
         Try
-            GtRead = New StreamReader(ThisToolLibFile, Encoding.Default)
+            ToolLibReader = New StreamReader(ThisToolLibFile, Encoding.Default)
             ' Passing False overwrites any earlier ToolParmFromLib.txt. Encoding.Default reads and
             ' writes in the system ANSI code page, not UTF-8.
             ToolParm_Write_Streamn = New StreamWriter(TheVBtoGripPathName + "\ToolParmFromLib.txt", False, Encoding.Default)
 
-            While GtRead.EndOfStream = False
-                Dim GtToolListName1 As String = GtRead.ReadLine
-                If GtToolListName1.StartsWith("Tool5/") Then
-                    GtToolListName1 = GtToolListName1.Replace("Tool5/", "")
-                    Dim TempStrByte() As String = GtToolListName1.Split(","c)
-                    Dim tempByteLen As Integer = TempStrByte.Length - 1
+            While ToolLibReader.EndOfStream = False
+                Dim ToolLibLine As String = ToolLibReader.ReadLine
+                If ToolLibLine.StartsWith("Tool5/") Then
+                    ToolLibLine = ToolLibLine.Replace("Tool5/", "")
+                    Dim ToolFields() As String = ToolLibLine.Split(","c)
+                    Dim LastFieldIndex As Integer = ToolFields.Length - 1
                     ToolParm_Write_Streamn.WriteLine("Tool5/")
                     ' Indexes 0 to 6 must exist. A matching line with fewer than seven fields
                     ' throws, and the outer Catch then skips the "EndToolLib" marker and the GRIP
                     ' run.
-                    Dim TempStr As String = TempStrByte(0).Trim
+                    Dim TempStr As String = ToolFields(0).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    TempStr = TempStrByte(1).Trim
+                    TempStr = ToolFields(1).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    TempStr = TempStrByte(2).Trim
+                    TempStr = ToolFields(2).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    TempStr = TempStrByte(3).Trim
+                    TempStr = ToolFields(3).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    TempStr = TempStrByte(4).Trim
+                    TempStr = ToolFields(4).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    TempStr = TempStrByte(5).Trim
+                    TempStr = ToolFields(5).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    TempStr = TempStrByte(6).Trim
+                    TempStr = ToolFields(6).Trim
                     ToolParm_Write_Streamn.WriteLine(TempStr)
-                    ' tempByteLen is the last index, so this is true only when there are eight or
+                    ' LastFieldIndex is the last index, so this is true only when there are eight or
                     ' more fields. Fields after the eighth are dropped.
-                    If tempByteLen >= 7 Then
-                        TempStr = TempStrByte(7).Trim
+                    If LastFieldIndex >= 7 Then
+                        TempStr = ToolFields(7).Trim
                         ToolParm_Write_Streamn.WriteLine(TempStr)
                     Else
                         ToolParm_Write_Streamn.WriteLine("0")
@@ -415,7 +415,7 @@ Module ModuleDALBEZO_Mill
                     ToolParm_Write_Streamn.WriteLine("ToolOver")
                 End If
             End While
-            GtRead.Close()
+            ToolLibReader.Close()
             ' The marker is written only after the reader is closed. It goes after the last
             ' "ToolOver" block, or alone when no line matched.
             ToolParm_Write_Streamn.WriteLine("EndToolLib")
@@ -424,13 +424,13 @@ Module ModuleDALBEZO_Mill
             ' is shown to the user, and the view is still switched and refreshed.
             Dim grFile As String = The_UGII_BASE_DIR_Path + "\GALROTEC_Soft\ArcText\Creat_Tool.grx"
             ' The GRIP program gets one argument, the string "0".
-            Dim s(0) As Object
-            s(0) = "0"
-            TheSess.ExecuteGrip(grFile, s)
+            Dim GripArgs(0) As Object
+            GripArgs(0) = "0"
+            TheSess.ExecuteGrip(grFile, GripArgs)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "错误提示")
         Finally
-            If GtRead IsNot Nothing Then GtRead.Close()
+            If ToolLibReader IsNot Nothing Then ToolLibReader.Close()
             If ToolParm_Write_Streamn IsNot Nothing Then ToolParm_Write_Streamn.Close()
             ' Finally runs on both success and failure, so the navigator view is updated even when
             ' the conversion stops partway.
