@@ -168,7 +168,7 @@ Partial Module Module_NX_CAM
                 Dim TheAttributeTitle2 As NXOpen.NXObject = Nothing
                 Dim DateStr As String
                 Dim NowIndex2 As Integer
-                Dim ManderString As String
+                Dim LineKindMarker As String
                 Dim attrexist As Integer
 
                 DateStr = gate.SetNowTimeString()
@@ -561,39 +561,39 @@ Partial Module Module_NX_CAM
                 For i = 0 To UG_Curve.ugCurveNum
                     If gate.ufSess.Obj.AskStatus(UG_Curve.ugCurve(i)) = UFConstants.UF_OBJ_ALIVE Then
                         gate.ufSess.Obj.AskName(UG_Curve.ugCurve(i), TempName)
-                        ManderString = ""      '清零
+                        LineKindMarker = ""      '清零
                         TempOperName = ""
                         ' The tests run in order, so a name matching several markers ends as "LN"
                         ' over "ILN" over "OLN". All three contain "LN", which is what the
                         ' String.Contains checks further down look for.
                         If TempName.ToUpper.Contains(TheNameOutString.ToUpper) Then
-                            ManderString = "OLN"
+                            LineKindMarker = "OLN"
                         End If
                         If TempName.ToUpper.Contains(TheNameInsideString.ToUpper) Then
-                            ManderString = "ILN"
+                            LineKindMarker = "ILN"
                         End If
                         If TempName.ToUpper.Contains(TheNameOpenString.ToUpper) Then
-                            ManderString = "LN"
+                            LineKindMarker = "LN"
                         End If
 
                         ' For a closed boundary that clears both opposite sides in cut mode 1,
                         ' outer and inner labels are swapped.
                         If NXCAMSetup.DriveTypeFlag = 1 And NXCAMSetup.ClearProfile_OppSide = True And NXCAMSetup.BoundaryCutMode = 1 And NXCAMSetup.ClearProfile_Opp2Side = True Then
                             If TempName.ToUpper.Contains(TheNameOutString.ToUpper) Then
-                                ManderString = "ILN"
+                                LineKindMarker = "ILN"
                             End If
                             If TempName.ToUpper.Contains(TheNameInsideString.ToUpper) Then
-                                ManderString = "OLN"
+                                LineKindMarker = "OLN"
                             End If
                         End If
-                        If ManderString <> "" Then
+                        If LineKindMarker <> "" Then
                             If NXCAMSetup.Circle_CW = True Then
                                 ' The name is date string + label + curve index + direction. For
                                 ' example, index 3, outer, clockwise gives "<date>OLN3_CW".
-                                TempOperName = DateStr + ManderString + i.ToString + "_CW"
+                                TempOperName = DateStr + LineKindMarker + i.ToString + "_CW"
                             End If
                             If NXCAMSetup.Circle_CW = False Then
-                                TempOperName = DateStr + ManderString + i.ToString + "_CCW"
+                                TempOperName = DateStr + LineKindMarker + i.ToString + "_CCW"
                             End If
                         Else
                             ' These names are compared whole and case-insensitively. The resulting
