@@ -153,9 +153,7 @@ Partial Module Module_NX_CAM
         ' Select Case True runs the first Case whose condition holds. VentLineWithHole picks the
         ' mode: 1 puts a hole at the midpoint, 2 at the start, 3 at the end, and 4 at both ends.
         ' Any other value draws nothing.
-        Dim TheSin As Boolean = True
-
-        Select Case TheSin
+        Select Case True
             Case TheAirVentLineBaseData.VentLineWithHole = 1
                 ' The midpoint of sPt (0,0,0) and ePt (10,4,2) is (5,2,1).
                 Dim ThisPt() As Double = {0.5 * (sPt(0) + ePt(0)), 0.5 * (sPt(1) + ePt(1)), 0.5 * (sPt(2) + ePt(2))}
