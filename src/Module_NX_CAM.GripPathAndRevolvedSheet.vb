@@ -42,9 +42,7 @@ Partial Module Module_NX_CAM
         Dim Objects() As Tag = {ThisCurveTag}
         Dim Features() As Tag = Nothing
         SheetBodyTag = Tag.Null
-        ' UF_MODL_create_revolved: the NX stand-in does not declare it yet, so the call is late bound.
-        Dim Modl As Object = ufSess.Modl
-        Modl.CreateRevolved(Objects, Limits, AxisPt, AxisVect, FeatureSigns.Nullsign, Features)
+        ufSess.Modl.CreateRevolved(Objects, Limits, AxisPt, AxisVect, FeatureSigns.Nullsign, Features)
         If Features IsNot Nothing AndAlso Features.Length > 0 Then
             ufSess.Modl.AskFeatBody(Features(0), SheetBodyTag)
         End If
