@@ -19,7 +19,7 @@ Partial Module Module_CreatCurve
     '把文字转换成二维曲线再输出到其它软件
     Public Sub DrawCurveToAutoCAD(ByVal ThisCurveTag() As Tag, ByVal ThisIndex As Integer, ByVal CreateGroup As Boolean)
         Dim TempindexI, TempindexJ As Integer
-        Dim ThisStartPoint(2), ThisEndPoint(2), ThisArcMidPoint(2), ThisTempPoint(2) As Double
+        Dim ThisStartPoint(2), ThisEndPoint(2), ThisArcCenPt(2), ThisTempPoint(2) As Double
         Dim Temp1XRadian, Temp2XRadian As Double
         Dim ThisArcRadius As Double
         Dim ThisLineLength As Double
@@ -38,7 +38,7 @@ Partial Module Module_CreatCurve
         Dim ThisStartTangVect(2), ThisEndTangVect(2) As Double
         Dim ThisArcDirVect(2) As Double
         Dim ArcLenth As Double
-        Dim ThisDrawVect(2), ThisFaceOutVect(2) As Double
+        Dim ThisNormalVect(2), ThisFaceOutVect(2) As Double
         Dim UFCurveLine As UF.UFCurve.Line
         UFCurveLine = New UF.UFCurve.Line
         Dim CurveNumbPoints As Integer
@@ -50,7 +50,7 @@ Partial Module Module_CreatCurve
         Dim ThisCurveTypeStr As String = ""
 
         Dim ThisGroupTag(0) As Tag
-        Dim ThisWidth As Double, vx As Integer, vy As Integer, vz As Integer, clrx As NXColor.Rgb, Cla1 As Integer, Cla2 As Integer, Cla3 As Integer
+        Dim ThisWidth As Double, ThisRed As Integer, ThisGreen As Integer, ThisBlue As Integer, ThisRgb As NXColor.Rgb, Cla1 As Integer, Cla2 As Integer, Cla3 As Integer
         Dim ufobjTemp As UF.UFObj.DispProps = New UF.UFObj.DispProps()
         Try
             ' A Nothing array ends the run before the drafting program is started.
@@ -214,13 +214,13 @@ Partial Module Module_CreatCurve
                     Catch ex As Exception
                     End Try
                     gate.ufSess.Obj.AskDisplayProperties(ThisCurveTag(TempindexI), ufobjTemp)
-                    clrx = TheWorkPart.Colors.Find(ufobjTemp.color).GetRgb
+                    ThisRgb = TheWorkPart.Colors.Find(ufobjTemp.color).GetRgb
                     ' NX colour components run from 0 to 1 and are scaled to 0 to 255. The
                     ' implicit conversion to Integer rounds half to even, so 0.5 gives 127.5,
                     ' which becomes 128.
-                    vx = 255 * clrx.R
-                    vy = 255 * clrx.G
-                    vz = 255 * clrx.B
+                    ThisRed = 255 * ThisRgb.R
+                    ThisGreen = 255 * ThisRgb.G
+                    ThisBlue = 255 * ThisRgb.B
                     '如果是投影的点文字，就不再处理了
                     If ThisNXCurveMainName <> "ProjTextCurve" Then
                         gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(TempindexI), TheCurveType, TheCurvetypeSubtype)
@@ -240,7 +240,7 @@ Partial Module Module_CreatCurve
                             '必须强制放在XY平面，否则直线可能显示出错误的投影线，因为角度是矢量
                             TheAcadLine = MoSpace.AddLine(ThisStartPoint, ThisEndPoint)
                             TheAcadLine.Layer = ThisCurveMainName
-                            TheAcadLine.color = GetClosedAcadACIColorByRGB(vx, vy, vz)
+                            TheAcadLine.color = GetClosedAcadACIColorByRGB(ThisRed, ThisGreen, ThisBlue)
                             ' Only font numbers 2 to 7 change the linetype. Any other number,
                             ' including solid, leaves the linetype the entity was created with.
                             Select Case ufobjTemp.Font
@@ -265,32 +265,32 @@ Partial Module Module_CreatCurve
                         End If
                         If TheCurveType = 5 Then
                             '圆弧
-                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                             Call MapACS_to_WCS(ThisStartPoint)
                             If CurveObligeToAcadXYPlain = True Then ThisStartPoint(2) = 0
-                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 1, ThisEndPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
-                            Call UnitVect(ThisDrawVect)
+                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 1, ThisEndPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                            Call UnitVect(ThisNormalVect)
                             ' The centre is the end point moved one radius along the unit normal
                             ' at parameter 1, taken to point toward the centre of curvature. It is
                             ' built from the unmapped end point, so both it and the end point must
                             ' be mapped afterwards, never before.
-                            ThisArcMidPoint(0) = ThisEndPoint(0) + ThisArcRadius * ThisDrawVect(0)
-                            ThisArcMidPoint(1) = ThisEndPoint(1) + ThisArcRadius * ThisDrawVect(1)
-                            ThisArcMidPoint(2) = ThisEndPoint(2) + ThisArcRadius * ThisDrawVect(2)
+                            ThisArcCenPt(0) = ThisEndPoint(0) + ThisArcRadius * ThisNormalVect(0)
+                            ThisArcCenPt(1) = ThisEndPoint(1) + ThisArcRadius * ThisNormalVect(1)
+                            ThisArcCenPt(2) = ThisEndPoint(2) + ThisArcRadius * ThisNormalVect(2)
                             Call MapACS_to_WCS(ThisEndPoint)
                             If CurveObligeToAcadXYPlain = True Then ThisEndPoint(2) = 0
-                            Call MapACS_to_WCS(ThisArcMidPoint)
-                            If CurveObligeToAcadXYPlain = True Then ThisArcMidPoint(2) = 0
+                            Call MapACS_to_WCS(ThisArcCenPt)
+                            If CurveObligeToAcadXYPlain = True Then ThisArcCenPt(2) = 0
                             ' The point a quarter of the way along the parameter range is never on
                             ' the line through the centre and the start, even for a half or full
                             ' circle, so the cross product below has a usable sign. This call also
                             ' overwrites the radius and length values, which is why the length is
                             ' read again separately.
-                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0.25, ThisTempPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0.25, ThisTempPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                             Call MapACS_to_WCS(ThisTempPoint)
                             If CurveObligeToAcadXYPlain = True Then ThisTempPoint(2) = 0
-                            Call Vect1XtoVect2(ThisStartPoint(0) - ThisArcMidPoint(0), ThisStartPoint(1) - ThisArcMidPoint(1), ThisStartPoint(2) - ThisArcMidPoint(2), ThisTempPoint(0) - ThisArcMidPoint(0), ThisTempPoint(1) - ThisArcMidPoint(1), ThisTempPoint(2) -
-                            ThisArcMidPoint(2), ThisArcDirVect(0), ThisArcDirVect(1), ThisArcDirVect(2))
+                            Call Vect1XtoVect2(ThisStartPoint(0) - ThisArcCenPt(0), ThisStartPoint(1) - ThisArcCenPt(1), ThisStartPoint(2) - ThisArcCenPt(2), ThisTempPoint(0) - ThisArcCenPt(0), ThisTempPoint(1) - ThisArcCenPt(1), ThisTempPoint(2) -
+                            ThisArcCenPt(2), ThisArcDirVect(0), ThisArcDirVect(1), ThisArcDirVect(2))
                             gate.ufSess.Curve.AskArcLength(ThisCurveTag(TempindexI), 0, 1, UF.UFConstants.UF_NULLSIGN, ArcLenth)
                             ' The Z component of the cross product of centre-to-start and
                             ' centre-to-quarter-point gives the turning sense. The drafting
@@ -299,10 +299,10 @@ Partial Module Module_CreatCurve
                             ' with the same sweep.
                             If ThisArcDirVect(2) > 0 Then
                                 '认为是逆时针
-                                Temp1XRadian = (Atan2(ThisStartPoint(1) - ThisArcMidPoint(1), ThisStartPoint(0) - ThisArcMidPoint(0)) + 2 * PI) Mod (2 * PI)
+                                Temp1XRadian = (Atan2(ThisStartPoint(1) - ThisArcCenPt(1), ThisStartPoint(0) - ThisArcCenPt(0)) + 2 * PI) Mod (2 * PI)
                             Else
                                 '是顺时针
-                                Temp1XRadian = (Atan2(ThisEndPoint(1) - ThisArcMidPoint(1), ThisEndPoint(0) - ThisArcMidPoint(0)) + 2 * PI) Mod (2 * PI)
+                                Temp1XRadian = (Atan2(ThisEndPoint(1) - ThisArcCenPt(1), ThisEndPoint(0) - ThisArcCenPt(0)) + 2 * PI) Mod (2 * PI)
                             End If
                             ' Sweep angle in radians is arc length divided by radius: a length of
                             ' 15.708 on radius 10 gives 1.5708, so the end angle is the start
@@ -314,9 +314,9 @@ Partial Module Module_CreatCurve
                             ' 62.81 counts as closed.
                             If Temp2XRadian - Temp1XRadian > 2 * PI - PI / 1800 Then
                                 '认为是整圆
-                                TheAcadCircle = MoSpace.AddCircle(ThisArcMidPoint, ThisArcRadius)
+                                TheAcadCircle = MoSpace.AddCircle(ThisArcCenPt, ThisArcRadius)
                                 TheAcadCircle.Layer = ThisCurveMainName
-                                TheAcadCircle.color = GetClosedAcadACIColorByRGB(vx, vy, vz)
+                                TheAcadCircle.color = GetClosedAcadACIColorByRGB(ThisRed, ThisGreen, ThisBlue)
                                 Select Case ufobjTemp.Font
                                     Case 2
                                         TheAcadCircle.Linetype = "DASHED"
@@ -338,9 +338,9 @@ Partial Module Module_CreatCurve
                                 End If
                             Else
                                 '认为是圆弧
-                                TheAcadArc = MoSpace.AddArc(ThisArcMidPoint, ThisArcRadius, Temp1XRadian, Temp2XRadian)
+                                TheAcadArc = MoSpace.AddArc(ThisArcCenPt, ThisArcRadius, Temp1XRadian, Temp2XRadian)
                                 TheAcadArc.Layer = ThisCurveMainName
-                                TheAcadArc.color = GetClosedAcadACIColorByRGB(vx, vy, vz)
+                                TheAcadArc.color = GetClosedAcadACIColorByRGB(ThisRed, ThisGreen, ThisBlue)
                                 Select Case ufobjTemp.Font
                                     Case 2
                                         TheAcadArc.Linetype = "DASHED"
@@ -368,14 +368,14 @@ Partial Module Module_CreatCurve
                         ' CreateGroup directly. None of them take a slot in ThisAcadEntities.
                         If TheCurveType = 6 Then
                             '样条,准备利用UGFORM化简
-                            Call SimplyAndOutPutSplineToAutoCAD(ThisCurveTag(TempindexI), ThisAngleTolearnce, ThisDistTolearnce, ThisCurveMainName, vx, vy, vz, ufobjTemp, CreateGroup, ThisAcadGroup)
+                            Call SimplyAndOutPutSplineToAutoCAD(ThisCurveTag(TempindexI), ThisAngleTolearnce, ThisDistTolearnce, ThisCurveMainName, ThisRed, ThisGreen, ThisBlue, ufobjTemp, CreateGroup, ThisAcadGroup)
                         End If
                         If TheCurveType = 9 Then
                             '可能是AutoCAD不认识的BCURVE曲线形式，直接离散
                             If BreakSplineForAcad = True Then
-                                Call SimplyAndOutPutSplineToAutoCAD(ThisCurveTag(TempindexI), ThisAngleTolearnce, ThisDistTolearnce, ThisCurveMainName, vx, vy, vz, ufobjTemp, CreateGroup, ThisAcadGroup)
+                                Call SimplyAndOutPutSplineToAutoCAD(ThisCurveTag(TempindexI), ThisAngleTolearnce, ThisDistTolearnce, ThisCurveMainName, ThisRed, ThisGreen, ThisBlue, ufobjTemp, CreateGroup, ThisAcadGroup)
                             Else
-                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                                 ' Fit points come back as a flat array of X, Y, Z triples. With 5
                                 ' points the array holds 15 values, and the last point is read
                                 ' from indexes 12 to 14.
@@ -390,7 +390,7 @@ Partial Module Module_CreatCurve
                                 ThisStartTangVect(1) = ThisStartTangVect(1) + ThisStartPoint(1)
                                 ThisStartTangVect(2) = ThisStartTangVect(2) + ThisStartPoint(2)
                                 Call MapACS_to_WCS(ThisStartTangVect)
-                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 1, ThisEndPoint, ThisEndTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 1, ThisEndPoint, ThisEndTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                                 ThisEndTangVect(0) = ThisEndTangVect(0) + ThisEndPoint(0)
                                 ThisEndTangVect(1) = ThisEndTangVect(1) + ThisEndPoint(1)
                                 ThisEndTangVect(2) = ThisEndTangVect(2) + ThisEndPoint(2)
@@ -440,7 +440,7 @@ Partial Module Module_CreatCurve
                                 ' the target coordinate frame, not points.
                                 TheAcadSpline = MoSpace.AddSpline(ThisCurvePoint, ThisStartTangVect, ThisEndTangVect)
                                 TheAcadSpline.Layer = ThisCurveMainName
-                                TheAcadSpline.color = GetClosedAcadACIColorByRGB(vx, vy, vz)
+                                TheAcadSpline.color = GetClosedAcadACIColorByRGB(ThisRed, ThisGreen, ThisBlue)
                                 Select Case ufobjTemp.Font
                                     Case 2
                                         TheAcadSpline.Linetype = "DASHED"
@@ -496,7 +496,7 @@ Partial Module Module_CreatCurve
         Dim TheReturnTag() As Tag = Nothing
         Dim TempindexI As Integer
         Dim TheCurveType, TheCurvetypeSubtype As Integer
-        Dim ThisStartPoint(2), ThisEndPoint(2), ThisArcMidPoint(2), ThisTempPoint(2) As Double
+        Dim ThisStartPoint(2), ThisEndPoint(2), ThisArcCenPt(2), ThisTempPoint(2) As Double
         Dim Temp1XRadian, Temp2XRadian As Double
         Dim ThisArcRadius As Double
         Dim ThisLineLength As Double
@@ -511,7 +511,7 @@ Partial Module Module_CreatCurve
         UFCurveLine = New UF.UFCurve.Line
         Dim CurveNumbPoints As Integer
         Dim ThisCurvePoint() As Double = Nothing
-        Dim ThisDrawVect(2), ThisFaceOutVect(2) As Double
+        Dim ThisNormalVect(2), ThisFaceOutVect(2) As Double
 
         TheCurveTag(0) = ThisSplineTag
         ' One input curve goes in. The returned count is turned into the last valid index, so the
@@ -564,39 +564,39 @@ Partial Module Module_CreatCurve
 
             If TheCurveType = 5 Then
                 '圆弧
-                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                 Call MapACS_to_WCS(ThisStartPoint)
                 If CurveObligeToAcadXYPlain = True Then ThisStartPoint(2) = 0
-                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 1, ThisEndPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
-                Call UnitVect(ThisDrawVect)
+                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 1, ThisEndPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                Call UnitVect(ThisNormalVect)
                 ' The centre is computed from the unmapped end point and mapped afterwards, in the
                 ' same order as the AutoCAD path.
-                ThisArcMidPoint(0) = ThisEndPoint(0) + ThisArcRadius * ThisDrawVect(0)
-                ThisArcMidPoint(1) = ThisEndPoint(1) + ThisArcRadius * ThisDrawVect(1)
-                ThisArcMidPoint(2) = ThisEndPoint(2) + ThisArcRadius * ThisDrawVect(2)
+                ThisArcCenPt(0) = ThisEndPoint(0) + ThisArcRadius * ThisNormalVect(0)
+                ThisArcCenPt(1) = ThisEndPoint(1) + ThisArcRadius * ThisNormalVect(1)
+                ThisArcCenPt(2) = ThisEndPoint(2) + ThisArcRadius * ThisNormalVect(2)
                 Call MapACS_to_WCS(ThisEndPoint)
                 If CurveObligeToAcadXYPlain = True Then ThisEndPoint(2) = 0
-                Call MapACS_to_WCS(ThisArcMidPoint)
-                If CurveObligeToAcadXYPlain = True Then ThisArcMidPoint(2) = 0
-                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0.25, ThisTempPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                Call MapACS_to_WCS(ThisArcCenPt)
+                If CurveObligeToAcadXYPlain = True Then ThisArcCenPt(2) = 0
+                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0.25, ThisTempPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                 Call MapACS_to_WCS(ThisTempPoint)
                 If CurveObligeToAcadXYPlain = True Then ThisTempPoint(2) = 0
-                Call Vect1XtoVect2(ThisStartPoint(0) - ThisArcMidPoint(0), ThisStartPoint(1) - ThisArcMidPoint(1), ThisStartPoint(2) - ThisArcMidPoint(2), ThisTempPoint(0) - ThisArcMidPoint(0), ThisTempPoint(1) - ThisArcMidPoint(1), ThisTempPoint(2) -
-                ThisArcMidPoint(2), ThisArcDirVect(0), ThisArcDirVect(1), ThisArcDirVect(2))
+                Call Vect1XtoVect2(ThisStartPoint(0) - ThisArcCenPt(0), ThisStartPoint(1) - ThisArcCenPt(1), ThisStartPoint(2) - ThisArcCenPt(2), ThisTempPoint(0) - ThisArcCenPt(0), ThisTempPoint(1) - ThisArcCenPt(1), ThisTempPoint(2) -
+                ThisArcCenPt(2), ThisArcDirVect(0), ThisArcDirVect(1), ThisArcDirVect(2))
                 gate.ufSess.Curve.AskArcLength(TheReturnTag(TempindexI), 0, 1, UF.UFConstants.UF_NULLSIGN, ArcLenth)
                 ' Same turning-sense rule as the AutoCAD path: a clockwise arc starts from its end
                 ' point so it can be drawn counterclockwise.
                 If ThisArcDirVect(2) > 0 Then
                     '认为是逆时针
-                    Temp1XRadian = (Atan2(ThisStartPoint(1) - ThisArcMidPoint(1), ThisStartPoint(0) - ThisArcMidPoint(0)) + 2 * PI) Mod (2 * PI)
+                    Temp1XRadian = (Atan2(ThisStartPoint(1) - ThisArcCenPt(1), ThisStartPoint(0) - ThisArcCenPt(0)) + 2 * PI) Mod (2 * PI)
                 Else
                     '是顺时针
-                    Temp1XRadian = (Atan2(ThisEndPoint(1) - ThisArcMidPoint(1), ThisEndPoint(0) - ThisArcMidPoint(0)) + 2 * PI) Mod (2 * PI)
+                    Temp1XRadian = (Atan2(ThisEndPoint(1) - ThisArcCenPt(1), ThisEndPoint(0) - ThisArcCenPt(0)) + 2 * PI) Mod (2 * PI)
                 End If
                 Temp2XRadian = Temp1XRadian + ArcLenth / ThisArcRadius
                 If Temp2XRadian - Temp1XRadian > 2 * PI - PI / 1800 Then
                     '认为是整圆
-                    TheAcadCircle = MoSpace_ZW.AddCircle(ThisArcMidPoint, ThisArcRadius)
+                    TheAcadCircle = MoSpace_ZW.AddCircle(ThisArcCenPt, ThisArcRadius)
                     TheAcadCircle.Layer = ThisLayerName
                     TheAcadCircle.color = GetClosedAcadACIColorByRGB(ThisRed, ThisGreen, ThisBlue)
                     Select Case ThisDispAttrib.Font
@@ -620,7 +620,7 @@ Partial Module Module_CreatCurve
                     End If
                 Else
                     '认为是圆弧
-                    TheAcadArc = MoSpace_ZW.AddArc(ThisArcMidPoint, ThisArcRadius, Temp1XRadian, Temp2XRadian)
+                    TheAcadArc = MoSpace_ZW.AddArc(ThisArcCenPt, ThisArcRadius, Temp1XRadian, Temp2XRadian)
                     TheAcadArc.Layer = ThisLayerName
                     TheAcadArc.color = GetClosedAcadACIColorByRGB(ThisRed, ThisGreen, ThisBlue)
                     Select Case ThisDispAttrib.Font
@@ -647,7 +647,7 @@ Partial Module Module_CreatCurve
 
             If TheCurveType = 9 Then
                 '样条，离散，尽量使得能够生成一条编辑过得样条
-                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                 gate.ufSess.Modl.AskCurvePoints(TheReturnTag(TempindexI), ThisDistTolearnce, 0, MaxSplineDivLengthOfCurve, CurveNumbPoints, ThisCurvePoint)
                 CurveNumbPoints = CurveNumbPoints - 1
                 ' The tangent is carried as a point so that the mapping rotates it. The mapped
@@ -656,7 +656,7 @@ Partial Module Module_CreatCurve
                 ThisStartTangVect(1) = ThisStartTangVect(1) + ThisStartPoint(1)
                 ThisStartTangVect(2) = ThisStartTangVect(2) + ThisStartPoint(2)
                 Call MapACS_to_WCS(ThisStartTangVect)
-                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 1, ThisEndPoint, ThisEndTangVect, ThisDrawVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
+                gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 1, ThisEndPoint, ThisEndTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                 ThisEndTangVect(0) = ThisEndTangVect(0) + ThisEndPoint(0)
                 ThisEndTangVect(1) = ThisEndTangVect(1) + ThisEndPoint(1)
                 ThisEndTangVect(2) = ThisEndTangVect(2) + ThisEndPoint(2)

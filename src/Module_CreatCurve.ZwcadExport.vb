@@ -15,7 +15,7 @@ Partial Module Module_CreatCurve
     ''' ThisIndex inclusive.
     ''' </summary>
     Public Sub DrawCurveToZWCAD(ThisCurveTag() As NXOpen.Tag, ThisIndex As Integer, CreateGroup As Boolean)
-        Dim centerpoint(2) As Double
+        Dim FitPt(2) As Double
         Dim i As Integer, j As Integer
         Dim TheLineData As UFCurve.Line
         Dim AcadLine As ZWCAD.ZcadLine
@@ -28,12 +28,12 @@ Partial Module Module_CreatCurve
         Dim ThisCurve As NXOpen.Curve
         Dim thecurvearray() As Double = Nothing
         Dim thevect(2) As Double
-        Dim TN_XW(2) As Double
-        Dim TN_MaxXW(2) As Double
-        Dim TN_MinXW(2) As Double
+        Dim StartTangVect(2) As Double
+        Dim EndTangVect(2) As Double
+        Dim NormalVect(2) As Double
         Dim thestartangle As Double
         Dim theendangle As Double
-        Dim ThedefChXW(2) As Double
+        Dim ArcDirVect(2) As Double
         Dim Theradius As Double
         Dim SPW(2) As Double
         Dim EPW(2) As Double
@@ -254,23 +254,23 @@ Partial Module Module_CreatCurve
                             End If
                         End If
                         If theacadtypeID = NXOpen.UF.UFConstants.UF_circle_type Then     '如果是圆弧类型
-                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 0, SPW, TN_XW, TN_MinXW, TN_MaxXW, thestartangle, Theradius)
+                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 0, SPW, StartTangVect, NormalVect, EndTangVect, thestartangle, Theradius)
                             ' The start point is mapped here, before the next AskCurveProps call
-                            ' overwrites TN_XW, TN_MinXW and the other outputs.
+                            ' overwrites StartTangVect, NormalVect and the other outputs.
                             MapACS_to_WCS(SPW)
                             If CurveObligeToAcadXYPlain Then
                                 SPW(2) = 0
                             End If
-                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 1, EPW, TN_XW, TN_MinXW, TN_MaxXW, theendangle, Theradius)
+                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 1, EPW, StartTangVect, NormalVect, EndTangVect, theendangle, Theradius)
                             ' The centre is found from the end point: the direction returned in
-                            ' TN_MinXW at parameter 1 is made unit length and stepped along by the
+                            ' NormalVect at parameter 1 is made unit length and stepped along by the
                             ' radius. For example, end (10,0,0), direction (-1,0,0) and radius 10
                             ' give centre (0,0,0). This must run before EPW is mapped, so that
                             ' both are in the same coordinates.
-                            UnitVect(TN_MinXW)
-                            CPW(0) = EPW(0) + Theradius * TN_MinXW(0)
-                            CPW(1) = EPW(1) + Theradius * TN_MinXW(1)
-                            CPW(2) = EPW(2) + Theradius * TN_MinXW(2)
+                            UnitVect(NormalVect)
+                            CPW(0) = EPW(0) + Theradius * NormalVect(0)
+                            CPW(1) = EPW(1) + Theradius * NormalVect(1)
+                            CPW(2) = EPW(2) + Theradius * NormalVect(2)
                             MapACS_to_WCS(EPW)
                             If CurveObligeToAcadXYPlain Then
                                 EPW(2) = 0
@@ -279,27 +279,27 @@ Partial Module Module_CreatCurve
                             If CurveObligeToAcadXYPlain Then
                                 CPW(2) = 0
                             End If
-                            Dim centralvecter(0 To 2) As Double
+                            Dim QuarterPt(0 To 2) As Double
                             ' A point at parameter 0.25 gives the second radius vector for the
                             ' turning test.
-                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 0.25, centralvecter, TN_XW, TN_MinXW, TN_MaxXW, thestartangle, Theradius)
-                            MapACS_to_WCS(centralvecter)
+                            gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 0.25, QuarterPt, StartTangVect, NormalVect, EndTangVect, thestartangle, Theradius)
+                            MapACS_to_WCS(QuarterPt)
                             If CurveObligeToAcadXYPlain Then
-                                centralvecter(2) = 0
+                                QuarterPt(2) = 0
                             End If
-                            Dim agl3orintation As Double
-                            Vect1XtoVect2(SPW(0) - CPW(0), SPW(1) - CPW(1), SPW(2) - CPW(2), centralvecter(0) - CPW(0), centralvecter(1) - CPW(1), centralvecter(2) - CPW(2), ThedefChXW(0), ThedefChXW(1), ThedefChXW(2))
-                            ' agl3orintation receives the arc length over the full parameter range
+                            Dim ArcLength As Double
+                            Vect1XtoVect2(SPW(0) - CPW(0), SPW(1) - CPW(1), SPW(2) - CPW(2), QuarterPt(0) - CPW(0), QuarterPt(1) - CPW(1), QuarterPt(2) - CPW(2), ArcDirVect(0), ArcDirVect(1), ArcDirVect(2))
+                            ' ArcLength receives the arc length over the full parameter range
                             ' 0 to 1, in part units.
-                            gate.ufSess.Curve.AskArcLength(ThisCurveTag(i), 0, 1, ModlUnits.ModlUnitsPart, agl3orintation)
+                            gate.ufSess.Curve.AskArcLength(ThisCurveTag(i), 0, 1, ModlUnits.ModlUnitsPart, ArcLength)
 
                             Dim circleStartAngle As Double
                             Dim circleEndAngle As Double
-                            ' The sign of ThedefChXW(2) picks the arc's first point: positive
+                            ' The sign of ArcDirVect(2) picks the arc's first point: positive
                             ' keeps SPW, otherwise EPW is used. The sweep below is always added
                             ' counterclockwise from circleStartAngle, as ZWCAD arcs run from start
                             ' angle to end angle.
-                            If ThedefChXW(2) > 0 Then
+                            If ArcDirVect(2) > 0 Then
                                 ' Adding 2*PI and taking Mod brings Atan2's result into 0..2*PI;
                                 ' for example, -PI/2 becomes 3*PI/2. Only X and Y are used, so the
                                 ' angle is measured in the XY plane after mapping.
@@ -309,7 +309,7 @@ Partial Module Module_CreatCurve
                             End If
                             ' The sweep in radians is arc length over radius. A length of 15.708
                             ' with radius 10 gives 1.5708, a quarter turn.
-                            circleEndAngle = circleStartAngle + agl3orintation / Theradius
+                            circleEndAngle = circleStartAngle + ArcLength / Theradius
                             ' A sweep above this value is sent through AddCircle as a full circle
                             ' rather than as an arc.
                             If circleEndAngle - circleStartAngle > 6.281439977927592 Then
@@ -374,7 +374,7 @@ Partial Module Module_CreatCurve
                             If BreakSplineForAcad = True Then
                                 SimplyAndOutPutSplineToZWCAD(ThisCurveTag(i), ThePartDefault_angular_Tolerance, ThePartDefault_curve_Tolerance, thelayer, thered, thegreen, theblue, dispProp, CreateGroup, acadg)
                             Else
-                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 0, SPW, TN_XW, TN_MinXW, TN_MaxXW, thestartangle, Theradius)
+                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 0, SPW, StartTangVect, NormalVect, EndTangVect, thestartangle, Theradius)
                                 gate.ufSess.Modl.AskCurvePoints(ThisCurveTag(i), ThePartDefault_curve_Tolerance, 0, MaxSplineDivLengthOfCurve, SpArrayCounter, thecurvearray)
                                 ' The point count becomes the last point index. Point j occupies
                                 ' elements j*3 to j*3+2, so point 2 is elements 6, 7 and 8.
@@ -383,39 +383,39 @@ Partial Module Module_CreatCurve
                                 ' point (start point plus tangent) before mapping. The mapped
                                 ' start point is subtracted again further down, so only the
                                 ' difference of two mapped points is used as the direction.
-                                TN_XW(0) = TN_XW(0) + SPW(0)
-                                TN_XW(1) = TN_XW(1) + SPW(1)
-                                TN_XW(2) = TN_XW(2) + SPW(2)
-                                MapACS_to_WCS(TN_XW)
-                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 1, EPW, TN_MaxXW, TN_MinXW, thevect, theendangle, Theradius)
+                                StartTangVect(0) = StartTangVect(0) + SPW(0)
+                                StartTangVect(1) = StartTangVect(1) + SPW(1)
+                                StartTangVect(2) = StartTangVect(2) + SPW(2)
+                                MapACS_to_WCS(StartTangVect)
+                                gate.ufSess.Modl.AskCurveProps(ThisCurveTag(i), 1, EPW, EndTangVect, NormalVect, thevect, theendangle, Theradius)
                                 ' This is the same tip-point step for the end tangent, which the
-                                ' second AskCurveProps call above writes into TN_MaxXW.
-                                TN_MaxXW(0) = TN_MaxXW(0) + EPW(0)
-                                TN_MaxXW(1) = TN_MaxXW(1) + EPW(1)
-                                TN_MaxXW(2) = TN_MaxXW(2) + EPW(2)
-                                MapACS_to_WCS(TN_MaxXW)
+                                ' second AskCurveProps call above writes into EndTangVect.
+                                EndTangVect(0) = EndTangVect(0) + EPW(0)
+                                EndTangVect(1) = EndTangVect(1) + EPW(1)
+                                EndTangVect(2) = EndTangVect(2) + EPW(2)
+                                MapACS_to_WCS(EndTangVect)
                                 For j = 0 To SpArrayCounter
-                                    centerpoint(0) = thecurvearray(j * 3)
-                                    centerpoint(1) = thecurvearray(j * 3 + 1)
-                                    centerpoint(2) = thecurvearray(j * 3 + 2)
-                                    MapACS_to_WCS(centerpoint)
+                                    FitPt(0) = thecurvearray(j * 3)
+                                    FitPt(1) = thecurvearray(j * 3 + 1)
+                                    FitPt(2) = thecurvearray(j * 3 + 2)
+                                    MapACS_to_WCS(FitPt)
                                     If CurveObligeToAcadXYPlain Then
-                                        centerpoint(2) = 0
+                                        FitPt(2) = 0
                                     End If
                                     ' Mapped and possibly flattened points are written back, so
                                     ' AddSpline receives the same points as SPW and EPW.
-                                    thecurvearray(j * 3) = centerpoint(0)
-                                    thecurvearray(j * 3 + 1) = centerpoint(1)
-                                    thecurvearray(j * 3 + 2) = centerpoint(2)
+                                    thecurvearray(j * 3) = FitPt(0)
+                                    thecurvearray(j * 3 + 1) = FitPt(1)
+                                    thecurvearray(j * 3 + 2) = FitPt(2)
                                     If j = 0 Then
-                                        SPW(0) = centerpoint(0)
-                                        SPW(1) = centerpoint(1)
-                                        SPW(2) = centerpoint(2)
+                                        SPW(0) = FitPt(0)
+                                        SPW(1) = FitPt(1)
+                                        SPW(2) = FitPt(2)
                                     End If
                                     If j = SpArrayCounter Then
-                                        EPW(0) = centerpoint(0)
-                                        EPW(1) = centerpoint(1)
-                                        EPW(2) = centerpoint(2)
+                                        EPW(0) = FitPt(0)
+                                        EPW(1) = FitPt(1)
+                                        EPW(2) = FitPt(2)
                                     End If
                                 Next j
 
@@ -423,21 +423,21 @@ Partial Module Module_CreatCurve
                                 ' the loop, not the AskCurveProps results. The tangents are
                                 ' therefore measured from the points the spline is actually built
                                 ' on.
-                                TN_XW(0) = TN_XW(0) - SPW(0)
-                                TN_XW(1) = TN_XW(1) - SPW(1)
-                                TN_XW(2) = TN_XW(2) - SPW(2)
-                                TN_MaxXW(0) = TN_MaxXW(0) - EPW(0)
-                                TN_MaxXW(1) = TN_MaxXW(1) - EPW(1)
-                                TN_MaxXW(2) = TN_MaxXW(2) - EPW(2)
+                                StartTangVect(0) = StartTangVect(0) - SPW(0)
+                                StartTangVect(1) = StartTangVect(1) - SPW(1)
+                                StartTangVect(2) = StartTangVect(2) - SPW(2)
+                                EndTangVect(0) = EndTangVect(0) - EPW(0)
+                                EndTangVect(1) = EndTangVect(1) - EPW(1)
+                                EndTangVect(2) = EndTangVect(2) - EPW(2)
                                 If CurveObligeToAcadXYPlain Then
-                                    TN_XW(2) = 0
-                                    TN_MaxXW(2) = 0
+                                    StartTangVect(2) = 0
+                                    EndTangVect(2) = 0
                                 End If
                                 ' The tangents are flattened before UnitVect, so they end up unit
                                 ' length within the XY plane.
-                                UnitVect(TN_XW)
-                                UnitVect(TN_MaxXW)
-                                AcadSpline = MoSpace_ZW.AddSpline(thecurvearray, TN_XW, TN_MaxXW)
+                                UnitVect(StartTangVect)
+                                UnitVect(EndTangVect)
+                                AcadSpline = MoSpace_ZW.AddSpline(thecurvearray, StartTangVect, EndTangVect)
                                 AcadSpline.Layer = thelayer
                                 AcadSpline.color = GetClosedAcadACIColorByRGB(thered, thegreen, theblue)
                                 Select Case dispProp.font
