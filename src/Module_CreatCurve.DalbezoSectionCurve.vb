@@ -186,7 +186,7 @@ Partial Module Module_CreatCurve
                     TheStr1 = "A"
                     ' Type 3 holds an angle in radians and is shown in degrees. For example, 0.5
                     ' becomes "A3=28.648".
-                    dimension = Math.Round(ThisHzk.FixedLength * 57.29577951308232, 3)   '弧度转角度
+                    dimension = Math.Round(ThisHzk.FixedLength * Comput.EndOfPi, 3)   '弧度转角度
                 End If
                 TheDalbezoLengthData8.DisplayMessage = TheStr1 & ThisHzk.FixedType.ToString & "=" & dimension.ToString
             End If
@@ -504,9 +504,9 @@ Partial Module Module_CreatCurve
             ' The cone apex lies beyond the wall ends by BoltMRad·tan((180 −
             ' TheDrillToolTipAngle)/2), with degrees turned to radians. For 118 and BoltMRad 5:
             ' tan(31°) = 0.6009, so the apex is about 3.004 further along Temp_Vect.
-            ThePt(0) = Temp_BoltHoleCenPt(0) + (ThisHzk.HoleTipDepth + ThisHzk.BoltMRad * Tan(0.5 * (180.0 - TheDrillToolTipAngle) * 0.017453292519943295)) * Temp_Vect(0)
-            ThePt(1) = Temp_BoltHoleCenPt(1) + (ThisHzk.HoleTipDepth + ThisHzk.BoltMRad * Tan(0.5 * (180.0 - TheDrillToolTipAngle) * 0.017453292519943295)) * Temp_Vect(1)
-            ThePt(2) = Temp_BoltHoleCenPt(2) + (ThisHzk.HoleTipDepth + ThisHzk.BoltMRad * Tan(0.5 * (180.0 - TheDrillToolTipAngle) * 0.017453292519943295)) * Temp_Vect(2)
+            ThePt(0) = Temp_BoltHoleCenPt(0) + (ThisHzk.HoleTipDepth + ThisHzk.BoltMRad * Tan(0.5 * (180.0 - TheDrillToolTipAngle) * Comput.PiDivBy180)) * Temp_Vect(0)
+            ThePt(1) = Temp_BoltHoleCenPt(1) + (ThisHzk.HoleTipDepth + ThisHzk.BoltMRad * Tan(0.5 * (180.0 - TheDrillToolTipAngle) * Comput.PiDivBy180)) * Temp_Vect(1)
+            ThePt(2) = Temp_BoltHoleCenPt(2) + (ThisHzk.HoleTipDepth + ThisHzk.BoltMRad * Tan(0.5 * (180.0 - TheDrillToolTipAngle) * Comput.PiDivBy180)) * Temp_Vect(2)
 
             Line.start_point(0) = Temp_BoltHoleCenPt1(0)
             Line.start_point(1) = Temp_BoltHoleCenPt1(1)

@@ -90,7 +90,7 @@ Partial Module Module_CreatCurve
             End If
             Comput.TheSolidDeleteObject(Comput.TheSolidDeleteIndex) = NXOpen.Utilities.NXObjectManager.Get(ThisSectionCurveTag(1))
             '================================================================
-            TempLeftPt(0) = 0.5 * ThisTopWidth + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295) : TempLeftPt(1) = -ThisHeight - ThisMainHeight : TempLeftPt(2) = 0.0#
+            TempLeftPt(0) = 0.5 * ThisTopWidth + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180) : TempLeftPt(1) = -ThisHeight - ThisMainHeight : TempLeftPt(2) = 0.0#
             Comput.MapWCS_to_ACS(TempLeftPt) : TempRightPt(0) = 0.5 * ThisTopWidth : TempRightPt(1) = -ThisMainHeight : TempRightPt(2) = 0.0#
             Comput.MapWCS_to_ACS(TempRightPt)
             TempLine.start_point(0) = TempLeftPt(0) : TempLine.start_point(1) = TempLeftPt(1) : TempLine.start_point(2) = TempLeftPt(2)
@@ -105,7 +105,7 @@ Partial Module Module_CreatCurve
             '================================================================
             TempLeftPt(0) = -0.5 * ThisTopWidth : TempLeftPt(1) = -ThisMainHeight : TempLeftPt(2) = 0.0#
             Comput.MapWCS_to_ACS(TempLeftPt)
-            TempRightPt(0) = -0.5 * ThisTopWidth - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295) : TempRightPt(1) = -ThisHeight - ThisMainHeight : TempRightPt(2) = 0.0#
+            TempRightPt(0) = -0.5 * ThisTopWidth - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180) : TempRightPt(1) = -ThisHeight - ThisMainHeight : TempRightPt(2) = 0.0#
             Comput.MapWCS_to_ACS(TempRightPt)
             TempLine.start_point(0) = TempLeftPt(0) : TempLine.start_point(1) = TempLeftPt(1) : TempLine.start_point(2) = TempLeftPt(2)
             TempLine.end_point(0) = TempRightPt(0) : TempLine.end_point(1) = TempRightPt(1) : TempLine.end_point(2) = TempRightPt(2)
@@ -117,9 +117,9 @@ Partial Module Module_CreatCurve
             End If
             Comput.TheSolidDeleteObject(Comput.TheSolidDeleteIndex) = NXOpen.Utilities.NXObjectManager.Get(ThisSectionCurveTag(2))
             '================================================================
-            TempLeftPt(0) = -0.5 * ThisTopWidth - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295) : TempLeftPt(1) = -ThisHeight - ThisMainHeight : TempLeftPt(2) = 0.0#
+            TempLeftPt(0) = -0.5 * ThisTopWidth - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180) : TempLeftPt(1) = -ThisHeight - ThisMainHeight : TempLeftPt(2) = 0.0#
             Comput.MapWCS_to_ACS(TempLeftPt)
-            TempRightPt(0) = 0.5 * ThisTopWidth + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295) : TempRightPt(1) = -ThisHeight - ThisMainHeight : TempRightPt(2) = 0.0#
+            TempRightPt(0) = 0.5 * ThisTopWidth + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180) : TempRightPt(1) = -ThisHeight - ThisMainHeight : TempRightPt(2) = 0.0#
             Comput.MapWCS_to_ACS(TempRightPt)
             TempLine.start_point(0) = TempLeftPt(0) : TempLine.start_point(1) = TempLeftPt(1) : TempLine.start_point(2) = TempLeftPt(2)
             TempLine.end_point(0) = TempRightPt(0) : TempLine.end_point(1) = TempRightPt(1) : TempLine.end_point(2) = TempRightPt(2)
@@ -212,7 +212,7 @@ Partial Module Module_CreatCurve
         ' Sweeping 180 minus the included angle gives TempHuduTop = A/2 and TempHuduBottom = 180 −
         ' A/2 degrees, so the two arc ends sit symmetrically about the Y axis. For example, A = 30
         ' and ThisTopDia = 10 gives R = 5 and ends at about (4.830, −3.706) and (−4.830, −3.706).
-        TempHuduTop = 0.017453292519943295# * (90.0# - 0.5 * TempHudu) : TempHuduBottom = 0.017453292519943295# * (90.0# + 0.5 * TempHudu)
+        TempHuduTop = Comput.PiDivBy180 * (90.0# - 0.5 * TempHudu) : TempHuduBottom = Comput.PiDivBy180 * (90.0# + 0.5 * TempHudu)
         TempLeftCirclePt(0) = TempTanCirclePt(0) + 0.5 * ThisTopDia * Math.Cos(TempHuduTop)
         TempLeftCirclePt(1) = TempTanCirclePt(1) + 0.5 * ThisTopDia * Math.Sin(TempHuduTop)
         TempLeftCirclePt(2) = TempTanCirclePt(2)
@@ -241,7 +241,7 @@ Partial Module Module_CreatCurve
             FillStartPt(0) = TempLeftCirclePt(0) : FillStartPt(1) = TempLeftCirclePt(1) : FillStartPt(2) = TempLeftCirclePt(2)
             ' The left side runs from the arc's left end down to y = −ThisHeight, widened outward
             ' by ThisHeight·tan(A/2). The right side mirrors it.
-            TempLeftPt(0) = TempLeftCirclePt(0) + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295)
+            TempLeftPt(0) = TempLeftCirclePt(0) + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180)
             TempLeftPt(1) = -ThisHeight : TempLeftPt(2) = 0.0#
             Comput.MapWCS_to_ACS(FillStartPt) : Comput.MapWCS_to_ACS(TempLeftPt)
             TempLine.start_point(0) = FillStartPt(0) : TempLine.start_point(1) = FillStartPt(1) : TempLine.start_point(2) = FillStartPt(2)
@@ -255,7 +255,7 @@ Partial Module Module_CreatCurve
             Comput.TheSolidDeleteObject(Comput.TheSolidDeleteIndex) = NXOpen.Utilities.NXObjectManager.Get(ThisSectionCurveTag(0))
             '---------------------------创建右下线
             FillStartPt(0) = TempRightCirclePt(0) : FillStartPt(1) = TempRightCirclePt(1) : FillStartPt(2) = TempRightCirclePt(2)
-            TempLeftPt(0) = TempRightCirclePt(0) - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295)
+            TempLeftPt(0) = TempRightCirclePt(0) - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180)
             TempLeftPt(1) = -ThisHeight : TempLeftPt(2) = 0.0#
             Comput.MapWCS_to_ACS(FillStartPt) : Comput.MapWCS_to_ACS(TempLeftPt)
             TempLine.start_point(0) = FillStartPt(0) : TempLine.start_point(1) = FillStartPt(1) : TempLine.start_point(2) = FillStartPt(2)
@@ -268,10 +268,10 @@ Partial Module Module_CreatCurve
             End If
             Comput.TheSolidDeleteObject(Comput.TheSolidDeleteIndex) = NXOpen.Utilities.NXObjectManager.Get(ThisSectionCurveTag(2))
             '---------------------------创建下底线
-            FillStartPt(0) = TempLeftCirclePt(0) + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295) : FillStartPt(1) = -ThisHeight : FillStartPt(2) = 0.0#
+            FillStartPt(0) = TempLeftCirclePt(0) + ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180) : FillStartPt(1) = -ThisHeight : FillStartPt(2) = 0.0#
             ' The bottom edge lies at y = −ThisHeight measured from the arc apex, not from the arc
             ' ends. Its ends match the lower ends of the two side lines, so the four curves close.
-            TempLeftPt(0) = TempRightCirclePt(0) - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * 0.017453292519943295) : TempLeftPt(1) = -ThisHeight : TempLeftPt(2) = 0.0#
+            TempLeftPt(0) = TempRightCirclePt(0) - ThisHeight * Math.Tan(0.5 * ThisDoubleAngleDegree * Comput.PiDivBy180) : TempLeftPt(1) = -ThisHeight : TempLeftPt(2) = 0.0#
             Comput.MapWCS_to_ACS(FillStartPt) : Comput.MapWCS_to_ACS(TempLeftPt)
             TempLine.start_point(0) = FillStartPt(0) : TempLine.start_point(1) = FillStartPt(1) : TempLine.start_point(2) = FillStartPt(2)
             TempLine.end_point(0) = TempLeftPt(0) : TempLine.end_point(1) = TempLeftPt(1) : TempLine.end_point(2) = TempLeftPt(2)
