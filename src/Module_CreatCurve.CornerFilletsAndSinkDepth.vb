@@ -176,16 +176,16 @@ Partial Module Module_CreatCurve
             TheTipVect(2) = PtLine1.end_point(2) - PtLine1.start_point(2)
             UnitVect(TheTipVect)
 
-            Dim BolDep As Double
-            BolDep = 0.5 * ThisHzk.HoleSinkDia
+            Dim HalfSinkDia As Double
+            HalfSinkDia = 0.5 * ThisHzk.HoleSinkDia
             ' A chord of length HoleSinkDia centred on TheTipPt1 along the line direction. Since
             ' it is symmetric, TheBotPt equals TheTipPt1.
-            PtLine1.start_point(0) = TheTipPt1(0) - BolDep * TheTipVect(0)
-            PtLine1.start_point(1) = TheTipPt1(1) - BolDep * TheTipVect(1)
-            PtLine1.start_point(2) = TheTipPt1(2) - BolDep * TheTipVect(2)
-            PtLine1.end_point(0) = TheTipPt1(0) + BolDep * TheTipVect(0)
-            PtLine1.end_point(1) = TheTipPt1(1) + BolDep * TheTipVect(1)
-            PtLine1.end_point(2) = TheTipPt1(2) + BolDep * TheTipVect(2)
+            PtLine1.start_point(0) = TheTipPt1(0) - HalfSinkDia * TheTipVect(0)
+            PtLine1.start_point(1) = TheTipPt1(1) - HalfSinkDia * TheTipVect(1)
+            PtLine1.start_point(2) = TheTipPt1(2) - HalfSinkDia * TheTipVect(2)
+            PtLine1.end_point(0) = TheTipPt1(0) + HalfSinkDia * TheTipVect(0)
+            PtLine1.end_point(1) = TheTipPt1(1) + HalfSinkDia * TheTipVect(1)
+            PtLine1.end_point(2) = TheTipPt1(2) + HalfSinkDia * TheTipVect(2)
 
             TheSinkPt1(0) = PtLine1.start_point(0)
             TheSinkPt1(1) = PtLine1.start_point(1)

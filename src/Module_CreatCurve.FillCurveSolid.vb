@@ -19,7 +19,7 @@ Partial Module Module_CreatCurve
         Dim TempTireFaceTag As Tag
         Dim TempParam() As Double
         Dim TempNormal() As Double
-        Dim TempHua() As Double
+        Dim TempWcsYVect() As Double
         Dim TempLine As New UFCurve.Line
         TempLine.start_point = New Double(2) {}
         TempLine.end_point = New Double(2) {}
@@ -69,9 +69,9 @@ Partial Module Module_CreatCurve
         ' path at its start. A tangent parallel to the normal gives a zero cross product and no
         ' usable frame.
         Comput.Vect1XtoVect2(CharTanVect, CharScreenNormVect, CharLeftVect)
-        TempHua = New Double(2) {}
-        Comput.Vect1XtoVect2(CharLeftVect, CharTanVect, TempHua)
-        Comput.UnitVect(CharLeftVect) : Comput.UnitVect(TempHua) : gate.SetTempWcsByTwoVect(CharLeftVect, TempHua, FillStartPt)
+        TempWcsYVect = New Double(2) {}
+        Comput.Vect1XtoVect2(CharLeftVect, CharTanVect, TempWcsYVect)
+        Comput.UnitVect(CharLeftVect) : Comput.UnitVect(TempWcsYVect) : gate.SetTempWcsByTwoVect(CharLeftVect, TempWcsYVect, FillStartPt)
         Try
             ' In the temporary frame the top edge runs from +W/2 to −W/2 at y = −ThisMainHeight.
             ' Slot 1 is the top, slot 0 the +X side, slot 2 the −X side and slot 3 the bottom.
@@ -154,7 +154,7 @@ Partial Module Module_CreatCurve
         Dim TempTireFaceTag As Tag
         Dim TempParam() As Double
         Dim TempNormal() As Double
-        Dim TempHua() As Double
+        Dim TempWcsYVect() As Double
         '=======================================================
         Comput.AskCurvePt(ThisFillCurveTag, 0.0#, FillStartPt, CharTanVect)
         Dim TempIsFound As Boolean = False
@@ -188,9 +188,9 @@ Partial Module Module_CreatCurve
             CharScreenNormVect(2) = FillStartPt(2) - TempNormal(2)
         End If
         Comput.Vect1XtoVect2(CharTanVect, CharScreenNormVect, CharLeftVect)
-        TempHua = New Double(2) {}
-        Comput.Vect1XtoVect2(CharLeftVect, CharTanVect, TempHua)
-        Comput.UnitVect(CharLeftVect) : Comput.UnitVect(TempHua) : gate.SetTempWcsByTwoVect(CharLeftVect, TempHua, FillStartPt)
+        TempWcsYVect = New Double(2) {}
+        Comput.Vect1XtoVect2(CharLeftVect, CharTanVect, TempWcsYVect)
+        Comput.UnitVect(CharLeftVect) : Comput.UnitVect(TempWcsYVect) : gate.SetTempWcsByTwoVect(CharLeftVect, TempWcsYVect, FillStartPt)
         '=================================================================
         '创建圆弧文字上下面的弧线轮廓
         '=================================================================

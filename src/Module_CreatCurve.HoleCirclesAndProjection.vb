@@ -15,13 +15,13 @@ Partial Module Module_CreatCurve
     ''' </summary>
     Private Sub RoundHoleDist(ThisFlagNum As Integer, ThisRadius As Double, ThisIndex As Integer,
         ByRef StartAngle As Double, ByRef EndAngle As Double, ByRef DelatAngle As Double)
-        Dim ThisDelaut0 As Double = DelatAngle
+        Dim OldDelatAngle As Double = DelatAngle
         Dim ThisMidAngle As Double = 0.5 * (StartAngle + EndAngle)
         ' The chord for FlagNum steps is rounded to a whole length and the step angle is rebuilt
         ' from it, so holes sit a whole unit apart along the chord. Example: r=50, FlagNum=1,
         ' Delta=0.1 gives a chord of 4.998, which rounds to 5, and the new Delta is
         ' acos(0.995)=0.10004.
-        Dim ThisLineLen As Double = Round(ThisRadius * Sqrt(2.0 - 2.0 * Cos(ThisFlagNum * ThisDelaut0)))
+        Dim ThisLineLen As Double = Round(ThisRadius * Sqrt(2.0 - 2.0 * Cos(ThisFlagNum * OldDelatAngle)))
         Dim ThisSquRadi As Double = ThisRadius * ThisRadius
         Dim ThisSquLineLen As Double = ThisLineLen * ThisLineLen
         ' This is the law of cosines solved for the angle of the rounded chord. A rounded chord of
@@ -75,18 +75,18 @@ Partial Module Module_CreatCurve
         ThisDist0(1) = Sin(ThisMidAngle)
         ThisDist0(2) = 0.0
 
-        Dim TheDeltaAng As Double = ThisRad * Sin(Abs(ThisPtAngle - ThisMidAngle))
+        Dim HalfChord As Double = ThisRad * Sin(Abs(ThisPtAngle - ThisMidAngle))
 
         ' Twice the point's offset across the mid direction is a chord that is symmetric about the
         ' arc middle. It is rounded to a whole length. Example: r=50 and 0.1 rad off the middle
         ' gives 9.983, which rounds to 10.
-        Dim TheThreeChord As Double = CInt(2.0 * TheDeltaAng)
+        Dim RoundedChord As Double = CInt(2.0 * HalfChord)
         ' This is the central angle of the rounded chord: acos(1-100/5000)=0.2003 rad, so the
         ' point moves to 0.1002 rad off the middle.
-        Dim TheNeedDegree As Double = Acos(1.0 - TheThreeChord * TheThreeChord / (2.0 * ThisRad * ThisRad))
+        Dim ChordAngle As Double = Acos(1.0 - RoundedChord * RoundedChord / (2.0 * ThisRad * ThisRad))
 
-        Dim ThisAngle1 As Double = ThisMidAngle + 0.5 * TheNeedDegree
-        Dim ThisAngle2 As Double = ThisMidAngle - 0.5 * TheNeedDegree
+        Dim ThisAngle1 As Double = ThisMidAngle + 0.5 * ChordAngle
+        Dim ThisAngle2 As Double = ThisMidAngle - 0.5 * ChordAngle
 
         Dim TheMidPt1() As Double = New Double(2) {}
         Dim TheMidPt2() As Double = New Double(2) {}
