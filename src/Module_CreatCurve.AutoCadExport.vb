@@ -224,7 +224,7 @@ Partial Module Module_CreatCurve
                     '如果是投影的点文字，就不再处理了
                     If ThisNXCurveMainName <> "ProjTextCurve" Then
                         gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(TempindexI), TheCurveType, TheCurvetypeSubtype)
-                        If TheCurveType = 3 Then
+                        If TheCurveType = UFConstants.UF_line_type Then
                             '直线
                             gate.ufSess.Curve.AskLineData(ThisCurveTag(TempindexI), UFCurveLine)
                             ThisStartPoint(0) = UFCurveLine.start_point(0)
@@ -263,7 +263,7 @@ Partial Module Module_CreatCurve
                                 ThisAcadEntities(TheAcadEntityIndex) = TheAcadLine
                             End If
                         End If
-                        If TheCurveType = 5 Then
+                        If TheCurveType = UFConstants.UF_circle_type Then
                             '圆弧
                             gate.ufSess.Modl.AskCurveProps(ThisCurveTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                             Call MapACS_to_WCS(ThisStartPoint)
@@ -366,11 +366,11 @@ Partial Module Module_CreatCurve
 
                         ' Entities made by the simplification helper receive the group and
                         ' CreateGroup directly. None of them take a slot in ThisAcadEntities.
-                        If TheCurveType = 6 Then
+                        If TheCurveType = UFConstants.UF_conic_type Then
                             '样条,准备利用UGFORM化简
                             Call SimplyAndOutPutSplineToAutoCAD(ThisCurveTag(TempindexI), ThisAngleTolearnce, ThisDistTolearnce, ThisCurveMainName, ThisRed, ThisGreen, ThisBlue, ufobjTemp, CreateGroup, ThisAcadGroup)
                         End If
-                        If TheCurveType = 9 Then
+                        If TheCurveType = UFConstants.UF_spline_type Then
                             '可能是AutoCAD不认识的BCURVE曲线形式，直接离散
                             If BreakSplineForAcad = True Then
                                 Call SimplyAndOutPutSplineToAutoCAD(ThisCurveTag(TempindexI), ThisAngleTolearnce, ThisDistTolearnce, ThisCurveMainName, ThisRed, ThisGreen, ThisBlue, ufobjTemp, CreateGroup, ThisAcadGroup)
@@ -524,7 +524,7 @@ Partial Module Module_CreatCurve
         Dim TheAcadEntityIndex As Integer = -1
         For TempindexI = 0 To NumbTagReturn
             gate.ufSess.Obj.AskTypeAndSubtype(TheReturnTag(TempindexI), TheCurveType, TheCurvetypeSubtype)
-            If TheCurveType = 3 Then
+            If TheCurveType = UFConstants.UF_line_type Then
                 '直线
                 gate.ufSess.Curve.AskLineData(TheReturnTag(TempindexI), UFCurveLine)
                 ThisStartPoint(0) = UFCurveLine.start_point(0)
@@ -562,7 +562,7 @@ Partial Module Module_CreatCurve
                 End If
             End If
 
-            If TheCurveType = 5 Then
+            If TheCurveType = UFConstants.UF_circle_type Then
                 '圆弧
                 gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                 Call MapACS_to_WCS(ThisStartPoint)
@@ -645,7 +645,7 @@ Partial Module Module_CreatCurve
                 End If
             End If
 
-            If TheCurveType = 9 Then
+            If TheCurveType = UFConstants.UF_spline_type Then
                 '样条，离散，尽量使得能够生成一条编辑过得样条
                 gate.ufSess.Modl.AskCurveProps(TheReturnTag(TempindexI), 0, ThisStartPoint, ThisStartTangVect, ThisNormalVect, ThisFaceOutVect, ArcLenth, ThisArcRadius)
                 gate.ufSess.Modl.AskCurvePoints(TheReturnTag(TempindexI), ThisDistTolearnce, 0, MaxSplineDivLengthOfCurve, CurveNumbPoints, ThisCurvePoint)

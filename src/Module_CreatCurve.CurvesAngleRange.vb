@@ -112,11 +112,11 @@ Partial Module Module_CreatCurve
 
             For index = 0 To ThisCurveIndex
 
-                If gate.ufSess.Obj.AskStatus(ThisCurveTag(index)) = 3 Then
+                If gate.ufSess.Obj.AskStatus(ThisCurveTag(index)) = UFConstants.UF_OBJ_ALIVE Then
                     ' curve is active
                     gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(index), CurvTypeSubtype1, CurvTypeSubtype2)
                     ' Objects of type 15 are left out of both the count and the sums.
-                    If CurvTypeSubtype1 = 15 Then
+                    If CurvTypeSubtype1 = UFConstants.UF_group_type Then
                         Continue For
                     End If
                     ' Index_ counts only the curves that pass both checks, so it can lag behind
@@ -178,12 +178,12 @@ Partial Module Module_CreatCurve
             ' Also search for max and min rad
             Index_ = -1
             For index = 0 To ThisCurveIndex
-                If gate.ufSess.Obj.AskStatus(ThisCurveTag(index)) = 3 Then
+                If gate.ufSess.Obj.AskStatus(ThisCurveTag(index)) = UFConstants.UF_OBJ_ALIVE Then
                     ' curve is active
                     gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(index), CurvTypeSubtype1, CurvTypeSubtype2)
                     ' This filter and the status check must match the first pass, so that the mean
                     ' direction comes from the same curves that are measured here.
-                    If CurvTypeSubtype1 = 15 Then
+                    If CurvTypeSubtype1 = UFConstants.UF_group_type Then
                         Continue For
                     End If
                     Index_ = Index_ + 1

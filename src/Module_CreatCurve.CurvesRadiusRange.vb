@@ -82,7 +82,7 @@ Partial Module Module_CreatCurve
                 If gate.ufSess.Obj.AskStatus(ThisCurveTag(i)) = UFConstants.UF_OBJ_ALIVE Then
                     gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(i), NumObjType, NumObjSubtype)
                     ' Objects of type 15 are skipped and not counted.
-                    If NumObjType <> 15 Then
+                    If NumObjType <> UFConstants.UF_group_type Then
 
                         NumObjs += 1
 

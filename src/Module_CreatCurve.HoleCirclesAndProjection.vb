@@ -258,7 +258,7 @@ Partial Module Module_CreatCurve
         If Update_ReplaceFirst Then
             ' Work is done only while the curve is alive (status 3 from AskStatus) and
             ' replace-first updating is on.
-            If ufSess.Obj.AskStatus(ThisCircleTag) = 3 Then
+            If ufSess.Obj.AskStatus(ThisCircleTag) = UFConstants.UF_OBJ_ALIVE Then
                 TheCurveObject = NXOpen.Utilities.NXObjectManager.Get(ThisCircleTag)
                 ' A curve that already carries the main title is linked only once. A later call
                 ' with another title does nothing.
@@ -285,7 +285,7 @@ Partial Module Module_CreatCurve
     ''' </summary>
     Public Sub SaveHzkHoleAllIndexLinkDate(ThisCircleTag As Tag, ThisTitleMainStr As String, ThisAllIndex As Integer)
         If Update_ReplaceFirst Then
-            If ufSess.Obj.AskStatus(ThisCircleTag) = 3 Then
+            If ufSess.Obj.AskStatus(ThisCircleTag) = UFConstants.UF_OBJ_ALIVE Then
                 ModuleCreateInsideLib.TheAttribInfo.Title = ThisTitleMainStr & "_AllIndex"
                 ModuleCreateInsideLib.TheAttribInfo.StringValue = ThisAllIndex.ToString
                 '--------------------------------------------------

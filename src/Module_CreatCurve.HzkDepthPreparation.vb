@@ -31,7 +31,7 @@ Partial Module Module_CreatCurve
             ' Status 3 is the NX alive state. If the top arc is not alive and there is no radial
             ' line, AutoGetDalbezoWidthIniPt falls back to sampling the boundary curves. The user is
             ' only warned and the run continues.
-            If gate.ufSess.Obj.AskStatus(ThisTopArcTag) <> 3 Then
+            If gate.ufSess.Obj.AskStatus(ThisTopArcTag) <> UFConstants.UF_OBJ_ALIVE Then
                 If DalbezoRadialLine Is Nothing Then
 
 
@@ -292,7 +292,7 @@ Partial Module Module_CreatCurve
         Dim ThisArcRad As Double
         Dim i As Integer
 
-        If (gate.ufSess.Obj.AskStatus(ThisTopArcTag) = 3) And ThisHzkWidth > 0.1 Then
+        If (gate.ufSess.Obj.AskStatus(ThisTopArcTag) = UFConstants.UF_OBJ_ALIVE) And ThisHzkWidth > 0.1 Then
             'here defined the tire top plane and start to used the width of kcz to compute the cutline inital points
 
             Dim ArcPt05(2), RadialVect(2) As Double
@@ -307,7 +307,7 @@ Partial Module Module_CreatCurve
             gate.ufSess.Obj.AskTypeAndSubtype(ThisTopArcTag, objtype, objsubtype)
             ' Object type 5 is handled as an Arc, so the inward direction points at its centre.
             ' Any other curve type points at the average of the other boundary curves' midpoints.
-            If objtype = 5 Then
+            If objtype = UFConstants.UF_circle_type Then
 
 
                 TopCenArc = NXOpen.Utilities.NXObjectManager.Get(ThisTopArcTag)

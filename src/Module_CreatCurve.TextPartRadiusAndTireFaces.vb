@@ -260,7 +260,7 @@ Partial Module Module_CreatCurve
                     TempFaceTag = GetTagFromHandleStr(ThisTextGroup.GetUserAttribute("TheNowFaceHandle_" & ii.ToString(), NXObject.AttributeType.String, -1).StringValue)
                     ' Status 3 is UF_OBJ_ALIVE. Faces that were deleted, or whose handle no longer
                     ' resolves, are dropped.
-                    If ufSess.Obj.AskStatus(TempFaceTag) = 3 Then
+                    If ufSess.Obj.AskStatus(TempFaceTag) = UFConstants.UF_OBJ_ALIVE Then
                         TempFaceIndex += 1
                         ThisFaceTag(TempFaceIndex) = TempFaceTag
                     End If

@@ -219,10 +219,10 @@ Module Module_TransScaleCurve
             ' AskStatus 3 means the tag is an alive object. An existing output is replaced rather
             ' than edited: the new spline is added to ThisGroupTag and the old one is deleted.
             TheObjStatus = ufSess.Obj.AskStatus(ThisPointOrSplineTag)
-            If TheObjStatus = 3 Then
+            If TheObjStatus = UFConstants.UF_OBJ_ALIVE Then
                 ufSess.Curve.CreateSpline(TheSpline, NewSplineTag, TheNumStatu_For_B_Spline, TheState_For_B_Spline)
                 TheObjStatus = ufSess.Obj.AskStatus(ThisGroupTag)
-                If TheObjStatus = 3 Then
+                If TheObjStatus = UFConstants.UF_OBJ_ALIVE Then
                     Call ufSess.Group.AddMemberToGroup(NewSplineTag, ThisGroupTag)
                 End If
                 ufSess.Obj.DeleteObject(ThisPointOrSplineTag)
@@ -730,7 +730,7 @@ Module Module_TransScaleCurve
     ''' </summary>
     Public Sub CreateOrEditPoint(ByVal ThisPtValue() As Double, ByRef ThisPointTag As Tag)
         Dim TheObjStatus As Integer = ufSess.Obj.AskStatus(ThisPointTag)
-        If TheObjStatus = 3 Then
+        If TheObjStatus = UFConstants.UF_OBJ_ALIVE Then
             ufSess.Curve.EditPointData(ThisPointTag, ThisPtValue)
         Else
             ufSess.Curve.CreatePoint(ThisPtValue, ThisPointTag)
@@ -743,7 +743,7 @@ Module Module_TransScaleCurve
     Public Sub CreateOrEditSpline(ByVal ThisPointNum As Integer, ByRef ThisSplineTag As Tag, ByVal ThisPtSlope() As NXOpen.UF.UFCurve.PtSlopeCrvatr)
         Dim TheObjStatus As Integer
         TheObjStatus = ufSess.Obj.AskStatus(ThisSplineTag)
-        If TheObjStatus = 3 Then
+        If TheObjStatus = UFConstants.UF_OBJ_ALIVE Then
             ufSess.Curve.EditSplineThruPts(ThisSplineTag, 3, 0, ThisPointNum, ThisPtSlope, TheSplineParm, 1)
         Else
             ufSess.Curve.CreateSplineThruPts(3, 0, ThisPointNum, ThisPtSlope, TheSplineParm, 1, ThisSplineTag)
@@ -817,7 +817,7 @@ Module Module_TransScaleCurve
         ' An alive tag is edited in place, so the module keeps the same reference object between
         ' runs.
         TheObjStatus = ufSess.Obj.AskStatus(OutSideRefCurveTag)
-        If (TheObjStatus = 3) Then
+        If (TheObjStatus = UFConstants.UF_OBJ_ALIVE) Then
             Call ufSess.Curve.EditLineData(OutSideRefCurveTag, ThePublicLine)
         Else
             Call ufSess.Curve.CreateLine(ThePublicLine, OutSideRefCurveTag)
@@ -833,7 +833,7 @@ Module Module_TransScaleCurve
         Call MapWCS_to_ACS(ThePublicLine.start_point)
         Call MapWCS_to_ACS(ThePublicLine.end_point)
         TheObjStatus = ufSess.Obj.AskStatus(InSideRefCurveTag)
-        If (TheObjStatus = 3) Then
+        If (TheObjStatus = UFConstants.UF_OBJ_ALIVE) Then
             Call ufSess.Curve.EditLineData(InSideRefCurveTag, ThePublicLine)
         Else
             Call ufSess.Curve.CreateLine(ThePublicLine, InSideRefCurveTag)
@@ -956,7 +956,7 @@ Module Module_TransScaleCurve
         Try
             Dim i As Integer
             For i = 0 To ThisCurve.Length - 1
-                If ufSess.Obj.AskStatus(ThisCurve(i)) = 3 Then ufSess.Disp.SetHighlight(ThisCurve(i), ThisHilightStatute)
+                If ufSess.Obj.AskStatus(ThisCurve(i)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Disp.SetHighlight(ThisCurve(i), ThisHilightStatute)
             Next
         Catch ex As Exception
 
@@ -966,7 +966,7 @@ Module Module_TransScaleCurve
         Try
             Dim i As Integer
             For i = 0 To ThisObject.Length - 1
-                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = 3 Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
+                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = UFConstants.UF_OBJ_ALIVE Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
             Next
         Catch ex As Exception
 
@@ -976,7 +976,7 @@ Module Module_TransScaleCurve
         Try
             Dim i As Integer
             For i = 0 To ThisObject.Length - 1
-                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = 3 Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
+                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = UFConstants.UF_OBJ_ALIVE Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
             Next
         Catch ex As Exception
 
@@ -986,7 +986,7 @@ Module Module_TransScaleCurve
         Try
             Dim i As Integer
             For i = 0 To ThisObject.Length - 1
-                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = 3 Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
+                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = UFConstants.UF_OBJ_ALIVE Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
             Next
         Catch ex As Exception
 
@@ -996,7 +996,7 @@ Module Module_TransScaleCurve
         Try
             Dim i As Integer
             For i = 0 To ThisObject.Length - 1
-                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = 3 Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
+                If ufSess.Obj.AskStatus(ThisObject(i).Tag) = UFConstants.UF_OBJ_ALIVE Then ufSess.Disp.SetHighlight(ThisObject(i).Tag, ThisHilightStatute)
             Next
         Catch ex As Exception
 
