@@ -499,28 +499,28 @@ Partial Module Module_CreatCurve
             ' StepValue 2 give Round(23) / 2 = 11.5, which CInt makes 12, against 11 scan steps. A
             ' zero StepValue overflows here and is reported by the Catch.
             ReDim VerticalData(CInt(Math.Round(MaxRad - MinRad + 1 + StepValue, 0) / StepValue))
-            Dim OriBool As Boolean = False
-            Dim MidBool As Boolean = False
+            Dim IsGap As Boolean = False
+            Dim WasGap As Boolean = False
             Dim MinIndex As Integer = -1
-            MidBool = False
+            WasGap = False
             Dim MinValue As Double
             ' Scans radii from MinRad to MaxRad in StepValue steps. A radius that falls inside no
             ' curve's MinRad..MaxRad range counts as a gap.
             For AnValue = MinRad To MaxRad Step StepValue
-                OriBool = True
+                IsGap = True
                 For CountI = 0 To InputCurveIndex
                     If AnValue >= AnDriveCurve(CountI).MinRad And AnValue <= AnDriveCurve(CountI).MaxRad Then
-                        OriBool = False
+                        IsGap = False
                         Exit For
                     End If
                 Next
                 ' Only the first step of each run of gap radii is recorded. These values become
                 ' the outer limits of the bands.
-                If OriBool And Not (MidBool) Then
+                If IsGap And Not (WasGap) Then
                     MinIndex += 1
                     VerticalData(MinIndex) = AnValue
                 End If
-                MidBool = OriBool
+                WasGap = IsGap
             Next
 
             ' With no gap, all curves go into one band with Index = InputCurveIndex.

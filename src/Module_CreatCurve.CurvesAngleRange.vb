@@ -77,8 +77,8 @@ Partial Module Module_CreatCurve
         Dim CheckPt20Rad As Double
         Dim CheckPt21Rad As Double
         Dim Index_ As Integer
-        Dim CurvTypeSubtype1 As Integer
-        Dim CurvTypeSubtype2 As Integer
+        Dim CurvType As Integer
+        Dim CurvSubtype As Integer
 
         ' With ThisCurveIndex -1 or no array, the method returns before writing anything, so all
         ' five ByRef outputs keep the caller's values.
@@ -114,9 +114,9 @@ Partial Module Module_CreatCurve
 
                 If gate.ufSess.Obj.AskStatus(ThisCurveTag(index)) = UFConstants.UF_OBJ_ALIVE Then
                     ' curve is active
-                    gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(index), CurvTypeSubtype1, CurvTypeSubtype2)
+                    gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(index), CurvType, CurvSubtype)
                     ' Objects of type 15 are left out of both the count and the sums.
-                    If CurvTypeSubtype1 = UFConstants.UF_group_type Then
+                    If CurvType = UFConstants.UF_group_type Then
                         Continue For
                     End If
                     ' Index_ counts only the curves that pass both checks, so it can lag behind
@@ -180,10 +180,10 @@ Partial Module Module_CreatCurve
             For index = 0 To ThisCurveIndex
                 If gate.ufSess.Obj.AskStatus(ThisCurveTag(index)) = UFConstants.UF_OBJ_ALIVE Then
                     ' curve is active
-                    gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(index), CurvTypeSubtype1, CurvTypeSubtype2)
+                    gate.ufSess.Obj.AskTypeAndSubtype(ThisCurveTag(index), CurvType, CurvSubtype)
                     ' This filter and the status check must match the first pass, so that the mean
                     ' direction comes from the same curves that are measured here.
-                    If CurvTypeSubtype1 = UFConstants.UF_group_type Then
+                    If CurvType = UFConstants.UF_group_type Then
                         Continue For
                     End If
                     Index_ = Index_ + 1

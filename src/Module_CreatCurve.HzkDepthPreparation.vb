@@ -150,11 +150,11 @@ Partial Module Module_CreatCurve
             Comput.MapACS_to_WCS(DalbezoOutPt_2D)
             Comput.MapACS_to_WCS(DalbezoMidPt_2D)
             Comput.MapACS_to_WCS(DalbezoInsidePt_2D)
-            Dim TheMinMidKszPt As Double
+            Dim TheMinZ As Double
             Dim TheInsideZ As Double
             Dim TheOutterZ As Double
 
-            Dim TheMinKszPt As Double
+            Dim TheMaxZ As Double
 
             Dim MidPt_WCS_Z As Double
 
@@ -175,24 +175,24 @@ Partial Module Module_CreatCurve
 
             TheOutterZ = DalbezoOutPt_2D(2)
 
-            TheMinMidKszPt = DalbezoMidPt_2D(2)
-            TheMinKszPt = DalbezoMidPt_2D(2)
-            If TheMinMidKszPt > DalbezoOutPt_2D(2) Then
-                TheMinMidKszPt = DalbezoOutPt_2D(2)
+            TheMinZ = DalbezoMidPt_2D(2)
+            TheMaxZ = DalbezoMidPt_2D(2)
+            If TheMinZ > DalbezoOutPt_2D(2) Then
+                TheMinZ = DalbezoOutPt_2D(2)
             End If
-            If TheMinKszPt < DalbezoOutPt_2D(2) Then
-                TheMinKszPt = DalbezoOutPt_2D(2)
+            If TheMaxZ < DalbezoOutPt_2D(2) Then
+                TheMaxZ = DalbezoOutPt_2D(2)
             End If
-            If TheMinMidKszPt > DalbezoInsidePt_2D(2) Then
-                TheMinMidKszPt = DalbezoInsidePt_2D(2)
+            If TheMinZ > DalbezoInsidePt_2D(2) Then
+                TheMinZ = DalbezoInsidePt_2D(2)
             End If
-            If TheMinKszPt < DalbezoInsidePt_2D(2) Then
-                TheMinKszPt = DalbezoInsidePt_2D(2)
+            If TheMaxZ < DalbezoInsidePt_2D(2) Then
+                TheMaxZ = DalbezoInsidePt_2D(2)
             End If
 
-            ' At this point TheMinMidKszPt holds the lowest and TheMinKszPt the highest of the
+            ' At this point TheMinZ holds the lowest and TheMaxZ the highest of the
             ' three projected Z values.
-            TheNowDalbezoDepth = GetNowDalbezoDepth(DepthMidPlace, DalbezoHzkDepth, TheMinMidKszPt, DalbezoMidPt_2D(2), TheMinKszPt, TheInsideZ, TheOutterZ)
+            TheNowDalbezoDepth = GetNowDalbezoDepth(DepthMidPlace, DalbezoHzkDepth, TheMinZ, DalbezoMidPt_2D(2), TheMaxZ, TheInsideZ, TheOutterZ)
 
             DalbezoTopPt_3D(0) = DalbezoInsidePt_2D(0)
             DalbezoTopPt_3D(1) = DalbezoInsidePt_2D(1)
@@ -213,13 +213,13 @@ Partial Module Module_CreatCurve
                 DalbezoTopPt_3D(2) = DalbezoMidPt_2D(2)
             End If
 
-            Dim ThisMaxKszZ As Double
-            ThisMaxKszZ = DalbezoTopPt_3D(2)
+            Dim ThisTopZ As Double
+            ThisTopZ = DalbezoTopPt_3D(2)
             ' From here DalbezoMidPt_2D holds the floor point, not the surface midpoint. MidPt_WCS_Z
             ' keeps the surface Z for the delta below.
             DalbezoMidPt_2D(2) = DalbezoMidPt_2D(2) - TheNowDalbezoDepth
 
-            TheDalbezoDelatDepthFromMidPt = ThisMaxKszZ - MidPt_WCS_Z
+            TheDalbezoDelatDepthFromMidPt = ThisTopZ - MidPt_WCS_Z
 
             ' Total depth is the top Z minus the floor Z. Example: inside, mid and outer Z of 10,
             ' 11 and 12 with depth 3 and DepthMidPlace 0 give top 12, floor 8 and total 4. With
