@@ -462,7 +462,7 @@ Partial Module Comput
                 ' part may hold spaces, commas or "/". A title that itself contains 0x1F would
                 ' split in the wrong place. An entry left as Nothing concatenates as an empty
                 ' string, so the line still appears and the eight-line count holds.
-                StreamW.WriteLine(TheOutToExcelItemSubTitle(II) & ChrW(CInt(&H1F)) & TheOutToExcelItemSubAttrib(II))
+                StreamW.WriteLine(TheOutToExcelItemSubTitle(II) & ChrW(&H1F) & TheOutToExcelItemSubAttrib(II))
             Next
             StreamW.WriteLine("SubTitleEnd")
             ' Each line is the field name, "/", then the value. The value is written unchanged, so

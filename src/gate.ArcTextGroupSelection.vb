@@ -202,9 +202,9 @@ Partial Module gate
                                 ' times.
                                 OtherFillCurveIndex1 = CType(TheSelectGroup.GetUserAttribute("TheOtherFillCurveIndex1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue, Integer)
                                 If OtherFillCurveIndex1 >= 0 Then
-                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt1(0) = CType(Val(TheSelectGroup.GetUserAttribute("OtherFillBaseX1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue), Double)
-                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt1(1) = CType(Val(TheSelectGroup.GetUserAttribute("OtherFillBaseY1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue), Double)
-                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt1(2) = CType(Val(TheSelectGroup.GetUserAttribute("OtherFillBaseZ1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue), Double)
+                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt1(0) = Val(TheSelectGroup.GetUserAttribute("OtherFillBaseX1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue)
+                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt1(1) = Val(TheSelectGroup.GetUserAttribute("OtherFillBaseY1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue)
+                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt1(2) = Val(TheSelectGroup.GetUserAttribute("OtherFillBaseZ1_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue)
                                 End If
                             End If
                             TheTextFormatParam(TempPartIndex).OtherFillCurveIndex1 = OtherFillCurveIndex1
@@ -219,9 +219,9 @@ Partial Module gate
                             If TheSelectGroup.HasUserAttribute("TheOtherFillCurveIndex2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1) Then
                                 OtherFillCurveIndex1 = CType(TheSelectGroup.GetUserAttribute("TheOtherFillCurveIndex2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue, Integer)
                                 If OtherFillCurveIndex1 >= 0 Then
-                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt2(0) = CType(Val(TheSelectGroup.GetUserAttribute("OtherFillBaseX2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue), Double)
-                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt2(1) = CType(Val(TheSelectGroup.GetUserAttribute("OtherFillBaseY2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue), Double)
-                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt2(2) = CType(Val(TheSelectGroup.GetUserAttribute("OtherFillBaseZ2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue), Double)
+                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt2(0) = Val(TheSelectGroup.GetUserAttribute("OtherFillBaseX2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue)
+                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt2(1) = Val(TheSelectGroup.GetUserAttribute("OtherFillBaseY2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue)
+                                    TheTextFormatParam(TempPartIndex).OtherFillCurveBasePt2(2) = Val(TheSelectGroup.GetUserAttribute("OtherFillBaseZ2_" & TempPartIndex.ToString, NXObject.AttributeType.String, -1).StringValue)
                                 End If
                             End If
                             TheTextFormatParam(TempPartIndex).OtherFillCurveIndex2 = OtherFillCurveIndex1
