@@ -404,7 +404,7 @@ Partial Module gate
     Sub CreateRevoFaceAndDatumPlanByCurve(ByVal ThisInputCurveTag() As Tag, ByVal ThisCurveIndex As Integer, ByRef ThisRevoFace As Face, ByRef ThisDatumPlan As DatumPlane, ByRef CenterPtAcs() As Double, ByRef xVectAcs() As Double, ByRef yVectAcs() As Double)
         Dim i As Integer, CurveFitArray(2) As Double
         Dim RadiusMax As Double, RadiusMin As Double, Radius As Double, ptWcs(2) As Double, AngleMax As Double, AngleMin As Double, Angle As Double
-        Dim RevoAngle As Double = PI / 180 * Module_NX_CAM.NXCAMSetup.InsertToolAxisAngle
+        Dim RevoAngle As Double = PiDivBy180 * Module_NX_CAM.NXCAMSetup.InsertToolAxisAngle
         Dim RevoPlaneVect(2) As Double
         Dim AngleMin2 As Double, AngleMax2 As Double
         Dim ICount As Int32 = -1
@@ -579,7 +579,7 @@ Partial Module gate
     End Sub
     ' Returns an angle from Atan2 moved into 0 to 2π, e.g. −π/2 gives 3π/2.
     Private Function Angle0To2PI(ByVal ThisAngle As Double) As Double
-        If ThisAngle < 0 Then Return ThisAngle + 2 * PI
+        If ThisAngle < 0 Then Return ThisAngle + PI_2
         Return ThisAngle
     End Function
     Public Sub CreateDatumPlanByVectAndPoint(ByVal IniPoint() As Double, ByVal NormalVect() As Double, ByRef ThisDatumPlan As DatumPlane)

@@ -123,7 +123,7 @@ Partial Module gate
                         ' turned into degrees. Up to 70 degrees counts as a face toward the
                         ' extrusion direction, 75 to 105 as a side face, and anything between 70
                         ' and 75 or above 105 is not collected.
-                        AngleValue = 57.29577951308232 * VectAngle(FaceNormVect, ExtrudeDirVect)
+                        AngleValue = EndOfPi * VectAngle(FaceNormVect, ExtrudeDirVect)
                         If AngleValue <= 70.0 Then
                             MateRtFaceIndex = MateRtFaceIndex + 1
                             If MateRtFaceIndex > MaxBodyQuantity Then
@@ -176,7 +176,7 @@ Partial Module gate
                     ' The trim depth adds the horizontal run of the tapered side to MateWidth; for
                     ' example, MateWidth 1, offset 0.2 and a 45 degree angle give -(1 + 0.2 / 1) =
                     ' -1.2. A zero angle makes the term infinite.
-                    TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, -(MateWidth + Abs(SideOffsetValueThis) / Tan(ThisSideChamfAngle * 0.017453292519943295)), False, TheDeleteBody)
+                    TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, -(MateWidth + Abs(SideOffsetValueThis) / Tan(ThisSideChamfAngle * PiDivBy180)), False, TheDeleteBody)
                 Else
                     TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, -MateWidth, False, TheDeleteBody)
                 End If
@@ -184,7 +184,7 @@ Partial Module gate
 
             If TrimTimes = 3 Then
                 ' The upper cut adds 0.5 beyond the tapered depth; the lower cut is at -MateWidth.
-                TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, MateWidth + Abs(SideOffsetValueThis) / Tan(ThisSideChamfAngle * 0.017453292519943295) + 0.5, True, TheDeleteBody)
+                TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, MateWidth + Abs(SideOffsetValueThis) / Tan(ThisSideChamfAngle * PiDivBy180) + 0.5, True, TheDeleteBody)
                 TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, -MateWidth, False, TheDeleteBody)
                 '创建正极柱拔锥
                 MakeBodyTaperByTopFaceAndSideFace(TheDeleteBody, ThisSideFace, ExtrudeIniPt, ExtrudeDirVect, -ThisSideChamfAngle, DistanceTolerance, AngleTolearnce)
@@ -197,7 +197,7 @@ Partial Module gate
                     TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, 1.5 * DistanceTolerance, -MateWidth * 0.5, False, TheDeleteBody)
                 Else
                     ' Same as mode 3, but the upper cut adds 1 instead of 0.5.
-                    TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, MateWidth + Abs(SideOffsetValueThis) / Tan(ThisSideChamfAngle * 0.017453292519943295) + 1, True, TheDeleteBody)
+                    TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, MateWidth + Abs(SideOffsetValueThis) / Tan(ThisSideChamfAngle * PiDivBy180) + 1, True, TheDeleteBody)
                     TrimSolidBodyByFaceAndOffset(TheTireSideFace, ThisBody, DistanceTolerance, -MateWidth, False, TheDeleteBody)
                 End If
 
@@ -460,7 +460,7 @@ Partial Module gate
                     ' Edges with a chord of 0.2 or less are skipped.
                     If DistOfTwoPt(VertPt1, VertPt2) > 0.2 Then
                         UnitVect(VertPt11)
-                        ThisEdgeVectAng = 57.29577951308232 * VectAngle(VertPt11, ThisExtrudeVect)
+                        ThisEdgeVectAng = EndOfPi * VectAngle(VertPt11, ThisExtrudeVect)
                         ' Edges within 30 degrees of the extrusion axis in either sense count as
                         ' vertical.
                         If ThisEdgeVectAng < 30 Or ThisEdgeVectAng > 150 Then
