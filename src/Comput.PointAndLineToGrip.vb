@@ -573,8 +573,8 @@ Partial Module Comput
             ' are deleted only under the status check below.
             Call gate.ufSess.Obj.DeleteObject(ThisTmpTag(0))
             Call gate.ufSess.Obj.DeleteObject(ThisTmpTag(1))
-            If ThisPointTag IsNot Nothing AndAlso ThisPointTag.Length > 0 AndAlso gate.ufSess.Obj.AskStatus(ThisPointTag(0)) = 3 Then gate.ufSess.Obj.DeleteObject(ThisPointTag(0))
-            If ThisPointTag IsNot Nothing AndAlso ThisPointTag.Length > 1 AndAlso gate.ufSess.Obj.AskStatus(ThisPointTag(1)) = 3 Then gate.ufSess.Obj.DeleteObject(ThisPointTag(1))
+            If ThisPointTag IsNot Nothing AndAlso ThisPointTag.Length > 0 AndAlso gate.ufSess.Obj.AskStatus(ThisPointTag(0)) = UFConstants.UF_OBJ_ALIVE Then gate.ufSess.Obj.DeleteObject(ThisPointTag(0))
+            If ThisPointTag IsNot Nothing AndAlso ThisPointTag.Length > 1 AndAlso gate.ufSess.Obj.AskStatus(ThisPointTag(1)) = UFConstants.UF_OBJ_ALIVE Then gate.ufSess.Obj.DeleteObject(ThisPointTag(1))
         End Try
     End Sub
 End Module

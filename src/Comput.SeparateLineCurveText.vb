@@ -374,7 +374,7 @@ Partial Module Comput
         Dim p(2), v1(2), v2(2), d(2), v3(2), v5(2), v4(2) As Double
         Dim disp_props As UFObj.DispProps
         disp_props = New UFObj.DispProps
-        disp_props.font = 3
+        disp_props.font = UFConstants.UF_OBJ_FONT_PHANTOM
         Dim WorkViewTag As Tag = 0
         Dim SlantRad As Double = ThisSlantAngle * PiDivBy180
         ' The floor keeps a zero or negative radius from giving a zero or negative frame width.

@@ -121,7 +121,7 @@ Partial Module gate
 
                 ' TempIndex counts groups among the selected objects. More than one is rejected
                 ' after the loop.
-                If theObjType = 15 Then             '15是组对象
+                If theObjType = UFConstants.UF_group_type Then             '15是组对象
                     TempIndex = TempIndex + 1     '判断选择的对象中是否存在组
 
                     Dim TheSelectGroup As Group = selected(ii)
@@ -316,7 +316,7 @@ Partial Module gate
                     End Try
 
                 Else
-                    If theObjType = 5 Then
+                    If theObjType = UFConstants.UF_circle_type Then
                         Try
                             If CType(selected(ii), NXObject).Name.Contains("CENTER_ARC") Then
                                 GetNewWcsByArcText(ugCurve(ii))

@@ -411,7 +411,7 @@ Partial Module gate
         For i = 0 To ThisCurveIndex
             ' Only curves whose status is 3 are sampled. If none qualify, the minima and maxima
             ' stay 0 and the result is built at the origin.
-            If ufSess.Obj.AskStatus(ThisInputCurveTag(i)) = 3 Then
+            If ufSess.Obj.AskStatus(ThisInputCurveTag(i)) = UFConstants.UF_OBJ_ALIVE Then
                 ICount += 1
                 AskCurvePt(ThisInputCurveTag(i), 0, CurveFitArray)
                 MapACS_to_WCS(CurveFitArray)

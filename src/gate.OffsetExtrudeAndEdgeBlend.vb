@@ -24,7 +24,7 @@ Partial Module gate
         Try
             For i = 0 To CurveIndex
                 ufSess.Obj.AskTypeAndSubtype(CurveTag(i), ObjectType, ObjectSubType)
-                If BlendTextVert AndAlso ObjectType = 9 Then
+                If BlendTextVert AndAlso ObjectType = UFConstants.UF_spline_type Then
                     ufSess.Curve.AskSplineThruPts(CurveTag(i), ANumberOfPoles, NCVPTS, ADegree, CVPTS, UVKNOTS)
                     ' This edits the caller's spline in place, so the refit stays on the input
                     ' curve after this routine returns.
@@ -40,7 +40,7 @@ Partial Module gate
                             ' Under TypeCheck only UF types 3, 5 and 9 (lines, arcs and splines)
                             ' are extruded. Without TypeCheck every tag is taken whatever its
                             ' type.
-                            If ObjectType = 5 Or ObjectType = 3 Or ObjectType = 9 Then
+                            If ObjectType = UFConstants.UF_circle_type Or ObjectType = UFConstants.UF_line_type Or ObjectType = UFConstants.UF_spline_type Then
                                 CurveIndexThis = CurveIndexThis + 1
                                 TheCurve(CurveIndexThis) = NXOpen.Utilities.NXObjectManager.Get(CurveTag(i))
                             End If
@@ -237,7 +237,7 @@ Partial Module gate
         Try
             For i = 0 To CurveIndex
                 ufSess.Obj.AskTypeAndSubtype(CurveTag(i), ObjectType, ObjectSubType)
-                If BlendTextVert AndAlso ObjectType = 9 Then
+                If BlendTextVert AndAlso ObjectType = UFConstants.UF_spline_type Then
                     ufSess.Curve.AskSplineThruPts(CurveTag(i), ANumberOfPoles, NCVPTS, ADegree, CVPTS, UVKNOTS)
                     ufSess.Curve.EditSplineThruPts(CurveTag(i), 2, NCVPTS, ADegree, CVPTS, UG_Curve.TheSplineParm, 1)
                 End If
@@ -246,7 +246,7 @@ Partial Module gate
                         ufSess.Obj.AskName(CurveTag(i), CurveName(i))
                         If CurveName(i).EndsWith("_ARC") Or CurveName(i).EndsWith("_LINE") Or CurveName(i).Contains("HZK") Then
                         Else
-                            If ObjectType = 5 Or ObjectType = 3 Or ObjectType = 9 Then
+                            If ObjectType = UFConstants.UF_circle_type Or ObjectType = UFConstants.UF_line_type Or ObjectType = UFConstants.UF_spline_type Then
                                 CurveIndexThis = CurveIndexThis + 1
                                 TheCurve(CurveIndexThis) = NXOpen.Utilities.NXObjectManager.Get(CurveTag(i))
                             End If

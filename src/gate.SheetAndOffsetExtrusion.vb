@@ -36,7 +36,7 @@ Partial Module gate
                         Else
                             ' Only objects of types 5, 3 or 9 are extruded when TypeCheck is on.
                             ' Without TypeCheck every tag is used as given.
-                            If ThisObjType = 5 Or ThisObjType = 3 Or ThisObjType = 9 Then
+                            If ThisObjType = UFConstants.UF_circle_type Or ThisObjType = UFConstants.UF_line_type Or ThisObjType = UFConstants.UF_spline_type Then
                                 NowCurveNum = NowCurveNum + 1
                                 AllCurve(NowCurveNum) = NXOpen.Utilities.NXObjectManager.Get(CurveTag(i))
                             End If
@@ -212,7 +212,7 @@ Partial Module gate
                         ufSess.Obj.AskName(CurveTag(i), ThisCurveName(i))
                         If ThisCurveName(i).EndsWith("_ARC") Or ThisCurveName(i).EndsWith("_LINE") Or ThisCurveName(i).Contains("HZK") Then
                         Else
-                            If ThisObjType = 5 Or ThisObjType = 3 Or ThisObjType = 9 Then
+                            If ThisObjType = UFConstants.UF_circle_type Or ThisObjType = UFConstants.UF_line_type Or ThisObjType = UFConstants.UF_spline_type Then
                                 NowCurveNum = NowCurveNum + 1
                                 AllCurve(NowCurveNum) = thisCurve
                             End If
@@ -452,7 +452,7 @@ Partial Module gate
             ' offset keep their font.
             If SingleOffsetValue > 0 Then
                 '20240705 如果只有负边偏置，那里不需要进行Font Change
-                ufSess.Obj.SetFont(OriFilledCurve(i), 3)
+                ufSess.Obj.SetFont(OriFilledCurve(i), UFConstants.UF_OBJ_FONT_PHANTOM)
                 '设置曲线类型为点线
             Else
 
