@@ -162,31 +162,31 @@ Partial Module Comput
     ''' Twenty such tables, plus the hide-char tables, are allocated together on first access to the
     ''' module.
     ''' </summary>
-    Public MyCharPart1_1(65535) As UnitFontFormat
-    Public MyCharPart1_2(65535) As UnitFontFormat
-    Public MyCharPart2_1(65535) As UnitFontFormat
-    Public MyCharPart2_2(65535) As UnitFontFormat
-    Public MyCharPart3_1(65535) As UnitFontFormat
-    Public MyCharPart3_2(65535) As UnitFontFormat
-    Public MyCharPart4_1(65535) As UnitFontFormat
-    Public MyCharPart4_2(65535) As UnitFontFormat
-    Public MyCharPart5_1(65535) As UnitFontFormat
-    Public MyCharPart5_2(65535) As UnitFontFormat
-    Public MyCharPart6_1(65535) As UnitFontFormat
-    Public MyCharPart6_2(65535) As UnitFontFormat
-    Public MyCharPart7_1(65535) As UnitFontFormat
-    Public MyCharPart7_2(65535) As UnitFontFormat
-    Public MyCharPart8_1(65535) As UnitFontFormat
-    Public MyCharPart8_2(65535) As UnitFontFormat
-    Public MyCharPart9_1(65535) As UnitFontFormat
-    Public MyCharPart9_2(65535) As UnitFontFormat
-    Public MyCharPart10_1(65535) As UnitFontFormat
-    Public MyCharPart10_2(65535) As UnitFontFormat
+    Public MyCharPart1_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart1_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart2_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart2_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart3_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart3_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart4_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart4_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart5_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart5_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart6_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart6_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart7_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart7_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart8_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart8_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart9_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart9_2(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart10_1(TheWindowsCharUpBoundary) As UnitFontFormat
+    Public MyCharPart10_2(TheWindowsCharUpBoundary) As UnitFontFormat
     ''' <summary>
     ''' 65536 entries, indices 0 to 65535, the same span as the font tables.
     ''' </summary>
-    Public DistHideChar(65535) As DistHideCharType
-    Public TheTransDistHideChar(65535) As DistHideCharType
+    Public DistHideChar(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheTransDistHideChar(TheWindowsCharUpBoundary) As DistHideCharType
     Public LetOriPath As String = ""
     Public LetOriPath2 As String = ""
     Public TxtOriPath As String = ""
@@ -206,10 +206,10 @@ Partial Module Comput
     ''' <summary>
     ''' Indices 0 to 126 in each dimension, 127 by 127 values, covering character codes up to 126.
     ''' </summary>
-    Public CombStrValue(126, 126) As Double
-    Public CombSpaceValue(126, 126) As Double
-    Public TheTransCombStrValue(126, 126) As Double
-    Public TheTransCombSpaceValue(126, 126) As Double
+    Public CombStrValue(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public CombSpaceValue(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheTransCombStrValue(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheTransCombSpaceValue(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
     Public RotateAngle(1) As Double
     ''' <summary>
     ''' Three entries, indices 0 to 2.
@@ -314,36 +314,36 @@ Partial Module Comput
     ''' Ten sets numbered 1 to 10, each with the same 127 by 127 and 65536-entry shapes as
     ''' CombStrValue and DistHideChar.
     ''' </summary>
-    Public TheCombStrValue1(126, 126) As Double
-    Public TheCombSpaceValue1(126, 126) As Double
-    Public TheDistHideChar1(65535) As DistHideCharType
-    Public TheCombStrValue2(126, 126) As Double
-    Public TheCombSpaceValue2(126, 126) As Double
-    Public TheDistHideChar2(65535) As DistHideCharType
-    Public TheCombStrValue3(126, 126) As Double
-    Public TheCombSpaceValue3(126, 126) As Double
-    Public TheDistHideChar3(65535) As DistHideCharType
-    Public TheCombStrValue4(126, 126) As Double
-    Public TheCombSpaceValue4(126, 126) As Double
-    Public TheDistHideChar4(65535) As DistHideCharType
-    Public TheCombStrValue5(126, 126) As Double
-    Public TheCombSpaceValue5(126, 126) As Double
-    Public TheDistHideChar5(65535) As DistHideCharType
-    Public TheCombStrValue6(126, 126) As Double
-    Public TheCombSpaceValue6(126, 126) As Double
-    Public TheDistHideChar6(65535) As DistHideCharType
-    Public TheCombStrValue7(126, 126) As Double
-    Public TheCombSpaceValue7(126, 126) As Double
-    Public TheDistHideChar7(65535) As DistHideCharType
-    Public TheCombStrValue8(126, 126) As Double
-    Public TheCombSpaceValue8(126, 126) As Double
-    Public TheDistHideChar8(65535) As DistHideCharType
-    Public TheCombStrValue9(126, 126) As Double
-    Public TheCombSpaceValue9(126, 126) As Double
-    Public TheDistHideChar9(65535) As DistHideCharType
-    Public TheCombStrValue10(126, 126) As Double
-    Public TheCombSpaceValue10(126, 126) As Double
-    Public TheDistHideChar10(65535) As DistHideCharType
+    Public TheCombStrValue1(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue1(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar1(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue2(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue2(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar2(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue3(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue3(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar3(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue4(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue4(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar4(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue5(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue5(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar5(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue6(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue6(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar6(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue7(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue7(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar7(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue8(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue8(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar8(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue9(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue9(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar9(TheWindowsCharUpBoundary) As DistHideCharType
+    Public TheCombStrValue10(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheCombSpaceValue10(ThePairOfCharBoundary, ThePairOfCharBoundary) As Double
+    Public TheDistHideChar10(TheWindowsCharUpBoundary) As DistHideCharType
     Public TheCurrentBoxLineCount As Integer = -1
     ''' <summary>
     ''' Ten rows, 0 to 9, each with two columns, 0 and 1.

@@ -15,7 +15,7 @@ Partial Module Comput
     Public Sub StartSub()
         ' DistHideChar must already hold 65536 entries, one per UTF-16 code unit up to
         ' TheWindowsCharUpBoundary. Every character starts not hidden and with zero width.
-        For i As Integer = 0 To 65535
+        For i As Integer = 0 To TheWindowsCharUpBoundary
             DistHideChar(i).CharName = ChrW(i)
             DistHideChar(i).HideCharID = False
             DistHideChar(i).CharWidth = 0.0
@@ -26,8 +26,8 @@ Partial Module Comput
             TheTextFormatParam(Q).OtherFillCurveIndex2 = -1
             ' Each tag list gets 100 slots (TheOtherFillCurveBoundary + 1) and each base point
             ' three coordinates; both indexes start at -1.
-            ReDim TheTextFormatParam(Q).OtherFillCurveTag1(99), TheTextFormatParam(Q).OtherFillCurveBasePt1(2), TheTextFormatParam(Q).OtherFillCurveTag2(99), TheTextFormatParam(Q).OtherFillCurveBasePt2(2)
-            For w As Integer = 0 To 99
+            ReDim TheTextFormatParam(Q).OtherFillCurveTag1(TheOtherFillCurveBoundary), TheTextFormatParam(Q).OtherFillCurveBasePt1(2), TheTextFormatParam(Q).OtherFillCurveTag2(TheOtherFillCurveBoundary), TheTextFormatParam(Q).OtherFillCurveBasePt2(2)
+            For w As Integer = 0 To TheOtherFillCurveBoundary
                 TheTextFormatParam(Q).OtherFillCurveTag1(w) = 0
                 TheTextFormatParam(Q).OtherFillCurveTag2(w) = 0
             Next

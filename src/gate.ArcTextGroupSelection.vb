@@ -189,7 +189,7 @@ Partial Module gate
                         For TempPartIndex = 0 To 9 ' 增加第三维，保证支持多部件同组关联
                             TheTextFormatParam(TempPartIndex).OtherFillCurveIndex1 = -1
                             TheTextFormatParam(TempPartIndex).OtherFillCurveIndex2 = -1
-                            For hhh = 0 To 99
+                            For hhh = 0 To TheOtherFillCurveBoundary
                                 TheTextFormatParam(TempPartIndex).OtherFillCurveTag1(hhh) = 0
                                 TheTextFormatParam(TempPartIndex).OtherFillCurveTag2(hhh) = 0
                             Next
