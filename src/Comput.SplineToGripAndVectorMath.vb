@@ -627,13 +627,13 @@ Partial Module Comput
 
 
     Private Function ThreePointsToCen(ByVal sPt() As Double, ByVal mPt() As Double, ByVal ePt() As Double, ByRef cPt() As Double) As Double
-        Dim StoE, v1, v2, xm, ym, PerpendLineAngles As Double
+        Dim StoE, v1, v2, xm, ym, CircleRadius As Double
         Dim VectTemp(2) As Double
         xm = 0.5 * (sPt(0) + ePt(0))
         ym = 0.5 * (sPt(1) + ePt(1))
         v1 = (xm - mPt(0)) * (xm - mPt(0)) + (ym - mPt(1)) * (ym - mPt(1))
         v2 = (sPt(0) - xm) * (sPt(0) - xm) + (sPt(1) - ym) * (sPt(1) - ym)
-        PerpendLineAngles = 0.5 * (v1 + v2) / Sqrt(v1)
+        CircleRadius = 0.5 * (v1 + v2) / Sqrt(v1)
         VectTemp(0) = ePt(0) - sPt(0)
         VectTemp(1) = ePt(1) - sPt(1)
         VectTemp(2) = 0
@@ -644,10 +644,10 @@ Partial Module Comput
         VectTemp(0) = -yTemp
         VectTemp(1) = xTemp
         UnitVect(VectTemp)
-        cPt(0) = mPt(0) + PerpendLineAngles * VectTemp(0)
-        cPt(1) = mPt(1) + PerpendLineAngles * VectTemp(1)
+        cPt(0) = mPt(0) + CircleRadius * VectTemp(0)
+        cPt(1) = mPt(1) + CircleRadius * VectTemp(1)
         cPt(2) = mPt(2)
-        ThreePointsToCen = PerpendLineAngles
+        ThreePointsToCen = CircleRadius
 
 
     End Function

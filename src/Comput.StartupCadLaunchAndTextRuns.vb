@@ -228,7 +228,7 @@ Partial Module Comput
             MaxSplineNumber = 120
             MaxPointNumber = 1
 
-        Dim Anct3 As StreamReader = Nothing
+        Dim LastCamReader As StreamReader = Nothing
         Try
             ' Defaults are set first so that LastCam.ini entries can override them. Any failure,
             ' including a missing file or a non-integer label passed to CInt, is swallowed and
@@ -240,9 +240,9 @@ Partial Module Comput
 
             Dim wrkstr As String = ""
             Dim wrkstr2 As String = ""
-            Anct3 = New StreamReader(IniFilePath + "\inifile\" + "LastCam.ini", System.Text.Encoding.Default)
-            While Anct3.EndOfStream = False
-                wrkstr = Anct3.ReadLine
+            LastCamReader = New StreamReader(IniFilePath + "\inifile\" + "LastCam.ini", System.Text.Encoding.Default)
+            While LastCamReader.EndOfStream = False
+                wrkstr = LastCamReader.ReadLine
                 ' Each line is "Key/Value", and the value is everything after the first "/".
                 ' Boolean keys must start the line, while the other keys are matched anywhere in
                 ' it. The "true" test looks at the whole line, key included.
@@ -276,9 +276,9 @@ Partial Module Comput
                 If wrkstr.IndexOf("TheReadCutterLibXlsFile/") >= 0 Then TheReadCutterLibXlsFile = wrkstr2
                 If wrkstr.IndexOf("TheReadCutterLibXlsExt/") >= 0 Then TheReadCutterLibXlsExt = wrkstr2
             End While
-            Anct3.Close()
+            LastCamReader.Close()
         Catch ex As Exception
-            If Anct3 IsNot Nothing Then Anct3.Close()
+            If LastCamReader IsNot Nothing Then LastCamReader.Close()
         End Try
     End Sub
 
@@ -292,11 +292,11 @@ Partial Module Comput
         Dim wrkstr As String
         Dim wrkT(8) As Double
 
-        Dim Anct3 As StreamReader
-        Anct3 = New StreamReader(IniFilePath + "\iniFile\" + "Acad_ACI_RGB.txt", System.Text.Encoding.Default)
+        Dim AciColorReader As StreamReader
+        AciColorReader = New StreamReader(IniFilePath + "\iniFile\" + "Acad_ACI_RGB.txt", System.Text.Encoding.Default)
         Try
-        While Anct3.EndOfStream = False
-            wrkstr = Anct3.ReadLine
+        While AciColorReader.EndOfStream = False
+            wrkstr = AciColorReader.ReadLine
             If wrkstr = "" Then Continue While
             n = n + 1
             If n > 255 Then Exit While
@@ -306,7 +306,7 @@ Partial Module Comput
             AcadTureColorStruct(n).B = CInt(wrkT(6))
         End While
         Finally
-            Anct3.Close()
+            AciColorReader.Close()
         End Try
         AcadTrueColorReadID = True
     End Sub

@@ -58,7 +58,7 @@ Partial Module gate
     End Sub
 
     Public Sub CreateCombinChar(ByVal InputString As String)
-        Dim PtValueSAk() As String, i As Integer
+        Dim InputLines() As String, i As Integer
         Dim ValueArray(1) As String
         If InputString <> "" Then
             ' Line endings are reduced to LF so that Split(vbLf) sees one entry per line.
@@ -69,17 +69,17 @@ Partial Module gate
             InputString = InputString.TrimEnd(vbCr)
             InputString = InputString.TrimEnd(vbLf)
             InputString = InputString.TrimEnd(vbCr)
-            PtValueSAk = InputString.Split(vbLf)
+            InputLines = InputString.Split(vbLf)
             ' The array is sized to the line count, so entry i matches line i. Skipped lines leave
             ' their entry at its default value.
-            ReDim TheCombinChar(PtValueSAk.Length - 1)
-            For i = 0 To PtValueSAk.Length - 1
-                PtValueSAk(i) = PtValueSAk(i).Replace(" ", "")
+            ReDim TheCombinChar(InputLines.Length - 1)
+            For i = 0 To InputLines.Length - 1
+                InputLines(i) = InputLines(i).Replace(" ", "")
                 ' An empty line ends parsing, and all later lines are ignored.
-                If PtValueSAk(i) = "" Then Exit For
+                If InputLines(i) = "" Then Exit For
                 ' "ab=cd" gives CombinChar "ab" and AllInOne "cd". Any text after a second "=" is
                 ' dropped.
-                ValueArray = PtValueSAk(i).Split("=")
+                ValueArray = InputLines(i).Split("=")
                 If ValueArray.Length < 2 Then Continue For
                 If (ValueArray(0) = "" Or ValueArray(1) = "") Then Continue For
                 TheCombinChar(i).CombinChar = ValueArray(0)

@@ -469,7 +469,7 @@ Partial Module gate
         Dim AnumChamfer As Integer = 0
         Dim ABchamfer As Integer = 0
         Dim AdjacentFace As Integer = 1
-        Dim AnronsamPt As NXOpen.Tag = Nothing
+        Dim BlendFeatureTag As NXOpen.Tag = Nothing
         Dim ThisEdgeIndexTotal As Integer = ThisEdge.Length - 1
         Dim ThisEdgeIndexThis As Integer = -1
         Dim i As Integer
@@ -513,7 +513,7 @@ Partial Module gate
             ' No blend is attempted when no edge qualifies.
             If ThisEdgeIndexThis >= 0 Then
                 ReDim Preserve theEdges1(ThisEdgeIndexThis)
-                ufSess.Modl.CreateBlend(Abs(ThisRad).ToString, theEdges1, AnumChamfer, ABchamfer, AdjacentFace, DistanceTolerance, AnronsamPt)
+                ufSess.Modl.CreateBlend(Abs(ThisRad).ToString, theEdges1, AnumChamfer, ABchamfer, AdjacentFace, DistanceTolerance, BlendFeatureTag)
             End If
         Catch ex As Exception
         End Try
@@ -528,7 +528,7 @@ Partial Module gate
         Dim AnumChamfer As Integer = 0
         Dim ABchamfer As Integer = 0
         Dim AdjacentFace As Integer = 1
-        Dim AnronsamPt As NXOpen.Tag = Nothing
+        Dim BlendFeatureTag As NXOpen.Tag = Nothing
         Dim ThisEdgeIndexTotal As Integer = ThisEdge.Length - 1
         Dim ThisEdgeIndexThis As Integer = -1
         Dim i As Integer
@@ -575,7 +575,7 @@ Partial Module gate
             Next
             If ThisEdgeIndexThis >= 0 Then
                 ReDim Preserve theEdges1(ThisEdgeIndexThis)
-                ufSess.Modl.CreateBlend(Abs(ThisRad).ToString, theEdges1, AnumChamfer, ABchamfer, AdjacentFace, DistanceTolerance, AnronsamPt)
+                ufSess.Modl.CreateBlend(Abs(ThisRad).ToString, theEdges1, AnumChamfer, ABchamfer, AdjacentFace, DistanceTolerance, BlendFeatureTag)
             End If
         Catch ex As Exception
         End Try

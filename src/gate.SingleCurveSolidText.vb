@@ -81,25 +81,25 @@ Partial Module gate
                 CommitStrokeExtrude(theCurveSection)
                 Dim bd() As NXObject = Nothing
                 bd = extrudeBuilderPublic.GetCommittedObjects
-                Dim Ig5 As Integer = bd.Length - 1
+                Dim LastObjectIndex As Integer = bd.Length - 1
                 Dim TheFaces() As Face = Nothing
                 Dim FaceValue(1) As Face
                 Dim TheSideFaceIndex As Integer = -1
                 Dim IsExtended As Boolean = False
                 ' If one committed object throws, the catch below skips it, no body is recorded
                 ' for it, and the next object is processed.
-                For gg = 0 To Ig5 Step 1
+                For gg = 0 To LastObjectIndex Step 1
                     Try
                         Dim SolidBody() As Body
                         SolidBody = CType(bd(gg), Features.Extrude).GetBodies
                         For ggg = 0 To SolidBody.Length - 1 Step 1
                             TheFaces = SolidBody(ggg).GetFaces
-                            Dim Ig8 As Integer = TheFaces.Length - 1
+                            Dim LastFaceIndex As Integer = TheFaces.Length - 1
                             TheSideFaceIndex = -1
                             FaceValue(0) = Nothing
                             FaceValue(1) = Nothing
                             IsExtended = False
-                            For i = 0 To Ig8 Step 1
+                            For i = 0 To LastFaceIndex Step 1
                                 If Not (DistOfTwoPt(CurveTagStPt, CurveTagEnPt) < -0.2) Then
                                     ' Only two end faces are wanted, because FaceValue has just
                                     ' two slots. The scan stops once the second one is stored.
@@ -305,26 +305,26 @@ Partial Module gate
                 'Find the side face of this extrude curve 
                 Dim bd() As NXObject = Nothing
                 bd = extrudeBuilderPublic.GetCommittedObjects
-                Dim Ig5 As Integer = bd.Length - 1
+                Dim LastObjectIndex As Integer = bd.Length - 1
                 Dim TheFaces() As Face = Nothing
                 Dim FaceValue(1) As Face
                 Dim TheSideFaceIndex As Integer = -1
                 Dim IsExtended As Boolean = False
                 ' An exception inside this block drops only the current committed object. The
                 ' remaining curves are still processed.
-                For gg = 0 To Ig5 Step 1
+                For gg = 0 To LastObjectIndex Step 1
                     Try
 
                         Dim SolidBody() As Body
                         SolidBody = CType(bd(gg), Features.Extrude).GetBodies
                         For ggg = 0 To SolidBody.Length - 1 Step 1
                             TheFaces = SolidBody(ggg).GetFaces
-                            Dim Ig8 As Integer = TheFaces.Length - 1
+                            Dim LastFaceIndex As Integer = TheFaces.Length - 1
                             TheSideFaceIndex = -1
                             FaceValue(0) = Nothing
                             FaceValue(1) = Nothing
                             IsExtended = False
-                            For i = 0 To Ig8 Step 1
+                            For i = 0 To LastFaceIndex Step 1
                                 If Not (DistOfTwoPt(CurveTagStPt, CurveTagEnPt) < -0.2) Then
                                     ' Once two end faces are held, the scan stops, because
                                     ' FaceValue has only two slots.
