@@ -17,7 +17,7 @@ Partial Module Comput
     ''' </summary>
     Public Sub GetFinalPositionB(ByRef MyChar0() As UnitFontFormat, ByRef MyChar1() As UnitFontFormat)
         '//========================================================================
-        Dim ThisCharWidth, PartLength, LineMaxWidth, TheKatexOrginal, FmtIndex As Double
+        Dim ThisCharWidth, PartLength, LineMaxWidth, FontLibUnitHeight, FmtIndex As Double
         Dim ThisLineCharNum As Integer
         Dim CharDistTemp, CharSpaceWidthTemp As Double
         Dim ThisFirstCharWidth, ThisLastCharWidth As Double
@@ -36,7 +36,7 @@ Partial Module Comput
         Dim LineLeftLength() As Double = New Double(CharDist_BoundaryMaxIndex) {}
         Dim Pnt_Array_X() As Double
         Dim CharIsInput, CharBeInput As Boolean
-        Dim theKatex, ThisCharWidth2, ThisCharWid As Double
+        Dim CharLayoutUnitWidth, ThisCharWidth2, ThisCharWid As Double
         Dim ThisLineSpaceNum As Integer
         Dim FinnalEndLineIndex As Integer = 0
         Dim CharDistAddValueForAlignAndFill As Double = 0.0R
@@ -325,26 +325,26 @@ Partial Module Comput
                 If FinalTxt(HH).NumColor = 1 Then
 
                     CharBeInput = MyChar1(Ascii).BeInput
-                    TheKatexOrginal = MyChar1(Ascii).UnitHeigh  '当前字库的大小规格
+                    FontLibUnitHeight = MyChar1(Ascii).UnitHeigh  '当前字库的大小规格
 
                     ' In equal-width mode every character takes the width of code 72, or of the
                     ' space (32) when code 72 is not loaded.
                     If EqualWidth2 = True Then
                         If MyChar1(72).BeInput Then
-                            theKatex = MyChar1(72).UnitWith
+                            CharLayoutUnitWidth = MyChar1(72).UnitWith
                         Else
-                            theKatex = MyChar1(32).UnitWith
+                            CharLayoutUnitWidth = MyChar1(32).UnitWith
                         End If
                         ' Width0_2 sets the glyph width to zero, so only the spacing moves the
                         ' pen. Spaces under CharSpace or fill, and hidden characters, still get
                         ' their own widths further down.
                         If TheTextFormatParam(CurrentBox - 1).Width0_2 = True Then
-                            theKatex = 0.0R
+                            CharLayoutUnitWidth = 0.0R
                         End If
                     Else
-                        theKatex = MyChar1(Ascii).UnitWith
+                        CharLayoutUnitWidth = MyChar1(Ascii).UnitWith
                         If TheTextFormatParam(CurrentBox - 1).Width0_2 = True Then
-                            theKatex = 0.0R
+                            CharLayoutUnitWidth = 0.0R
                         End If
 
                         ' A space that stands between two characters which are not spaces takes
@@ -360,7 +360,7 @@ Partial Module Comput
                                         AscNext = AscW(FinalTxt(HH).NextChar)
                                         If TheTextFormatParam(CurrentBox - 1).CharDistanceLinkByFontHorScale = True Then
                                             If RangeInAscii(AscLast, AscNext) = True Then
-                                                theKatex = CombSpaceValue(AscLast, AscNext)
+                                                CharLayoutUnitWidth = CombSpaceValue(AscLast, AscNext)
                                             End If
                                         Else
                                             ' When spacing is not linked to horizontal scale, the
@@ -369,12 +369,12 @@ Partial Module Comput
                                             ' factor under 0.001 gives zero width instead of a
                                             ' division by nearly zero.
                                             Dim jjj As Double
-                                            jjj = Abs(CharIndividualHorScale(Ascii, LineColorNum, theKatex)) * CharFacHor(LineColorNum)
+                                            jjj = Abs(CharIndividualHorScale(Ascii, LineColorNum, CharLayoutUnitWidth)) * CharFacHor(LineColorNum)
                                             If jjj < 0.001 Then
-                                                theKatex = 0.0R
+                                                CharLayoutUnitWidth = 0.0R
                                             Else
                                                 If RangeInAscii(AscLast, AscNext) = True Then
-                                                    theKatex = CombSpaceValue(AscLast, AscNext) / jjj
+                                                    CharLayoutUnitWidth = CombSpaceValue(AscLast, AscNext) / jjj
                                                 End If
                                             End If
                                         End If
@@ -482,20 +482,20 @@ Partial Module Comput
                     End If
                 Else
                     CharBeInput = MyChar0(Ascii).BeInput
-                    TheKatexOrginal = MyChar0(Ascii).UnitHeigh  '当前字库的大小规格
+                    FontLibUnitHeight = MyChar0(Ascii).UnitHeigh  '当前字库的大小规格
                     If EqualWidth1 = True Then
                         If MyChar0(72).BeInput Then
-                            theKatex = MyChar0(72).UnitWith
+                            CharLayoutUnitWidth = MyChar0(72).UnitWith
                         Else
-                            theKatex = MyChar0(32).UnitWith
+                            CharLayoutUnitWidth = MyChar0(32).UnitWith
                         End If
                         If TheTextFormatParam(CurrentBox - 1).Width0_1 = True Then
-                            theKatex = 0.0R
+                            CharLayoutUnitWidth = 0.0R
                         End If
                     Else
-                        theKatex = MyChar0(Ascii).UnitWith
+                        CharLayoutUnitWidth = MyChar0(Ascii).UnitWith
                         If TheTextFormatParam(CurrentBox - 1).Width0_1 = True Then
-                            theKatex = 0.0R
+                            CharLayoutUnitWidth = 0.0R
                         End If
 
                         If TheTextFormatParam(CurrentBox - 1).UseComboCharDistance = True Then
@@ -508,16 +508,16 @@ Partial Module Comput
                                         AscNext = AscW(FinalTxt(HH).NextChar)
                                         If TheTextFormatParam(CurrentBox - 1).CharDistanceLinkByFontHorScale = True Then
                                             If RangeInAscii(AscLast, AscNext) = True Then
-                                                theKatex = CombSpaceValue(AscLast, AscNext)
+                                                CharLayoutUnitWidth = CombSpaceValue(AscLast, AscNext)
                                             End If
                                         Else
                                             Dim jjj As Double
-                                            jjj = Abs(CharIndividualHorScale(Ascii, LineColorNum, theKatex)) * CharFacHor(LineColorNum)
+                                            jjj = Abs(CharIndividualHorScale(Ascii, LineColorNum, CharLayoutUnitWidth)) * CharFacHor(LineColorNum)
                                             If jjj < 0.001 Then
-                                                theKatex = 0.0R
+                                                CharLayoutUnitWidth = 0.0R
                                             Else
                                                 If RangeInAscii(AscLast, AscNext) = True Then
-                                                    theKatex = CombSpaceValue(AscLast, AscNext) / jjj
+                                                    CharLayoutUnitWidth = CombSpaceValue(AscLast, AscNext) / jjj
                                                 End If
                                             End If
                                         End If
@@ -531,8 +531,8 @@ Partial Module Comput
 
                 ' A font height under 0.1 is treated as 10, so the width scaling below never
                 ' divides by zero or nearly zero.
-                If TheKatexOrginal < 0.1 Then
-                    TheKatexOrginal = 10.0R
+                If FontLibUnitHeight < 0.1 Then
+                    FontLibUnitHeight = 10.0R
                 End If
 
                 ' Missing glyphs are handled outside fill mode, or in the second fill pass only,
@@ -686,19 +686,19 @@ Partial Module Comput
                 End If
 
                 ' 6.5 is used only for colours other than 0 and 1, which have no font table here.
-                Dim TheKatex2 As Double = 6.5
+                Dim CharUnitWidth As Double = 6.5
                 If LineColorNum = 0 Then
-                    TheKatex2 = MyChar0(Ascii).UnitWith
+                    CharUnitWidth = MyChar0(Ascii).UnitWith
                 End If
                 If LineColorNum = 1 Then
-                    TheKatex2 = MyChar1(Ascii).UnitWith
+                    CharUnitWidth = MyChar1(Ascii).UnitWith
                 End If
 
                 If CharIsInput = False Then
                     ' Width = |horizontal scale × CharFacHor| × CharHeight × font width / font
                     ' height. Example: scale 1, factor 1, height 5, font width 8, font height 10
                     ' give 4.
-                    ThisCharWidth = Abs(CharIndividualHorScale(Ascii, LineColorNum, TheKatex2) * CharFacHor(LineColorNum)) * (CharHeight(LineColorNum) * theKatex / TheKatexOrginal)
+                    ThisCharWidth = Abs(CharIndividualHorScale(Ascii, LineColorNum, CharUnitWidth) * CharFacHor(LineColorNum)) * (CharHeight(LineColorNum) * CharLayoutUnitWidth / FontLibUnitHeight)
                     ' On an arc, the straight width w becomes the arc under a chord of length w:
                     ' 2R·asin(w/2R). Example: R 50 and w 10 give about 10.017. w must not exceed
                     ' 2R, or Asin returns NaN.
@@ -712,8 +712,8 @@ Partial Module Comput
                         End If
                     End If
 
-                    If TheKatexOrginal = 0.0R Then
-                        TheKatexOrginal = 10.0R
+                    If FontLibUnitHeight = 0.0R Then
+                        FontLibUnitHeight = 10.0R
                     End If
 
                     ThisCharWidth2 = ThisCharWidth
@@ -724,7 +724,7 @@ Partial Module Comput
                     ' repeating.
                     If UG_Curve.RadialScaleOpen = True And DrawTextToIni = True Then
                         If gate.StartWidthIniText = False Then
-                            UG_Curve.TheNowCharRadialBeltWidth = (MyChar0(Ascii).Radius_Out - MyChar0(Ascii).Radius_In) * CharHeight(LineColorNum) / TheKatexOrginal
+                            UG_Curve.TheNowCharRadialBeltWidth = (MyChar0(Ascii).Radius_Out - MyChar0(Ascii).Radius_In) * CharHeight(LineColorNum) / FontLibUnitHeight
                             UG_Curve.RadialNowScaleValue = UG_Curve.RadialIniScaleValue
                             If UG_Curve.RadialBeltUse = True Then
                                 If UG_Curve.TheNowCharRadialBeltWidth < 0.1 And UG_Curve.TheRadScaleBeltWidthErrorIndex = -1 Then
@@ -755,18 +755,18 @@ Partial Module Comput
                         If LineColorNum = 0 Then
                             If EqualWidth1 = False Then
                                 If TheTextFormatParam(CurrentBox - 1).CharDistanceLinkByFontHorScale = True Then
-                                    FillDist += Abs(CharIndividualHorScale(Ascii, LineColorNum, TheKatex2)) * CharFacHor(LineColorNum) * CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / TheKatexOrginal
+                                    FillDist += Abs(CharIndividualHorScale(Ascii, LineColorNum, CharUnitWidth)) * CharFacHor(LineColorNum) * CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / FontLibUnitHeight
                                 Else
-                                    FillDist += CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / TheKatexOrginal
+                                    FillDist += CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / FontLibUnitHeight
                                 End If
                             End If
                         End If
                         If LineColorNum = 1 Then
                             If EqualWidth2 = False Then
                                 If TheTextFormatParam(CurrentBox - 1).CharDistanceLinkByFontHorScale = True Then
-                                    FillDist += Abs(CharIndividualHorScale(Ascii, LineColorNum, TheKatex2)) * CharFacHor(LineColorNum) * CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / TheKatexOrginal
+                                    FillDist += Abs(CharIndividualHorScale(Ascii, LineColorNum, CharUnitWidth)) * CharFacHor(LineColorNum) * CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / FontLibUnitHeight
                                 Else
-                                    FillDist += CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / TheKatexOrginal
+                                    FillDist += CharHeight(LineColorNum) * CombStrValue(AscW(FinalTxt(HH).LastChar), AscW(FinalTxt(HH).ThisChar)) / FontLibUnitHeight
                                 End If
                             End If
                         End If
@@ -1094,7 +1094,7 @@ Partial Module Comput
             If LineColorNum = 1 Then
                 FmtIndex = MyChar1(FinalTxt(Ct).Ascii).UnitWith
             End If
-            ThisCharWidth2 = Abs(CharIndividualHorScale(FinalTxt(Ct).Ascii, LineColorNum, FmtIndex)) * CharFacHor(LineColorNum) * (CharHeight(LineColorNum) * FmtIndex / TheKatexOrginal)
+            ThisCharWidth2 = Abs(CharIndividualHorScale(FinalTxt(Ct).Ascii, LineColorNum, FmtIndex)) * CharFacHor(LineColorNum) * (CharHeight(LineColorNum) * FmtIndex / FontLibUnitHeight)
 
             ' The sagitta of a chord w is R − √(R² − (w/2)²). Example: R 50 and w 20 give about
             ' 1.01. A negative result is clamped to 0.
