@@ -680,7 +680,7 @@ Public Class GZip
 
         ' // 为了支持子文件夹，在压缩时把文件目录也一并保存起来。
         ' // 否则解压缩时就会把所有的文件都提到根目录里去。
-        myList = GetFr(dirPath, "", myList)
+        myList = CollectFileInfos(dirPath, "", myList)
 
         ' // 这是比较关键的一步。把ArrayList序列化后变成MemoryStream，下面再进行压缩操作。
         Dim formatter As System.Runtime.Serialization.IFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
@@ -694,7 +694,7 @@ Public Class GZip
         End Using
     End Sub
 
-    Private Function GetFr(ByVal Root As String, ByVal SubRoot As String, ByVal GetList As ArrayList) As ArrayList
+    Private Function CollectFileInfos(ByVal Root As String, ByVal SubRoot As String, ByVal GetList As ArrayList) As ArrayList
         Dim str As String = ""
         Dim strs() As String = System.IO.Directory.GetFileSystemEntries(Root)
 
@@ -716,7 +716,7 @@ Public Class GZip
                 str = str + "\"
 
                 str = SubRoot + str
-                GetList = GetFr(Root_s, str, GetList)
+                GetList = CollectFileInfos(Root_s, str, GetList)
             End If
         Next
 
