@@ -15,8 +15,7 @@ Partial Module Comput
     ''' gives 5.
     ''' </summary>
     Private Function GetDistance(sPt() As Double, ePt() As Double) As Double
-        Dim Len = System.Math.Sqrt((ePt(0) - sPt(0)) * (ePt(0) - sPt(0)) + (ePt(1) - sPt(1)) * (ePt(1) - sPt(1)) + (ePt(2) - sPt(2)) * (ePt(2) - sPt(2)))
-        Return Len
+        Return System.Math.Sqrt((ePt(0) - sPt(0)) * (ePt(0) - sPt(0)) + (ePt(1) - sPt(1)) * (ePt(1) - sPt(1)) + (ePt(2) - sPt(2)) * (ePt(2) - sPt(2)))
     End Function
     ''' <summary>
     ''' Resamples a straight stroke into one spline of Num + 1 evenly spaced points, each carrying

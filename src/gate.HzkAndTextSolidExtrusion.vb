@@ -321,8 +321,7 @@ Partial Module gate
             ReDim Preserve ThisBody(ExtrudeBodyIndex)
             '----拉伸多余的地方倒圆
             If BlendOffsetMaxNotchAngle_ID And ContinueBlendEdge And ContinueBlendRad > 0 Then
-                Dim EndIndex As Integer = ExtrudeBodyIndex
-                For i = 0 To EndIndex
+                For i = 0 To ExtrudeBodyIndex
                     CreateExistBodyEdgeBlend(ThisBody(i).GetEdges, ContinueBlendRad, DistanceTolerance, ExtrudeIniPt, ExtrudeDirVect, UseMaxNotchAngleID, MaxNotchAngle)
                 Next
             End If
