@@ -1,4 +1,0 @@
-Partial Class FormCreateSolid_Hzk_And_Operation
-    Inherits System.Windows.Forms.Form
-
-End Class
