@@ -11,7 +11,7 @@ Partial Public Class FormAddNXOper
 
     Private Sub BtnAddCloseBoundary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddCloseBoundary.Click
         Dim ObjectSelectCancel As Boolean = False
-        Dim Mask_61(0 To 5) As NXOpen.Selection.MaskTriple
+        Dim CurveMask(0 To 5) As NXOpen.Selection.MaskTriple
         Dim i As Integer, j As Integer
         Dim LineTag As NXOpen.Tag, TempDouble As Double
         Dim k As Integer
@@ -31,29 +31,29 @@ Partial Public Class FormAddNXOper
             ' restores it on every path, including the Exit Sub in Catch.
             Me.Enabled = False
             Me.Visible = False
-            Mask_61(0).Type = NXOpen.UF.UFConstants.UF_line_type
-            Mask_61(0).Subtype = 0
-            Mask_61(0).SolidBodySubtype = 0
+            CurveMask(0).Type = NXOpen.UF.UFConstants.UF_line_type
+            CurveMask(0).Subtype = 0
+            CurveMask(0).SolidBodySubtype = 0
 
-            Mask_61(1).Type = 5
-            Mask_61(1).Subtype = 2
-            Mask_61(1).SolidBodySubtype = 0
+            CurveMask(1).Type = 5
+            CurveMask(1).Subtype = 2
+            CurveMask(1).SolidBodySubtype = 0
 
-            Mask_61(2).Type = 9
-            Mask_61(2).Subtype = 0
-            Mask_61(2).SolidBodySubtype = 0
+            CurveMask(2).Type = 9
+            CurveMask(2).Subtype = 0
+            CurveMask(2).SolidBodySubtype = 0
 
-            Mask_61(3).Type = 6
-            Mask_61(3).Subtype = 2
-            Mask_61(3).SolidBodySubtype = 0
+            CurveMask(3).Type = 6
+            CurveMask(3).Subtype = 2
+            CurveMask(3).SolidBodySubtype = 0
 
-            Mask_61(4).Type = 6
-            Mask_61(4).Subtype = 4
-            Mask_61(4).SolidBodySubtype = 0
+            CurveMask(4).Type = 6
+            CurveMask(4).Subtype = 4
+            CurveMask(4).SolidBodySubtype = 0
 
-            Mask_61(5).Type = 6
-            Mask_61(5).Subtype = 3
-            Mask_61(5).SolidBodySubtype = 0
+            CurveMask(5).Type = 6
+            CurveMask(5).Subtype = 3
+            CurveMask(5).SolidBodySubtype = 0
 
             UnHighLightLastCurve()
             Module_NX_CAM.UnHighLightClosedBoundary()
@@ -102,7 +102,7 @@ Partial Public Class FormAddNXOper
                 SetHighLightDefinedCurve(TheMixedBoundaryClosedAndOpenedCurveTag, TheMixedBoundaryClosedAndOpenedCurveIndex, 1)
             End If
 
-            CurvesSelected = SelectNXObjects("框选封闭轮廓曲线 - 添加", ObjectSelectCancel, Mask_61, ThisLocalNcObject)
+            CurvesSelected = SelectNXObjects("框选封闭轮廓曲线 - 添加", ObjectSelectCancel, CurveMask, ThisLocalNcObject)
             If CurvesSelected Then
                 ' This is the last index of the selection, not the count.
                 ThisDirveCurveNum = ThisLocalNcObject.Length - 1
@@ -360,7 +360,7 @@ Partial Public Class FormAddNXOper
     ''' </summary>
     Private Sub BtnSelectExternalCloseCurve_Click_Bak(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim ObjectSelectCancel As Boolean = False
-        Dim Mask_61(0 To 5) As NXOpen.Selection.MaskTriple
+        Dim CurveMask(0 To 5) As NXOpen.Selection.MaskTriple
         Dim i As Integer
         Dim AttribType As NXOpen.NXObject.AttributeInformation
 
@@ -372,29 +372,29 @@ Partial Public Class FormAddNXOper
 
             Me.Enabled = False
             Me.Visible = False
-            Mask_61(0).Type = NXOpen.UF.UFConstants.UF_line_type
-            Mask_61(0).Subtype = 0
-            Mask_61(0).SolidBodySubtype = 0
+            CurveMask(0).Type = NXOpen.UF.UFConstants.UF_line_type
+            CurveMask(0).Subtype = 0
+            CurveMask(0).SolidBodySubtype = 0
 
-            Mask_61(1).Type = 5
-            Mask_61(1).Subtype = 2
-            Mask_61(1).SolidBodySubtype = 0
+            CurveMask(1).Type = 5
+            CurveMask(1).Subtype = 2
+            CurveMask(1).SolidBodySubtype = 0
 
-            Mask_61(2).Type = 9
-            Mask_61(2).Subtype = 0
-            Mask_61(2).SolidBodySubtype = 0
+            CurveMask(2).Type = 9
+            CurveMask(2).Subtype = 0
+            CurveMask(2).SolidBodySubtype = 0
 
-            Mask_61(3).Type = 6
-            Mask_61(3).Subtype = 2
-            Mask_61(3).SolidBodySubtype = 0
+            CurveMask(3).Type = 6
+            CurveMask(3).Subtype = 2
+            CurveMask(3).SolidBodySubtype = 0
 
-            Mask_61(4).Type = 6
-            Mask_61(4).Subtype = 4
-            Mask_61(4).SolidBodySubtype = 0
+            CurveMask(4).Type = 6
+            CurveMask(4).Subtype = 4
+            CurveMask(4).SolidBodySubtype = 0
 
-            Mask_61(5).Type = 6
-            Mask_61(5).Subtype = 3
-            Mask_61(5).SolidBodySubtype = 0
+            CurveMask(5).Type = 6
+            CurveMask(5).Subtype = 3
+            CurveMask(5).SolidBodySubtype = 0
 
             UnHighLightLastCurve()
             Module_NX_CAM.UnHighLightClosedBoundary()
@@ -438,7 +438,7 @@ Partial Public Class FormAddNXOper
             End If
 
 
-            If SelectNXObjects("选择外轮廓曲线", ObjectSelectCancel, Mask_61, ThisLocalNcObject) Then
+            If SelectNXObjects("选择外轮廓曲线", ObjectSelectCancel, CurveMask, ThisLocalNcObject) Then
                 Dim MaxNum As Integer, ThisColorNum As Integer
                 MaxNum = ThisLocalNcObject.Length - 1
                 ReDim OutDriveCurve(0 To MaxNum)

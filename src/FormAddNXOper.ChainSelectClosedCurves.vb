@@ -20,12 +20,12 @@ Partial Public Class FormAddNXOper
         Dim ThisCurveTag As NXOpen.Tag
         ' Starting link tolerance, and its upper bound. It only shrinks inside one click, because
         ' it is not reset between picks.
-        Dim StringString As Double = 0.0254
-        Dim CurveStr As String = "0.0254"
+        Dim LinkTolerance As Double = 0.0254
+        Dim LinkToleranceText As String = "0.0254"
         Dim dialogTitle As String = "选择曲线对话框"
         Dim promString As String = "串选外轮廓曲线"
         Dim ThisCurveMidPt(2), CurveMidPt(2) As Double
-        Dim ta, subtatype As Integer
+        Dim ObjType, ObjSubtype As Integer
         Dim PartObjectArray() As NXOpen.NXObject = Nothing
         Dim StringGroupTag() As NXOpen.Tag
         Dim StringGroupNum As Integer
@@ -139,11 +139,11 @@ Partial Public Class FormAddNXOper
                 ReDim StringGroupTag(PartObjectNum)
                 StringGroupNum = -1
                 For i_cou = 0 To PartObjectNum
-                    ufSess.Obj.AskTypeAndSubtype(PartObjectArray(i_cou).Tag, ta, subtatype)
+                    ufSess.Obj.AskTypeAndSubtype(PartObjectArray(i_cou).Tag, ObjType, ObjSubtype)
 
                     ' Only the type is tested here, not the subtype. Any line, circle, spline or
                     ' conic on the layer qualifies, even subtypes the pick mask would not allow.
-                    If ta = NXOpen.UF.UFConstants.UF_line_type Or ta = NXOpen.UF.UFConstants.UF_circle_type Or ta = NXOpen.UF.UFConstants.UF_spline_type Or ta = NXOpen.UF.UFConstants.UF_conic_type Then
+                    If ObjType = NXOpen.UF.UFConstants.UF_line_type Or ObjType = NXOpen.UF.UFConstants.UF_circle_type Or ObjType = NXOpen.UF.UFConstants.UF_spline_type Or ObjType = NXOpen.UF.UFConstants.UF_conic_type Then
                         Call ufSess.Curve.AskArcLength(PartObjectArray(i_cou).Tag, 0, 1, 0, ThisCurveLenght)
                         Call AskCurvePt(PartObjectArray(i_cou).Tag, 0.5, CurveMidPt)
 
@@ -157,8 +157,8 @@ Partial Public Class FormAddNXOper
                             ' smaller. For example, a shortest curve of 0.02 gives 0.019, and a
                             ' shortest curve of 0.1 leaves 0.0254. Keeping it below every curve
                             ' length stops the link step from jumping across a whole curve.
-                            If StringString > 0.95 * ThisCurveLenght Then
-                                StringString = 0.95 * ThisCurveLenght
+                            If LinkTolerance > 0.95 * ThisCurveLenght Then
+                                LinkTolerance = 0.95 * ThisCurveLenght
                             End If
                         End If
                     End If
@@ -174,8 +174,8 @@ Partial Public Class FormAddNXOper
                 TheCurveGroupNum = -1
                 ' The string form is written onto every chained curve below. It must match the
                 ' value passed to GetStringsCurve.
-                CurveStr = StringString.ToString()
-                GetStringsCurve(StringGroupTag, StringGroupNum, StringString, ThisCurveTag, True, CurveGroupTagID, TheCurveGroupTagIDNum, TheCurveGroupTag, TheCurveGroupNum)
+                LinkToleranceText = LinkTolerance.ToString()
+                GetStringsCurve(StringGroupTag, StringGroupNum, LinkTolerance, ThisCurveTag, True, CurveGroupTagID, TheCurveGroupTagIDNum, TheCurveGroupTag, TheCurveGroupNum)
                 ' A result of -2 ends picking. Flow then falls through to recording the groups
                 ' chained so far, because Response is still ObjectSelected.
                 If TheCurveGroupNum = -2 Then '驱动几何体的选区角度小于指定值
@@ -198,7 +198,7 @@ Partial Public Class FormAddNXOper
                         CurveGroupTagID(TheCurveGroupTagIDNum) = TheCurveGroupTag(i_cou)
                         ' Each chained curve keeps the link tolerance it was chained with as a
                         ' string attribute.
-                        ufSess.Attr.SetStringUserAttribute(TheCurveGroupTag(i_cou), "StringCurveLinkTolearnce", 0, CurveStr, False)
+                        ufSess.Attr.SetStringUserAttribute(TheCurveGroupTag(i_cou), "StringCurveLinkTolearnce", 0, LinkToleranceText, False)
                     Next
                 End If
                 '******************************
@@ -450,12 +450,12 @@ Partial Public Class FormAddNXOper
         Dim ThisIntValue As Integer
         Dim ThisObject As NXOpen.TaggedObject = Nothing
         Dim ThisCurveTag As NXOpen.Tag
-        Dim StringString As Double = 0.0254
-        Dim CurveStr As String = "0.0254"
+        Dim LinkTolerance As Double = 0.0254
+        Dim LinkToleranceText As String = "0.0254"
         Dim dialogTitle As String = "选择曲线对话框"
         Dim promString As String = "串选内轮廓曲线"
         Dim ThisCurveMidPt(2), CurveMidPt(2) As Double
-        Dim ta, subtatype As Integer
+        Dim ObjType, ObjSubtype As Integer
         Dim PartObjectArray() As NXOpen.NXObject = Nothing
         Dim StringGroupTag() As NXOpen.Tag
         Dim StringGroupNum As Integer
@@ -540,9 +540,9 @@ Partial Public Class FormAddNXOper
                 ReDim StringGroupTag(PartObjectNum)
                 StringGroupNum = -1
                 For i_cou = 0 To PartObjectNum
-                    ufSess.Obj.AskTypeAndSubtype(PartObjectArray(i_cou).Tag, ta, subtatype)
+                    ufSess.Obj.AskTypeAndSubtype(PartObjectArray(i_cou).Tag, ObjType, ObjSubtype)
 
-                    If ta = NXOpen.UF.UFConstants.UF_line_type Or ta = NXOpen.UF.UFConstants.UF_circle_type Or ta = NXOpen.UF.UFConstants.UF_spline_type Or ta = NXOpen.UF.UFConstants.UF_conic_type Then
+                    If ObjType = NXOpen.UF.UFConstants.UF_line_type Or ObjType = NXOpen.UF.UFConstants.UF_circle_type Or ObjType = NXOpen.UF.UFConstants.UF_spline_type Or ObjType = NXOpen.UF.UFConstants.UF_conic_type Then
                         Call ufSess.Curve.AskArcLength(PartObjectArray(i_cou).Tag, 0, 1, 0, ThisCurveLenght)
                         Call AskCurvePt(PartObjectArray(i_cou).Tag, 0.5, CurveMidPt)
 
@@ -551,8 +551,8 @@ Partial Public Class FormAddNXOper
                             StringGroupTag(StringGroupNum) = PartObjectArray(i_cou).Tag
                             ' Same shrinking tolerance as the outer selection: 95% of the shortest
                             ' candidate, capped at 0.0254.
-                            If StringString > 0.95 * ThisCurveLenght Then
-                                StringString = 0.95 * ThisCurveLenght
+                            If LinkTolerance > 0.95 * ThisCurveLenght Then
+                                LinkTolerance = 0.95 * ThisCurveLenght
                             End If
                         End If
                     End If
@@ -564,10 +564,10 @@ Partial Public Class FormAddNXOper
                 End If
 
                 TheCurveGroupNum = -1
-                CurveStr = StringString.ToString()
+                LinkToleranceText = LinkTolerance.ToString()
                 ' The result is -2 when picking must stop, -1 when nothing was chained, and
                 ' otherwise the upper bound of TheCurveGroupTag.
-                GetStringsCurve(StringGroupTag, StringGroupNum, StringString, ThisCurveTag, True, CurveGroupTagID, TheCurveGroupTagIDNum, TheCurveGroupTag, TheCurveGroupNum)
+                GetStringsCurve(StringGroupTag, StringGroupNum, LinkTolerance, ThisCurveTag, True, CurveGroupTagID, TheCurveGroupTagIDNum, TheCurveGroupTag, TheCurveGroupNum)
                 If TheCurveGroupNum = -2 Then '驱动几何体的选区角度小于指定值
                     ufSess.Disp.SetHighlight(ThisCurveTag, 0)
                     Exit Do
@@ -586,7 +586,7 @@ Partial Public Class FormAddNXOper
                     For i_cou = 0 To TheCurveGroupNum
                         TheCurveGroupTagIDNum += 1
                         CurveGroupTagID(TheCurveGroupTagIDNum) = TheCurveGroupTag(i_cou)
-                        ufSess.Attr.SetStringUserAttribute(TheCurveGroupTag(i_cou), "StringCurveLinkTolearnce", 0, CurveStr, False)
+                        ufSess.Attr.SetStringUserAttribute(TheCurveGroupTag(i_cou), "StringCurveLinkTolearnce", 0, LinkToleranceText, False)
                     Next
                 End If
                 '******************************

@@ -442,8 +442,8 @@ Partial Public Class FormAddNXOper
                             NXCAMSetup.AddToolAxis = True
 
                             If NXCAMSetup.CylinderCharID = True Then
-                                Dim aaawfvfv() As Tag = Nothing, SelectedFace_handle_ID As Integer
-                                GetFaceFromWorkPiece(ThisMcsGroup, aaawfvfv, SelectedFace_handle_ID)
+                                Dim WorkpieceFaceTag() As Tag = Nothing, SelectedFace_handle_ID As Integer
+                                GetFaceFromWorkPiece(ThisMcsGroup, WorkpieceFaceTag, SelectedFace_handle_ID)
                                 Dim CurveMidPtString(8) As String
                                 Dim ThisMidPt(2) As Double, ThisVect(2) As Double,
                                             FaceNormal(2) As Double,
@@ -462,8 +462,8 @@ Partial Public Class FormAddNXOper
                                 ThisVect(1) = Val(CurveMidPtString(5))
                                 ThisVect(2) = Val(CurveMidPtString(6))
 
-                                UG_Curve.AskFaceParam(aaawfvfv(0), ThisMidPt, FaceParams)
-                                UG_Curve.AskFaceNormal(aaawfvfv(0), FaceParams(0), FaceParams(1), FaceNormal)
+                                UG_Curve.AskFaceParam(WorkpieceFaceTag(0), ThisMidPt, FaceParams)
+                                UG_Curve.AskFaceNormal(WorkpieceFaceTag(0), FaceParams(0), FaceParams(1), FaceNormal)
                                 ' 57.29577951308232 is 180/π, which converts the returned radians
                                 ' to degrees. A face normal more than 90° from the stored
                                 ' character vector makes CylinderVectScale -1.
@@ -739,9 +739,9 @@ Partial Public Class FormAddNXOper
                                             MaxCenDist = ThisDist2
                                             MinCenDist = ThisDist1
                                             If MinCenDist > MaxCenDist Then
-                                                Dim aaavfv As Double = MinCenDist
+                                                Dim SwapDist As Double = MinCenDist
                                                 MinCenDist = MaxCenDist
-                                                MaxCenDist = aaavfv
+                                                MaxCenDist = SwapDist
                                             End If
 
                                         Else
@@ -1076,9 +1076,9 @@ Partial Public Class FormAddNXOper
                                             MaxCenDist = ThisDist2
                                             MinCenDist = ThisDist1
                                             If MinCenDist > MaxCenDist Then
-                                                Dim aaavfv As Double = MinCenDist
+                                                Dim SwapDist As Double = MinCenDist
                                                 MinCenDist = MaxCenDist
-                                                MaxCenDist = aaavfv
+                                                MaxCenDist = SwapDist
                                             End If
 
                                         Else
@@ -1616,9 +1616,9 @@ Partial Public Class FormAddNXOper
 
                 If NXCAMSetup.BoundaryOn = True Then
                     ' The offset check reads only the first outer curve.
-                    Dim aaa As Curve = CType(NXObjectManager.Get(OutDriveCurve(0).CurveTag), Curve)
-                    If aaa.HasUserAttribute("SingleOffsetValueForClosedBnd", NXObject.AttributeType.String, -1) = True Then
-                        Dim SingleOffsetValueForClosedBnd As Double = Val(aaa.GetUserAttribute("SingleOffsetValueForClosedBnd", NXObject.AttributeType.String, -1).StringValue)
+                    Dim FirstOutCurve As Curve = CType(NXObjectManager.Get(OutDriveCurve(0).CurveTag), Curve)
+                    If FirstOutCurve.HasUserAttribute("SingleOffsetValueForClosedBnd", NXObject.AttributeType.String, -1) = True Then
+                        Dim SingleOffsetValueForClosedBnd As Double = Val(FirstOutCurve.GetUserAttribute("SingleOffsetValueForClosedBnd", NXObject.AttributeType.String, -1).StringValue)
                         Dim ToolDia As Double = -1
                         Dim RootGroup As NCGroup = Nothing
                         Dim AboutThisToolInRootGroup As NCGroup = Nothing

@@ -462,14 +462,14 @@ Partial Public Class FormAddNXOper
             theWriteToFile.WriteLine("ThisToolGroup/" & ThisToolGroup)
             theWriteToFile.WriteLine("ThisMthGroup/" & ThisMthGroup)
             theWriteToFile.Close()
-            Dim theRedi As Integer = 0
-            ' theRedi is 1 only when the buffer-operation box is ticked.
+            Dim CreateType As Integer = 0
+            ' CreateType is 1 only when the buffer-operation box is ticked.
             If CheckBoxBufferOper.Checked Then
-                theRedi = 1
+                CreateType = 1
             Else
-                theRedi = 0
+                CreateType = 0
             End If
-            NX_CamCreate_Sub(ThisProgGroup, ThisMcsGroup, ThisToolGroup, ThisMthGroup, theRedi, 0)
+            NX_CamCreate_Sub(ThisProgGroup, ThisMcsGroup, ThisToolGroup, ThisMthGroup, CreateType, 0)
             ' Shows SubGroupIndex as it stands after NX_CamCreate_Sub returns.
             TextBoxSubGroupIndex.Text = NXCAMSetup.SubGroupIndex.ToString
             CloseShowMessageDialog = False

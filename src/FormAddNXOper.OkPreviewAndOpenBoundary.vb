@@ -79,7 +79,7 @@ Partial Public Class FormAddNXOper
         Dim ThisSelectedBoundaryCurve() As Tag = Nothing
         Dim ThisSelectedBoundaryCurveNum As Integer
 
-        Dim myFlag As Boolean = False
+        Dim IsGroup As Boolean = False
         ufSess.UiOnt.AskSelectedNodes(ThisSelectedBoundaryCurveNum, ThisSelectedBoundaryCurve)
         ' AskSelectedNodes returns a count; it becomes the last index here, so with nothing
         ' selected the loop below does not run.
@@ -90,8 +90,8 @@ Partial Public Class FormAddNXOper
         For p = 0 To ThisSelectedBoundaryCurveNum
             ' Only non-group nodes are cast to CAM.Operation. A selected divided operation stops
             ' creation before the form is minimized, so no window state needs restoring.
-            ufSess.Ncgroup.IsGroup(ThisSelectedBoundaryCurve(p), myFlag)
-            If myFlag = False Then
+            ufSess.Ncgroup.IsGroup(ThisSelectedBoundaryCurve(p), IsGroup)
+            If IsGroup = False Then
                 If CType(NXObjectManager.Get(ThisSelectedBoundaryCurve(p)), CAM.Operation).IsDivided Then
                     MsgBox("创建操作时，分割后的操作不能被选中！请取消选择。", MsgBoxStyle.Exclamation, "提示")
                     Return
@@ -299,7 +299,7 @@ Partial Public Class FormAddNXOper
     Private Function DriveCurveTwoInOne() As Boolean
 
         Dim i As Integer, j As Integer, k As Integer
-        Dim OutKKK As Integer
+        Dim LastInTagIndex As Integer
         Dim ThisDriveCurveNumA As Integer = -1
         Dim ThisDriveCurveNumB As Integer = -1
 
@@ -337,10 +337,10 @@ Partial Public Class FormAddNXOper
 
         If ThisDriveCurveNumA >= 0 Then
 
-            OutKKK = ThisDriveCurveNumA
-            Dim OutDriveCurveEdgeTag(ThisDriveCurveNumA) As Tag
+            LastInTagIndex = ThisDriveCurveNumA
+            Dim InCurveTag(ThisDriveCurveNumA) As Tag
             For i = 0 To ThisDriveCurveNumA
-                OutDriveCurveEdgeTag(i) = InDriveCurve(i).CurveTag
+                InCurveTag(i) = InDriveCurve(i).CurveTag
             Next i
 
             ' Out-list entries that also appear in the In list are removed by copying the last
@@ -348,8 +348,8 @@ Partial Public Class FormAddNXOper
             ' Out [A,B,C], In [B] gives Out [A,C].
             j = 0
             Do While j <= ThisDriveCurveNumB
-                For k = 0 To OutKKK
-                    If OutDriveCurve(j).CurveTag = OutDriveCurveEdgeTag(k) Then
+                For k = 0 To LastInTagIndex
+                    If OutDriveCurve(j).CurveTag = InCurveTag(k) Then
 
                         OutDriveCurve(j).CurveTag = OutDriveCurve(ThisDriveCurveNumB).CurveTag
                         OutDriveCurve(j).DisplayProps = OutDriveCurve(ThisDriveCurveNumB).DisplayProps
@@ -358,8 +358,8 @@ Partial Public Class FormAddNXOper
                         OutDriveCurve(j).SelectedName = OutDriveCurve(ThisDriveCurveNumB).SelectedName
                         ThisDriveCurveNumB -= 1
 
-                        OutDriveCurveEdgeTag(k) = OutDriveCurveEdgeTag(OutKKK)
-                        OutKKK -= 1
+                        InCurveTag(k) = InCurveTag(LastInTagIndex)
+                        LastInTagIndex -= 1
 
                         j -= 1
                         Exit For
@@ -468,17 +468,17 @@ Partial Public Class FormAddNXOper
                 Exit Sub
             End If
 
-            Dim iii, JJJ As Integer
-            JJJ = SelectedArr.Length - 1
+            Dim iii, LastSelectedIndex As Integer
+            LastSelectedIndex = SelectedArr.Length - 1
 
             ' The previous highlight is removed before the list is replaced, so old bodies do not
             ' stay lit.
             UnHighLightLastCamPart()
 
             ' CamSelectedPartNum holds the last index, not the count.
-            CamSelectedPartNum = JJJ
+            CamSelectedPartNum = LastSelectedIndex
             ReDim CamSelectedPartObj(CamSelectedPartNum)
-            For iii = 0 To JJJ
+            For iii = 0 To LastSelectedIndex
                 CamSelectedPartObj(iii) = SelectedArr(iii)
             Next iii
 
@@ -575,24 +575,24 @@ Partial Public Class FormAddNXOper
                 SetHighLightDefinedCurve(TheMixedBoundaryClosedAndOpenedCurveTag, TheMixedBoundaryClosedAndOpenedCurveIndex, 1)
             End If
 
-            Dim NumSelected, JJJ As Integer
+            Dim NumSelected, LastSelectedIndex As Integer
             If SelectNXObjects("框选封闭轮廓曲线 - 添加", IsPickByXYZ, MaskArr, SelectedArr) = True Then
-                JJJ = SelectedArr.Length - 1
+                LastSelectedIndex = SelectedArr.Length - 1
 
                 If TheMixedBoundaryClosedAndOpenedCurveIndex >= 0 Then
                     ' Grows the array to hold every selected curve, then trims it below once the
                     ' ones already in TheSingleOpenCurve are skipped. Example: index 2 with 4
                     ' picks, 1 of them known, grows to index 6, then trims to index 5.
-                    ReDim Preserve TheMixedBoundaryClosedAndOpenedCurveTag(TheMixedBoundaryClosedAndOpenedCurveIndex + JJJ + 1)
+                    ReDim Preserve TheMixedBoundaryClosedAndOpenedCurveTag(TheMixedBoundaryClosedAndOpenedCurveIndex + LastSelectedIndex + 1)
                 Else
                     ' Starting from -1 lets the same index formula place the first new curve at
                     ' slot 0.
                     TheMixedBoundaryClosedAndOpenedCurveIndex = -1
-                    ReDim TheMixedBoundaryClosedAndOpenedCurveTag(JJJ)
+                    ReDim TheMixedBoundaryClosedAndOpenedCurveTag(LastSelectedIndex)
                 End If
 
                 NumSelected = -1
-                For i = 0 To JJJ
+                For i = 0 To LastSelectedIndex
                     ThisTempCurveTag = SelectedArr(i).Tag
                     If FoundCurveInMyself(ThisTempCurveTag, TheSingleOpenCurve) Then
 

@@ -110,7 +110,7 @@ Partial Public Class FormAddNXOper
         Dim KeepSelectionSticky As Boolean = False
         ' Six entries: line, circle, spline and three conic subtypes. Only these curve types can
         ' be picked.
-        Dim TheOpenMask_23(5) As MaskTriple
+        Dim CurveMask(5) As MaskTriple
 
         Dim DirectSelectObj As TaggedObject
         Dim TheAttributeObj As NXObject = Nothing
@@ -122,24 +122,24 @@ Partial Public Class FormAddNXOper
             ' enables it again even after an exception.
             Me.Enabled = False
             Me.Visible = False
-            TheOpenMask_23(0).Type = UFConstants.UF_line_type
-            TheOpenMask_23(0).Subtype = 0
-            TheOpenMask_23(0).SolidBodySubtype = 0
-            TheOpenMask_23(1).Type = UFConstants.UF_circle_type
-            TheOpenMask_23(1).Subtype = 2
-            TheOpenMask_23(1).SolidBodySubtype = 0
-            TheOpenMask_23(2).Type = UFConstants.UF_spline_type
-            TheOpenMask_23(2).Subtype = 0
-            TheOpenMask_23(2).SolidBodySubtype = 0
-            TheOpenMask_23(3).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(3).Subtype = 2
-            TheOpenMask_23(3).SolidBodySubtype = 0
-            TheOpenMask_23(4).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(4).Subtype = 4
-            TheOpenMask_23(4).SolidBodySubtype = 0
-            TheOpenMask_23(5).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(5).Subtype = 3
-            TheOpenMask_23(5).SolidBodySubtype = 0
+            CurveMask(0).Type = UFConstants.UF_line_type
+            CurveMask(0).Subtype = 0
+            CurveMask(0).SolidBodySubtype = 0
+            CurveMask(1).Type = UFConstants.UF_circle_type
+            CurveMask(1).Subtype = 2
+            CurveMask(1).SolidBodySubtype = 0
+            CurveMask(2).Type = UFConstants.UF_spline_type
+            CurveMask(2).Subtype = 0
+            CurveMask(2).SolidBodySubtype = 0
+            CurveMask(3).Type = UFConstants.UF_conic_type
+            CurveMask(3).Subtype = 2
+            CurveMask(3).SolidBodySubtype = 0
+            CurveMask(4).Type = UFConstants.UF_conic_type
+            CurveMask(4).Subtype = 4
+            CurveMask(4).SolidBodySubtype = 0
+            CurveMask(5).Type = UFConstants.UF_conic_type
+            CurveMask(5).Subtype = 3
+            CurveMask(5).SolidBodySubtype = 0
             NXCAMSetup.UpdateLinkToCurve = False
             Call HighLightClosedBoundary()
             CloseShowMessageDialog = False
@@ -151,7 +151,7 @@ Partial Public Class FormAddNXOper
             ' True.
             TheCurrentSelectedBoundaryOpenState = False
 
-            Dim SelectAction As Response = SelectSingleObj("选择曲线对话框", "添加外边界", KeepSelectionSticky, TheOpenMask_23, DirectSelectObj)
+            Dim SelectAction As Response = SelectSingleObj("选择曲线对话框", "添加外边界", KeepSelectionSticky, CurveMask, DirectSelectObj)
             Dim findex As Integer
             If OutDriveCurve Is Nothing Then
                 findex = -1
@@ -172,7 +172,7 @@ Partial Public Class FormAddNXOper
                         ' Picking a curve already in the outer group changes nothing and just
                         ' prompts again.
                         If FoundCurveInMyself(DirectSelectObj.Tag, OutDriveCurve) Then
-                            SelectAction = SelectSingleObj("选择曲线对话框", "添加外边界", KeepSelectionSticky, TheOpenMask_23, DirectSelectObj)
+                            SelectAction = SelectSingleObj("选择曲线对话框", "添加外边界", KeepSelectionSticky, CurveMask, DirectSelectObj)
                             Continue Do
                         End If
                     End If
@@ -225,7 +225,7 @@ Partial Public Class FormAddNXOper
                         ReDim Preserve InDriveCurve(Findex3)
                     End If
                 End If
-                SelectAction = SelectSingleObj("选择曲线对话框", "添加外边界", KeepSelectionSticky, TheOpenMask_23, DirectSelectObj)
+                SelectAction = SelectSingleObj("选择曲线对话框", "添加外边界", KeepSelectionSticky, CurveMask, DirectSelectObj)
             Loop
             NXCAMSetup.CurveNC_manu = True
         Catch ex As Exception
@@ -240,7 +240,7 @@ Partial Public Class FormAddNXOper
 
     Private Sub BtnSelectInCurve_Click(sender As System.Object, e As System.EventArgs) Handles BtnSelectInCurve.Click
         Dim KeepSelectionSticky As Boolean = False
-        Dim TheOpenMask_23(5) As MaskTriple
+        Dim CurveMask(5) As MaskTriple
         Dim DirectSelectObj As TaggedObject
         Dim TheAttributeObj As NXObject = Nothing
 
@@ -249,24 +249,24 @@ Partial Public Class FormAddNXOper
             NXCAMSetup.CurveNC_manu = False
             Me.Enabled = False
             Me.Visible = False
-            TheOpenMask_23(0).Type = UFConstants.UF_line_type
-            TheOpenMask_23(0).Subtype = 0
-            TheOpenMask_23(0).SolidBodySubtype = 0
-            TheOpenMask_23(1).Type = UFConstants.UF_circle_type
-            TheOpenMask_23(1).Subtype = 2
-            TheOpenMask_23(1).SolidBodySubtype = 0
-            TheOpenMask_23(2).Type = UFConstants.UF_spline_type
-            TheOpenMask_23(2).Subtype = 0
-            TheOpenMask_23(2).SolidBodySubtype = 0
-            TheOpenMask_23(3).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(3).Subtype = 2
-            TheOpenMask_23(3).SolidBodySubtype = 0
-            TheOpenMask_23(4).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(4).Subtype = 4
-            TheOpenMask_23(4).SolidBodySubtype = 0
-            TheOpenMask_23(5).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(5).Subtype = 3
-            TheOpenMask_23(5).SolidBodySubtype = 0
+            CurveMask(0).Type = UFConstants.UF_line_type
+            CurveMask(0).Subtype = 0
+            CurveMask(0).SolidBodySubtype = 0
+            CurveMask(1).Type = UFConstants.UF_circle_type
+            CurveMask(1).Subtype = 2
+            CurveMask(1).SolidBodySubtype = 0
+            CurveMask(2).Type = UFConstants.UF_spline_type
+            CurveMask(2).Subtype = 0
+            CurveMask(2).SolidBodySubtype = 0
+            CurveMask(3).Type = UFConstants.UF_conic_type
+            CurveMask(3).Subtype = 2
+            CurveMask(3).SolidBodySubtype = 0
+            CurveMask(4).Type = UFConstants.UF_conic_type
+            CurveMask(4).Subtype = 4
+            CurveMask(4).SolidBodySubtype = 0
+            CurveMask(5).Type = UFConstants.UF_conic_type
+            CurveMask(5).Subtype = 3
+            CurveMask(5).SolidBodySubtype = 0
 
             Call HighLightClosedBoundary()
             NXCAMSetup.UpdateLinkToCurve = False
@@ -277,7 +277,7 @@ Partial Public Class FormAddNXOper
             End If
             TheCurrentSelectedBoundaryOpenState = False
 
-            Dim SelectAction As Response = SelectSingleObj("选择曲线对话框", "添加内边界", KeepSelectionSticky, TheOpenMask_23, DirectSelectObj)
+            Dim SelectAction As Response = SelectSingleObj("选择曲线对话框", "添加内边界", KeepSelectionSticky, CurveMask, DirectSelectObj)
             Dim findex As Integer
             If InDriveCurve Is Nothing Then
                 findex = -1
@@ -292,7 +292,7 @@ Partial Public Class FormAddNXOper
                         ' Picking a curve already in the inner group changes nothing and just
                         ' prompts again.
                         If FoundCurveInMyself(DirectSelectObj.Tag, InDriveCurve) Then
-                            SelectAction = SelectSingleObj("选择曲线对话框", "添加内边界", KeepSelectionSticky, TheOpenMask_23, DirectSelectObj)
+                            SelectAction = SelectSingleObj("选择曲线对话框", "添加内边界", KeepSelectionSticky, CurveMask, DirectSelectObj)
                             Continue Do
                         End If
                     End If
@@ -340,7 +340,7 @@ Partial Public Class FormAddNXOper
                         ReDim Preserve OutDriveCurve(Findex2)
                     End If
                 End If
-                SelectAction = SelectSingleObj("选择曲线对话框", "添加内边界", KeepSelectionSticky, TheOpenMask_23, DirectSelectObj)
+                SelectAction = SelectSingleObj("选择曲线对话框", "添加内边界", KeepSelectionSticky, CurveMask, DirectSelectObj)
             Loop
             NXCAMSetup.CurveNC_manu = True
         Catch ex As Exception
@@ -355,36 +355,36 @@ Partial Public Class FormAddNXOper
 
     Private Sub BtnClearSelectOpenCurve_Click(sender As System.Object, e As System.EventArgs) Handles BtnClearSelectOpenCurve.Click
         Dim KeepSelectionSticky As Boolean = False
-        Dim TheOpenMask_23(6) As MaskTriple
+        Dim CurveMask(6) As MaskTriple
 
         Try
             Dim selectobj() As NXObject = Nothing
             NXCAMSetup.CurveNC_manu = False
             Me.Enabled = False
             Me.Visible = False
-            TheOpenMask_23(0).Type = UFConstants.UF_line_type
-            TheOpenMask_23(0).Subtype = 0
-            TheOpenMask_23(0).SolidBodySubtype = 0
-            TheOpenMask_23(1).Type = UFConstants.UF_circle_type
-            TheOpenMask_23(1).Subtype = 2
-            TheOpenMask_23(1).SolidBodySubtype = 0
-            TheOpenMask_23(2).Type = UFConstants.UF_spline_type
-            TheOpenMask_23(2).Subtype = 0
-            TheOpenMask_23(2).SolidBodySubtype = 0
-            TheOpenMask_23(3).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(3).Subtype = 2
-            TheOpenMask_23(3).SolidBodySubtype = 0
-            TheOpenMask_23(4).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(4).Subtype = 4
-            TheOpenMask_23(4).SolidBodySubtype = 0
-            TheOpenMask_23(5).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(5).Subtype = 3
-            TheOpenMask_23(5).SolidBodySubtype = 0
+            CurveMask(0).Type = UFConstants.UF_line_type
+            CurveMask(0).Subtype = 0
+            CurveMask(0).SolidBodySubtype = 0
+            CurveMask(1).Type = UFConstants.UF_circle_type
+            CurveMask(1).Subtype = 2
+            CurveMask(1).SolidBodySubtype = 0
+            CurveMask(2).Type = UFConstants.UF_spline_type
+            CurveMask(2).Subtype = 0
+            CurveMask(2).SolidBodySubtype = 0
+            CurveMask(3).Type = UFConstants.UF_conic_type
+            CurveMask(3).Subtype = 2
+            CurveMask(3).SolidBodySubtype = 0
+            CurveMask(4).Type = UFConstants.UF_conic_type
+            CurveMask(4).Subtype = 4
+            CurveMask(4).SolidBodySubtype = 0
+            CurveMask(5).Type = UFConstants.UF_conic_type
+            CurveMask(5).Subtype = 3
+            CurveMask(5).SolidBodySubtype = 0
 
             ' Unlike the other masks, points can also be picked when removing open boundaries.
-            TheOpenMask_23(6).Type = UFConstants.UF_point_type
-            TheOpenMask_23(6).Subtype = 0
-            TheOpenMask_23(6).SolidBodySubtype = 0
+            CurveMask(6).Type = UFConstants.UF_point_type
+            CurveMask(6).Subtype = 0
+            CurveMask(6).SolidBodySubtype = 0
 
             CloseShowMessageDialog = False
             If ShowTempMessageBoolean And ThreadShowHasBeenStartID = False And GiveTheReCreateOperWarning = True Then
@@ -396,7 +396,7 @@ Partial Public Class FormAddNXOper
             NXCAMSetup.UpdateLinkToCurve = False
             TheCurrentSelectedBoundaryOpenState = True
 
-            If SelectNXObjects("选择要移除的开放边界", KeepSelectionSticky, TheOpenMask_23, selectobj) Then
+            If SelectNXObjects("选择要移除的开放边界", KeepSelectionSticky, CurveMask, selectobj) Then
                 ' Each picked object is looked up in the mixed list. Picks that are not in the
                 ' list are ignored.
                 For IIII = 0 To selectobj.Length - 1
@@ -447,31 +447,31 @@ Partial Public Class FormAddNXOper
 
     Private Sub BtnClearClosedCurve_Click(sender As System.Object, e As System.EventArgs) Handles BtnClearClosedCurve.Click
         Dim KeepSelectionSticky As Boolean = False
-        Dim TheOpenMask_23(5) As MaskTriple
+        Dim CurveMask(5) As MaskTriple
 
         Try
             Dim selectobj() As NXObject = Nothing
             NXCAMSetup.CurveNC_manu = False
             Me.Enabled = False
             Me.Visible = False
-            TheOpenMask_23(0).Type = UFConstants.UF_line_type
-            TheOpenMask_23(0).Subtype = 0
-            TheOpenMask_23(0).SolidBodySubtype = 0
-            TheOpenMask_23(1).Type = UFConstants.UF_circle_type
-            TheOpenMask_23(1).Subtype = 2
-            TheOpenMask_23(1).SolidBodySubtype = 0
-            TheOpenMask_23(2).Type = UFConstants.UF_spline_type
-            TheOpenMask_23(2).Subtype = 0
-            TheOpenMask_23(2).SolidBodySubtype = 0
-            TheOpenMask_23(3).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(3).Subtype = 2
-            TheOpenMask_23(3).SolidBodySubtype = 0
-            TheOpenMask_23(4).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(4).Subtype = 4
-            TheOpenMask_23(4).SolidBodySubtype = 0
-            TheOpenMask_23(5).Type = UFConstants.UF_conic_type
-            TheOpenMask_23(5).Subtype = 3
-            TheOpenMask_23(5).SolidBodySubtype = 0
+            CurveMask(0).Type = UFConstants.UF_line_type
+            CurveMask(0).Subtype = 0
+            CurveMask(0).SolidBodySubtype = 0
+            CurveMask(1).Type = UFConstants.UF_circle_type
+            CurveMask(1).Subtype = 2
+            CurveMask(1).SolidBodySubtype = 0
+            CurveMask(2).Type = UFConstants.UF_spline_type
+            CurveMask(2).Subtype = 0
+            CurveMask(2).SolidBodySubtype = 0
+            CurveMask(3).Type = UFConstants.UF_conic_type
+            CurveMask(3).Subtype = 2
+            CurveMask(3).SolidBodySubtype = 0
+            CurveMask(4).Type = UFConstants.UF_conic_type
+            CurveMask(4).Subtype = 4
+            CurveMask(4).SolidBodySubtype = 0
+            CurveMask(5).Type = UFConstants.UF_conic_type
+            CurveMask(5).Subtype = 3
+            CurveMask(5).SolidBodySubtype = 0
 
             CloseShowMessageDialog = False
             If ShowTempMessageBoolean And ThreadShowHasBeenStartID = False And GiveTheReCreateOperWarning = True Then
@@ -481,7 +481,7 @@ Partial Public Class FormAddNXOper
             NXCAMSetup.UpdateLinkToCurve = False
             TheCurrentSelectedBoundaryOpenState = False
 
-            If SelectNXObjects("选择要移除的封闭边界", KeepSelectionSticky, TheOpenMask_23, selectobj) Then
+            If SelectNXObjects("选择要移除的封闭边界", KeepSelectionSticky, CurveMask, selectobj) Then
                 For IIII = 0 To selectobj.Length - 1
                     Call RemoveFoundCurveInGroup(selectobj(IIII).Tag, TheMixedBoundaryClosedAndOpenedCurveTag)
                 Next

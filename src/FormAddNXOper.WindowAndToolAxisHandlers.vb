@@ -371,24 +371,24 @@ Partial Public Class FormAddNXOper
     Private Sub BtnSpecifyToolAxis_Click(sender As Object, e As EventArgs) Handles BtnSpecifyDrillToolAxis.Click
         Enabled = False
         Visible = False
-        Dim Pt00(2) As Double
-        Dim Ve00(2) As Double
+        Dim DrillAxisPt(2) As Double
+        Dim DrillAxisVect(2) As Double
         Try
             ' The current text is used as the pick default, and non-numeric text becomes 0 through
             ' Val. The boxes are overwritten only when the pick succeeds.
-            Ve00(0) = Val(TextBoxDrillTool_i.Text)
-            Ve00(1) = Val(TextBoxDrillTool_j.Text)
-            Ve00(2) = Val(TextBoxDrillTool_k.Text)
-            Pt00(0) = Val(TextBoxDrillTool_X.Text)
-            Pt00(1) = Val(TextBoxDrillTool_Y.Text)
-            Pt00(2) = Val(TextBoxDrillTool_Z.Text)
-            If (True = SelectPointAndVector(ThisSelectVectMessage, Ve00, Pt00)) Then
-                TextBoxDrillTool_i.Text = Ve00(0).ToString
-                TextBoxDrillTool_j.Text = Ve00(1).ToString
-                TextBoxDrillTool_k.Text = Ve00(2).ToString
-                TextBoxDrillTool_X.Text = Pt00(0).ToString
-                TextBoxDrillTool_Y.Text = Pt00(1).ToString
-                TextBoxDrillTool_Z.Text = Pt00(2).ToString
+            DrillAxisVect(0) = Val(TextBoxDrillTool_i.Text)
+            DrillAxisVect(1) = Val(TextBoxDrillTool_j.Text)
+            DrillAxisVect(2) = Val(TextBoxDrillTool_k.Text)
+            DrillAxisPt(0) = Val(TextBoxDrillTool_X.Text)
+            DrillAxisPt(1) = Val(TextBoxDrillTool_Y.Text)
+            DrillAxisPt(2) = Val(TextBoxDrillTool_Z.Text)
+            If (True = SelectPointAndVector(ThisSelectVectMessage, DrillAxisVect, DrillAxisPt)) Then
+                TextBoxDrillTool_i.Text = DrillAxisVect(0).ToString
+                TextBoxDrillTool_j.Text = DrillAxisVect(1).ToString
+                TextBoxDrillTool_k.Text = DrillAxisVect(2).ToString
+                TextBoxDrillTool_X.Text = DrillAxisPt(0).ToString
+                TextBoxDrillTool_Y.Text = DrillAxisPt(1).ToString
+                TextBoxDrillTool_Z.Text = DrillAxisPt(2).ToString
             End If
         Catch ex As Exception
         Finally

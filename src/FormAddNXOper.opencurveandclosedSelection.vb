@@ -25,7 +25,7 @@ Partial Public Class FormAddNXOper
         Dim obj_type, obj_subtype As Integer
         '--------------------------------------------------
         Dim simpleObjectArray() As NXObject = Nothing
-        Dim thartag() As NXOpen.Tag
+        Dim CandidateCurveTag() As NXOpen.Tag
         Dim searchcurve As Integer
         '--------------------------------------------------------------
         Dim TheSameLayerTag() As NXOpen.Tag = Nothing
@@ -44,7 +44,7 @@ Partial Public Class FormAddNXOper
         '-------------------------------------------------------------
         Dim curveData As New UFObj.DispProps
         ' Despite its name, this holds the layer number of the picked curve.
-        Dim offsetDistance As Integer = 1
+        Dim PickedCurveLayer As Integer = 1
         '-------------------------------------------------------------
         Try
             thisTaggedObject = Nothing
@@ -83,12 +83,12 @@ Partial Public Class FormAddNXOper
                 '-------------------------------------------------------
                 AskCurvePt(curveTag, 0.5, p1)
                 ufSess.Obj.AskDisplayProperties(curveTag, curveData)
-                offsetDistance = curveData.layer
-                simpleObjectArray = TheWorkPart.Layers.GetAllObjectsOnLayer(offsetDistance)
+                PickedCurveLayer = curveData.layer
+                simpleObjectArray = TheWorkPart.Layers.GetAllObjectsOnLayer(PickedCurveLayer)
                 ' This is the last index, not a count. An empty layer gives -1, so the array is
                 ' empty and the search loop does not run.
                 searchcurve = simpleObjectArray.Length - 1
-                ReDim thartag(searchcurve)
+                ReDim CandidateCurveTag(searchcurve)
                 Dim theAddedCurveNum As Integer = -1
                 '第一步：查找相同图层的曲线
                 For Ti As Integer = 0 To searchcurve
@@ -105,7 +105,7 @@ Partial Public Class FormAddNXOper
                         ' long enough.
                         If thisShortLength >= 0.000030 And DistOfTwoPt(p1, p2) <= TheCurveStringRangeRadius Then
                             theAddedCurveNum += 1
-                            thartag(theAddedCurveNum) = simpleObjectArray(Ti).Tag
+                            CandidateCurveTag(theAddedCurveNum) = simpleObjectArray(Ti).Tag
                             ' The tolerance only shrinks and carries over to later picks in the
                             ' same click. For example, a 0.02 curve lowers 0.0254 to 0.019.
                             If strokeCurveTolearnce > 0.95 * thisShortLength Then strokeCurveTolearnce = 0.95 * thisShortLength
@@ -113,7 +113,7 @@ Partial Public Class FormAddNXOper
                     End If
                 Next
                 If theAddedCurveNum >= 0 Then
-                    ReDim Preserve thartag(theAddedCurveNum)
+                    ReDim Preserve CandidateCurveTag(theAddedCurveNum)
                 Else
                     ' No candidate ends the whole handler. Finally still restores the form.
                     Exit Sub
@@ -121,7 +121,7 @@ Partial Public Class FormAddNXOper
                 ' The count is reset so that a count from an earlier pick is not mistaken for a
                 ' result of this call.
                 addedCurveNum = -1
-                Call GetStringsCurve(thartag, theAddedCurveNum, strokeCurveTolearnce, curveTag, False, TheSameLayerTag, TheSameLayerNum, addedCurveTag, addedCurveNum)
+                Call GetStringsCurve(CandidateCurveTag, theAddedCurveNum, strokeCurveTolearnce, curveTag, False, TheSameLayerTag, TheSameLayerNum, addedCurveTag, addedCurveNum)
                 ' A result of -2 leaves the loop with a non-cancel response. The curves gathered
                 ' so far are still merged and applied below.
                 If addedCurveNum = -2 Then
@@ -308,7 +308,7 @@ Partial Public Class FormAddNXOper
         Dim includeFeatures As Boolean = False
         Dim FilterTriple(5) As Selection.MaskTriple
         '--------------------------------------------------------
-        Dim thartag As NXOpen.Tag
+        Dim SelectedCurveTag As NXOpen.Tag
         Dim thisShortLength As Double
         Dim arraynum As Integer = -1
         Dim strokeCurveTolearnce As Double = 0.0254
@@ -370,14 +370,14 @@ Partial Public Class FormAddNXOper
                 ReDim TheMixedBoundaryClosedAndOpenedCurveTag(selectedObjNum)
                 arraynum = -1
                 For i As Integer = 0 To selectedObjNum
-                    thartag = ThisLocalNcObject(i).Tag
-                    ufSess.Curve.AskArcLength(thartag, 0, 1, 0, thisShortLength)
+                    SelectedCurveTag = ThisLocalNcObject(i).Tag
+                    ufSess.Curve.AskArcLength(SelectedCurveTag, 0, 1, 0, thisShortLength)
                     ' Curves shorter than 0.00003 are left out. Each kept curve can lower the
                     ' stroke tolerance to 95% of its length.
                     If thisShortLength >= 0.000030 Then
                         If strokeCurveTolearnce > 0.95 * thisShortLength Then strokeCurveTolearnce = 0.95 * thisShortLength
                         arraynum += 1
-                        TheMixedBoundaryClosedAndOpenedCurveTag(arraynum) = thartag
+                        TheMixedBoundaryClosedAndOpenedCurveTag(arraynum) = SelectedCurveTag
                     End If
                 Next
                 ' If every selected curve was too short, arraynum is -1. The array then becomes

@@ -21,7 +21,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     ''' call uses NXOpen.Update.Option.Now, so NX updates once per attribute rather than once at the end.
     ''' </summary>
     Private Sub SetCamAttribOnFormToHzkBoundary(ByVal ThisCurve As Curve)
-        Dim TestInteger As Integer = 0
+        Dim ThickLocationCode As Integer = 0
         ' The first checked radio button wins. If none is checked, the code stays 0, the same as
         ' Rdb_OnMidThick.
         Select Case True
@@ -29,18 +29,18 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
             ' inside 3, outside 4. For example, Rdb_OnThick checked stores "2". Readers rely on
             ' these numbers, not on the button order.
             Case Rdb_OnMidThick.Checked
-                TestInteger = 0
+                ThickLocationCode = 0
             Case Rdb_OnThick.Checked
-                TestInteger = 2
+                ThickLocationCode = 2
             Case Rdb_OnThin.Checked
-                TestInteger = 1
+                ThickLocationCode = 1
             Case Rdb_OnInside.Checked
-                TestInteger = 3
+                ThickLocationCode = 3
             Case Rdb_OnOutSide.Checked
-                TestInteger = 4
+                ThickLocationCode = 4
         End Select
         TheAttribInfo.Title = "HZK_ThickLocationOpt"
-        TheAttribInfo.StringValue = TestInteger.ToString
+        TheAttribInfo.StringValue = ThickLocationCode.ToString
         ThisCurve.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
 
         ' Text boxes are stored as typed, with no trimming or number check. A blank box becomes an

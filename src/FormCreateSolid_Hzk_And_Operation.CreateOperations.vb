@@ -441,18 +441,18 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     End Sub
 
     Private Sub BtnSelectQiCao_Click(sender As Object, e As EventArgs) Handles BtnSelectQiCao.Click
-        Dim Pro(5) As NXOpen.Selection.MaskTriple
-        Pro(0).Type = 3 : Pro(0).Subtype = 0
-        Pro(1).Type = 5 : Pro(1).Subtype = 2
-        Pro(2).Type = 9 : Pro(2).Subtype = 0
-        Pro(3).Type = 6 : Pro(3).Subtype = 3
-        Pro(4).Type = 6 : Pro(4).Subtype = 2
-        Pro(5).Type = 6 : Pro(5).Subtype = 4
+        Dim CurveMask(5) As NXOpen.Selection.MaskTriple
+        CurveMask(0).Type = 3 : CurveMask(0).Subtype = 0
+        CurveMask(1).Type = 5 : CurveMask(1).Subtype = 2
+        CurveMask(2).Type = 9 : CurveMask(2).Subtype = 0
+        CurveMask(3).Type = 6 : CurveMask(3).Subtype = 3
+        CurveMask(4).Type = 6 : CurveMask(4).Subtype = 2
+        CurveMask(5).Type = 6 : CurveMask(5).Subtype = 4
         Dim PickObjs() As NXObject = Nothing
         Me.Enabled = False
         Me.Visible = False
         Try
-            If SelectNXObjects("选择活字块排气槽", ChkHilight.Checked, Pro, PickObjs) Then
+            If SelectNXObjects("选择活字块排气槽", ChkHilight.Checked, CurveMask, PickObjs) Then
                 LocalHzkQiCaoIndex = PickObjs.Length - 1
                 ReDim LocalHzkQiCaoCurve(LocalHzkQiCaoIndex)
                 For i As Integer = 0 To LocalHzkQiCaoIndex

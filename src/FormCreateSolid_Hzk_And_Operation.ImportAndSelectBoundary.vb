@@ -384,7 +384,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
 
     Private Sub BtnSelectCurve_Click(sender As Object, e As EventArgs) Handles BtnSelectCurve.Click
         ' Upper bound 5 gives six mask entries, and all six are filled below.
-        Dim Pro(5) As NXOpen.Selection.MaskTriple
+        Dim CurveMask(5) As NXOpen.Selection.MaskTriple
         Dim ThisPickHilight As Boolean
         ThisPickHilight = ChkHilight.Checked
 
@@ -394,27 +394,27 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
         Me.Visible = False
 
         LocalHzkBoundaryIndex = -1
-        Pro(0).Type = 3
-        Pro(0).Subtype = 0
-        Pro(0).SolidBodySubtype = 0
-        Pro(1).Type = 5
-        Pro(1).Subtype = 2
-        Pro(1).SolidBodySubtype = 0
-        Pro(2).Type = 9
-        Pro(2).Subtype = 0
-        Pro(2).SolidBodySubtype = 0
+        CurveMask(0).Type = 3
+        CurveMask(0).Subtype = 0
+        CurveMask(0).SolidBodySubtype = 0
+        CurveMask(1).Type = 5
+        CurveMask(1).Subtype = 2
+        CurveMask(1).SolidBodySubtype = 0
+        CurveMask(2).Type = 9
+        CurveMask(2).Subtype = 0
+        CurveMask(2).SolidBodySubtype = 0
 
-        Pro(3).Type = 6
-        Pro(3).Subtype = 3
-        Pro(3).SolidBodySubtype = 0
+        CurveMask(3).Type = 6
+        CurveMask(3).Subtype = 3
+        CurveMask(3).SolidBodySubtype = 0
 
-        Pro(4).Type = 6
-        Pro(4).Subtype = 2
-        Pro(4).SolidBodySubtype = 0
+        CurveMask(4).Type = 6
+        CurveMask(4).Subtype = 2
+        CurveMask(4).SolidBodySubtype = 0
 
-        Pro(5).Type = 6
-        Pro(5).Subtype = 4
-        Pro(5).SolidBodySubtype = 0
+        CurveMask(5).Type = 6
+        CurveMask(5).Subtype = 4
+        CurveMask(5).SolidBodySubtype = 0
 
         ' Clears existing highlighting and temporary groups before the pick so geometry from the
         ' previous block does not stay highlighted.
@@ -431,7 +431,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
 
         LocalHzkBoubdaryCurve = Nothing
         Dim i As Integer
-        If SelectNXObjects("选择活字块轮廓曲线", ThisPickHilight, Pro, PickObjs) = False Then
+        If SelectNXObjects("选择活字块轮廓曲线", ThisPickHilight, CurveMask, PickObjs) = False Then
             LocalHzkBoundaryIndex = -1
             LocalHzkBoubdaryCurve = Nothing
             Me.Visible = True

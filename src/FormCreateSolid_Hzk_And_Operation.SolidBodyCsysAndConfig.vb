@@ -163,14 +163,14 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     ''' 让用户选择一个坐标系，得到它的原点和X、Y轴方向(绝对坐标)。取消时三个数组不变。
     ''' </summary>
     Private Sub GetPtAndVectFromCsys(ByVal ThisMessage As String, ByRef OriPt() As Double, ByRef xVect() As Double, ByRef yVect() As Double)
-        Dim Pro(0) As NXOpen.Selection.MaskTriple
-        Pro(0).Type = 45
-        Pro(0).Subtype = 0
+        Dim CsysMask(0) As NXOpen.Selection.MaskTriple
+        CsysMask(0).Type = 45
+        CsysMask(0).Subtype = 0
         Dim ThisCsys As TaggedObject = Nothing
         Me.Enabled = False
         Me.Visible = False
         Try
-            If SelectSingleObj(ThisMessage, ThisMessage, False, Pro, ThisCsys) = NXOpen.Selection.Response.ObjectSelected AndAlso ThisCsys IsNot Nothing Then
+            If SelectSingleObj(ThisMessage, ThisMessage, False, CsysMask, ThisCsys) = NXOpen.Selection.Response.ObjectSelected AndAlso ThisCsys IsNot Nothing Then
                 Dim MatrixTag As Tag = NXOpen.Tag.Null
                 Dim Origin(2) As Double
                 Dim MatrixValue(8) As Double
