@@ -1400,7 +1400,7 @@ Partial Public Class FormAddNXOper
                                     ' Only TheYes proceeds. Both "返回" and "取消" cancel here,
                                     ' whereas the earlier prompts stop only on Cancel.
                                     If IsCont = gate.ResponsePosition.TheYes Then
-                                        DeleteCAMObject(CType(TheExistingOperation, CAMObject))
+                                        DeleteCAMObject(TheExistingOperation)
                                         Refresh_CAM_UiOnt()
 
                                         '创建新的操作程序组

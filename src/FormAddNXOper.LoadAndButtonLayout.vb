@@ -125,7 +125,7 @@ Partial Public Class FormAddNXOper
             ' keep their earlier values.
             Try
                 NXCAMSetup.SubGroupName = "Ixtavo"
-                NXCAMSetup.SubGroupIndex = CInt(1)
+                NXCAMSetup.SubGroupIndex = 1
 
 
                 ' If the name attribute exists but a later one is missing, the name is updated
