@@ -320,8 +320,7 @@ Partial Public Class FormAddNXOper
                 NXCAMSetup.InsertToolAxisMethod = 1 And RdbCurve.Checked = False Then
 
                 If GiveTheReCreateOperWarning = True Then
-                    Dim QestionID As Integer = gate.ShowSingleYesNoNXMessage("请确认", "<一字一程序>和刀轨驱动没必要同时打开。是否关闭<一字一程序>？")
-                    If QestionID = gate.ResponsePosition.TheYes Then
+                    If gate.ShowSingleYesNoNXMessage("请确认", "<一字一程序>和刀轨驱动没必要同时打开。是否关闭<一字一程序>？") = gate.ResponsePosition.TheYes Then
                         CheckBoxOneCharOneOper.Checked = False
                         OneCharOneOperation = CheckBoxOneCharOneOper.Checked
                     ElseIf RdbOpen.Checked = True Or RdbClose.Checked = True Then
@@ -548,22 +547,19 @@ Partial Public Class FormAddNXOper
                         Dim ThisPartCurve As NXObject = CType(NXObjectManager.Get(ThisPartCurveTag), NXObject)
 
                         Dim TheCharIndex As Integer = Val(ThisCharNcObj.GetUserAttribute("NormalHzkPartMarkerIndex", NXObject.AttributeType.String, -1).StringValue)
-                        Dim CharPartSegFaceString As String = ThisPartCurve.GetUserAttribute("NormalHzkBotFaceType_" + TheCharIndex.ToString(), NXObject.AttributeType.String, -1).StringValue
-                        Dim FaceType As Integer = Val(CharPartSegFaceString)
+                        Dim FaceType As Integer = Val(ThisPartCurve.GetUserAttribute("NormalHzkBotFaceType_" + TheCharIndex.ToString(), NXObject.AttributeType.String, -1).StringValue)
                         If FaceType = 1 Then
 
                             '平面
                             NXCAMSetup.ChangeOperationGemID = True
                             NXCAMSetup.ChangeOprtationType = 1
-                            Dim HandlePlane As String = ThisPartCurve.GetUserAttribute("NormalDalbezoBotFace_Plane_Handle_" + TheCharIndex.ToString(), NXObject.AttributeType.String, -1).StringValue
-                            NXCAMSetup.ChangeOperationGemTag = ChangeHandleStringToTag(HandlePlane)
+                            NXCAMSetup.ChangeOperationGemTag = ChangeHandleStringToTag(ThisPartCurve.GetUserAttribute("NormalDalbezoBotFace_Plane_Handle_" + TheCharIndex.ToString(), NXObject.AttributeType.String, -1).StringValue)
                         End If
                         If FaceType = 2 Then
                             '锥面
                             NXCAMSetup.ChangeOperationGemID = True
                             NXCAMSetup.ChangeOprtationType = 2
-                            Dim HandleCone As String = ThisPartCurve.GetUserAttribute("NormalDalbezoBotFace_Cone_Handle_" + TheCharIndex.ToString(), NXObject.AttributeType.String, -1).StringValue
-                            NXCAMSetup.ChangeOperationGemTag = ChangeHandleStringToTag(HandleCone)
+                            NXCAMSetup.ChangeOperationGemTag = ChangeHandleStringToTag(ThisPartCurve.GetUserAttribute("NormalDalbezoBotFace_Cone_Handle_" + TheCharIndex.ToString(), NXObject.AttributeType.String, -1).StringValue)
                         End If
                         Dim EndCharIndex As Integer = CamDriveCurveTag.Length - 1
                         NXCAMSetup.NormalHzkRetractArcID = False

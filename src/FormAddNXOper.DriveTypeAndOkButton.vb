@@ -80,8 +80,7 @@ Partial Public Class FormAddNXOper
 
         LabelSetCurveStringTolearnce.Enabled = RdbCurve.Checked Or RdbOpen.Checked
 
-        Dim rdbNotDrillOper_ = Not rdbDrillOper_
-        Rdb_InsertToolAxis.Enabled = rdbNotDrillOper_ ''' 插补刀轴钻孔操作不需要这一段增加
+        Rdb_InsertToolAxis.Enabled = Not rdbDrillOper_ ''' 插补刀轴钻孔操作不需要这一段增加
         CheckBoxInsertAngleAuto.Enabled = Rdb_InsertToolAxis.Checked ''' 自动获取相邻两段曲线的中心角        
 
         LabelToolAxisMethod.Enabled = (rdbclose_ Or RdbOpen.Checked) And Rdb_InsertToolAxis.Checked ''' 刀轴插补方式

@@ -339,9 +339,8 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
             ThisMillOpBuilder.NonCuttingBuilder.DefaultRegionStartType = CType(0, NXOpen.CAM.NcmSubopBuilder.DefaultRegionStartTypes) '自动区域起点类型
             ' The start point is used as given, without the WCS-to-ACS mapping applied to the
             ' clearance point.
-            Dim RegionStartPt As Point3d = New Point3d(ThisCutParam.StartPoint_X, ThisCutParam.StartPoint_Y, ThisCutParam.StartPoint_Z)
             Dim RegionStartPts(0) As Point
-            RegionStartPts(0) = gate.TheWorkPart.Points.CreatePoint(RegionStartPt)
+            RegionStartPts(0) = gate.TheWorkPart.Points.CreatePoint(New Point3d(ThisCutParam.StartPoint_X, ThisCutParam.StartPoint_Y, ThisCutParam.StartPoint_Z))
             '编辑进刀/退刀设置参数:U面从2D中心曲线自动偏置一半的刀具宽度,U面从2D中心曲线自动偏置一半的刀具宽度
             ThisMillOpBuilder.NonCuttingBuilder.SetRegionStartPoints(RegionStartPts)
 
