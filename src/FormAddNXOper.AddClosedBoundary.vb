@@ -35,23 +35,23 @@ Partial Public Class FormAddNXOper
             CurveMask(0).Subtype = 0
             CurveMask(0).SolidBodySubtype = 0
 
-            CurveMask(1).Type = 5
+            CurveMask(1).Type = NXOpen.UF.UFConstants.UF_circle_type
             CurveMask(1).Subtype = 2
             CurveMask(1).SolidBodySubtype = 0
 
-            CurveMask(2).Type = 9
+            CurveMask(2).Type = NXOpen.UF.UFConstants.UF_spline_type
             CurveMask(2).Subtype = 0
             CurveMask(2).SolidBodySubtype = 0
 
-            CurveMask(3).Type = 6
+            CurveMask(3).Type = NXOpen.UF.UFConstants.UF_conic_type
             CurveMask(3).Subtype = 2
             CurveMask(3).SolidBodySubtype = 0
 
-            CurveMask(4).Type = 6
+            CurveMask(4).Type = NXOpen.UF.UFConstants.UF_conic_type
             CurveMask(4).Subtype = 4
             CurveMask(4).SolidBodySubtype = 0
 
-            CurveMask(5).Type = 6
+            CurveMask(5).Type = NXOpen.UF.UFConstants.UF_conic_type
             CurveMask(5).Subtype = 3
             CurveMask(5).SolidBodySubtype = 0
 
@@ -125,7 +125,7 @@ Partial Public Class FormAddNXOper
                     ufSess.Curve.AskArcLength(LineTag, 0.0, 1.0, NXOpen.UF.ModlUnits.ModlUnitsPart, TempDouble)
                     ' Curves of length 0.00003 or less are dropped here, which is the threshold
                     ' named in the error text. They take no slot in the array.
-                    If TempDouble > 0.00003 Then
+                    If TempDouble > gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE Then
                         ' The line tolerance is clamped to 95% of the shortest kept curve, so it
                         ' never exceeds any kept curve's length. For example, a tolerance of
                         ' 0.0254 and a 0.02 curve give a tolerance of 0.019.
@@ -376,23 +376,23 @@ Partial Public Class FormAddNXOper
             CurveMask(0).Subtype = 0
             CurveMask(0).SolidBodySubtype = 0
 
-            CurveMask(1).Type = 5
+            CurveMask(1).Type = NXOpen.UF.UFConstants.UF_circle_type
             CurveMask(1).Subtype = 2
             CurveMask(1).SolidBodySubtype = 0
 
-            CurveMask(2).Type = 9
+            CurveMask(2).Type = NXOpen.UF.UFConstants.UF_spline_type
             CurveMask(2).Subtype = 0
             CurveMask(2).SolidBodySubtype = 0
 
-            CurveMask(3).Type = 6
+            CurveMask(3).Type = NXOpen.UF.UFConstants.UF_conic_type
             CurveMask(3).Subtype = 2
             CurveMask(3).SolidBodySubtype = 0
 
-            CurveMask(4).Type = 6
+            CurveMask(4).Type = NXOpen.UF.UFConstants.UF_conic_type
             CurveMask(4).Subtype = 4
             CurveMask(4).SolidBodySubtype = 0
 
-            CurveMask(5).Type = 6
+            CurveMask(5).Type = NXOpen.UF.UFConstants.UF_conic_type
             CurveMask(5).Subtype = 3
             CurveMask(5).SolidBodySubtype = 0
 

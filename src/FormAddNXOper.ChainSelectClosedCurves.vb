@@ -150,7 +150,7 @@ Partial Public Class FormAddNXOper
                         ' Curves shorter than 0.00003 are ignored. A curve joins the candidates
                         ' only if its midpoint lies within TheCurveStringRangeRadius of the picked
                         ' curve's midpoint.
-                        If ThisCurveLenght >= 0.00003 And DistOfTwoPt(ThisCurveMidPt, CurveMidPt) <= TheCurveStringRangeRadius Then
+                        If ThisCurveLenght >= gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE And DistOfTwoPt(ThisCurveMidPt, CurveMidPt) <= TheCurveStringRangeRadius Then
                             StringGroupNum += 1
                             StringGroupTag(StringGroupNum) = PartObjectArray(i_cou).Tag
                             ' The tolerance becomes 95% of the shortest candidate when that is
@@ -546,7 +546,7 @@ Partial Public Class FormAddNXOper
                         Call ufSess.Curve.AskArcLength(PartObjectArray(i_cou).Tag, 0, 1, 0, ThisCurveLenght)
                         Call AskCurvePt(PartObjectArray(i_cou).Tag, 0.5, CurveMidPt)
 
-                        If ThisCurveLenght >= 0.00003 And DistOfTwoPt(ThisCurveMidPt, CurveMidPt) <= TheCurveStringRangeRadius Then
+                        If ThisCurveLenght >= gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE And DistOfTwoPt(ThisCurveMidPt, CurveMidPt) <= TheCurveStringRangeRadius Then
                             StringGroupNum += 1
                             StringGroupTag(StringGroupNum) = PartObjectArray(i_cou).Tag
                             ' Same shrinking tolerance as the outer selection: 95% of the shortest

@@ -463,10 +463,10 @@ Partial Public Class FormAddNXOper
 
                                 UG_Curve.AskFaceParam(WorkpieceFaceTag(0), ThisMidPt, FaceParams)
                                 UG_Curve.AskFaceNormal(WorkpieceFaceTag(0), FaceParams(0), FaceParams(1), FaceNormal)
-                                ' 57.29577951308232 is 180/π, which converts the returned radians
+                                ' EndOfPi is 180/π, which converts the returned radians
                                 ' to degrees. A face normal more than 90° from the stored
                                 ' character vector makes CylinderVectScale -1.
-                                If Comput.VectAngle(FaceNormal, ThisVect) * 57.29577951308232 > 90 Then
+                                If Comput.VectAngle(FaceNormal, ThisVect) * Comput.EndOfPi > 90 Then
                                     NXCAMSetup.CylinderVectScale = -1
                                 Else
                                     NXCAMSetup.CylinderVectScale = 1
@@ -485,7 +485,7 @@ Partial Public Class FormAddNXOper
                                     TheNullVect(2) = 0
 
                                     Comput.UnitVect(TheNullVect)
-                                    If Comput.VectAngle(TheNullVect, FaceNormal) * 57.29577951308232 < 90 Then
+                                    If Comput.VectAngle(TheNullVect, FaceNormal) * Comput.EndOfPi < 90 Then
                                         NXCAMSetup.InsertToolAxisAngle = 90
                                         TextBoxInsertToolAngle.Text = "90"
                                     Else
@@ -675,9 +675,9 @@ Partial Public Class FormAddNXOper
                             ' InsertToolAxisAngle degrees. An angle of 0 gives (0,0,1), 90 gives
                             ' (1,0,0), and -90 gives (-1,0,0). It is only set under this
                             ' condition; otherwise it stays (0,0,0) until it is used below.
-                            TmpVectTool(0) = Math.Sin(NXCAMSetup.InsertToolAxisAngle * (Math.PI / 180))
+                            TmpVectTool(0) = Math.Sin(NXCAMSetup.InsertToolAxisAngle * Comput.PiDivBy180)
                             TmpVectTool(1) = 0
-                            TmpVectTool(2) = Math.Cos(NXCAMSetup.InsertToolAxisAngle * (Math.PI / 180))
+                            TmpVectTool(2) = Math.Cos(NXCAMSetup.InsertToolAxisAngle * Comput.PiDivBy180)
                         End If
 
                         TheDrive_3_1_Or_SingleChar_ID = True

@@ -339,12 +339,12 @@ Partial Public Class FormAddNXOper
 
 
         For LinkTextGroupNum = 0 To TheTextLinkCurveGroupIndex
-            TextGroupTag = CType(0, Tag)
+            TextGroupTag = NULL_TAG
             ' Starting from tag 0, this finds the first object with the name. A result of 0 means
             ' no such object, and that group is skipped.
             ufSess.Obj.CycleByName(TheTextLinkCurveGroupNameStruct(LinkTextGroupNum).TextGroupName, TextGroupTag)
 
-            If TextGroupTag = CType(0, Tag) Then
+            If TextGroupTag = NULL_TAG Then
 
             Else
                 TextGroupObj = CType(NXObjectManager.Get(TextGroupTag), Group)

@@ -351,8 +351,8 @@ Partial Public Class FormAddNXOper
             End If
             ' The tolerance has a floor of 0.00003. An NX tolerance of 0.00001 is raised and shows
             ' as "3E-05".
-            If TestCurveTol <= 0.00003 Then
-                TestCurveTol = 0.00003
+            If TestCurveTol <= gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE Then
+                TestCurveTol = gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE
 
             End If
             TextBoxShortCurve.Text = TestCurveTol.ToString

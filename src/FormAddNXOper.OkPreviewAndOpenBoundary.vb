@@ -136,7 +136,7 @@ Partial Public Class FormAddNXOper
             TempDriveMax(0) = NXCAMSetup.iProjVect
             TempDriveMax(1) = NXCAMSetup.jProjVect
             TempDriveMax(2) = NXCAMSetup.kProjVect
-            tolerance1 = 180 / Math.PI * VectAngle(TempDriveMin, TempDriveMax)
+            tolerance1 = Comput.EndOfPi * VectAngle(TempDriveMin, TempDriveMax)
 
             If NXCAMSetup.Use_3_1_ID = False And tolerance1 > angleTolerance Then
                 ShowSingleWarningNXMessage("提示", "注意：驱动投影矢量不是默认的-ZM，请确认意刀路位置是否正确！")
@@ -452,7 +452,7 @@ Partial Public Class FormAddNXOper
             Me.Enabled = False
             Me.Visible = False
 
-            MaskArr(0).Type = 70   ' UF_solid_type
+            MaskArr(0).Type = NXOpen.UF.UFConstants.UF_solid_type
             MaskArr(0).Subtype = 0 '   UF_solid_body_subtype
             MaskArr(0).SolidBodySubtype = 0
 

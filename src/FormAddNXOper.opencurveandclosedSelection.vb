@@ -54,12 +54,12 @@ Partial Public Class FormAddNXOper
             ' The form is hidden while NX selection runs. Finally restores it on every way out of
             ' the Try, including each Exit Sub.
             Me.Enabled = False : Me.Visible = False
-            FilterTriple(0).Type = 3 : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
-            FilterTriple(1).Type = 5 : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
-            FilterTriple(2).Type = 9 : FilterTriple(2).Subtype = 0 : FilterTriple(2).SolidBodySubtype = 0
-            FilterTriple(3).Type = 6 : FilterTriple(3).Subtype = 2 : FilterTriple(3).SolidBodySubtype = 0
-            FilterTriple(4).Type = 6 : FilterTriple(4).Subtype = 4 : FilterTriple(4).SolidBodySubtype = 0
-            FilterTriple(5).Type = 6 : FilterTriple(5).Subtype = 3 : FilterTriple(5).SolidBodySubtype = 0
+            FilterTriple(0).Type = NXOpen.UF.UFConstants.UF_line_type : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
+            FilterTriple(1).Type = NXOpen.UF.UFConstants.UF_circle_type : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
+            FilterTriple(2).Type = NXOpen.UF.UFConstants.UF_spline_type : FilterTriple(2).Subtype = 0 : FilterTriple(2).SolidBodySubtype = 0
+            FilterTriple(3).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(3).Subtype = 2 : FilterTriple(3).SolidBodySubtype = 0
+            FilterTriple(4).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(4).Subtype = 4 : FilterTriple(4).SolidBodySubtype = 0
+            FilterTriple(5).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(5).Subtype = 3 : FilterTriple(5).SolidBodySubtype = 0
             Message = "选择曲线对话框"
             Title = "串选添加开放边界"
             HighLightOpenedBoundary()
@@ -103,7 +103,7 @@ Partial Public Class FormAddNXOper
                         ' within TheCurveStringRangeRadius of the picked curve's midpoint. The
                         ' picked curve itself is at distance 0, so it qualifies whenever it is
                         ' long enough.
-                        If thisShortLength >= 0.000030 And DistOfTwoPt(p1, p2) <= TheCurveStringRangeRadius Then
+                        If thisShortLength >= gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE And DistOfTwoPt(p1, p2) <= TheCurveStringRangeRadius Then
                             theAddedCurveNum += 1
                             CandidateCurveTag(theAddedCurveNum) = simpleObjectArray(Ti).Tag
                             ' The tolerance only shrinks and carries over to later picks in the
@@ -227,16 +227,16 @@ Partial Public Class FormAddNXOper
         If RdbDrillOper.Checked Then
             ReDim FilterTriple(1)
             FilterTriple(0).Type = 2 : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
-            FilterTriple(1).Type = 5 : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
+            FilterTriple(1).Type = NXOpen.UF.UFConstants.UF_circle_type : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
             message = "选择钻孔点或者圆弧"
         Else
             ReDim FilterTriple(5)
-            FilterTriple(0).Type = 3 : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
-            FilterTriple(1).Type = 5 : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
-            FilterTriple(2).Type = 9 : FilterTriple(2).Subtype = 0 : FilterTriple(2).SolidBodySubtype = 0
-            FilterTriple(3).Type = 6 : FilterTriple(3).Subtype = 2 : FilterTriple(3).SolidBodySubtype = 0
-            FilterTriple(4).Type = 6 : FilterTriple(4).Subtype = 4 : FilterTriple(4).SolidBodySubtype = 0
-            FilterTriple(5).Type = 6 : FilterTriple(5).Subtype = 3 : FilterTriple(5).SolidBodySubtype = 0
+            FilterTriple(0).Type = NXOpen.UF.UFConstants.UF_line_type : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
+            FilterTriple(1).Type = NXOpen.UF.UFConstants.UF_circle_type : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
+            FilterTriple(2).Type = NXOpen.UF.UFConstants.UF_spline_type : FilterTriple(2).Subtype = 0 : FilterTriple(2).SolidBodySubtype = 0
+            FilterTriple(3).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(3).Subtype = 2 : FilterTriple(3).SolidBodySubtype = 0
+            FilterTriple(4).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(4).Subtype = 4 : FilterTriple(4).SolidBodySubtype = 0
+            FilterTriple(5).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(5).Subtype = 3 : FilterTriple(5).SolidBodySubtype = 0
             message = "选择驱动曲线"
         End If
         Try
@@ -317,12 +317,12 @@ Partial Public Class FormAddNXOper
         Try
             NXCAMSetup.CurveNC_manu = False
             Me.Enabled = False : Me.Visible = False
-            FilterTriple(0).Type = 3 : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
-            FilterTriple(1).Type = 5 : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
-            FilterTriple(2).Type = 9 : FilterTriple(2).Subtype = 0 : FilterTriple(2).SolidBodySubtype = 0
-            FilterTriple(3).Type = 6 : FilterTriple(3).Subtype = 2 : FilterTriple(3).SolidBodySubtype = 0
-            FilterTriple(4).Type = 6 : FilterTriple(4).Subtype = 4 : FilterTriple(4).SolidBodySubtype = 0
-            FilterTriple(5).Type = 6 : FilterTriple(5).Subtype = 3 : FilterTriple(5).SolidBodySubtype = 0
+            FilterTriple(0).Type = NXOpen.UF.UFConstants.UF_line_type : FilterTriple(0).Subtype = 0 : FilterTriple(0).SolidBodySubtype = 0
+            FilterTriple(1).Type = NXOpen.UF.UFConstants.UF_circle_type : FilterTriple(1).Subtype = 2 : FilterTriple(1).SolidBodySubtype = 0
+            FilterTriple(2).Type = NXOpen.UF.UFConstants.UF_spline_type : FilterTriple(2).Subtype = 0 : FilterTriple(2).SolidBodySubtype = 0
+            FilterTriple(3).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(3).Subtype = 2 : FilterTriple(3).SolidBodySubtype = 0
+            FilterTriple(4).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(4).Subtype = 4 : FilterTriple(4).SolidBodySubtype = 0
+            FilterTriple(5).Type = NXOpen.UF.UFConstants.UF_conic_type : FilterTriple(5).Subtype = 3 : FilterTriple(5).SolidBodySubtype = 0
             '-------------------------------------------------------------------------------------------------------
             UnHighLightLastCurve()
             UnHighLightClosedBoundary()
@@ -374,7 +374,7 @@ Partial Public Class FormAddNXOper
                     ufSess.Curve.AskArcLength(SelectedCurveTag, 0, 1, 0, thisShortLength)
                     ' Curves shorter than 0.00003 are left out. Each kept curve can lower the
                     ' stroke tolerance to 95% of its length.
-                    If thisShortLength >= 0.000030 Then
+                    If thisShortLength >= gate.THE_USED_NX_SYSTEM_MIN_TOLEARNCE Then
                         If strokeCurveTolearnce > 0.95 * thisShortLength Then strokeCurveTolearnce = 0.95 * thisShortLength
                         arraynum += 1
                         TheMixedBoundaryClosedAndOpenedCurveTag(arraynum) = SelectedCurveTag

@@ -394,25 +394,25 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
         Me.Visible = False
 
         LocalHzkBoundaryIndex = -1
-        CurveMask(0).Type = 3
+        CurveMask(0).Type = NXOpen.UF.UFConstants.UF_line_type
         CurveMask(0).Subtype = 0
         CurveMask(0).SolidBodySubtype = 0
-        CurveMask(1).Type = 5
+        CurveMask(1).Type = NXOpen.UF.UFConstants.UF_circle_type
         CurveMask(1).Subtype = 2
         CurveMask(1).SolidBodySubtype = 0
-        CurveMask(2).Type = 9
+        CurveMask(2).Type = NXOpen.UF.UFConstants.UF_spline_type
         CurveMask(2).Subtype = 0
         CurveMask(2).SolidBodySubtype = 0
 
-        CurveMask(3).Type = 6
+        CurveMask(3).Type = NXOpen.UF.UFConstants.UF_conic_type
         CurveMask(3).Subtype = 3
         CurveMask(3).SolidBodySubtype = 0
 
-        CurveMask(4).Type = 6
+        CurveMask(4).Type = NXOpen.UF.UFConstants.UF_conic_type
         CurveMask(4).Subtype = 2
         CurveMask(4).SolidBodySubtype = 0
 
-        CurveMask(5).Type = 6
+        CurveMask(5).Type = NXOpen.UF.UFConstants.UF_conic_type
         CurveMask(5).Subtype = 4
         CurveMask(5).SolidBodySubtype = 0
 
