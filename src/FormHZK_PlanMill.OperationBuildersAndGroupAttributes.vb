@@ -132,7 +132,7 @@ Partial Public Class FormHZK_PlanMill
                 PreDrillArc.arc_center(1) = ThisCutParam.PreDrillPt_Y
                 PreDrillArc.arc_center(2) = ThisCutParam.PreDrillPt_Z
                 PreDrillArc.start_angle = 0.0
-                PreDrillArc.end_angle = 2 * Math.PI
+                PreDrillArc.end_angle = PI_2
                 PreDrillArc.radius = If(ToolDia > 0.0, 0.5 * ToolDia, 1.0)
                 ufSess.Curve.CreateArc(PreDrillArc, PreDrillArcTag)
                 Try

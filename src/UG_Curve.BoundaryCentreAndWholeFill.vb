@@ -531,7 +531,7 @@ Partial Module UG_Curve
                 Dim MaxPointPos(2) As Double
                 ' A line's direction repeats every 180°, so the angle is brought into [-90°, 90°].
                 ' Example: 90° becomes 0°, a radial line, and 200° becomes -70°.
-                CharFillLineAngle = CharFillLineAngle * (PI / 180)
+                CharFillLineAngle = CharFillLineAngle * PiDivBy180
                 CharFillLineAngle = CharFillLineAngle - PI / 2
                 While CharFillLineAngle < -PI / 2
                     CharFillLineAngle = CharFillLineAngle + PI
@@ -574,8 +574,8 @@ Partial Module UG_Curve
                 If FillCurveUnitDistType = 1 Then
                     ' Example: a span of 0.5 rad (28.65°) with a 5° unit gives CInt(5.73) + 1 = 7,
                     ' and EndAngle moves to StartAngle + 35°.
-                    CurveTempNum = CInt(180 / PI * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
-                    EndAngle = StartAngle + CurveTempNum * CharFill_UnitAngle * (PI / 180)
+                    CurveTempNum = CInt(EndOfPi * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
+                    EndAngle = StartAngle + CurveTempNum * CharFill_UnitAngle * PiDivBy180
                 End If
 
                 If CurveTempNum < 2 Then
@@ -592,7 +592,7 @@ Partial Module UG_Curve
 
                 Dim LineCurvePointPos1(2), LineCurvePointPos2(2) As Double
 
-                CharFillLineStartDelat = CharFillLineStartDelat * (PI / 180)
+                CharFillLineStartDelat = CharFillLineStartDelat * PiDivBy180
                 For k = 0 To CurveTempNum
 
                     LineCurvePointPos1(0) = MinPointPos(0) - RotCenPt(0)
@@ -643,12 +643,12 @@ Partial Module UG_Curve
 
             Case 2
                 '折线填充(根据字符串的首末尾中心点来定)
-                CharFillLineAngle = CharFillLineAngle * (PI / 180)
+                CharFillLineAngle = CharFillLineAngle * PiDivBy180
                 Dim TempAngle As Double
                 ' Only the extension length uses the clamped angle; the rotation below uses the
                 ' full angle. Clamping at 85° keeps Tan finite as the angle nears 90°.
-                If CharFillLineAngle > PI / 180 * 85 Then
-                    TempAngle = PI / 180 * 85
+                If CharFillLineAngle > PiDivBy180 * 85 Then
+                    TempAngle = PiDivBy180 * 85
                 Else
                     TempAngle = CharFillLineAngle
                 End If
@@ -702,8 +702,8 @@ Partial Module UG_Curve
 
                 Dim CurveTempNum As Integer = (EndAngle - StartAngle) * ThisCenPtDist / CharFillLineDist
                 If FillCurveUnitDistType = 1 Then
-                    CurveTempNum = CInt(180 / PI * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
-                    EndAngle = StartAngle + CurveTempNum * CharFill_UnitAngle * (PI / 180)
+                    CurveTempNum = CInt(EndOfPi * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
+                    EndAngle = StartAngle + CurveTempNum * CharFill_UnitAngle * PiDivBy180
                 End If
 
 
@@ -731,8 +731,8 @@ Partial Module UG_Curve
                     LineCurvePointPos2(2) = MaxPointPos(2) - RotCenPt(2)
 
 
-                    Rot_z(LineCurvePointPos1, k * CurveAngle + CharFillLineStartAngleDelat * (PI / 180) + StartAngle)
-                    Rot_z(LineCurvePointPos2, k * CurveAngle + CharFillLineStartAngleDelat * (PI / 180) + StartAngle)
+                    Rot_z(LineCurvePointPos1, k * CurveAngle + CharFillLineStartAngleDelat * PiDivBy180 + StartAngle)
+                    Rot_z(LineCurvePointPos2, k * CurveAngle + CharFillLineStartAngleDelat * PiDivBy180 + StartAngle)
 
 
                     LineCurvePointPos1(0) = LineCurvePointPos1(0) + RotCenPt(0)
@@ -814,8 +814,8 @@ Partial Module UG_Curve
                 Dim TheUseFillNum1 As Integer
                 TheUseFillNum1 = ThisStart_EndAngle * ThisCenPtDist / CharFillLineDist
                 If FillCurveUnitDistType = 1 Then
-                    TheUseFillNum1 = CInt(180 / PI * ThisStart_EndAngle / CharFill_UnitAngle) + 1
-                    ThisStart_EndAngle = TheUseFillNum1 * CharFill_UnitAngle * (PI / 180)
+                    TheUseFillNum1 = CInt(EndOfPi * ThisStart_EndAngle / CharFill_UnitAngle) + 1
+                    ThisStart_EndAngle = TheUseFillNum1 * CharFill_UnitAngle * PiDivBy180
                 End If
 
                 If TheUseFillNum1 < 1 Then
@@ -824,7 +824,7 @@ Partial Module UG_Curve
 
                 ' Unlike the line fills, CurveAngle is in degrees here, matching the degree angle
                 ' passed to RotObjByVect.
-                CurveAngle = 180 / PI * ThisStart_EndAngle / TheUseFillNum1
+                CurveAngle = EndOfPi * ThisStart_EndAngle / TheUseFillNum1
                 TheUseFillNum1 = TheUseFillNum1 - 1
 
                 ' Sized for every copy plus spare slots, then resized to the real count after the
@@ -844,7 +844,7 @@ Partial Module UG_Curve
                     Else
                         ' Turns the user curves by HarfUseFillAngle less half of
                         ' ThisStart_EndAngle, converted to degrees, plus the start offset.
-                        RotObjByVect(TheCurveOrginWcs, TheCurveZVectWcs, (180 / PI) * (HarfUseFillAngle - 0.5 * (ThisStart_EndAngle)) + CharFillLineStartAngleDelat, UserCurveTag, 2, NewThisCurveTag)
+                        RotObjByVect(TheCurveOrginWcs, TheCurveZVectWcs, EndOfPi * (HarfUseFillAngle - 0.5 * (ThisStart_EndAngle)) + CharFillLineStartAngleDelat, UserCurveTag, 2, NewThisCurveTag)
 
                     End If
 
@@ -910,9 +910,9 @@ Partial Module UG_Curve
         ' Type 2 asks CreateArcThru3pts for the full circle rather than the arc through the
         ' points.
         iType = 2
-        theta1 = 2 * PI / 3 * -1
+        theta1 = PI_2 / 3 * -1
         theta2 = 0
-        theta3 = 2 * PI / 3
+        theta3 = PI_2 / 3
 
 
         Pt1(0) = cPt(0) + arcRadius * Math.Cos(theta1)

@@ -44,7 +44,7 @@ Partial Module UG_Curve
         CurveNum = -1
         ' The angle is converted to radians in place; it is ByVal, so the caller's degrees are
         ' untouched.
-        CharFillLineAngle = CharFillLineAngle * (Math.PI / 180)
+        CharFillLineAngle = CharFillLineAngle * PiDivBy180
         ' Half-length of each fill line, which also bounds how far the set reaches to each side.
         ' With CharFillAreaScale 1, height 3, width 4 and spacing 0.5 this is 5 + 6 + 2 = 13.
         ThisMaxX = CharFillAreaScale * Math.Sqrt(CharHeight * CharHeight + CharWidth * CharWidth) + 2 * CharHeight + 4 * CharFillLineDist
@@ -221,7 +221,7 @@ Partial Module UG_Curve
                 For i = 0 To CurveNum
                     ' Radii grow by CharFillLineDist from the inner radius plus the start offset.
                     ' The angles are passed in degrees.
-                    CreateArc_ug_Curve(RotCenPt, ThisArcRdius + (CharFillLineStartDelat + i * CharFillLineDist), ThisAngle1 * (180 / Math.PI), ThisAngle2 * (180 / Math.PI), CurveTag(i))
+                    CreateArc_ug_Curve(RotCenPt, ThisArcRdius + (CharFillLineStartDelat + i * CharFillLineDist), ThisAngle1 * EndOfPi, ThisAngle2 * EndOfPi, CurveTag(i))
                 Next
             Case 2      '----------极坐标放射范成法------------------调整了角度、在原来曲线基础上2011.3.6
                 j = 0
@@ -245,7 +245,7 @@ Partial Module UG_Curve
                 ' spacing 0.5 give 0.01 rad.
                 ThisAngle1 = CharFillLineDist / ThisRdius
                 If FillCurveUnitDistType = 1 Then
-                    ThisAngle1 = (Math.PI / 180) * CharFill_UnitAngle
+                    ThisAngle1 = PiDivBy180 * CharFill_UnitAngle
                 End If
 
                 ' Radial lines get a further two character heights of margin on top of the
@@ -298,7 +298,7 @@ Partial Module UG_Curve
                 ThisCurvePt1(2) = ThisPt1(2)
                 ' The start angle offset is in degrees and turns the whole set about the rotation
                 ' centre.
-                Rot_z(ThisCurvePt1, CharFillLineStartAngleDelat * (Math.PI / 180))
+                Rot_z(ThisCurvePt1, CharFillLineStartAngleDelat * PiDivBy180)
                 ThisCurvePt1(0) = ThisCurvePt1(0) + RotCenPt(0)
                 ThisCurvePt1(1) = ThisCurvePt1(1) + RotCenPt(1)
                 ThisCurvePt1(2) = ThisCurvePt1(2) + RotCenPt(2)
@@ -306,7 +306,7 @@ Partial Module UG_Curve
                 ThisCurvePt2(0) = ThisPt2(0)
                 ThisCurvePt2(1) = ThisPt2(1)
                 ThisCurvePt2(2) = ThisPt2(2)
-                Rot_z(ThisCurvePt2, CharFillLineStartAngleDelat * (Math.PI / 180))
+                Rot_z(ThisCurvePt2, CharFillLineStartAngleDelat * PiDivBy180)
                 ThisCurvePt2(0) = ThisCurvePt2(0) + RotCenPt(0)
                 ThisCurvePt2(1) = ThisCurvePt2(1) + RotCenPt(1)
                 ThisCurvePt2(2) = ThisCurvePt2(2) + RotCenPt(2)
@@ -325,7 +325,7 @@ Partial Module UG_Curve
                     ThisCurvePt1(0) = ThisPt1(0)
                     ThisCurvePt1(1) = ThisPt1(1)
                     ThisCurvePt1(2) = ThisPt1(2)
-                    Rot_z(ThisCurvePt1, CharFillLineStartAngleDelat * (Math.PI / 180) _
+                    Rot_z(ThisCurvePt1, CharFillLineStartAngleDelat * PiDivBy180 _
                          + i * ThisAngle1)
                     ThisCurvePt1(0) = ThisCurvePt1(0) + RotCenPt(0)
                     ThisCurvePt1(1) = ThisCurvePt1(1) + RotCenPt(1)
@@ -334,7 +334,7 @@ Partial Module UG_Curve
                     ThisCurvePt2(0) = ThisPt2(0)
                     ThisCurvePt2(1) = ThisPt2(1)
                     ThisCurvePt2(2) = ThisPt2(2)
-                    Rot_z(ThisCurvePt2, CharFillLineStartAngleDelat * (Math.PI / 180) _
+                    Rot_z(ThisCurvePt2, CharFillLineStartAngleDelat * PiDivBy180 _
                          + i * ThisAngle1)
                     ThisCurvePt2(0) = ThisCurvePt2(0) + RotCenPt(0)
                     ThisCurvePt2(1) = ThisCurvePt2(1) + RotCenPt(1)
@@ -351,7 +351,7 @@ Partial Module UG_Curve
                     ThisCurvePt1(0) = ThisPt1(0)
                     ThisCurvePt1(1) = ThisPt1(1)
                     ThisCurvePt1(2) = ThisPt1(2)
-                    Rot_z(ThisCurvePt1, CharFillLineStartAngleDelat * (Math.PI / 180) _
+                    Rot_z(ThisCurvePt1, CharFillLineStartAngleDelat * PiDivBy180 _
                          - i * ThisAngle1)
                     ThisCurvePt1(0) = ThisCurvePt1(0) + RotCenPt(0)
                     ThisCurvePt1(1) = ThisCurvePt1(1) + RotCenPt(1)
@@ -360,7 +360,7 @@ Partial Module UG_Curve
                     ThisCurvePt2(0) = ThisPt2(0)
                     ThisCurvePt2(1) = ThisPt2(1)
                     ThisCurvePt2(2) = ThisPt2(2)
-                    Rot_z(ThisCurvePt2, CharFillLineStartAngleDelat * (Math.PI / 180) _
+                    Rot_z(ThisCurvePt2, CharFillLineStartAngleDelat * PiDivBy180 _
                          - i * ThisAngle1)
                     ThisCurvePt2(0) = ThisCurvePt2(0) + RotCenPt(0)
                     ThisCurvePt2(1) = ThisCurvePt2(1) + RotCenPt(1)
@@ -424,7 +424,7 @@ Partial Module UG_Curve
                 ' Turn needed to bring the user curves' angle onto the boundary's, plus the start
                 ' angle offset, in radians; it is converted to degrees at the call.
                 ThisAngle01 = ThisAngle0 - ThisAngle01
-                ThisAngle01 = ThisAngle01 + CharFillLineStartAngleDelat * (Math.PI / 180)
+                ThisAngle01 = ThisAngle01 + CharFillLineStartAngleDelat * PiDivBy180
 
                 TheDir(0) = RotCenPt(0)
                 TheDir(1) = RotCenPt(1)
@@ -455,7 +455,7 @@ Partial Module UG_Curve
                         NewCurveTag(i) = ThisCurveTag(i)
                     Next
                 Else
-                    RotObjByVect(TheDir, ThisPt0, (180 / Math.PI) * ThisAngle01, ThisCurveTag, 2, NewCurveTag)
+                    RotObjByVect(TheDir, ThisPt0, EndOfPi * ThisAngle01, ThisCurveTag, 2, NewCurveTag)
                 End If
                 ThisScale = CharFillLineDist
                 ' For a single line, the step along the copy direction is widened by 1 / cos so

@@ -119,7 +119,7 @@ Partial Module UG_Curve
                         TempCurveTag = NXOpen.Tag.Null
                     Else
                         ufSess.Disp.DisplayTemporaryLine(ThisViewTag, CType(4, UFDisp.ViewType), ThisPtIn, ThisPtOut, TempDispObjProp)
-                        ufSess.Disp.DisplayTemporaryArc(ThisViewTag, CType(0, UFDisp.ViewType), ThisCSYS, 0, 2 * Math.PI, ThisProj, ThisPtDistance, TempDispObjProp)
+                        ufSess.Disp.DisplayTemporaryArc(ThisViewTag, CType(0, UFDisp.ViewType), ThisCSYS, 0, PI_2, ThisProj, ThisPtDistance, TempDispObjProp)
                     End If
                 End If
             End If
@@ -160,7 +160,7 @@ Partial Module UG_Curve
                     SetCurveAttribute(TempCurveTag, 0, OperProgramName)
                     TempCurveTag = NXOpen.Tag.Null
                 Else
-                    ufSess.Disp.DisplayTemporaryArc(ThisViewTag, CType(4, UFDisp.ViewType), ThisCSYS, 0, 2 * Math.PI, ThisProj, ThisPtDistance, TempDispObjProp)
+                    ufSess.Disp.DisplayTemporaryArc(ThisViewTag, CType(4, UFDisp.ViewType), ThisCSYS, 0, PI_2, ThisProj, ThisPtDistance, TempDispObjProp)
                 End If
             End If
             ' Saved only after drawing, since the joining segments above need the previous
@@ -369,7 +369,7 @@ Partial Module UG_Curve
         If DistTol > 1 Then DistTol = 0
         If DistTol <= 0.001 Then DistTol = 0
 
-        ufSess.Modl.AskCurvePoints(ThisSplineTag, DistTol, Math.PI / 180 * AngleTol, StepLen, ThisPtNum, ThisArray)
+        ufSess.Modl.AskCurvePoints(ThisSplineTag, DistTol, PiDivBy180 * AngleTol, StepLen, ThisPtNum, ThisArray)
         ThisPtNum = ThisPtNum - 1
         If ThisPtNum > TheSplinePointNumBound Then
             ReDim Preserve Spline_pt_Slope(ThisPtNum)

@@ -751,7 +751,7 @@ Partial Module UG_Curve
                             ' back in Finally.
                             If CurveThinkToArcLen < 1.05 * OffsetDist Then CurveThinkToArcLen = 1.05 * OffsetDist
                             If CurveThinkToLineLen < 1.05 * OffsetDist Then CurveThinkToLineLen = 1.05 * OffsetDist
-                            ConnectTanCurves(cTagArray1, nCount1, CurveThinkToTanAngle * (PI / 180.0), angleTol, distTol, True, TheSpline_Type, True, LongTanCurveJoinedID)
+                            ConnectTanCurves(cTagArray1, nCount1, CurveThinkToTanAngle * PiDivBy180, angleTol, distTol, True, TheSpline_Type, True, LongTanCurveJoinedID)
                         End If
                     End If
                     Dim FeatureCurve() As NXObject

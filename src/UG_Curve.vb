@@ -538,7 +538,7 @@ Partial Module UG_Curve
         ' Uses the larger of the length-based and angle-based interval counts, then applies the
         ' MinSplinePtIndex floor. Example: radius 50 over 90 degrees gives a length of 78.54. With
         ' ArcMaxExplodeLength 1 and ArcMaxExplodeAngle 5, that is max(79, 18) = 79 intervals.
-        arcDivPtIndex = CInt((arcRadius * (edAngle - stAngle) * (Pi / 180)) / Comput.ArcMaxExplodeLength)
+        arcDivPtIndex = CInt((arcRadius * (edAngle - stAngle) * PiDivBy180) / Comput.ArcMaxExplodeLength)
         arcDivPtIndexAngle = CInt((edAngle - stAngle) / Comput.ArcMaxExplodeAngle)
 
         If arcDivPtIndex < arcDivPtIndexAngle Then
@@ -549,7 +549,7 @@ Partial Module UG_Curve
             arcDivPtIndex = MinSplinePtIndex
         End If
 
-        arcAngle = (Pi / 180) * (edAngle - stAngle)
+        arcAngle = PiDivBy180 * (edAngle - stAngle)
 
         uValue = arcAngle / arcDivPtIndex
 
@@ -563,7 +563,7 @@ Partial Module UG_Curve
 
         ' endAngle holds the start angle in radians; each point adds CosSinValueIndex * uValue to
         ' it.
-        endAngle = (Pi / 180) * stAngle
+        endAngle = PiDivBy180 * stAngle
 
         For CosSinValueIndex = 0 To arcDivPtIndex
             Spline_pt_Slope(CosSinValueIndex).crvatr_type = UF_CURVE_CRVATR_NONE
@@ -617,9 +617,9 @@ Partial Module UG_Curve
             EndAngle = 120.0 * Pi / 180.0
         Else
             UnSuccessful = 1
-            StartAngle = stAngle_Deg * (Pi / 180.0)
-            MiddleAngle = 0.5 * (stAngle_Deg + edAngle_Deg) * (Pi / 180.0)
-            EndAngle = edAngle_Deg * (Pi / 180.0)
+            StartAngle = stAngle_Deg * PiDivBy180
+            MiddleAngle = 0.5 * (stAngle_Deg + edAngle_Deg) * PiDivBy180
+            EndAngle = edAngle_Deg * PiDivBy180
         End If
 
         spt(0) = cPt_Wcs(0) + arcRadius * Cos(StartAngle)
@@ -689,9 +689,9 @@ Partial Module UG_Curve
             EndAngle = 120.0 * Pi / 180.0
         Else
             UnSuccessful = 1
-            StartAngle = stAngle_Deg * (Pi / 180.0)
-            MiddleAngle = 0.5 * (stAngle_Deg + edAngle_Deg) * (Pi / 180.0)
-            EndAngle = edAngle_Deg * (Pi / 180.0)
+            StartAngle = stAngle_Deg * PiDivBy180
+            MiddleAngle = 0.5 * (stAngle_Deg + edAngle_Deg) * PiDivBy180
+            EndAngle = edAngle_Deg * PiDivBy180
         End If
 
         spt(0) = cPt_Wcs_x + arcRadius * Cos(StartAngle)
