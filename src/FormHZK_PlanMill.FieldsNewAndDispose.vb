@@ -16,20 +16,12 @@ Partial Public Class FormHZK_PlanMill
     ''' </summary>
     Private LocalIniFilePath As String = TheVBtoGripPathName
     Private LocalIniFileName As String = "DalbezoConfigFile.ini"
-    'TAG #940 Start
-    Private LocalBottomStock As Double = 0.0R 'TAG #949
+    Private LocalBottomStock As Double = 0.0R
     Private LocalSectionIndex As Integer = -1
     Private LocalHzkWidth As Double = 0.0R
-    'TAG #940 End
-    'TAG #1041 Start
     Private LocalHzkCenRad As Double = 235.0R
-    'TAG #1041 End
-    'TAG #1254 Start
     Private LocalPreDrillPt(2) As String
-    'TAG #1254 End
-    'TAG #1420 Start
     Private LocalStartLocation As Integer = 0
-    'TAG #1420 End
     Private LocalHzk_Type As Integer = 0
     Private LocalHzk_PerimeterCutLenScale As Double = 3.6R
 
