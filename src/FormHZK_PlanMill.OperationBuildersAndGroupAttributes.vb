@@ -177,8 +177,7 @@ Partial Public Class FormHZK_PlanMill
         Dim ClearncePlanPt() As Double = {DalbezoPlanClearnce.xPt, DalbezoPlanClearnce.yPt, DalbezoPlanClearnce.zpt}
 
         If Not ReplaceExistDalbezoOper(OperName) Then Exit Sub
-        Dim OperProgGroup As NCGroup = GetDalbezoOperProgGroup(ProgGroup, ToolGroup, SubPrgOnce, OperSuffix)
-        Call CreateHzkDrillOperation(OperName, OperProgGroup, MthGroup, ToolGroup, McsGroup, ThisCutParam, DriveArc, DriveIndex, ClearncePlanPt)
+        Call CreateHzkDrillOperation(OperName, GetDalbezoOperProgGroup(ProgGroup, ToolGroup, SubPrgOnce, OperSuffix), MthGroup, ToolGroup, McsGroup, ThisCutParam, DriveArc, DriveIndex, ClearncePlanPt)
         Call Refresh_CAM_UiOnt()
     End Sub
 

@@ -90,9 +90,7 @@ Partial Public Class FormHZK_PlanMill
             Dim point111 As NXOpen.Point = Nothing
             ' The region start point is set only for methods 0 and 2, and only when
             ' StartEnageLocation is below 2. A new point is added to the work part each time.
-            Dim pt111 As Point3d
-            pt111 = New Point3d(ThisCutParam.StartPoint_X, ThisCutParam.StartPoint_Y, ThisCutParam.StartPoint_Z)
-            point111 = gate.TheWorkPart.Points.CreatePoint(pt111)
+            point111 = gate.TheWorkPart.Points.CreatePoint(New Point3d(ThisCutParam.StartPoint_X, ThisCutParam.StartPoint_Y, ThisCutParam.StartPoint_Z))
             Dim points11(0) As NXOpen.Point
             points11(0) = point111
             '6.4操作-NC类-铣削设置-设置-点-指定文档

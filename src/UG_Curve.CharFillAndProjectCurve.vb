@@ -605,8 +605,7 @@ Partial Module UG_Curve
         projectCurveBuilderPublic.ParentFeatureInternal = True
 
         projectCurveBuilderPublic.PlaneToProjectTo = Nothing
-        Dim direction2 As NXOpen.Direction = TheWorkPart.Directions.CreateDirection(point3d1, vector3d1, CType(1, NXOpen.SmartObject.UpdateOption))
-        projectCurveBuilderPublic.ProjectionVector = direction2
+        projectCurveBuilderPublic.ProjectionVector = TheWorkPart.Directions.CreateDirection(point3d1, vector3d1, CType(1, NXOpen.SmartObject.UpdateOption))
 
         curveDumbRulePublic = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleCurveDumb(ThisCurve)
 

@@ -291,8 +291,7 @@ Partial Module UG_Curve
             Dim PositivePoint As Point = Nothing
             PositivePoint = NXOpen.Utilities.NXObjectManager.Get(NullTag)
             Dim nullPoint As NXOpen.Xform = Nothing
-            Dim PositivePointNew As Point = TheWorkPart.Points.CreatePoint(PositivePoint, nullPoint, NXOpen.SmartObject.UpdateOption.AfterParentBody)
-            offsetCurveBuilder1.PointOnOffsetPlane = PositivePointNew
+            offsetCurveBuilder1.PointOnOffsetPlane = TheWorkPart.Points.CreatePoint(PositivePoint, nullPoint, NXOpen.SmartObject.UpdateOption.AfterParentBody)
 
             curveDumbRulePublic = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleCurveDumb(ThisCurve)
 
@@ -300,15 +299,13 @@ Partial Module UG_Curve
             offsetCurveBuilder1.LawControl.AlongSpineData.SetFeatureSpine(offsetCurveBuilder1.CurvesToOffset)
             Dim selectionIntentRuleArray1 As NXOpen.SelectionIntentRule() = New NXOpen.SelectionIntentRule(0) {}
             selectionIntentRuleArray1(0) = curveDumbRulePublic
-            Dim helpPoint1 As NXOpen.Point3d
             Dim nullTaggedObject As NXObject = Nothing
             Dim ZeroOffsetPointValue(2) As Double
             ZeroOffsetPointValue(0) = 0
             ZeroOffsetPointValue(1) = 0
             ZeroOffsetPointValue(2) = OffsetPointValue(2)
             MapWCS_to_ACS(ZeroOffsetPointValue)
-            helpPoint1 = New NXOpen.Point3d(ZeroOffsetPointValue(0), ZeroOffsetPointValue(1), ZeroOffsetPointValue(2))
-            offsetCurveBuilder1.CurvesToOffset.AddToSection(selectionIntentRuleArray1, ThisCurve(0), nullTaggedObject, nullTaggedObject, helpPoint1, NXOpen.Section.Mode.Create, False)
+            offsetCurveBuilder1.CurvesToOffset.AddToSection(selectionIntentRuleArray1, ThisCurve(0), nullTaggedObject, nullTaggedObject, New NXOpen.Point3d(ZeroOffsetPointValue(0), ZeroOffsetPointValue(1), ZeroOffsetPointValue(2)), NXOpen.Section.Mode.Create, False)
 
             offsetCurveBuilder1.CommitFeature()
             CreateObjects = offsetCurveBuilder1.GetCommittedObjects

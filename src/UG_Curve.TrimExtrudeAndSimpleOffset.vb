@@ -54,9 +54,7 @@ Partial Module UG_Curve
         trimCurveBuilder1.CurvesToTrim.AddToSection(selectionIntentRuleOptions1, CurveToBeTrimmed, nullNXOpen_NXObject, nullNXOpen_NXObject, helpPoint11, NXOpen.Section.Mode.Create, False)
 
         Dim nullNXOpen_View As NXOpen.View = Nothing
-        Dim point1 As NXOpen.Point3d
-        point1 = New NXOpen.Point3d(HelpPoint1(0), HelpPoint1(1), HelpPoint1(2))
-        trimCurveBuilder1.CurveList.Add(CurveToBeTrimmed, nullNXOpen_View, point1)
+        trimCurveBuilder1.CurveList.Add(CurveToBeTrimmed, nullNXOpen_View, New NXOpen.Point3d(HelpPoint1(0), HelpPoint1(1), HelpPoint1(2)))
         section3.SetAllowedEntityTypes(NXOpen.Section.AllowTypes.CurvesAndPoints)
         ' The boundary section only accepts objects from the work part.
         section3.SetInterpart(False)
@@ -410,9 +408,7 @@ Partial Module UG_Curve
         Dim selectionIntentRuleOptions1(0) As NXOpen.SelectionIntentRule
         Dim nullNXOpen_NXObject As NXOpen.NXObject = Nothing
         selectionIntentRuleOptions1(0) = curveDumbRule1
-        Dim helpPoint1 As NXOpen.Point3d
-        helpPoint1 = New NXOpen.Point3d(0.0, 0.0, 0.0)
-        section1.AddToSection(selectionIntentRuleOptions1, nullNXOpen_NXObject, nullNXOpen_NXObject, nullNXOpen_NXObject, helpPoint1, NXOpen.Section.Mode.Create, False)
+        section1.AddToSection(selectionIntentRuleOptions1, nullNXOpen_NXObject, nullNXOpen_NXObject, nullNXOpen_NXObject, New NXOpen.Point3d(0.0, 0.0, 0.0), NXOpen.Section.Mode.Create, False)
 
         Dim InputVect(2), InputPoints(2) As Double
         InputPoints(0) = 0.0 : InputPoints(1) = 0.0 : InputPoints(2) = 0.0
@@ -575,8 +571,7 @@ Partial Module UG_Curve
         Next i
 
         studioSplineBuilderEx1.Commit()
-        Dim sN1() As NXOpen.NXObject = studioSplineBuilderEx1.GetCommittedObjects()
-        OutSplineTag = sN1(0).Tag
+        OutSplineTag = studioSplineBuilderEx1.GetCommittedObjects()(0).Tag
 
         studioSplineBuilderEx1.Destroy()
     End Sub

@@ -731,10 +731,8 @@ Partial Module UG_Curve
 
             ReDim OutPutObjTag(0 To OutIndex)
             Dim myIndex As Integer
-            Dim tempoutTag As Tag
             For myIndex = 0 To OutIndex
-                tempoutTag = TempUpdateList(myIndex).Tag
-                OutPutObjTag(myIndex) = tempoutTag
+                OutPutObjTag(myIndex) = TempUpdateList(myIndex).Tag
                 gate.ufSess.Obj.SetBlankStatus(OutPutObjTag(myIndex), UFConstants.UF_OBJ_BLANKED)
             Next
         Catch ex As Exception
