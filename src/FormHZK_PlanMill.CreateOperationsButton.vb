@@ -43,7 +43,7 @@ Partial Public Class FormHZK_PlanMill
     Private Sub CreateCavityOperations()
         Dim LocalCutterDia As Double
         Dim TheMaxLength As Double
-        Dim m_nc00 As Double
+        Dim BotFaceRadius As Double
         Dim i As Integer
         ' One structure is reused for every operation built below. Each stage overwrites only
         ' the fields it sets, so the rest carry over from the earlier stages in this run.
@@ -63,7 +63,7 @@ Partial Public Class FormHZK_PlanMill
         ' The sub-program choice is read once here and passed to every operation, so changing
         ' the check box mid-run has no effect.
         Dim LocalSubPrgOnce_BC As Boolean = CheckBoxCreateSubProgram.Checked
-        Dim TempMaxLen As Double
+        Dim CutLevelNum As Double
         Dim LocalToolDia_Hole As Double = 0.0
         Dim LocalbackFaceStock As Double = Math.Round(Val(TextBoxSideMoldBackStock.Text), 3)
         Dim LocalToolDia As Double
@@ -290,7 +290,7 @@ Partial Public Class FormHZK_PlanMill
                 ' WCS and lowered by the back stock. For example, a face at Z −40 with stock
                 ' 0.5 gives −40.5. Any failure is ignored, and the point keeps its previous
                 ' value.
-                Call AskFacePt(CM_BotFaceObj.Tag, 0.5, 0.5, DalbezoTopPt_3D_Back, m_nc00)
+                Call AskFacePt(CM_BotFaceObj.Tag, 0.5, 0.5, DalbezoTopPt_3D_Back, BotFaceRadius)
                 Call MapACS_to_WCS(DalbezoTopPt_3D_Back)
                 DalbezoTopPt_3D_Back(2) = DalbezoTopPt_3D_Back(2) - LocalbackFaceStock
             Catch ex As Exception
@@ -612,12 +612,12 @@ Partial Public Class FormHZK_PlanMill
                 If ComboBox_R.SelectedIndex = 0 Then
                     TheArctext_MillPlanner.CommonDepth = Val(TextBoxCommonDepth_R.Text)
                 Else
-                    TempMaxLen = Val(TextBoxCommonNum_R.Text)
-                    If TempMaxLen < 1.0 Then
-                        TempMaxLen = 1.0
+                    CutLevelNum = Val(TextBoxCommonNum_R.Text)
+                    If CutLevelNum < 1.0 Then
+                        CutLevelNum = 1.0
                         TextBoxCommonNum_R.Text = "1"
                     End If
-                    TheArctext_MillPlanner.CommonDepth = (TheDalbezoDelatDepthFromMidPt + TheNowDalbezoDepth - Val(TextBoxFloorStock_R.Text)) / TempMaxLen
+                    TheArctext_MillPlanner.CommonDepth = (TheDalbezoDelatDepthFromMidPt + TheNowDalbezoDepth - Val(TextBoxFloorStock_R.Text)) / CutLevelNum
                 End If
                 TheArctext_MillPlanner.EnageHeigth = Val(TextBoxEnageHeight_R.Text)
                 TheArctext_MillPlanner.RetractHeigth = Val(TextBoxRetractHeight_R.Text)
@@ -805,12 +805,12 @@ Partial Public Class FormHZK_PlanMill
                     If ComboBox_F2.SelectedIndex = 0 Then
                         TheArctext_MillPlanner.CommonDepth = Val(TextBoxCommonDepth_F2.Text)
                     Else
-                        TempMaxLen = Val(TextBoxCommonNum_F2.Text)
-                        If TempMaxLen < 1.0 Then
-                            TempMaxLen = 1.0
+                        CutLevelNum = Val(TextBoxCommonNum_F2.Text)
+                        If CutLevelNum < 1.0 Then
+                            CutLevelNum = 1.0
                             TextBoxCommonNum_F2.Text = "1"
                         End If
-                        TheArctext_MillPlanner.CommonDepth = (Val(TextBoxBottomGroveDepth.Text) - Val(TextBoxFloorStock_F2.Text)) / TempMaxLen
+                        TheArctext_MillPlanner.CommonDepth = (Val(TextBoxBottomGroveDepth.Text) - Val(TextBoxFloorStock_F2.Text)) / CutLevelNum
 
                     End If
 
@@ -833,12 +833,12 @@ Partial Public Class FormHZK_PlanMill
                 If ComboBox_C.SelectedIndex = 0 Then
                     TheArctext_MillPlanner.CommonDepth = Val(TextBoxCommonDepth_C.Text)
                 Else
-                    TempMaxLen = Val(TextBoxCommonNum_C.Text)
-                    If TempMaxLen < 1.0 Then
-                        TempMaxLen = 1.0
+                    CutLevelNum = Val(TextBoxCommonNum_C.Text)
+                    If CutLevelNum < 1.0 Then
+                        CutLevelNum = 1.0
                         TextBoxCommonNum_C.Text = "1"
                     End If
-                    TheArctext_MillPlanner.CommonDepth = (TheDalbezoDelatDepthFromMidPt + TheNowDalbezoDepth - Val(TextBoxFloorStock_C.Text)) / TempMaxLen
+                    TheArctext_MillPlanner.CommonDepth = (TheDalbezoDelatDepthFromMidPt + TheNowDalbezoDepth - Val(TextBoxFloorStock_C.Text)) / CutLevelNum
                 End If
 
                 TheArctext_MillPlanner.EnageHeigth = Val(TextBoxEnageHeight_C.Text)
@@ -914,12 +914,12 @@ F2_Loop:
                 If ComboBox_F.SelectedIndex = 0 Then
                     TheArctext_MillPlanner.CommonDepth = Val(TextBoxCommonDepth_F.Text)
                 Else
-                    TempMaxLen = Val(TextBoxCommonNum_F.Text)
-                    If TempMaxLen < 1.0 Then
-                        TempMaxLen = 1.0
+                    CutLevelNum = Val(TextBoxCommonNum_F.Text)
+                    If CutLevelNum < 1.0 Then
+                        CutLevelNum = 1.0
                         TextBoxCommonNum_F.Text = "1"
                     End If
-                    TheArctext_MillPlanner.CommonDepth = (TheDalbezoDelatDepthFromMidPt + TheNowDalbezoDepth - Val(TextBoxFloorStock_F.Text)) / TempMaxLen
+                    TheArctext_MillPlanner.CommonDepth = (TheDalbezoDelatDepthFromMidPt + TheNowDalbezoDepth - Val(TextBoxFloorStock_F.Text)) / CutLevelNum
                 End If
 
                 TheArctext_MillPlanner.EnageHeigth = Val(TextBoxEnageHeight_F1.Text)
@@ -1034,12 +1034,12 @@ F3_Loop:
                 If ComboBox_F2.SelectedIndex = 0 Then
                     TheArctext_MillPlanner.CommonDepth = Val(TextBoxCommonDepth_F2.Text)
                 Else
-                    TempMaxLen = Val(TextBoxCommonNum_F2.Text)
-                    If TempMaxLen < 1.0 Then
-                        TempMaxLen = 1.0
+                    CutLevelNum = Val(TextBoxCommonNum_F2.Text)
+                    If CutLevelNum < 1.0 Then
+                        CutLevelNum = 1.0
                         TextBoxCommonNum_F2.Text = "1"
                     End If
-                    TheArctext_MillPlanner.CommonDepth = Val(TextBoxFloorStock_R.Text) / TempMaxLen
+                    TheArctext_MillPlanner.CommonDepth = Val(TextBoxFloorStock_R.Text) / CutLevelNum
                 End If
                 CreatePlanOperation(LocalBaseOperName + TextBox_D_Tag.Text, TheProgGroup_Root, TheMethGroup, TheNcGroup, TheMcs_Front, TheArctext_MillPlanner, DalbezoPlanMillInsideCurveNum, LocalSubPrgOnce_BC, "PLANAR_MILL", "_D")
             End If

@@ -473,39 +473,39 @@ Partial Public Class FormHZK_PlanMill
         '设置安全平面选项为当前对象
         moBuilder1.NonCuttingBuilder.ClearanceBuilder.ClearanceType = CAM.NcmClearanceBuilder.ClearanceTypes.CurrentObject
         '设置安全平面值
-        Dim mypoint99(2) As Double
+        Dim ClearancePt(2) As Double
         ' DalbezoPlanClearnce is given in WCS. MapWCS_to_ACS converts the array in place, and the
         ' converted values are read back from the same array.
-        mypoint99(0) = DalbezoPlanClearnce.xPt
-        mypoint99(1) = DalbezoPlanClearnce.yPt
-        mypoint99(2) = DalbezoPlanClearnce.zpt
+        ClearancePt(0) = DalbezoPlanClearnce.xPt
+        ClearancePt(1) = DalbezoPlanClearnce.yPt
+        ClearancePt(2) = DalbezoPlanClearnce.zpt
 
-        Comput.MapWCS_to_ACS(mypoint99)
+        Comput.MapWCS_to_ACS(ClearancePt)
 
-        Dim pnt90 As NXOpen.Point3d = New Point3d(mypoint99(0), mypoint99(1), mypoint99(2))
-        gate.TheWorkPart.Points.CreatePoint(pnt90)
-        Dim myfmat888(2) As Double
-        myfmat888(0) = DalbezoPlanClearnce.xVect
-        myfmat888(1) = DalbezoPlanClearnce.yVect
-        myfmat888(2) = DalbezoPlanClearnce.zVect
+        Dim ClearancePoint3d As NXOpen.Point3d = New Point3d(ClearancePt(0), ClearancePt(1), ClearancePt(2))
+        gate.TheWorkPart.Points.CreatePoint(ClearancePoint3d)
+        Dim ClearanceVect(2) As Double
+        ClearanceVect(0) = DalbezoPlanClearnce.xVect
+        ClearanceVect(1) = DalbezoPlanClearnce.yVect
+        ClearanceVect(2) = DalbezoPlanClearnce.zVect
 
         ' The direction uses the vector mapping, not the point mapping used for the origin.
-        Comput.MapVectWCS_to_ACS(myfmat888)
+        Comput.MapVectWCS_to_ACS(ClearanceVect)
 
-        Dim dir68 As NXOpen.Vector3d = New Vector3d(myfmat888(0), myfmat888(1), myfmat888(2))
+        Dim ClearanceVector3d As NXOpen.Vector3d = New Vector3d(ClearanceVect(0), ClearanceVect(1), ClearanceVect(2))
         ' The one mapped vector serves as both the tool axis at 445 and the clearance plane normal
         ' at 440, so the two always agree.
-        Dim dir67 As NXOpen.Direction = gate.TheWorkPart.Directions.CreateDirection(pnt90, dir68, SmartObject.UpdateOption.AfterModeling)
+        Dim ClearanceDirection As NXOpen.Direction = gate.TheWorkPart.Directions.CreateDirection(ClearancePoint3d, ClearanceVector3d, SmartObject.UpdateOption.AfterModeling)
         '创建坐标系方向为当前对象的方向
         Dim theCsys As NXOpen.Plane
         ' The clearance plane passes through the mapped point. It is evaluated and set to the XYZ
         ' method before the builder takes it.
-        theCsys = gate.TheWorkPart.Planes.CreatePlane(pnt90, dir68, SmartObject.UpdateOption.AfterModeling)
+        theCsys = gate.TheWorkPart.Planes.CreatePlane(ClearancePoint3d, ClearanceVector3d, SmartObject.UpdateOption.AfterModeling)
         theCsys.Evaluate()
         theCsys.SetMethod(NXOpen.PlaneTypes.MethodType.XYZ)
         '6.20操作-NC类-铣削设置-设置-矢量-选择面(矢量使用命令)
         moBuilder1.ToolAxisFix.ToolAxisType = CAM.ToolAxisFixed.Types.Vector
-        moBuilder1.ToolAxisFix.Vector = dir67
+        moBuilder1.ToolAxisFix.Vector = ClearanceDirection
 
         moBuilder1.NonCuttingBuilder.ClearanceBuilder.PlaneXform = theCsys
 

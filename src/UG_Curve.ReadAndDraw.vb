@@ -179,7 +179,7 @@ Partial Module UG_Curve
         Dim firstlineID As Boolean = True
         Dim objID As NXObject = Nothing
         Dim OffsetStartIndex As Integer
-        Dim gong As Boolean = False
+        Dim scndline0 As Boolean = False
         Dim scndline1 As Boolean = False
         Dim scndline2 As Boolean = False
         Dim scndline3 As Boolean = False
@@ -2211,7 +2211,7 @@ Partial Module UG_Curve
                     ' the labels Scnd, Thrd, Fouth, Five, Six, Seven, Eight and Nine, in that
                     ' order. Any other ending makes an ordinary main curve. Arcs, three-point arcs
                     ' and splines follow the same rule.
-                    gong = srt.EndsWith("_2")
+                    scndline0 = srt.EndsWith("_2")
                     scndline1 = srt.EndsWith("_3")
                     scndline2 = srt.EndsWith("_4")
                     scndline3 = srt.EndsWith("_5")
@@ -2236,7 +2236,7 @@ Partial Module UG_Curve
                     ' Secondary curves go to cTagArrayScale. They are never offset, filled, joined
                     ' or used for solids. They are still moved, related to faces and wrapped
                     ' together with the main curves.
-                    If gong OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
+                    If scndline0 OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
                         nCount1Scale = nCount1Scale + 1
                         If nCount1Scale > 50000 Then ReDim Preserve cTagArrayScale(nCount1Scale)
                         ' Curves are built directly on the cylinder of Radius_1 only for cylinder
@@ -2257,7 +2257,7 @@ Partial Module UG_Curve
                             If objID.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.Any, -1) = False Then
                                 TheAttribInfo3.StringValue = ObjLayerArrayIndex.ToString
                                 objID.SetUserAttribute(TheAttribInfo3, Update.Option.Now)
-                                If gong Then
+                                If scndline0 Then
                                     If ThetextFillCategory = 0 Then
                                         TheAttribInfo2.StringValue = ScndLabel0
                                         objID.SetUserAttribute(TheAttribInfo2, Update.Option.Now)
@@ -2380,7 +2380,7 @@ Partial Module UG_Curve
                 If InStr(srt, "* Arc", CompareMethod.Text) > 0 Then  '判断是否绘制圆弧段
                     flag = False
                     If srt.EndsWith("_1") Then flag = True
-                    gong = srt.EndsWith("_2")
+                    scndline0 = srt.EndsWith("_2")
                     scndline1 = srt.EndsWith("_3")
                     scndline2 = srt.EndsWith("_4")
                     scndline3 = srt.EndsWith("_5")
@@ -2400,7 +2400,7 @@ Partial Module UG_Curve
                     s22(0) = CDbl(SpRtn(3))
                     s22(1) = CDbl(SpRtn(4))
                     s22(2) = CDbl(SpRtn(5))
-                    If gong OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
+                    If scndline0 OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
                         nCount1Scale = nCount1Scale + 1
                         If nCount1Scale > 50000 Then ReDim Preserve cTagArrayScale(nCount1Scale)
                         If DrawTextToLine AndAlso DrawTextToCylinder AndAlso Not OUTLineoffsetID AndAlso Not UseTextLineFill AndAlso Not UseLibForTextFillCurve Then
@@ -2414,7 +2414,7 @@ Partial Module UG_Curve
                             If objID.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.Any, -1) = False Then
                                 TheAttribInfo3.StringValue = ObjLayerArrayIndex.ToString
                                 objID.SetUserAttribute(TheAttribInfo3, Update.Option.Now)
-                                If gong Then
+                                If scndline0 Then
                                     If ThetextFillCategory = 0 Then
                                         TheAttribInfo2.StringValue = ScndLabel0
                                         objID.SetUserAttribute(TheAttribInfo2, Update.Option.Now)
@@ -2530,7 +2530,7 @@ Partial Module UG_Curve
                 If InStr(srt, "* 3Arc", CompareMethod.Text) > 0 Then  '判断是否绘制三点圆弧段
                     flag = False
                     If srt.EndsWith("_1") Then flag = True
-                    gong = srt.EndsWith("_2")
+                    scndline0 = srt.EndsWith("_2")
                     scndline1 = srt.EndsWith("_3")
                     scndline2 = srt.EndsWith("_4")
                     scndline3 = srt.EndsWith("_5")
@@ -2551,7 +2551,7 @@ Partial Module UG_Curve
                     s33(0) = CDbl(SpRtn3Arc(6))
                     s33(1) = CDbl(SpRtn3Arc(7))
                     s33(2) = CDbl(SpRtn3Arc(8))
-                    If gong OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
+                    If scndline0 OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
                         nCount1Scale = nCount1Scale + 1
                         If nCount1Scale > 50000 Then ReDim Preserve cTagArrayScale(nCount1Scale)
                         If DrawTextToLine AndAlso DrawTextToCylinder AndAlso Not OUTLineoffsetID AndAlso Not UseTextLineFill AndAlso Not UseLibForTextFillCurve Then
@@ -2565,7 +2565,7 @@ Partial Module UG_Curve
                             If objID.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.Any, -1) = False Then
                                 TheAttribInfo3.StringValue = ObjLayerArrayIndex.ToString
                                 objID.SetUserAttribute(TheAttribInfo3, Update.Option.Now)
-                                If gong Then
+                                If scndline0 Then
                                     If ThetextFillCategory = 0 Then
                                         TheAttribInfo2.StringValue = ScndLabel0
                                         objID.SetUserAttribute(TheAttribInfo2, Update.Option.Now)
@@ -2682,7 +2682,7 @@ Partial Module UG_Curve
                     '创建样条曲线
                     flag = False
                     If srt.EndsWith("_1") Then flag = True
-                    gong = srt.EndsWith("_2")
+                    scndline0 = srt.EndsWith("_2")
                     scndline1 = srt.EndsWith("_3")
                     scndline2 = srt.EndsWith("_4")
                     scndline3 = srt.EndsWith("_5")
@@ -2719,7 +2719,7 @@ Partial Module UG_Curve
                     ' Either way the array ends with exactly lststore + 1 points. With no points
                     ' it becomes empty.
                     If lststore < 1000 Then ReDim Preserve SplinePtSlopeUgCurve(lststore)
-                    If gong OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
+                    If scndline0 OrElse scndline1 OrElse scndline2 OrElse scndline3 OrElse scndline4 OrElse scndline5 OrElse scndline6 OrElse scndline7 Then
                         nCount1Scale = nCount1Scale + 1
                         If nCount1Scale > 50000 Then ReDim Preserve cTagArrayScale(nCount1Scale)
                         ' Radial concentric splines are used when RadialScaleOpen and
@@ -2741,7 +2741,7 @@ Partial Module UG_Curve
                             If objID.HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.Any, -1) = False Then
                                 TheAttribInfo3.StringValue = ObjLayerArrayIndex.ToString
                                 objID.SetUserAttribute(TheAttribInfo3, Update.Option.Now)
-                                If gong Then
+                                If scndline0 Then
                                     If ThetextFillCategory = 0 Then
                                         TheAttribInfo2.StringValue = ScndLabel0
                                         objID.SetUserAttribute(TheAttribInfo2, Update.Option.Now)
