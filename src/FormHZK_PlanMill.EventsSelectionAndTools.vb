@@ -224,12 +224,12 @@ Partial Public Class FormHZK_PlanMill
 
     Private Function DalbezoCurveMask() As NXOpen.Selection.MaskTriple()
         Dim Pro(5) As NXOpen.Selection.MaskTriple
-        Pro(0).Type = 3 : Pro(0).Subtype = 0
-        Pro(1).Type = 5 : Pro(1).Subtype = 2
-        Pro(2).Type = 9 : Pro(2).Subtype = 0
-        Pro(3).Type = 6 : Pro(3).Subtype = 2
-        Pro(4).Type = 6 : Pro(4).Subtype = 4
-        Pro(5).Type = 6 : Pro(5).Subtype = 3
+        Pro(0).Type = UFConstants.UF_line_type : Pro(0).Subtype = 0
+        Pro(1).Type = UFConstants.UF_circle_type : Pro(1).Subtype = 2
+        Pro(2).Type = UFConstants.UF_spline_type : Pro(2).Subtype = 0
+        Pro(3).Type = UFConstants.UF_conic_type : Pro(3).Subtype = 2
+        Pro(4).Type = UFConstants.UF_conic_type : Pro(4).Subtype = 4
+        Pro(5).Type = UFConstants.UF_conic_type : Pro(5).Subtype = 3
         Return Pro
     End Function
 

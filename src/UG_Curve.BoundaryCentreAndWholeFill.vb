@@ -637,7 +637,7 @@ Partial Module UG_Curve
                 For k = 0 To TempCurveNum
                     CreateFullCircle(RotCenPt, MinDist + CharFillLineStartDelat + (k + 1) * CharFillLineDist, CurveTag(k))
                     ' Circles are created hidden.
-                    ufSess.Obj.SetBlankStatus(CurveTag(k), 1)
+                    ufSess.Obj.SetBlankStatus(CurveTag(k), UFConstants.UF_OBJ_BLANKED)
                 Next
 
 

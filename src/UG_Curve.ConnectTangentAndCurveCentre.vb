@@ -222,7 +222,7 @@ Partial Module UG_Curve
         ' above CurveThinkToArcLen. A flagged curve passes through alone.
         If CurveLenValid Then
             Call ufSess.Obj.AskTypeAndSubtype(ConnectCurveTag(0), ThisType, ThisSubType)
-            If ThisType = 3 Then
+            If ThisType = UFConstants.UF_line_type Then
                 If AskTwoPointDistance(ThisCurveStartPt, ThisCurveEndPt) > CurveThinkToLineLen Then
                     ThisCurveIsLine = True
                 End If
@@ -244,7 +244,7 @@ Partial Module UG_Curve
                     ThisCurveIsLine1 = False
                     If CurveLenValid Then
                         Call ufSess.Obj.AskTypeAndSubtype(CurveTag(i), ThisType, ThisSubType)
-                        If ThisType = 3 Then
+                        If ThisType = UFConstants.UF_line_type Then
                             Call ufSess.Modl.AskCurveProps(CurveTag(i), 1.0, NextCurveEndPt, NextCurveStartDir, CurveNormal, CurveBinormal, A1, A2)
                             If AskTwoPointDistance(NextCurveStartPt, NextCurveEndPt) > CurveThinkToLineLen Then
                                 ThisCurveIsLine1 = True
@@ -380,7 +380,7 @@ Partial Module UG_Curve
 
                             If CurveLenValid Then
                                 Call ufSess.Obj.AskTypeAndSubtype(CurveTag(0), ThisType, ThisSubType)
-                                If ThisType = 3 Then
+                                If ThisType = UFConstants.UF_line_type Then
                                     If AskTwoPointDistance(ThisCurveStartPt, ThisCurveEndPt) > CurveThinkToLineLen Then
                                         ThisCurveIsLine = True
                                     End If
@@ -474,7 +474,7 @@ Partial Module UG_Curve
 
                             If CurveLenValid Then
                                 Call ufSess.Obj.AskTypeAndSubtype(CurveTag(0), ThisType, ThisSubType)
-                                If ThisType = 3 Then
+                                If ThisType = UFConstants.UF_line_type Then
                                     If AskTwoPointDistance(ThisCurveStartPt, ThisCurveEndPt) > CurveThinkToLineLen Then
                                         ThisCurveIsLine = True
                                     End If

@@ -1178,7 +1178,7 @@ Partial Module UG_Curve
                                     gate.ufSess.Curve.CreateLine(line1, linetag1)
                                     SetCurveAttribute(linetag1, 0, OperProgramName)
                                     gate.ufSess.Obj.SetLineWidth(linetag1, 2)
-                                    gate.ufSess.Obj.SetFont(linetag1, 4)
+                                    gate.ufSess.Obj.SetFont(linetag1, UFConstants.UF_OBJ_FONT_CENTERLINE)
                                     gate.ufSess.Obj.SetColor(linetag1, TheCenterLineColor)
                                     gate.ufSess.Obj.SetName(linetag1, "TransformTextCurveCenter_LINE")
                                     gate.ufSess.Obj.SetLayer(linetag1, ObjLayer)
@@ -1415,7 +1415,7 @@ Partial Module UG_Curve
                                 gate.ufSess.Curve.CreateLine(line1, linetag1)
                                 SetCurveAttribute(linetag1, 0, OperProgramName)
                                 gate.ufSess.Obj.SetLineWidth(linetag1, 2)
-                                gate.ufSess.Obj.SetFont(linetag1, 4)
+                                gate.ufSess.Obj.SetFont(linetag1, UFConstants.UF_OBJ_FONT_CENTERLINE)
                                 gate.ufSess.Obj.SetColor(linetag1, TheCenterLineColor)
                                 gate.ufSess.Obj.SetName(linetag1, "ProjTextCurveCenter_LINE")
                                 gate.ufSess.Obj.SetLayer(linetag1, ObjLayer)
@@ -1468,7 +1468,7 @@ Partial Module UG_Curve
                                             gate.ufSess.Curve.CreateLine(line1, linetag1)
                                             SetCurveAttribute(linetag1, 0, OperProgramName)
                                             gate.ufSess.Obj.SetLineWidth(linetag1, 2)
-                                            gate.ufSess.Obj.SetFont(linetag1, 4)
+                                            gate.ufSess.Obj.SetFont(linetag1, UFConstants.UF_OBJ_FONT_CENTERLINE)
                                             gate.ufSess.Obj.SetColor(linetag1, TheCenterLineColor)
                                             gate.ufSess.Obj.SetLayer(linetag1, ObjLayer)
                                             gate.ufSess.Obj.SetName(linetag1, "WrapTextCurveCenter_LINE")
@@ -2362,7 +2362,7 @@ Partial Module UG_Curve
                         ' curve needs its own negative "SpeciallyID=" line.
                         If SpecialFillTypeIndex < 0 Then
                             gate.ufSess.Obj.SetLineWidth(cTagArray1(nCount1), 2)
-                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), 3)
+                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), UFConstants.UF_OBJ_FONT_PHANTOM)
                             gate.ufSess.Obj.SetColor(cTagArray1(nCount1), TheFillColor)
                             SpecialFillTypeIndex = 0
                         End If
@@ -2514,7 +2514,7 @@ Partial Module UG_Curve
                         End If
                         If SpecialFillTypeIndex < 0 Then
                             gate.ufSess.Obj.SetLineWidth(cTagArray1(nCount1), 2)
-                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), 3)
+                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), UFConstants.UF_OBJ_FONT_PHANTOM)
                             gate.ufSess.Obj.SetColor(cTagArray1(nCount1), TheFillColor)
                             SpecialFillTypeIndex = 0
                         End If
@@ -2665,7 +2665,7 @@ Partial Module UG_Curve
                         End If
                         If SpecialFillTypeIndex < 0 Then
                             gate.ufSess.Obj.SetLineWidth(cTagArray1(nCount1), 2)
-                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), 3)
+                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), UFConstants.UF_OBJ_FONT_PHANTOM)
                             gate.ufSess.Obj.SetColor(cTagArray1(nCount1), TheFillColor)
                             SpecialFillTypeIndex = 0
                         End If
@@ -2847,7 +2847,7 @@ Partial Module UG_Curve
                         End If
                         If SpecialFillTypeIndex < 0 Then
                             gate.ufSess.Obj.SetLineWidth(cTagArray1(nCount1), 2)
-                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), 3)
+                            gate.ufSess.Obj.SetFont(cTagArray1(nCount1), UFConstants.UF_OBJ_FONT_PHANTOM)
                             gate.ufSess.Obj.SetColor(cTagArray1(nCount1), TheFillColor)
                             SpecialFillTypeIndex = 0
                         End If

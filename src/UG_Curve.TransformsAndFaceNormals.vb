@@ -206,7 +206,7 @@ Partial Module UG_Curve
             Dim theObjectTagABS As NXOpen.Tag = NXOpen.Tag.Null
             ' Removes the object of this name, if one exists, so it does not stay in the part. Any
             ' error in this cleanup is ignored.
-            ufSess.Obj.CycleByNameAndType(TheWorkPart.Tag, "ZCWTEMPPOINT100000000000000001", 2, False, theObjectTagABS)
+            ufSess.Obj.CycleByNameAndType(TheWorkPart.Tag, "ZCWTEMPPOINT100000000000000001", UFConstants.UF_point_type, False, theObjectTagABS)
             If theObjectTagABS <> 0 Then
                 ufSess.Obj.DeleteObject(theObjectTagABS)
             End If
@@ -264,7 +264,7 @@ Partial Module UG_Curve
         End Try
         Try
             Dim theObjectTagABS As NXOpen.Tag = NXOpen.Tag.Null
-            ufSess.Obj.CycleByNameAndType(TheWorkPart.Tag, "ZCWTEMPPOINT100000000000000001", 2, False, theObjectTagABS)
+            ufSess.Obj.CycleByNameAndType(TheWorkPart.Tag, "ZCWTEMPPOINT100000000000000001", UFConstants.UF_point_type, False, theObjectTagABS)
             If theObjectTagABS <> 0 Then
                 ufSess.Obj.DeleteObject(theObjectTagABS)
             End If
@@ -351,8 +351,8 @@ Partial Module UG_Curve
             ufSess.Obj.AskTypeAndSubtype(ThisCurve(i), Type, Subtype)
             ' Only objects of type 3, 5 or 9, with status 3 and carrying the
             ' MyCurveMainTitle_ByTelvizo1990 attribute, are projected.
-            If Type = 3 Or Type = 9 Or Type = 5 Then
-                If ufSess.Obj.AskStatus(ThisCurve(i)) = 3 Then
+            If Type = UFConstants.UF_line_type Or Type = UFConstants.UF_spline_type Or Type = UFConstants.UF_circle_type Then
+                If ufSess.Obj.AskStatus(ThisCurve(i)) = UFConstants.UF_OBJ_ALIVE Then
                     If CType(NXOpen.Utilities.NXObjectManager.Get(ThisCurve(i)), NXObject).HasUserAttribute("MyCurveMainTitle_ByTelvizo1990", NXObject.AttributeType.String, -1) Then
                         ufSess.Obj.AskName(ThisCurve(i), CurveTypeString)
                         ' Centre lines, and curves whose names mark arcs, HZK, holes or QICAO, are
