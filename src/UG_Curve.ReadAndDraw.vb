@@ -74,7 +74,7 @@ Partial Module UG_Curve
         Dim MaxLen As Double = 3.0
         Dim PreviewSecFace As Integer = 0
         Dim PrevUseRealCurve As Boolean = False
-        Dim ObjectFindColl(100000) As NXObject
+        Dim ObjectFindColl(CurveBoundary) As NXObject
         Dim ObjectFindLastIndex As Integer = 0
         Dim ProgDivCharIndex As Integer = 0
         Dim distTol, angleTol As Double
@@ -331,8 +331,8 @@ Partial Module UG_Curve
             FillCurveLabelIndex = -1
             ' Fill tags and sheet objects are collected over the whole run so a later failure can
             ' delete all of them.
-            ReDim FillCurveLabelTag(36000)
-            ReDim FillCurveLabelObject(36000)
+            ReDim FillCurveLabelTag(FillCurveBoundaryConstIndex)
+            ReDim FillCurveLabelObject(FillCurveBoundaryConstIndex)
             FillCurveLabelObjectIndex = -1
             ' Records are split on LF only, and any CR stays at the end of each line. A trailing
             ' CR defeats the exact "Spline_End" match and the suffix tests, so the description
