@@ -307,9 +307,9 @@ Partial Public Class FormHZK_PlanMill
             Try
                 If LocalSectionIndex >= 0 Then '20170113
                     TheSess.UpdateManager.InterpartDelay = True
-                    Dim ttttmark As NXOpen.Session.UndoMarkId = TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, "删除上次横截面")
+                    Dim DeleteMark As NXOpen.Session.UndoMarkId = TheSess.SetUndoMark(NXOpen.Session.MarkVisibility.Visible, "删除上次横截面")
                     TheSess.UpdateManager.AddObjectsToDeleteList(CType(LocalSectionCurve, NXOpen.TaggedObject()))
-                    TheSess.UpdateManager.DoUpdate(ttttmark)
+                    TheSess.UpdateManager.DoUpdate(DeleteMark)
                 End If
             Catch ex As Exception
             End Try
