@@ -105,9 +105,9 @@ Partial Module UG_Curve
                 ComputeCylinderVect(SplinePtSlopeUgCurve(I).pt, Spline_pt_Slope(I).slope, ThisCharCenPt, ThisRad)
                 MapVectWCS_to_ACS(Spline_pt_Slope(I).slope)
             Else
-                Spline_pt_Slope(I).slope_type = -1
+                Spline_pt_Slope(I).slope_type = UF_CURVE_SLOPE_NONE
             End If
-            Spline_pt_Slope(I).crvatr_type = -1
+            Spline_pt_Slope(I).crvatr_type = UF_CURVE_CRVATR_NONE
 
         Next I
 
@@ -148,9 +148,9 @@ Partial Module UG_Curve
 
                 MapVectWCS_to_ACS(Spline_pt_Slope(I).slope)
             Else
-                Spline_pt_Slope(I).slope_type = -1
+                Spline_pt_Slope(I).slope_type = UF_CURVE_SLOPE_NONE
             End If
-            Spline_pt_Slope(I).crvatr_type = -1
+            Spline_pt_Slope(I).crvatr_type = UF_CURVE_CRVATR_NONE
 
         Next I
 
@@ -174,8 +174,8 @@ Partial Module UG_Curve
         End If
 
         For I = 0 To ThisBound
-            Spline_pt_Slope(I).slope_type = -1
-            Spline_pt_Slope(I).crvatr_type = -1
+            Spline_pt_Slope(I).slope_type = UF_CURVE_SLOPE_NONE
+            Spline_pt_Slope(I).crvatr_type = UF_CURVE_CRVATR_NONE
             Spline_pt_Slope(I).point(0) = SplinePtSlopeUgCurve(I).pt(0)
             Spline_pt_Slope(I).point(1) = SplinePtSlopeUgCurve(I).pt(1)
             Spline_pt_Slope(I).point(2) = SplinePtSlopeUgCurve(I).pt(2)

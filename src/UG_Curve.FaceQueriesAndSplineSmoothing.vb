@@ -327,8 +327,8 @@ Partial Module UG_Curve
             ' Interior points carry no slope or curvature constraint. The two ends get slope type
             ' 1 with the old curve's tangents at parameters 0 and 1, so the rebuilt spline keeps
             ' its end directions.
-            Spline_pt_Slope(ThiseI).slope_type = -1
-            Spline_pt_Slope(ThiseI).crvatr_type = -1
+            Spline_pt_Slope(ThiseI).slope_type = UF_CURVE_SLOPE_NONE
+            Spline_pt_Slope(ThiseI).crvatr_type = UF_CURVE_CRVATR_NONE
             Spline_pt_Slope(ThiseI).point(0) = ThisArray(3 * ThiseI)
             Spline_pt_Slope(ThiseI).point(1) = ThisArray(3 * ThiseI + 1)
             Spline_pt_Slope(ThiseI).point(2) = ThisArray(3 * ThiseI + 2)
@@ -379,8 +379,8 @@ Partial Module UG_Curve
             Next
         End If
         For ThiseI = 0 To ThisPtNum
-            Spline_pt_Slope(ThiseI).slope_type = -1
-            Spline_pt_Slope(ThiseI).crvatr_type = -1
+            Spline_pt_Slope(ThiseI).slope_type = UF_CURVE_SLOPE_NONE
+            Spline_pt_Slope(ThiseI).crvatr_type = UF_CURVE_CRVATR_NONE
             Spline_pt_Slope(ThiseI).point(0) = ThisArray(3 * ThiseI)
             Spline_pt_Slope(ThiseI).point(1) = ThisArray(3 * ThiseI + 1)
             Spline_pt_Slope(ThiseI).point(2) = ThisArray(3 * ThiseI + 2)
@@ -422,8 +422,8 @@ Partial Module UG_Curve
                 Next
             End If
             For ThiseI = 0 To ThisPtNum
-                Spline_pt_Slope(ThiseI).slope_type = -1
-                Spline_pt_Slope(ThiseI).crvatr_type = -1
+                Spline_pt_Slope(ThiseI).slope_type = UF_CURVE_SLOPE_NONE
+                Spline_pt_Slope(ThiseI).crvatr_type = UF_CURVE_CRVATR_NONE
                 Spline_pt_Slope(ThiseI).point(0) = ThisArray(3 * ThiseI)
                 Spline_pt_Slope(ThiseI).point(1) = ThisArray(3 * ThiseI + 1)
                 Spline_pt_Slope(ThiseI).point(2) = ThisArray(3 * ThiseI + 2)
@@ -466,8 +466,8 @@ Partial Module UG_Curve
                 Next
             End If
             For ThiseI = 0 To ThisPtNum
-                Spline_pt_Slope(ThiseI).slope_type = -1
-                Spline_pt_Slope(ThiseI).crvatr_type = -1
+                Spline_pt_Slope(ThiseI).slope_type = UF_CURVE_SLOPE_NONE
+                Spline_pt_Slope(ThiseI).crvatr_type = UF_CURVE_CRVATR_NONE
                 Spline_pt_Slope(ThiseI).point(0) = ThisArray(3 * ThiseI)
                 Spline_pt_Slope(ThiseI).point(1) = ThisArray(3 * ThiseI + 1)
                 Spline_pt_Slope(ThiseI).point(2) = ThisArray(3 * ThiseI + 2)
@@ -539,8 +539,8 @@ Partial Module UG_Curve
                 ReDim ThisPtSlope(ThiseJ).point(2)
                 ReDim ThisPtSlope(ThiseJ).crvatr(2)
                 ReDim ThisPtSlope(ThiseJ).slope(2)
-                ThisPtSlope(ThiseJ).slope_type = -1
-                ThisPtSlope(ThiseJ).crvatr_type = -1
+                ThisPtSlope(ThiseJ).slope_type = UF_CURVE_SLOPE_NONE
+                ThisPtSlope(ThiseJ).crvatr_type = UF_CURVE_CRVATR_NONE
                 ThisPtSlope(ThiseJ).point(0) = ThisCurvePtArray(3 * ThiseJ)
                 ThisPtSlope(ThiseJ).point(1) = ThisCurvePtArray(3 * ThiseJ + 1)
                 ThisPtSlope(ThiseJ).point(2) = ThisCurvePtArray(3 * ThiseJ + 2)
@@ -568,8 +568,8 @@ Partial Module UG_Curve
                 ReDim ThisPtSlope(ThiseJ).point(2)
                 ReDim ThisPtSlope(ThiseJ).crvatr(2)
                 ReDim ThisPtSlope(ThiseJ).slope(2)
-                ThisPtSlope(ThiseJ).slope_type = -1
-                ThisPtSlope(ThiseJ).crvatr_type = -1
+                ThisPtSlope(ThiseJ).slope_type = UF_CURVE_SLOPE_NONE
+                ThisPtSlope(ThiseJ).crvatr_type = UF_CURVE_CRVATR_NONE
                 ThisPtSlope(ThiseJ).point(0) = ThisCurvePtArray(3 * ThiseJ)
                 ThisPtSlope(ThiseJ).point(1) = ThisCurvePtArray(3 * ThiseJ + 1)
                 ThisPtSlope(ThiseJ).point(2) = ThisCurvePtArray(3 * ThiseJ + 2)
