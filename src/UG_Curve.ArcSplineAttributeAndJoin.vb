@@ -188,7 +188,7 @@ Partial Module UG_Curve
         ufSess.Obj.SetLayer(SplineTag, ObjLayer)
     End Sub
     Public Sub SetCurveLayerFontColorAttrib(ByRef CurveTag As Tag, ByVal ThisColor As Integer)
-        If CurveTag <> 0 Then
+        If CurveTag <> NXOpen.Tag.Null Then
             ufSess.Obj.SetColor(CurveTag, ThisColor)
             ufSess.Obj.SetFont(CurveTag, ObjFont)
             ufSess.Obj.SetLayer(CurveTag, ObjLayer)
@@ -196,7 +196,7 @@ Partial Module UG_Curve
     End Sub
     Public Sub SetTextCurveLayerFontColorAttrib(ByRef CurveTag As Tag, ByVal ThisColor As Integer, ByVal ThisFont As Integer)
         If DrawTextReallyNow Then
-            If CurveTag <> 0 Then
+            If CurveTag <> NXOpen.Tag.Null Then
                 ufSess.Obj.SetColor(CurveTag, ThisColor)
                 ufSess.Obj.SetFont(CurveTag, ThisFont)
                 ufSess.Obj.SetLayer(CurveTag, ObjLayer)
@@ -204,7 +204,7 @@ Partial Module UG_Curve
         End If
     End Sub
     Public Sub SetColorOnly(ByVal CurveTag As Tag)
-        If CurveTag <> 0 Then
+        If CurveTag <> NXOpen.Tag.Null Then
             ufSess.Obj.SetColor(CurveTag, ObjColor)
         End If
     End Sub
@@ -215,7 +215,7 @@ Partial Module UG_Curve
     ''' </summary>
     Public Sub SetCurveAttribute(ByVal CurveTag As Tag, ByVal OutPutType As Integer, ByVal ProgName As String)
         If DrawTextReallyNow Then
-            If CurveTag <> 0 Then
+            If CurveTag <> NXOpen.Tag.Null Then
                 Select Case OutPutType
                     Case 0
                         TheCharCurveEndType = "LN"
@@ -304,7 +304,7 @@ Partial Module UG_Curve
         Dim NewLayer As Integer = 0
         Dim PartTransType As Integer = 2
         Dim MirrorMatrix(11) As Double
-        Dim TransToTag As Tag = 0
+        Dim TransToTag As Tag = NXOpen.Tag.Null
         Dim ObjectNum As Integer = 0
         Dim TransVect(2) As Double
         Dim EntityTagArry(0) As Tag

@@ -612,7 +612,7 @@ Partial Module UG_Curve
                     LineCurvePointPos2(1) = LineCurvePointPos2(1) + RotCenPt(1)
                     LineCurvePointPos2(2) = LineCurvePointPos2(2) + RotCenPt(2)
 
-                    TempLineCurveTag = 0
+                    TempLineCurveTag = NXOpen.Tag.Null
                     CreateLine_ug_Curve(LineCurvePointPos1, LineCurvePointPos2, TempLineCurveTag)
 
                     CurveTag(k) = TempLineCurveTag
@@ -742,7 +742,7 @@ Partial Module UG_Curve
                     LineCurvePointPos2(1) = LineCurvePointPos2(1) + RotCenPt(1)
                     LineCurvePointPos2(2) = LineCurvePointPos2(2) + RotCenPt(2)
 
-                    TempLineCurveTag = 0
+                    TempLineCurveTag = NXOpen.Tag.Null
                     CreateLine_ug_Curve(LineCurvePointPos1, LineCurvePointPos2, TempLineCurveTag)
                     CurveTag(k) = TempLineCurveTag
                 Next

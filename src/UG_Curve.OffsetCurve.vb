@@ -279,13 +279,13 @@ Partial Module UG_Curve
                                 Next
                                 TagIndex_NewTag = TagIndex_NewTag + 3
                             Else
-                                newTagTemp = 0
+                                newTagTemp = NXOpen.Tag.Null
                                 CreatArcBoundary(tPt11, oldPt11, ThisOffsetValue, newTagTemp)
                                 TagIndex_NewTag = TagIndex_NewTag + 1
                                 NewTag(TagIndex_NewTag) = newTagTemp
                                 SetColorOnly(newTagTemp)
 
-                                newTagTemp = 0
+                                newTagTemp = NXOpen.Tag.Null
                                 CreatArcBoundary(tPt12, oldPt12, ThisOffsetValue, newTagTemp)
                                 TagIndex_NewTag = TagIndex_NewTag + 1
                                 NewTag(TagIndex_NewTag) = newTagTemp

@@ -30,7 +30,7 @@ Partial Module UG_Curve
         Dim ThisOption As Integer = 2
 
         Dim Matrix(11) As Double '// array of size 12
-        Dim newTag As Tag = 0
+        Dim newTag As Tag = NXOpen.Tag.Null
         Dim status As Integer = 1
 
         ' Only the matrix status is checked. The transform's own status is just shown to the user.
@@ -159,7 +159,7 @@ Partial Module UG_Curve
         Dim ThisOption As Integer = 2
 
         Dim Matrix(11) As Double '// array of size 12
-        Dim newTag As Tag = 0
+        Dim newTag As Tag = NXOpen.Tag.Null
         Dim status As Integer = 0
 
         Dim MoveTranslation(2) As Double

@@ -207,7 +207,7 @@ Partial Module UG_Curve
             ' Removes the object of this name, if one exists, so it does not stay in the part. Any
             ' error in this cleanup is ignored.
             ufSess.Obj.CycleByNameAndType(TheWorkPart.Tag, "ZCWTEMPPOINT100000000000000001", UFConstants.UF_point_type, False, theObjectTagABS)
-            If theObjectTagABS <> 0 Then
+            If theObjectTagABS <> NXOpen.Tag.Null Then
                 ufSess.Obj.DeleteObject(theObjectTagABS)
             End If
         Catch ex As Exception
@@ -265,7 +265,7 @@ Partial Module UG_Curve
         Try
             Dim theObjectTagABS As NXOpen.Tag = NXOpen.Tag.Null
             ufSess.Obj.CycleByNameAndType(TheWorkPart.Tag, "ZCWTEMPPOINT100000000000000001", UFConstants.UF_point_type, False, theObjectTagABS)
-            If theObjectTagABS <> 0 Then
+            If theObjectTagABS <> NXOpen.Tag.Null Then
                 ufSess.Obj.DeleteObject(theObjectTagABS)
             End If
         Catch ex As Exception

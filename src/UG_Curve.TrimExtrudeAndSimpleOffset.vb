@@ -170,7 +170,7 @@ Partial Module UG_Curve
 
     Public Sub CreateFillProjectCurve(ByVal ThisInputCurveTag() As Tag, ByVal SheetsProj() As NXOpen.Face, ByRef OutPutCurve() As NXOpen.NXObject)
         Dim TempCurve() As Tag = Nothing
-        Dim TempCurveIndex As Integer, FirstTag As Tag = 0
+        Dim TempCurveIndex As Integer, FirstTag As Tag = NXOpen.Tag.Null
         Dim CurveStartPt(2) As Double, i As Integer
         Dim ProjOpt As Integer = 1
 

@@ -95,7 +95,7 @@ Partial Module UG_Curve
     Public TheTransToVectX(2) As Double
 
     Public TheDrawTextLineMidPoint_X As Double
-    Public TheTextCenterArcTag As Tag = 0
+    Public TheTextCenterArcTag As Tag = NXOpen.Tag.Null
     Public TheCreateSolidText_Switch As Boolean = False
 
     Public TheHoleSingleOffsetID As Boolean
@@ -200,9 +200,9 @@ Partial Module UG_Curve
     Public curveDumbRulePublic As CurveDumbRule = Nothing
 
     Public OffsetCurveTempFlagDialog As Integer = 0
-    Public TheFirstCurveTag As Tag = 0
+    Public TheFirstCurveTag As Tag = NXOpen.Tag.Null
     Public RoughOffset_ID As Boolean = False
-    Public TheArcTag As Tag = 0
+    Public TheArcTag As Tag = NXOpen.Tag.Null
 
     Public TheFillCurveHandleAttribName As String = "CURVE_HANDLE_ATTRIB_NAME"
 
