@@ -416,7 +416,7 @@ Partial Module UG_Curve
         Dim BoundaryPointPos4(2) As Double
         Dim BoundaryPointPos5(2) As Double
 
-        Dim TempCenPtPos(2) As Double
+        Dim LineParamT(2) As Double
 
         ' The probe sits at the rotation centre in XY but at the height of the first boundary
         ' curve's midpoint, so the distances below are taken at that height.
@@ -545,7 +545,7 @@ Partial Module UG_Curve
                 MinPointPos(2) = RotCenPt(2)
 
                 Dim TempX, TempY As Double
-                Dim Ta, Tb, Tc, Delta, ThisRadius As Double
+                Dim Ta, Tb, Tc, LinearTerm, ConstTerm As Double
                 TempX = Cos(CharFillLineAngle)
                 TempY = Sin(CharFillLineAngle)
                 Tb = MinPointPos(0) - RotCenPt(0)
@@ -553,19 +553,19 @@ Partial Module UG_Curve
 
                 ' Solves |MinPointPos - RotCenPt + t·(TempX, TempY)| = MaxDist for the positive t,
                 ' so each line runs from radius MinDist out to radius MaxDist. Example: MinDist
-                ' 20, MaxDist 50 and angle 0 give Delta 40 and ThisRadius -2100, so t = (100 - 40)
+                ' 20, MaxDist 50 and angle 0 give LinearTerm 40 and ConstTerm -2100, so t = (100 - 40)
                 ' / 2 = 30 and the end lies 50 out. The constant term is negative while |MinDist|
                 ' < MaxDist, which the widening above ensures for non-negative distances, so the
                 ' root is real.
                 Ta = TempX * TempX + TempY * TempY
-                Delta = 2 * (TempX * Tb + TempY * Tc)
-                ThisRadius = Tb * Tb + Tc * Tc - MaxDist * MaxDist
+                LinearTerm = 2 * (TempX * Tb + TempY * Tc)
+                ConstTerm = Tb * Tb + Tc * Tc - MaxDist * MaxDist
 
-                TempCenPtPos(0) = (Sqrt(Delta * Delta - 4 * Ta * ThisRadius) - Delta) * 0.5 / Ta
-                TempCenPtPos(1) = (Sqrt(Delta * Delta - 4 * Ta * ThisRadius) - Delta) * 0.5 / Ta
+                LineParamT(0) = (Sqrt(LinearTerm * LinearTerm - 4 * Ta * ConstTerm) - LinearTerm) * 0.5 / Ta
+                LineParamT(1) = (Sqrt(LinearTerm * LinearTerm - 4 * Ta * ConstTerm) - LinearTerm) * 0.5 / Ta
 
-                MaxPointPos(0) = TempCenPtPos(0) * TempX + MinPointPos(0)
-                MaxPointPos(1) = TempCenPtPos(1) * TempY + MinPointPos(1)
+                MaxPointPos(0) = LineParamT(0) * TempX + MinPointPos(0)
+                MaxPointPos(1) = LineParamT(1) * TempY + MinPointPos(1)
                 MaxPointPos(2) = RotCenPt(2)
 
                 ' Arc length at ThisCenPtDist divided by the spacing, rounded by the Integer
