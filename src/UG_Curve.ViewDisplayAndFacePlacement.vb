@@ -52,18 +52,18 @@ Partial Module UG_Curve
     Public Sub ChangeSplineToPolynomialCubic()
         Dim ThisSplineFilter(0 To 3) As Selection.MaskTriple
         Dim ThisSelectObjs() As NXOpen.NXObject = Nothing
-        Dim TheThickness As Double
+        Dim DistTol As Double
         Dim SpaceAngleTol As Double
         Dim TheticknessString As String = Nothing
         Dim HaveGetInput As Boolean = False
         Dim HaveGetAngle As Boolean = False
         If Comput.UseCustomTolearnce Then
 
-            TheThickness = Comput.TheLineTolearnce
+            DistTol = Comput.TheLineTolearnce
             SpaceAngleTol = Comput.TheAngleTolearnce
 
         Else
-            gate.ufSess.Modl.AskDistanceTolerance(TheThickness)
+            gate.ufSess.Modl.AskDistanceTolerance(DistTol)
             gate.ufSess.Modl.AskAngleTolerance(SpaceAngleTol)
         End If
         Dim ThisCurve() As Curve
@@ -111,7 +111,7 @@ Partial Module UG_Curve
                 CurvesSelListRule(i) = CurvesRule(i)
             Next
             TheJoinCurvesBuilder = gate.TheWorkPart.Features.CreateJoinCurvesBuilder(nullNXOpen_Features_Feature)
-            TheJoinCurvesBuilder.DistanceTolerance = TheThickness
+            TheJoinCurvesBuilder.DistanceTolerance = DistTol
             TheJoinCurvesBuilder.AngleTolerance = SpaceAngleTol
             TheJoinCurvesBuilder.CurveOptions.Associative = False
 
@@ -122,9 +122,9 @@ Partial Module UG_Curve
             End If
 
             TheJoinCurvesBuilder.OutputCurveType = Features.JoinCurvesBuilder.OutputCurve.Cubic
-            TheJoinCurvesBuilder.Section.DistanceTolerance = TheThickness
+            TheJoinCurvesBuilder.Section.DistanceTolerance = DistTol
             ' Chaining tolerance is 95% of the distance tolerance. For example, 0.01 gives 0.0095.
-            TheJoinCurvesBuilder.Section.ChainingTolerance = 0.95 * TheThickness
+            TheJoinCurvesBuilder.Section.ChainingTolerance = 0.95 * DistTol
             TheJoinCurvesBuilder.Section.AngleTolerance = SpaceAngleTol
             TheJoinCurvesBuilder.Section.SetAllowedEntityTypes(Section.AllowTypes.OnlyCurves)
             TheJoinCurvesBuilder.Section.AllowSelfIntersection(True)
