@@ -169,7 +169,7 @@ Partial Public Class FormHZK_PlanMill
             ' below can fill.
             Dim OutBoundaryLineCrv(ModuleDALBEZO_Mill.DalbezoPlanMillBoundNum) As Curve
             TotleOutBoundaryLen = 0.0
-            Dim FontDataPath As String
+            Dim TemplatePartPath As String
             Dim LocalUGHZK_ClearType As Integer
             Dim k_nci As Integer
             Dim TheArcOut As NXOpen.Arc
@@ -241,26 +241,26 @@ Partial Public Class FormHZK_PlanMill
 
             ' The templates are looked up under the NX install directory taken from
             ' UGII_BASE_DIR.
-            FontDataPath = System.Environment.GetEnvironmentVariable("UGII_BASE_DIR") + "\MACH\resource\template_part\metric"
+            TemplatePartPath = System.Environment.GetEnvironmentVariable("UGII_BASE_DIR") + "\MACH\resource\template_part\metric"
 
             ' Each template type is registered in its own Try, so one failure does not stop
             ' the others, and no failure is reported.
             Try
-                ufSess.Cam.OptAddType(FontDataPath + "\" + "mill_planar_DALBEZO.prt")
+                ufSess.Cam.OptAddType(TemplatePartPath + "\" + "mill_planar_DALBEZO.prt")
             Catch ex As Exception
             End Try
 
             Try
-                ufSess.Cam.OptAddType(FontDataPath + "\" + "drill_dalbezo.prt")
+                ufSess.Cam.OptAddType(TemplatePartPath + "\" + "drill_dalbezo.prt")
             Catch ex As Exception
             End Try
 
             Try
-                ufSess.Cam.OptAddType(FontDataPath + "\" + "BoundaryOpen.prt")
+                ufSess.Cam.OptAddType(TemplatePartPath + "\" + "BoundaryOpen.prt")
             Catch ex As Exception
             End Try
             Try
-                ufSess.Cam.OptAddType(FontDataPath + "\" + "cam_metric_template.prt")
+                ufSess.Cam.OptAddType(TemplatePartPath + "\" + "cam_metric_template.prt")
             Catch ex As Exception
             End Try
 
