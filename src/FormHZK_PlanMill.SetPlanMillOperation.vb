@@ -87,25 +87,25 @@ Partial Public Class FormHZK_PlanMill
         '1，内腔，铣深槽
         If ThisCutParam.StartEnageLocation < 2 And (ThisCutParam.MillMethType = 0 Or ThisCutParam.MillMethType = 2) Then
             '指定起始位置相关 集中到一起
-            Dim point111 As NXOpen.Point = Nothing
+            Dim RegionStartPoint As NXOpen.Point = Nothing
             ' The region start point is set only for methods 0 and 2, and only when
             ' StartEnageLocation is below 2. A new point is added to the work part each time.
-            point111 = gate.TheWorkPart.Points.CreatePoint(New Point3d(ThisCutParam.StartPoint_X, ThisCutParam.StartPoint_Y, ThisCutParam.StartPoint_Z))
-            Dim points11(0) As NXOpen.Point
-            points11(0) = point111
+            RegionStartPoint = gate.TheWorkPart.Points.CreatePoint(New Point3d(ThisCutParam.StartPoint_X, ThisCutParam.StartPoint_Y, ThisCutParam.StartPoint_Z))
+            Dim RegionStartPoints(0) As NXOpen.Point
+            RegionStartPoints(0) = RegionStartPoint
             '6.4操作-NC类-铣削设置-设置-点-指定文档
-            moBuilder1.NonCuttingBuilder.SetRegionStartPoints(points11)
+            moBuilder1.NonCuttingBuilder.SetRegionStartPoints(RegionStartPoints)
         End If
 
         '生成预钻孔点
-        Dim ptarr45(0) As NXOpen.Point
+        Dim PreDrillPoints(0) As NXOpen.Point
         ' This predrill point is shared by methods 0, 3 and 4. It is applied only when PreDrill_ID
         ' is set.
-        Dim pt45 As Point3d
-        pt45.X = ThisCutParam.PreDrillPt_X
-        pt45.Y = ThisCutParam.PreDrillPt_Y
-        pt45.Z = ThisCutParam.PreDrillPt_Z
-        ptarr45(0) = gate.TheWorkPart.Points.CreatePoint(pt45)
+        Dim PreDrillPt As Point3d
+        PreDrillPt.X = ThisCutParam.PreDrillPt_X
+        PreDrillPt.Y = ThisCutParam.PreDrillPt_Y
+        PreDrillPt.Z = ThisCutParam.PreDrillPt_Z
+        PreDrillPoints(0) = gate.TheWorkPart.Points.CreatePoint(PreDrillPt)
 
         If ThisCutParam.MillMethType = 0 Then
             '常规参数 0
@@ -145,7 +145,7 @@ Partial Public Class FormHZK_PlanMill
             moBuilder1.NonCuttingBuilder.RetractAreaBuilder.MinClearanceBuilder.Value = ThisCutParam.MinClearnceDistB_R
             '平面外形铣 常规参数工序 预钻下刀点
             If ThisCutParam.PreDrill_ID = True Then
-                moBuilder1.NonCuttingBuilder.SetPredrillPoints(ptarr45)
+                moBuilder1.NonCuttingBuilder.SetPredrillPoints(PreDrillPoints)
             End If
 
             '自动平面-退刀-类型-下刀方法为返回初始进刀
@@ -323,7 +323,7 @@ Partial Public Class FormHZK_PlanMill
             moBuilder1.NonCuttingBuilder.RetractAreaBuilder.MinClearanceBuilder.Value = ThisCutParam.MinClearnceDistB_F2
             '平面外形铣 清角参数
             If ThisCutParam.PreDrill_ID = True Then
-                moBuilder1.NonCuttingBuilder.SetPredrillPoints(ptarr45)
+                moBuilder1.NonCuttingBuilder.SetPredrillPoints(PreDrillPoints)
             End If
             moBuilder1.NonCuttingBuilder.RetractAreaBuilder.EngRetType = CAM.NcmPlanarEngRetBuilder.EngRetTypes.ReturnInitial
             moBuilder1.NonCuttingBuilder.RetractFinalBuilder.EngRetType = CAM.NcmPlanarEngRetBuilder.EngRetTypes.UsePlane
@@ -341,7 +341,7 @@ Partial Public Class FormHZK_PlanMill
             moBuilder1.NonCuttingBuilder.RetractAreaBuilder.MinClearanceBuilder.Value = ThisCutParam.MinClearnceDistB_F2
             If ThisCutParam.PreDrill_ID = True Then
 
-                moBuilder1.NonCuttingBuilder.SetPredrillPoints(ptarr45)
+                moBuilder1.NonCuttingBuilder.SetPredrillPoints(PreDrillPoints)
             End If
 
             If ThisCutParam.UseToolDiaPercentEngID Then '使用刀径百分比
