@@ -16,15 +16,15 @@ Partial Public Class FormCharDistanceTable
             TheTextFormatParam(TheLocalTempBox - 1).UseComboCharDistance = CheckBoxUseVarSpaceChar.Checked
             If TheLocalTempBox = 1 Then
                 ' Both indices run from 0 to 126, so each table copies 127 × 127 = 16129 entries.
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue1(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue1(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
                 ' 0 To 65535 covers 65536 entries, the full range of a 16-bit value such as a VB
                 ' Char.
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     ' Only CharName, CharWidth and HideCharID are copied into the target element,
                     ' one field at a time; the element itself is not replaced.
                     TheDistHideChar1(i).CharName = TheTransDistHideChar(i).CharName
@@ -33,117 +33,117 @@ Partial Public Class FormCharDistanceTable
                 Next
             End If
             If TheLocalTempBox = 2 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue2(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue2(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar2(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar2(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar2(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 3 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue3(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue3(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar3(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar3(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar3(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 4 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue4(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue4(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar4(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar4(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar4(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 5 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue5(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue5(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar5(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar5(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar5(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 6 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue6(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue6(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar6(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar6(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar6(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 7 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue7(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue7(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar7(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar7(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar7(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 8 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue8(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue8(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar8(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar8(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar8(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 9 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue9(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue9(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar9(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar9(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar9(i).HideCharID = TheTransDistHideChar(i).HideCharID
                 Next
             End If
             If TheLocalTempBox = 10 Then
-                For i = 0 To 126
-                    For j = 0 To 126
+                For i = 0 To ThePairOfCharBoundary
+                    For j = 0 To ThePairOfCharBoundary
                         TheCombSpaceValue10(i, j) = TheTransCombSpaceValue(i, j)
                         TheCombStrValue10(i, j) = TheTransCombStrValue(i, j)
                     Next
                 Next
-                For i = 0 To 65535
+                For i = 0 To TheWindowsCharUpBoundary
                     TheDistHideChar10(i).CharName = TheTransDistHideChar(i).CharName
                     TheDistHideChar10(i).CharWidth = TheTransDistHideChar(i).CharWidth
                     TheDistHideChar10(i).HideCharID = TheTransDistHideChar(i).HideCharID

@@ -109,9 +109,9 @@ Partial Public Class FormCharFillCurve
             If RdbWholeCircleFill.Checked And RdbUserDefine.Checked Then
                 Call Label4_Click(sender, e)
             End If
-            Dim LocalFillAngleStart As Double = Val(TextBoxStartAngle.Text) * (PI / 180)
-            Dim LocalFillAngleEnd As Double = Val(TextBoxEndAngle.Text) * (PI / 180)
-            Dim LocalFillStartEndAngle As Double = Val(TextBoxStart_EndAngle.Text) * (PI / 180)
+            Dim LocalFillAngleStart As Double = Val(TextBoxStartAngle.Text) * PiDivBy180
+            Dim LocalFillAngleEnd As Double = Val(TextBoxEndAngle.Text) * PiDivBy180
+            Dim LocalFillStartEndAngle As Double = Val(TextBoxStart_EndAngle.Text) * PiDivBy180
             If UseCustomTolearnce Then
                 linTol = TheLineTolearnce
                 angTol = TheAngleTolearnce
@@ -421,8 +421,8 @@ Partial Public Class FormCharFillCurve
                 Next
                 Call Module_CreatCurve.GetCurvesMaxMinFillAngle(UserObj2, LocalUserDefineIndex, LocalFillRotateCenPt, UserObjMaxAngle2, UserObjMaxCurveWidthAngle, UserObjMinAngle2, UserObjMaxCurveWidth, UserObjMinCurveWidth)
             End If
-            MsgBox("MaxAngle = " & (180 / PI * (UserObjMaxAngle - UserObjMinAngle)).ToString)
-            WholeCircleDelatAngle = Math.Round(180 / PI * (UserObjMaxAngle - UserObjMinAngle + UserObjMaxAngle2 - UserObjMinAngle2 + FillCurveWidthDelat), 5)
+            MsgBox("MaxAngle = " & (EndOfPi * (UserObjMaxAngle - UserObjMinAngle)).ToString)
+            WholeCircleDelatAngle = Math.Round(EndOfPi * (UserObjMaxAngle - UserObjMinAngle + UserObjMaxAngle2 - UserObjMinAngle2 + FillCurveWidthDelat), 5)
             If WholeCircleDelatAngle > 360 Then
                 WholeCircleDelatAngle = 360
             End If

@@ -83,7 +83,7 @@ Partial Public Class FormHZK
                 Dim DY As Double = PT1(1) - Val(TheMainForm.TextBox_Y.Text)
                 ' Angle of the pick about the centre, in degrees, minus phase and rotation.
                 ' Example: relative point (0, 10), phase 30, rotation 0 gives 60.
-                Angnow = 180.0# / PI * Atan2(DY, DX) - Val(TheMainForm.TextBoxPhase.Text) - Val(TheMainForm.TextBox_RotAngle.Text)
+                Angnow = EndOfPi * Atan2(DY, DX) - Val(TheMainForm.TextBoxPhase.Text) - Val(TheMainForm.TextBox_RotAngle.Text)
                 ' These loops only bring the value into [-360, 360]. 400 becomes 40, and -360 is
                 ' kept as it is.
                 While Angnow > 360
@@ -125,7 +125,7 @@ Partial Public Class FormHZK
                 If AngNeed < -PI * 2 Then
                     AngNeed += PI * 2
                 End If
-                TextBox_AngDelat.Text = Format(180.0# / PI * AngNeed + AngDianNow, "0.0#######")
+                TextBox_AngDelat.Text = Format(EndOfPi * AngNeed + AngDianNow, "0.0#######")
                 '应用
                 BtnApply_Click(sender, e)
             End While
@@ -600,7 +600,7 @@ Partial Public Class FormHZK
             ' Arc length = angle in radians × (Radius_HZK_Now + ThisRadiusDelat). Example: 30
             ' degrees at radius 50 gives about 26.18. Empty text counts as 0. Non-numeric text
             ' throws, and the arc length is left unchanged.
-            zhoucNOw = PI / 180.0# * ang * (Radius_HZK_Now + ThisRadiusDelat)
+            zhoucNOw = PiDivBy180 * ang * (Radius_HZK_Now + ThisRadiusDelat)
 
 
             ' Skipped while the user edits the arc length, so that typing is not overwritten. The

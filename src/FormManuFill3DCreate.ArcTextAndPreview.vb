@@ -29,7 +29,7 @@ Partial Public Class FormManuFill3DCreate
         Dim NewColorProps As New NXOpen.UF.UFObj.DispProps
         NewColorProps.font = 3
         Dim Top_Tag As NXOpen.Tag = 0
-        Dim ThenewSlantAngle As Double = ThisSlantAngle * (PI / 180)  '将角度转换为弧度
+        Dim ThenewSlantAngle As Double = ThisSlantAngle * PiDivBy180  '将角度转换为弧度
         Dim TheArcRadius As Double = Comput.GetCurvesTotalLocationRadius(LocalIniSelectedNXObjTag,
                                                                     LocalIniTextCurveIndex, TheCenterPt, ThisDistTol)
         ' The radius is clamped so the frame length never collapses toward zero when the computed
@@ -41,7 +41,7 @@ Partial Public Class FormManuFill3DCreate
         ' The frame length is the arc length of the character's angular span plus a margin at each
         ' end. The span is converted from degrees. For example, a radius of 200, a span of 3° and
         ' a FrameDist of 0.4 give 200 × 0.05236 × 3 + 0.8 ≈ 32.22.
-        Dim StrLen As Double = TheArcRadius * (PI / 180) * (ThisCharSeparateStruct.xaMax - ThisCharSeparateStruct.xaMin) + 2 * FrameDist '单个字的长宽典范判断，以防止出现长宽颠倒的情况。
+        Dim StrLen As Double = TheArcRadius * PiDivBy180 * (ThisCharSeparateStruct.xaMax - ThisCharSeparateStruct.xaMin) + 2 * FrameDist '单个字的长宽典范判断，以防止出现长宽颠倒的情况。
         Dim StrHeight As Double = ThisCharSeparateStruct.yrMax - ThisCharSeparateStruct.yrMin + 2 * FrameDist
         Try
             If ThisCharSeparateStruct.CurveIndex >= 0 Then

@@ -250,9 +250,9 @@ Partial Public Class FormVentLine
                 SecondTest = (Not SecondTest)
                 For ArryNum = 0 To ArryTotalNum
                     If SecondTest = True Then
-                        ToRad = PI / 180 * (TempAngleDefine + ArryNum * ArryAngle + SweptRotateAngle)
+                        ToRad = PiDivBy180 * (TempAngleDefine + ArryNum * ArryAngle + SweptRotateAngle)
                     Else
-                        ToRad = PI / 180 * (TempAngleDefine + ArryNum * ArryAngle)
+                        ToRad = PiDivBy180 * (TempAngleDefine + ArryNum * ArryAngle)
                     End If
                     TempPt03(0) = LocalRotCenPt(0) + CDbl(LocalAirHoleRadiusDim(i)) * Cos(ToRad)
                     TempPt03(1) = LocalRotCenPt(1) + CDbl(LocalAirHoleRadiusDim(i)) * Sin(ToRad)

@@ -304,8 +304,8 @@ Partial Public Class FormVentLine
         Dim RadialDist As Double = 0
         Dim IsAutoNormalScale As Boolean = CheckBoxNormalAngle.Checked
         For i = 0 To TheTextGroupIndex     '求出和当前直线相交或部分相交的文字的索引
-            LocalVect(0) = Cos(PI / 180 * TheTextGroupData(i).Angle)
-            LocalVect(1) = Sin(PI / 180 * TheTextGroupData(i).Angle)
+            LocalVect(0) = Cos(PiDivBy180 * TheTextGroupData(i).Angle)
+            LocalVect(1) = Sin(PiDivBy180 * TheTextGroupData(i).Angle)
             LocalVect(2) = 0
             Comput.UnitVect(LocalVect)
             ' Half the angular span of a text entry, widened by OffsetDist on each side, in
@@ -316,7 +316,7 @@ Partial Public Class FormVentLine
             ' The line must point within that half angle of the text direction, and the text band
             ' from Radius - Heigth/2 to Radius + Heigth/2 must overlap the span from StartDist to
             ' EndDist. This treats sPt as the end nearer the rotation centre.
-            If (180 / PI * VectAngle(UnitVect, LocalVect)) < HalfTextAngle And (TheTextGroupData(i).Radius + 0.5 * TheTextGroupData(i).Heigth >= StartDist And TheTextGroupData(i).Radius - 0.5 * TheTextGroupData(i).Heigth <= EndDist) Then
+            If (EndOfPi * VectAngle(UnitVect, LocalVect)) < HalfTextAngle And (TheTextGroupData(i).Radius + 0.5 * TheTextGroupData(i).Heigth >= StartDist And TheTextGroupData(i).Radius - 0.5 * TheTextGroupData(i).Heigth <= EndDist) Then
                 LocalGapDataIndex = LocalGapDataIndex + 1
                 ' The gap list starts with 20 slots and grows one slot at a time beyond that.
                 If LocalGapDataIndex > LocalGapDataBoundary Then ReDim Preserve LocalVentGapData(LocalGapDataIndex)

@@ -185,8 +185,8 @@ Partial Public Class FormVentLine
                         TextGroupData.RotCenPt_Wcs_z = Val(GroupComp.GetUserAttribute("RotCenPt_Z", NXObject.AttributeType.String, -1).StringValue)
 
                         ' Angles are in degrees, to match the 3-decimal rounding test below.
-                        DeltaAngle1 = 180 / PI * VectAngle(XVect_Wcs(0), XVect_Wcs(1), XVect_Wcs(2), TextGroupData.WcsXvect_Acs_x, TextGroupData.WcsXvect_Acs_y, TextGroupData.WcsXvect_Acs_z)
-                        DeltaAngle2 = 180 / PI * VectAngle(YVect_Wcs(0), YVect_Wcs(1), YVect_Wcs(2), TextGroupData.WcsYvect_Acs_x, TextGroupData.WcsYvect_Acs_y, TextGroupData.WcsYvect_Acs_z)
+                        DeltaAngle1 = EndOfPi * VectAngle(XVect_Wcs(0), XVect_Wcs(1), XVect_Wcs(2), TextGroupData.WcsXvect_Acs_x, TextGroupData.WcsXvect_Acs_y, TextGroupData.WcsXvect_Acs_z)
+                        DeltaAngle2 = EndOfPi * VectAngle(YVect_Wcs(0), YVect_Wcs(1), YVect_Wcs(2), TextGroupData.WcsYvect_Acs_x, TextGroupData.WcsYvect_Acs_y, TextGroupData.WcsYvect_Acs_z)
 
                         CircleCen_Wcs(0) = TextGroupData.WcsIniPt_Acs_x
                         CircleCen_Wcs(1) = TextGroupData.WcsIniPt_Acs_y
@@ -283,8 +283,8 @@ Partial Public Class FormVentLine
         ' Returns True at the first overlapping group and checks no further groups.
         HoleLocationOverLap = False
         For IndexI = 0 To TheTextGroupIndex
-            ThisVect2(0) = Cos(PI / 180 * TheTextGroupData(IndexI).Angle)
-            ThisVect2(1) = Sin(PI / 180 * TheTextGroupData(IndexI).Angle)
+            ThisVect2(0) = Cos(PiDivBy180 * TheTextGroupData(IndexI).Angle)
+            ThisVect2(1) = Sin(PiDivBy180 * TheTextGroupData(IndexI).Angle)
             ThisVect2(2) = 0.0
             ' Half the text's angular span in degrees, widened by the offset on each side: arc
             ' length / radius gives radians, and 90/PI halves that and converts it to degrees. For
@@ -294,7 +294,7 @@ Partial Public Class FormVentLine
             ' A hole overlaps only when both its angle and its radius fall strictly inside the
             ' text band. With Radius 50, Heigth 6 and OffsetDist 1, the band is 46 to 54. A hole
             ' exactly on an edge does not count as overlapping.
-            If 180 / PI * VectAngle(ThisVect1, ThisVect2) < HoleWidth And HoleLocationRad < TheTextGroupData(IndexI).Radius + 0.5 * TheTextGroupData(IndexI).Heigth + TheAirVentHoleBaseData.OffsetDist And HoleLocationRad > TheTextGroupData(IndexI).Radius - 0.5 * TheTextGroupData(IndexI).Heigth - TheAirVentHoleBaseData.OffsetDist Then
+            If EndOfPi * VectAngle(ThisVect1, ThisVect2) < HoleWidth And HoleLocationRad < TheTextGroupData(IndexI).Radius + 0.5 * TheTextGroupData(IndexI).Heigth + TheAirVentHoleBaseData.OffsetDist And HoleLocationRad > TheTextGroupData(IndexI).Radius - 0.5 * TheTextGroupData(IndexI).Heigth - TheAirVentHoleBaseData.OffsetDist Then
                 HoleLocationOverLap = True
                 Exit For
             End If

@@ -192,7 +192,7 @@ Partial Public Class Form_HZK_DesignForACAD
                 ' theta = TotalArcChordLen / CenterRadius, sqrt(2)·R·sqrt(1 − cos theta)
                 ' equals 2R·sin(theta/2). Example: R = 100 and a stored length of 50 give
                 ' theta = 0.5 rad and a chord of 49.48.
-                TotalArcLen = 1.4142135623730951 * CenterRadius * Math.Sqrt(1.0 - Math.Cos(TotalArcChordLen / CenterRadius))
+                TotalArcLen = Sqrt_2_Const * CenterRadius * Math.Sqrt(1.0 - Math.Cos(TotalArcChordLen / CenterRadius))
                 DataGridView.Rows(ThisIndex).Cells(2).Value = Format(TotalArcLen, "0.00")
                 DataGridView.Rows(ThisIndex).Cells(2).ToolTipText = TotalArcLen.ToString()
 
