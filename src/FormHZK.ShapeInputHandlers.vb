@@ -199,7 +199,7 @@ Partial Public Class FormHZK
                 RadDianNow = Val(TheMainForm.TextBoxRadius.Text)
                 RADnow = DistOfTwoPt(PTC, PT1)
                 '//处理完成
-                TheMainForm.TextBoxRadius.Text = RadDianNow + RADnow - Radius_HZK_Now - CType(GetValueFromExpression(HZK_Data_Now.RadiusDelat, 0), Double)
+                TheMainForm.TextBoxRadius.Text = RadDianNow + RADnow - Radius_HZK_Now - GetValueFromExpression(HZK_Data_Now.RadiusDelat, 0)
                 '应用
                 BtnApply_Click(sender, e)
             End While

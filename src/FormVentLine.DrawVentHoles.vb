@@ -254,11 +254,11 @@ Partial Public Class FormVentLine
                     Else
                         ToRad = PiDivBy180 * (TempAngleDefine + ArryNum * ArryAngle)
                     End If
-                    TempPt03(0) = LocalRotCenPt(0) + CDbl(LocalAirHoleRadiusDim(i)) * Cos(ToRad)
-                    TempPt03(1) = LocalRotCenPt(1) + CDbl(LocalAirHoleRadiusDim(i)) * Sin(ToRad)
+                    TempPt03(0) = LocalRotCenPt(0) + LocalAirHoleRadiusDim(i) * Cos(ToRad)
+                    TempPt03(1) = LocalRotCenPt(1) + LocalAirHoleRadiusDim(i) * Sin(ToRad)
                     TempPt03(2) = LocalRotCenPt(2)
                     ' With "draw all" ticked, overlapping positions are kept as well.
-                    If (HoleLocationOverLap(TempPt03, CDbl(LocalAirHoleRadiusDim(i)), LocalRotCenPt) = False) Or (PDrawALL = True) Then
+                    If (HoleLocationOverLap(TempPt03, LocalAirHoleRadiusDim(i), LocalRotCenPt) = False) Or (PDrawALL = True) Then
                         TheAirVentHoleIndex = TheAirVentHoleIndex + 1
                         ' The array starts at VentHoleNumBoundary + 1 slots and grows one slot at
                         ' a time past that.
