@@ -453,8 +453,7 @@ Partial Public Class FormCharDistanceTable
         RichTextBoxForDist.Select(linfirstcharpos + k, linenum)
         ' The handler is called directly with Nothing for sender and e, so it must not depend on
         ' either.
-        Dim sender As Object = Nothing, e As EventArgs = Nothing
-        RdbShowLeft_CheckedChanged(sender, e)
+        RdbShowLeft_CheckedChanged(Nothing, Nothing)
     End Sub
 
     Private Sub TextBox_0_TextChanged(

@@ -15,8 +15,7 @@ Partial Public Class FormFont_More
         If e.Button = MouseButtons.Middle Then
 
             ' Format pads the box number to two digits, so box 3 appears as "03" in the title.
-            Dim Titleinfo As String = "第" & Format(CurrentBox, "00") & "区二类字宽度表达式"
-            SetTextBoxExpress(Titleinfo, TextBox_WValue2, Me)
+            SetTextBoxExpress("第" & Format(CurrentBox, "00") & "区二类字宽度表达式", TextBox_WValue2, Me)
             ' An empty result leaves the current text untouched, so cancelling the editor changes
             ' nothing.
             If InputExpressString <> "" Then TextBox_WValue2.Text = InputExpressString

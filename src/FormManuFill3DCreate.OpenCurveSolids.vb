@@ -248,8 +248,7 @@ Partial Public Class FormManuFill3DCreate
         sweepAlongGuideBuilder1.BooleanOperation.Type = GeometricUtilities.BooleanOperation.BooleanType.Create
 
         Dim views1(0) As Body
-        Dim body1 As Body = Nothing
-        views1(0) = body1
+        views1(0) = Nothing
         sweepAlongGuideBuilder1.BooleanOperation.SetTargetBodies(views1)
 
         sweepAlongGuideBuilder1.BooleanOperation.Type = GeometricUtilities.BooleanOperation.BooleanType.Create

@@ -380,8 +380,7 @@ Partial Public Class FormSetUp
 
     Private Sub ContextMenuStrip1_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         ThisItemIndex = GetRowColorLabel(ThisContextMenuStrip1OpenType)
-        Dim TheIndexLabel As Label = RowIndexLabels()(ThisContextMenuStrip1OpenType)
-        ThisItemIndex = CInt(Val(TheIndexLabel.Text))
+        ThisItemIndex = CInt(Val(RowIndexLabels()(ThisContextMenuStrip1OpenType).Text))
         For i As Integer = 0 To 14
             CType(ContextMenuStrip1.Items(i), ToolStripMenuItem).Checked = (PaletteItemColorIndex(i) = ThisItemIndex)
         Next

@@ -127,8 +127,7 @@ Partial Public Class FormVentLine
             ' This lock must be released on every path, which is why the unlock sits in Finally.
             gate.ufSess.Ui.LockUgAccess(NXOpen.UF.UFConstants.UF_UI_FROM_CUSTOM)
 
-            Dim bReturn As Boolean = gate.SelectWcsPosition("请选择排布半径点", basePt)
-            If bReturn = False Then
+            If gate.SelectWcsPosition("请选择排布半径点", basePt) = False Then
                 Exit Try
             End If
 
@@ -264,8 +263,7 @@ Partial Public Class FormVentLine
     End Sub
     Private Sub LabelZeroView_Click(sender As Object, e As EventArgs) Handles LabelZeroView.Click
         ' Identity orientation: the rows are the X, Y and Z axes (1,0,0), (0,1,0) and (0,0,1).
-        Dim b As Double() = {1.0, 0.0, 0.0, 0.0, 1.0, 0.0, 0.0, 0.0, 1.0}
-        gate.SetWorkView(b)
+        gate.SetWorkView({1.0, 0.0, 0.0, 0.0, 1.0, 0.0, 0.0, 0.0, 1.0})
     End Sub
 
     Private Sub Label_In_Long_Click(sender As Object, e As EventArgs) Handles Label_In_Long.Click
@@ -413,8 +411,7 @@ Partial Public Class FormVentLine
     End Sub
 
     Private Sub BtnClearBoundary_Click(sender As Object, e As EventArgs) Handles BtnClearBoundary.Click
-        Dim theMsg As String = "即将清空指定的非参数化轮廓曲线！确实要清空吗？"
-        Dim Ans_Cal As Integer = MsgBox(theMsg, MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "请确认")
+        Dim Ans_Cal As Integer = MsgBox("即将清空指定的非参数化轮廓曲线！确实要清空吗？", MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "请确认")
         If Ans_Cal = MsgBoxResult.Yes Then
             ' Only the list is dropped; the curves stay in the part and their highlight is not
             ' changed here.
