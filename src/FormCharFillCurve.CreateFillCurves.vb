@@ -198,8 +198,8 @@ Partial Public Class FormCharFillCurve
                     Dim k As Integer
                     Dim CurveNum As Integer
                     Call Module_CreatCurve.ClassifyObjectByColor(LocalExistCurveTag, LocalExistCurveTag.Length - 1, Local_OutObjByColorStruct, ColorNum)
-                    Dim cc9 As Integer
-                    cc9 = -1
+                    Dim LastFilledIndex As Integer
+                    LastFilledIndex = -1
                     For m = 0 To ColorNum
                         ReDim LocalOutObj(Local_OutObjByColorStruct(m).Index)
                         For k = 0 To Local_OutObjByColorStruct(m).Index
@@ -207,14 +207,14 @@ Partial Public Class FormCharFillCurve
                         Next
                         Call CreateFillProjectCurve(LocalOutObj, normals, ThisOutProjCurve0)
                         CurveNum = ThisOutProjCurve0.Length - 1
-                        ThisOutProjCurveNum = CurveNum + cc9 + 1
+                        ThisOutProjCurveNum = CurveNum + LastFilledIndex + 1
                         ReDim Preserve ThisOutProjCurve(ThisOutProjCurveNum)
                         ReDim Preserve ThisOutProjCurveColor(ThisOutProjCurveNum)
                         For k = 0 To CurveNum
-                            ThisOutProjCurve(cc9 + 1 + k) = ThisOutProjCurve0(k)
-                            ThisOutProjCurveColor(cc9 + 1 + k) = Local_OutObjByColorStruct(m).Color
+                            ThisOutProjCurve(LastFilledIndex + 1 + k) = ThisOutProjCurve0(k)
+                            ThisOutProjCurveColor(LastFilledIndex + 1 + k) = Local_OutObjByColorStruct(m).Color
                         Next
-                        cc9 = ThisOutProjCurveNum
+                        LastFilledIndex = ThisOutProjCurveNum
                     Next
                 Else
                     CreateFillProjectCurve(LocalExistCurveTag, normals, ThisOutProjCurve)
@@ -235,7 +235,7 @@ Partial Public Class FormCharFillCurve
                 gate.ufSess.Tag.AskHandleFromTag(ThisOutProjCurve(0).Tag, LocalStr)
                 LocalStr = LocalStr.Replace(gate.TheDisplayPartName, "XqaXqbXqcTemp.prt")
                 curveHandleAttr = New NXOpen.NXObject.AttributeInformation
-                Dim strbb As String = ""
+                Dim FillCurveHandle As String = ""
                 curveHandleAttr.Array = False
                 curveHandleAttr.Type = NXOpen.NXObject.AttributeType.String
                 curveHandleAttr.Title = TheFillCurveHandleAttribName
@@ -291,8 +291,8 @@ Partial Public Class FormCharFillCurve
                     TheAttribInfo.StringValue = "This is FillCurveGroup"
 
                     FillCurveGroup.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Later)
-                    gate.ufSess.Tag.AskHandleFromTag(FillCurvetmp, strbb)
-                    strbb = strbb.Replace(gate.TheDisplayPartName, "XqaXqbXqcTemp.prt")
+                    gate.ufSess.Tag.AskHandleFromTag(FillCurvetmp, FillCurveHandle)
+                    FillCurveHandle = FillCurveHandle.Replace(gate.TheDisplayPartName, "XqaXqbXqcTemp.prt")
                     For i = 0 To ThisOutProjCurveNum
                         TheAttribInfo.Title = "TheManuFillCurveTitle_" & i.ToString
                         TheAttribInfo.StringValue = LocalCurveAttr(i)

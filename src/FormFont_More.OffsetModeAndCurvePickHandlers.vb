@@ -30,7 +30,7 @@ Partial Public Class FormFont_More
     Private Sub LabelShow1_Click(sender As Object, e As EventArgs) Handles LabelShow1.Click
         Dim i As Integer
         Dim OutString As String = ""
-        Dim s1 As New FormShowASC
+        Dim ListForm As New FormShowASC
 
         ' The stored width type is synced from the radio buttons first, so the list matches what
         ' the dialog currently shows.
@@ -51,7 +51,7 @@ Partial Public Class FormFont_More
                 End If
             Next
 
-            s1.Text = "第" & ThisLocalBox.ToString & "区1类字体水平比例系数"
+            ListForm.Text = "第" & ThisLocalBox.ToString & "区1类字体水平比例系数"
 
         Else
 
@@ -63,12 +63,12 @@ Partial Public Class FormFont_More
                 End If
             Next
 
-            s1.Text = "第" & ThisLocalBox.ToString & "区1类字体宽度数值"
+            ListForm.Text = "第" & ThisLocalBox.ToString & "区1类字体宽度数值"
         End If
 
-        s1.TextBoxShow.Text = OutString
+        ListForm.TextBoxShow.Text = OutString
 
-        s1.ShowDialog(Me)
+        ListForm.ShowDialog(Me)
 
     End Sub
 
@@ -78,7 +78,7 @@ Partial Public Class FormFont_More
     Private Sub LabelShow2_Click(sender As Object, e As EventArgs) Handles LabelShow2.Click
         Dim i As Integer
         Dim OutString As String = ""
-        Dim s1 As New FormShowASC
+        Dim ListForm As New FormShowASC
 
         If RdbCharWidthScale.Checked = True Then
             TheTextFormatParam(ThisLocalBox - 1).ControlCharWidthType = 0
@@ -94,7 +94,7 @@ Partial Public Class FormFont_More
                 End If
             Next
 
-            s1.Text = "第" & ThisLocalBox.ToString & "区2类字水体平比例系数"
+            ListForm.Text = "第" & ThisLocalBox.ToString & "区2类字水体平比例系数"
 
         Else
 
@@ -104,13 +104,13 @@ Partial Public Class FormFont_More
                 End If
             Next
 
-            s1.Text = "第" & ThisLocalBox.ToString & "区2类字体宽度数值"
+            ListForm.Text = "第" & ThisLocalBox.ToString & "区2类字体宽度数值"
 
         End If
 
-        s1.TextBoxShow.Text = OutString
+        ListForm.TextBoxShow.Text = OutString
 
-        s1.ShowDialog(Me)
+        ListForm.ShowDialog(Me)
 
     End Sub
 

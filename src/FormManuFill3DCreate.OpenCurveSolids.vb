@@ -260,13 +260,13 @@ Partial Public Class FormManuFill3DCreate
         sweepAlongGuideBuilder1.Section.SetAllowedEntityTypes(Section.AllowTypes.OnlyCurves)
         ' The section is always exactly four curves, ThisSectionCurveTag(0) to (3). A shorter
         ' array throws here.
-        Dim ts2(3) As IBaseCurve
+        Dim SectionCurves(3) As IBaseCurve
         For ijk = 0 To 3
-            ts2(ijk) = NXObjectManager.Get(ThisSectionCurveTag(ijk))
+            SectionCurves(ijk) = NXObjectManager.Get(ThisSectionCurveTag(ijk))
         Next
         sweepAlongGuideBuilder1.Section.AllowSelfIntersection(True)
         Dim baseCurveDumbRule1 As CurveDumbRule = Nothing
-        baseCurveDumbRule1 = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleBaseCurveDumb(ts2)
+        baseCurveDumbRule1 = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleBaseCurveDumb(SectionCurves)
         Dim rules2(0) As SelectionIntentRule
         rules2(0) = baseCurveDumbRule1
         Dim helpPoint1 As Point = Nothing
@@ -281,11 +281,11 @@ Partial Public Class FormManuFill3DCreate
 
         sweepAlongGuideBuilder1.Guide.SetAllowedEntityTypes(Section.AllowTypes.OnlyCurves)
 
-        Dim Gu(0) As IBaseCurve
-        Gu(0) = NXObjectManager.Get(ThisGuideCurveTag)
+        Dim GuideCurves(0) As IBaseCurve
+        GuideCurves(0) = NXObjectManager.Get(ThisGuideCurveTag)
 
         Dim baseGuideCurveDumbRule1 As CurveDumbRule = Nothing
-        baseGuideCurveDumbRule1 = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleBaseCurveDumb(Gu)
+        baseGuideCurveDumbRule1 = TheSess.Parts.BaseWork.ScRuleFactory.CreateRuleBaseCurveDumb(GuideCurves)
         sweepAlongGuideBuilder1.Guide.AllowSelfIntersection(True)
 
         Dim rules3(0) As SelectionIntentRule
@@ -399,12 +399,12 @@ Partial Public Class FormManuFill3DCreate
         TheManuCloseSolidTextRadius_ID = CheckBoxTextRadius.Checked
         TheManuCloseSolidTextRadiusValue = Val(TextBoxTextRadius.Text)
         ' Clears highlighting and backplot display groups left by the run.
-        Dim tdem As PartCleanup = TheSess.NewPartCleanup
-        tdem.TurnOffHighlighting = True
-        tdem.GroupsToDelete = PartCleanup.DeleteGroups.Backplot
+        Dim TheCleanup As PartCleanup = TheSess.NewPartCleanup
+        TheCleanup.TurnOffHighlighting = True
+        TheCleanup.GroupsToDelete = PartCleanup.DeleteGroups.Backplot
 
-        tdem.DoCleanup()
-        tdem.Dispose()
+        TheCleanup.DoCleanup()
+        TheCleanup.Dispose()
     End Sub
     ''' <summary>
     ''' Builds solids for the given open curves, with offset and projection chosen by the sunken and

@@ -42,10 +42,10 @@ Partial Public Class FormSetup_Public
     End Sub
 
     Private Sub Label13_Click(sender As Object, e As EventArgs) Handles Label13.Click
-        Dim inUse01 As Boolean = Nothing
+        Dim ListingWindowOpen As Boolean = Nothing
         ' The open state comes back through the ByRef argument, not a return value.
-        ufSess.Ui.IsListingWindowOpen(inUse01)
-        If inUse01 Then
+        ufSess.Ui.IsListingWindowOpen(ListingWindowOpen)
+        If ListingWindowOpen Then
             ' An already open listing window is closed and reopened first, so the instruction is
             ' shown in a fresh window.
             ufSess.Ui.ExitListingWindow() '关闭之

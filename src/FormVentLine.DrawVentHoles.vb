@@ -16,175 +16,175 @@ Partial Public Class FormVentLine
     Inherits System.Windows.Forms.Form
 
     Private Sub ReadInterFaceDate()
-        Dim bb As String
+        Dim ThisValue As String
         Dim FileReader As System.IO.StreamReader = Nothing
         ' The file is read with the system default ANSI encoding. A missing file throws out of
         ' this method.
         FileReader = New System.IO.StreamReader(IniFilePath & "\iniFile\LastVentSet.ini", System.Text.Encoding.Default)
         Do While FileReader.EndOfStream <> True
-            Dim aa As String
-            aa = FileReader.ReadLine()
+            Dim ThisLine As String
+            ThisLine = FileReader.ReadLine()
             ' The value is everything after the first slash. Every key below ends in a slash, so a
             ' matched line always contains one.
-            bb = aa.Substring(aa.IndexOf("/") + 1)
+            ThisValue = ThisLine.Substring(ThisLine.IndexOf("/") + 1)
             ' Keys are found by substring with String.IndexOf, which Option Compare Text does not
             ' affect, so matching is case-sensitive. A key read twice keeps the last value.
-            If aa.IndexOf("TextBox_OffsetDist/") >= 0 Then
-                TextBox_OffsetDist.Text = bb
+            If ThisLine.IndexOf("TextBox_OffsetDist/") >= 0 Then
+                TextBox_OffsetDist.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_X/") >= 0 Then
-                TextBox_X.Text = bb
+            If ThisLine.IndexOf("TextBox_X/") >= 0 Then
+                TextBox_X.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_Y/") >= 0 Then
-                TextBox_Y.Text = bb
+            If ThisLine.IndexOf("TextBox_Y/") >= 0 Then
+                TextBox_Y.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_Z/") >= 0 Then
-                TextBox_Z.Text = bb
+            If ThisLine.IndexOf("TextBox_Z/") >= 0 Then
+                TextBox_Z.Text = ThisValue
             End If
-            If aa.IndexOf("RdbToOneLine/") >= 0 Then
+            If ThisLine.IndexOf("RdbToOneLine/") >= 0 Then
                 ' Only a value starting with "true", in any case, ticks the box. Anything else
                 ' clears it.
-                RdbToOneLine.Checked = bb.ToLower().StartsWith("true")
+                RdbToOneLine.Checked = ThisValue.ToLower().StartsWith("true")
                 ' The two line modes are always set as opposites.
                 RdbSweptLine.Checked = (Not RdbToOneLine.Checked)
             End If
-            If aa.IndexOf("TextBoxZeroAngleDefine/") >= 0 Then
-                TextBoxZeroAngleDefine.Text = bb
+            If ThisLine.IndexOf("TextBoxZeroAngleDefine/") >= 0 Then
+                TextBoxZeroAngleDefine.Text = ThisValue
             End If
-            If aa.IndexOf("TextBoxHoleNum/") >= 0 Then
-                TextBoxHoleNum.Text = bb
+            If ThisLine.IndexOf("TextBoxHoleNum/") >= 0 Then
+                TextBoxHoleNum.Text = ThisValue
             End If
-            If aa.IndexOf("TextBoxHoleDia/") >= 0 Then
-                TextBoxHoleDia.Text = bb
+            If ThisLine.IndexOf("TextBoxHoleDia/") >= 0 Then
+                TextBoxHoleDia.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_00/") >= 0 Then
-                TextBox_00.Text = bb
+            If ThisLine.IndexOf("TextBox_00/") >= 0 Then
+                TextBox_00.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_01/") >= 0 Then
-                TextBox_01.Text = bb
+            If ThisLine.IndexOf("TextBox_01/") >= 0 Then
+                TextBox_01.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_02/") >= 0 Then
-                TextBox_02.Text = bb
+            If ThisLine.IndexOf("TextBox_02/") >= 0 Then
+                TextBox_02.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_03/") >= 0 Then
-                TextBox_03.Text = bb
+            If ThisLine.IndexOf("TextBox_03/") >= 0 Then
+                TextBox_03.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_04/") >= 0 Then
-                TextBox_04.Text = bb
+            If ThisLine.IndexOf("TextBox_04/") >= 0 Then
+                TextBox_04.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_05/") >= 0 Then
-                TextBox_05.Text = bb
+            If ThisLine.IndexOf("TextBox_05/") >= 0 Then
+                TextBox_05.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_06/") >= 0 Then
-                TextBox_06.Text = bb
+            If ThisLine.IndexOf("TextBox_06/") >= 0 Then
+                TextBox_06.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_07/") >= 0 Then
-                TextBox_07.Text = bb
+            If ThisLine.IndexOf("TextBox_07/") >= 0 Then
+                TextBox_07.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_08/") >= 0 Then
-                TextBox_08.Text = bb
+            If ThisLine.IndexOf("TextBox_08/") >= 0 Then
+                TextBox_08.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_09/") >= 0 Then
-                TextBox_09.Text = bb
+            If ThisLine.IndexOf("TextBox_09/") >= 0 Then
+                TextBox_09.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_10/") >= 0 Then
-                TextBox_10.Text = bb
+            If ThisLine.IndexOf("TextBox_10/") >= 0 Then
+                TextBox_10.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_11/") >= 0 Then
-                TextBox_11.Text = bb
+            If ThisLine.IndexOf("TextBox_11/") >= 0 Then
+                TextBox_11.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_12/") >= 0 Then
-                TextBox_12.Text = bb
+            If ThisLine.IndexOf("TextBox_12/") >= 0 Then
+                TextBox_12.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_13/") >= 0 Then
-                TextBox_13.Text = bb
+            If ThisLine.IndexOf("TextBox_13/") >= 0 Then
+                TextBox_13.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_14/") >= 0 Then
-                TextBox_14.Text = bb
+            If ThisLine.IndexOf("TextBox_14/") >= 0 Then
+                TextBox_14.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_15/") >= 0 Then
-                TextBox_15.Text = bb
+            If ThisLine.IndexOf("TextBox_15/") >= 0 Then
+                TextBox_15.Text = ThisValue
             End If
-            If aa.IndexOf("CheckBox_Hole_00/") >= 0 Then
-                CheckBox_Hole_00.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_00/") >= 0 Then
+                CheckBox_Hole_00.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_01/") >= 0 Then
-                CheckBox_Hole_01.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_01/") >= 0 Then
+                CheckBox_Hole_01.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_02/") >= 0 Then
-                CheckBox_Hole_02.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_02/") >= 0 Then
+                CheckBox_Hole_02.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_03/") >= 0 Then
-                CheckBox_Hole_03.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_03/") >= 0 Then
+                CheckBox_Hole_03.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_04/") >= 0 Then
-                CheckBox_Hole_04.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_04/") >= 0 Then
+                CheckBox_Hole_04.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_05/") >= 0 Then
-                CheckBox_Hole_05.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_05/") >= 0 Then
+                CheckBox_Hole_05.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_06/") >= 0 Then
-                CheckBox_Hole_06.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_06/") >= 0 Then
+                CheckBox_Hole_06.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_07/") >= 0 Then
-                CheckBox_Hole_07.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_07/") >= 0 Then
+                CheckBox_Hole_07.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_08/") >= 0 Then
-                CheckBox_Hole_08.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_08/") >= 0 Then
+                CheckBox_Hole_08.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_09/") >= 0 Then
-                CheckBox_Hole_09.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_09/") >= 0 Then
+                CheckBox_Hole_09.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_10/") >= 0 Then
-                CheckBox_Hole_10.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_10/") >= 0 Then
+                CheckBox_Hole_10.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_11/") >= 0 Then
-                CheckBox_Hole_11.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_11/") >= 0 Then
+                CheckBox_Hole_11.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_12/") >= 0 Then
-                CheckBox_Hole_12.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_12/") >= 0 Then
+                CheckBox_Hole_12.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_13/") >= 0 Then
-                CheckBox_Hole_13.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_13/") >= 0 Then
+                CheckBox_Hole_13.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_14/") >= 0 Then
-                CheckBox_Hole_14.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_14/") >= 0 Then
+                CheckBox_Hole_14.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBox_Hole_15/") >= 0 Then
-                CheckBox_Hole_15.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBox_Hole_15/") >= 0 Then
+                CheckBox_Hole_15.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("CheckBoxNormalAngle/") >= 0 Then
-                CheckBoxNormalAngle.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBoxNormalAngle/") >= 0 Then
+                CheckBoxNormalAngle.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("TextBoxShortLineNum/") >= 0 Then
-                TextBoxShortLineNum.Text = bb
+            If ThisLine.IndexOf("TextBoxShortLineNum/") >= 0 Then
+                TextBoxShortLineNum.Text = ThisValue
             End If
 
-            If aa.IndexOf("TextBox_In_Long/") >= 0 Then
-                TextBox_In_Long.Text = bb
+            If ThisLine.IndexOf("TextBox_In_Long/") >= 0 Then
+                TextBox_In_Long.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_Out_Long/") >= 0 Then
-                TextBox_Out_Long.Text = bb
+            If ThisLine.IndexOf("TextBox_Out_Long/") >= 0 Then
+                TextBox_Out_Long.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_In_Short/") >= 0 Then
-                TextBox_In_Short.Text = bb
+            If ThisLine.IndexOf("TextBox_In_Short/") >= 0 Then
+                TextBox_In_Short.Text = ThisValue
             End If
-            If aa.IndexOf("TextBox_Out_Short/") >= 0 Then
-                TextBox_Out_Short.Text = bb
+            If ThisLine.IndexOf("TextBox_Out_Short/") >= 0 Then
+                TextBox_Out_Short.Text = ThisValue
             End If
-            If aa.IndexOf("TextBoxLineNum/") >= 0 Then
-                TextBoxLineNum.Text = bb
+            If ThisLine.IndexOf("TextBoxLineNum/") >= 0 Then
+                TextBoxLineNum.Text = ThisValue
             End If
-            If aa.IndexOf("TextBoxZeroAngleLine/") >= 0 Then
-                TextBoxZeroAngleLine.Text = bb
+            If ThisLine.IndexOf("TextBoxZeroAngleLine/") >= 0 Then
+                TextBoxZeroAngleLine.Text = ThisValue
             End If
-            If aa.IndexOf("CheckBoxDrawAll/") >= 0 Then
-                CheckBoxDrawAll.Checked = bb.ToLower().StartsWith("true")
+            If ThisLine.IndexOf("CheckBoxDrawAll/") >= 0 Then
+                CheckBoxDrawAll.Checked = ThisValue.ToLower().StartsWith("true")
             End If
-            If aa.IndexOf("VentLineWithHole/") >= 0 Then
+            If ThisLine.IndexOf("VentLineWithHole/") >= 0 Then
                 ' CInt rounds a fractional value and throws on text that is not numeric. Values 1
                 ' to 4 pick a radio button, and any other number selects no hole.
-                TheAirVentLineBaseData.VentLineWithHole = CInt(bb)
+                TheAirVentLineBaseData.VentLineWithHole = CInt(ThisValue)
                 Select Case True
                     Case (TheAirVentLineBaseData.VentLineWithHole = 1)
                         Rdb_Mid.Checked = True
