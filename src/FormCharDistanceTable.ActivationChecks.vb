@@ -10,7 +10,7 @@ Partial Public Class FormCharDistanceTable
     ''' Each failed check shuts the flag form and closes this form, so FormClosed brings back the
     ''' main spacing editor.
     ''' </summary>
-    Private Sub FormMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FormCharDistanceTable_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' Any exception from the session calls is caught and ignored, so a check that throws
         ' leaves both forms open.
         Try

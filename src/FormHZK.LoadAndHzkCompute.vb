@@ -14,7 +14,7 @@ Partial Public Class FormHZK
     ''' display part, no part is loaded, or the display part has changed. Exceptions are swallowed
     ''' so activation never raises.
     ''' </summary>
-    Private Sub FormMain_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+    Private Sub FormHZK_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         Try
             If gate.TheSess.Parts.Display Is Nothing Then
                 gate.TheFlagForm.Close()

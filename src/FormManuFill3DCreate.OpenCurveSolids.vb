@@ -8,7 +8,7 @@ Partial Public Class FormManuFill3DCreate
     ''' Whenever the form gains focus, it checks that a part is still displayed and that it is the
     ''' part the tool started in. Otherwise it closes both forms. Any error here is swallowed.
     ''' </summary>
-    Private Sub FormMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FormManuFill3DCreate_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()

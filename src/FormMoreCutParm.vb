@@ -15,7 +15,7 @@ Partial Public Class FormMoreCutParm
     ''' displayed part differs from the one the tool was started in. Any exception is swallowed so
     ''' activation itself never fails.
     ''' </summary>
-    Private Sub FormMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FormMoreCutParm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
 
         Try
 

@@ -9,7 +9,7 @@ Partial Public Class FormSetUp
     ''' part, no parts open, or a different display part. Any exception is swallowed, so the form
     ''' stays open.
     ''' </summary>
-    Private Sub FormMain_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+    Private Sub FormSetUp_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         Try
             If gate.TheSess.Parts.Display Is Nothing Then
                 gate.TheFlagForm.Close()

@@ -8,7 +8,7 @@ Partial Public Class FormSetup_Public
     ''' Runs every time the dialog regains focus, so part changes made in NX while it was inactive
     ''' are caught here.
     ''' </summary>
-    Private Sub FormMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FormSetup_Public_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Try
             If theSess.Parts.Display Is Nothing Then '查找是不是有属于自己的文件，即使没有文件，则启动NX时，theSess.Parts.Display也会有一个虚的文件
                 ' The form held in TheFlagForm is closed as well as this instance, so no copy of

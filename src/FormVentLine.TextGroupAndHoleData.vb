@@ -9,7 +9,7 @@ Partial Public Class FormVentLine
 #End Region
 
 #Region " 窗体事件 "
-    Private Sub FormMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FormVentLine_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             ' With no display part left, the form closes at once.
             If TheSess.Parts.Display Is Nothing Then

@@ -10,7 +10,7 @@ Partial Public Class Form_HZK_DesignForACAD
     ''' The dialog works only on the part it was started from. It closes when nothing is displayed,
     ''' no part is open, or another part has become the display part.
     ''' </summary>
-    Private Sub FormMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Form_HZK_DesignForACAD_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
