@@ -359,12 +359,12 @@ Partial Public Class FormCharFillCurve
     ''' </summary>
     Private Function SelectFillCurves(ByVal ThisTitle As String, ByRef ThisObj() As NXObject) As Boolean
         Dim CurveMask(5) As Selection.MaskTriple
-        CurveMask(0).Type = 3 : CurveMask(0).Subtype = 0
-        CurveMask(1).Type = 5 : CurveMask(1).Subtype = 0
-        CurveMask(2).Type = 9 : CurveMask(2).Subtype = 0
-        CurveMask(3).Type = 6 : CurveMask(3).Subtype = 3
-        CurveMask(4).Type = 6 : CurveMask(4).Subtype = 2
-        CurveMask(5).Type = 6 : CurveMask(5).Subtype = 4
+        CurveMask(0).Type = UFConstants.UF_line_type : CurveMask(0).Subtype = 0
+        CurveMask(1).Type = UFConstants.UF_circle_type : CurveMask(1).Subtype = 0
+        CurveMask(2).Type = UFConstants.UF_spline_type : CurveMask(2).Subtype = 0
+        CurveMask(3).Type = UFConstants.UF_conic_type : CurveMask(3).Subtype = 3
+        CurveMask(4).Type = UFConstants.UF_conic_type : CurveMask(4).Subtype = 2
+        CurveMask(5).Type = UFConstants.UF_conic_type : CurveMask(5).Subtype = 4
         ThisObj = Nothing
         Dim WasVisible As Boolean = HideForPick()
         Try

@@ -428,25 +428,25 @@ Partial Public Class FormFont_More
             Me.Visible = False
 
             ' The six mask entries define which object types the selection accepts.
-            Mask_2(0).Type = 3
+            Mask_2(0).Type = UFConstants.UF_line_type
             Mask_2(0).Subtype = 0
             Mask_2(0).SolidBodySubtype = 0
-            Mask_2(1).Type = 5
+            Mask_2(1).Type = UFConstants.UF_circle_type
             Mask_2(1).Subtype = 2
             Mask_2(1).SolidBodySubtype = 0
-            Mask_2(2).Type = 9
+            Mask_2(2).Type = UFConstants.UF_spline_type
             Mask_2(2).Subtype = 0
             Mask_2(2).SolidBodySubtype = 0
 
-            Mask_2(3).Type = 6
+            Mask_2(3).Type = UFConstants.UF_conic_type
             Mask_2(3).Subtype = 3
             Mask_2(3).SolidBodySubtype = 0
 
-            Mask_2(4).Type = 6
+            Mask_2(4).Type = UFConstants.UF_conic_type
             Mask_2(4).Subtype = 2
             Mask_2(4).SolidBodySubtype = 0
 
-            Mask_2(5).Type = 6
+            Mask_2(5).Type = UFConstants.UF_conic_type
             Mask_2(5).Subtype = 4
             Mask_2(5).SolidBodySubtype = 0
 
@@ -575,25 +575,25 @@ Partial Public Class FormFont_More
             Me.Enabled = False
             Me.Visible = False
 
-            Mask_2(0).Type = 3
+            Mask_2(0).Type = UFConstants.UF_line_type
             Mask_2(0).Subtype = 0
             Mask_2(0).SolidBodySubtype = 0
-            Mask_2(1).Type = 5
+            Mask_2(1).Type = UFConstants.UF_circle_type
             Mask_2(1).Subtype = 2
             Mask_2(1).SolidBodySubtype = 0
-            Mask_2(2).Type = 9
+            Mask_2(2).Type = UFConstants.UF_spline_type
             Mask_2(2).Subtype = 0
             Mask_2(2).SolidBodySubtype = 0
 
-            Mask_2(3).Type = 6
+            Mask_2(3).Type = UFConstants.UF_conic_type
             Mask_2(3).Subtype = 3
             Mask_2(3).SolidBodySubtype = 0
 
-            Mask_2(4).Type = 6
+            Mask_2(4).Type = UFConstants.UF_conic_type
             Mask_2(4).Subtype = 2
             Mask_2(4).SolidBodySubtype = 0
 
-            Mask_2(5).Type = 6
+            Mask_2(5).Type = UFConstants.UF_conic_type
             Mask_2(5).Subtype = 4
             Mask_2(5).SolidBodySubtype = 0
 

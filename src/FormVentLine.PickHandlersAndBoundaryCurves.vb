@@ -11,7 +11,7 @@ Partial Public Class FormVentLine
         Dim nXObject_2 As NXOpen.NXObject = Nothing
         Dim tagStObj As NXOpen.Tag = 0
 
-        mask_triple_2(0).Type = 15
+        mask_triple_2(0).Type = UFConstants.UF_group_type
         mask_triple_2(0).Subtype = 15
         mask_triple_2(0).SolidBodySubtype = 0
 
@@ -31,7 +31,7 @@ Partial Public Class FormVentLine
                 gate.ufSess.Obj.AskTypeAndSubtype(theObj_2.Tag, tagStObjType, tagStObjSubtype)
                 ' An object of type 15 is used directly as the vent-line group. Anything else is
                 ' looked up through AskGroupOfTag.
-                If tagStObjType = 15 Then
+                If tagStObjType = UFConstants.UF_group_type Then
                     nXObject_2 = theObj_2
                     ' Only groups carrying the string attribute TheAirVentLineCurveGroup_ID are
                     ' accepted.
@@ -293,27 +293,27 @@ Partial Public Class FormVentLine
         Me.Enabled = False
         Me.Visible = False
 
-        mask_triple_AddBoundary(0).Type = 3
+        mask_triple_AddBoundary(0).Type = UFConstants.UF_line_type
         mask_triple_AddBoundary(0).Subtype = 0
         mask_triple_AddBoundary(0).SolidBodySubtype = 0
 
-        mask_triple_AddBoundary(1).Type = 5
+        mask_triple_AddBoundary(1).Type = UFConstants.UF_circle_type
         mask_triple_AddBoundary(1).Subtype = 2
         mask_triple_AddBoundary(1).SolidBodySubtype = 0
 
-        mask_triple_AddBoundary(2).Type = 9
+        mask_triple_AddBoundary(2).Type = UFConstants.UF_spline_type
         mask_triple_AddBoundary(2).Subtype = 0
         mask_triple_AddBoundary(2).SolidBodySubtype = 0
 
-        mask_triple_AddBoundary(3).Type = 6
+        mask_triple_AddBoundary(3).Type = UFConstants.UF_conic_type
         mask_triple_AddBoundary(3).Subtype = 2
         mask_triple_AddBoundary(3).SolidBodySubtype = 0
 
-        mask_triple_AddBoundary(4).Type = 6
+        mask_triple_AddBoundary(4).Type = UFConstants.UF_conic_type
         mask_triple_AddBoundary(4).Subtype = 4
         mask_triple_AddBoundary(4).SolidBodySubtype = 0
 
-        mask_triple_AddBoundary(5).Type = 6
+        mask_triple_AddBoundary(5).Type = UFConstants.UF_conic_type
         mask_triple_AddBoundary(5).Subtype = 3
         mask_triple_AddBoundary(5).SolidBodySubtype = 0
 
@@ -431,27 +431,27 @@ Partial Public Class FormVentLine
             Me.Enabled = False
             Me.Visible = False
 
-            mask_triple_FindBoundary(0).Type = 3
+            mask_triple_FindBoundary(0).Type = UFConstants.UF_line_type
             mask_triple_FindBoundary(0).Subtype = 0
             mask_triple_FindBoundary(0).SolidBodySubtype = 0
 
-            mask_triple_FindBoundary(1).Type = 5
+            mask_triple_FindBoundary(1).Type = UFConstants.UF_circle_type
             mask_triple_FindBoundary(1).Subtype = 2
             mask_triple_FindBoundary(1).SolidBodySubtype = 0
 
-            mask_triple_FindBoundary(2).Type = 9
+            mask_triple_FindBoundary(2).Type = UFConstants.UF_spline_type
             mask_triple_FindBoundary(2).Subtype = 0
             mask_triple_FindBoundary(2).SolidBodySubtype = 0
 
-            mask_triple_FindBoundary(3).Type = 6
+            mask_triple_FindBoundary(3).Type = UFConstants.UF_conic_type
             mask_triple_FindBoundary(3).Subtype = 2
             mask_triple_FindBoundary(3).SolidBodySubtype = 0
 
-            mask_triple_FindBoundary(4).Type = 6
+            mask_triple_FindBoundary(4).Type = UFConstants.UF_conic_type
             mask_triple_FindBoundary(4).Subtype = 4
             mask_triple_FindBoundary(4).SolidBodySubtype = 0
 
-            mask_triple_FindBoundary(5).Type = 6
+            mask_triple_FindBoundary(5).Type = UFConstants.UF_conic_type
             mask_triple_FindBoundary(5).Subtype = 3
             mask_triple_FindBoundary(5).SolidBodySubtype = 0
 

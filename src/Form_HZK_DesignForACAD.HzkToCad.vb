@@ -32,11 +32,11 @@ Partial Public Class Form_HZK_DesignForACAD
             Me.Visible = False
 
             ' The pick is limited to the two object kinds in this mask.
-            mask_arc(0).Type = 3
+            mask_arc(0).Type = UFConstants.UF_line_type
             mask_arc(0).Subtype = 0
             mask_arc(0).SolidBodySubtype = 0
 
-            mask_arc(1).Type = 5
+            mask_arc(1).Type = UFConstants.UF_circle_type
             mask_arc(1).Subtype = 2
             mask_arc(1).SolidBodySubtype = 0
 
