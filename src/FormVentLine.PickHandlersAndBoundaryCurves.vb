@@ -473,7 +473,7 @@ Partial Public Class FormVentLine
                     Dim MyTag As NXOpen.Tag = nXObject_FindBoundary.Tag
                     RemoveFoundBoundaryTagInGroup(MyTag, LocalAddCurveTag)
                     ' The removed curve is unhighlighted so the display matches the list.
-                    gate.ufSess.Disp.SetHighlight(nXObject_FindBoundary.Tag, 0)
+                    gate.ufSess.Disp.SetHighlight(nXObject_FindBoundary.Tag, UFConstants.UF_DISP_UNHIGHLIGHT)
                 End If
                 resp_FindBoundary = gate.SelectSingleObj("选择曲线对话框",
                                  "选择要移除的非参数化边界曲线",

@@ -190,10 +190,10 @@ Partial Public Class FormVentLine
                     ' Status 3 means the object is still alive. This check removes the circles
                     ' when an exception skipped the deletes above, and avoids deleting them a
                     ' second time after success.
-                    If (ufSess.Obj.AskStatus(TmpArcTag) = 3) Then
+                    If (ufSess.Obj.AskStatus(TmpArcTag) = UFConstants.UF_OBJ_ALIVE) Then
                         ufSess.Obj.DeleteObject(TmpArcTag)
                     End If
-                    If (ufSess.Obj.AskStatus(TmpArc1Tag) = 3) Then
+                    If (ufSess.Obj.AskStatus(TmpArc1Tag) = UFConstants.UF_OBJ_ALIVE) Then
                         ufSess.Obj.DeleteObject(TmpArc1Tag)
                     End If
                 End Try
