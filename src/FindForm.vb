@@ -41,10 +41,10 @@ Public Class FindForm
 
     Private Sub Btn1_Click(sender As System.Object, e As System.EventArgs) Handles Btn1.Click
         SweptColor = False
-        Call Btn1_sub()
+        Call FindNext()
     End Sub
 
-    Private Sub Btn1_sub()
+    Private Sub FindNext()
         ' The find state belongs to one box; switching boxes restarts the search.
         If ThisIniBoxNum <> CurrentBox Then
             ThisIniBoxNum = CurrentBox
@@ -164,9 +164,9 @@ Public Class FindForm
 
     Private Sub Btn3_Click(sender As System.Object, e As System.EventArgs) Handles Btn3.Click
         SweptColor = False
-        Call Btn3_Sub()
+        Call ReplaceAndFindNext()
     End Sub
-    Private Sub Btn3_Sub()
+    Private Sub ReplaceAndFindNext()
         If TheCurrentRichBox.SelectedText <> "" Then
             ' In recolor mode matches are turned Maroon instead of replaced, and the end-of-search
             ' message is not shown.
@@ -179,7 +179,7 @@ Public Class FindForm
             TotalPos = TotalPos - Len(TheCurrentRichBox.SelectedText) + Len(Text2.Text)
         End If
         IfSwept = True
-        Call Btn1_sub()
+        Call FindNext()
         If TheCurrentRichBox.SelectedText <> "" Then
         End If
     End Sub
@@ -195,10 +195,10 @@ Public Class FindForm
             If SweptColor = False Then MsgBox("进行全部替换操作时，查找内容不能为空字符串！", vbQuestion + vbCritical + vbMsgBoxSetForeground, "错误提示")
         Else
             IfEnd = False
-            ' Btn1_sub sets IfEnd only when no further match exists, so that is the loop's only
+            ' FindNext sets IfEnd only when no further match exists, so that is the loop's only
             ' exit.
             Do Until IfEnd
-                Call Btn3_Sub()
+                Call ReplaceAndFindNext()
             Loop
         End If
     End Sub
@@ -225,7 +225,7 @@ Public Class FindForm
         ' Sel_Length is the length of the unpadded search text, even when whole-word padding is
         ' added.
         Sel_Length = Len(Text1.Text)
-        Call If_Sub()
+        Call SetSearchStrings()
     End Sub
 
     Private Sub FindForm_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -246,7 +246,7 @@ Public Class FindForm
         Clear()
         SelectTextClear()
     End Sub
-    Private Sub If_Sub()
+    Private Sub SetSearchStrings()
         If IfWhole = False Then
             FindStr = Text1.Text
         Else
