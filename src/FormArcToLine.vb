@@ -270,7 +270,7 @@ Public Class FormArcToLine
             Temp_Txt = ""
             Do While ThisReader.EndOfStream = False            '开始逐行读入，知道文件末尾为止
                 Temp_Txt = ThisReader.ReadLine()                '从读入的信息中获取类型
-                Dim AAA As Integer = 0
+                Dim FirstValueIndex As Integer = 0
                 If Temp_Txt.Contains("SplineStart") Then
                     Dim ThisNum As Integer = CInt(Val(Temp_Txt)) - 1           '样条曲线中，点的总个数
                     For ArcStartPtIndex = 0 To ThisNum
@@ -278,8 +278,8 @@ Public Class FormArcToLine
                         If Temp_Txt.Contains("SplineEnd") Then    '如果是样条结尾，则退出
                             Exit For                              '
                         End If
-                        AAA = 0
-                        Change(Temp_Txt, TempCurveInfo, AAA, Temp_CurveType)
+                        FirstValueIndex = 0
+                        Change(Temp_Txt, TempCurveInfo, FirstValueIndex, Temp_CurveType)
                         NewCpt(0) = TempCurveInfo(0) - LocalCpt(0)
                         NewCpt(1) = TempCurveInfo(1) - LocalCpt(1)
                         NewCpt(2) = LocalCpt(2)
@@ -301,8 +301,8 @@ Public Class FormArcToLine
                     Next
                 End If
                 ' ====================================================================
-                AAA = 0
-                Change(Temp_Txt, TempCurveInfo, AAA, Temp_CurveType)     '获取每行文本的数字信息，
+                FirstValueIndex = 0
+                Change(Temp_Txt, TempCurveInfo, FirstValueIndex, Temp_CurveType)     '获取每行文本的数字信息，
                 If Temp_CurveType = 5 Then                  '如果是弧，
                     '
                     ThisArc.stAngle = TempCurveInfo(0)         '获取圆弧信息：起点整周转角度
@@ -448,8 +448,8 @@ Public Class FormArcToLine
                         If Temp_Txt.Contains("SplineEnd") Then    '如果是样条结尾，则退出
                             Exit For                              '之所以有这个是防止有些样条最后多读了空行
                         End If
-                        Dim AAA As Integer = 0
-                        Change(Temp_Txt, TempCurveInfo, AAA, Temp_CurveType)   '坐标点、切矢量转换
+                        Dim PointFirstValueIndex As Integer = 0
+                        Change(Temp_Txt, TempCurveInfo, PointFirstValueIndex, Temp_CurveType)   '坐标点、切矢量转换
                         LastPt(0) = TempCurveInfo(0)
                         LastPt(1) = TempCurveInfo(1)
                         LastPt(2) = TempCurveInfo(2)
@@ -501,8 +501,8 @@ Public Class FormArcToLine
                     CreateSpline_ug_Curve(ThisNum, SplineCurveTag)
                 End If
                 '下面是圆弧
-                Dim BBB As Integer = 0
-                Change(Temp_Txt, TempCurveInfo, BBB, Temp_CurveType)     '获取每行文本的数字信息，
+                Dim FirstValueIndex As Integer = 0
+                Change(Temp_Txt, TempCurveInfo, FirstValueIndex, Temp_CurveType)     '获取每行文本的数字信息，
                 If Temp_CurveType = 5 Then                  '如果是弧，
                     ThisArc.stAngle = TempCurveInfo(0)         '获取圆弧信息：起点整周转角度
                     ThisArc.cPt_x = TempCurveInfo(1)           '、圆心x、y、z
@@ -611,8 +611,8 @@ Public Class FormArcToLine
                         If Temp_Txt.Contains("SplineEnd") Then    '如果是样条结尾，则退出
                             Exit For                              '之所以有这个是防止有些样条最后多读了空行
                         End If
-                        Dim AAA As Integer = 0
-                        Change(Temp_Txt, TempCurveInfo, AAA, Temp_CurveType)   '坐标点、切矢量转换
+                        Dim PointFirstValueIndex As Integer = 0
+                        Change(Temp_Txt, TempCurveInfo, PointFirstValueIndex, Temp_CurveType)   '坐标点、切矢量转换
                         NewPt(0) = TempCurveInfo(0)
                         NewPt(1) = TempCurveInfo(1)
                         NewPt(2) = TempCurveInfo(2)
@@ -654,8 +654,8 @@ Public Class FormArcToLine
                     CreateSpline_ug_Curve(ThisNum, SplineCurveTag)
                 End If
                 '下面是圆弧
-                Dim BBB As Integer = 0
-                Change(Temp_Txt, TempCurveInfo, BBB, Temp_CurveType)     '获取每行文本的数字信息，
+                Dim FirstValueIndex As Integer = 0
+                Change(Temp_Txt, TempCurveInfo, FirstValueIndex, Temp_CurveType)     '获取每行文本的数字信息，
                 If Temp_CurveType = 5 Then                  '如果是弧，
                     ThisArc.stAngle = TempCurveInfo(0)         '获取圆弧信息：起点整周转角度
                     ThisArc.cPt_x = TempCurveInfo(1)           '、圆心x、y、z
@@ -948,7 +948,7 @@ Public Class FormArcToLine
         Dim includeFeatures As Boolean = False
         Dim selectObject As TaggedObject = Nothing
         Dim SelectedArc As Arc
-        Dim thisPp(2) As Double
+        Dim ArcCenterPt(2) As Double
         Dim mask_triple(0) As Selection.MaskTriple
         mask_triple(0).Type = UFConstants.UF_circle_type
         mask_triple(0).Subtype = 2
@@ -961,13 +961,13 @@ Public Class FormArcToLine
             If SelectSingleObj(title, message, includeFeatures, mask_triple, selectObject) < Selection.Response.ObjectSelected Then Exit Sub
             SelectedArc = selectObject
             TextBoxR.Text = (SelectedArc.Radius).ToString
-            thisPp(0) = SelectedArc.CenterPoint.X
-            thisPp(1) = SelectedArc.CenterPoint.Y
-            thisPp(2) = SelectedArc.CenterPoint.Z
-            MapACS_to_WCS(thisPp)
-            TextBoxCpt_X.Text = (thisPp(0)).ToString
-            TextBoxCpt_Y.Text = (thisPp(1)).ToString
-            TextBoxCpt_Z.Text = (thisPp(2)).ToString
+            ArcCenterPt(0) = SelectedArc.CenterPoint.X
+            ArcCenterPt(1) = SelectedArc.CenterPoint.Y
+            ArcCenterPt(2) = SelectedArc.CenterPoint.Z
+            MapACS_to_WCS(ArcCenterPt)
+            TextBoxCpt_X.Text = (ArcCenterPt(0)).ToString
+            TextBoxCpt_Y.Text = (ArcCenterPt(1)).ToString
+            TextBoxCpt_Z.Text = (ArcCenterPt(2)).ToString
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         Finally
