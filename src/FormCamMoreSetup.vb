@@ -97,11 +97,11 @@ Public Class FormCamMoreSetup
     Private Sub Cmb_ProjVect_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Cmb_ProjVect.SelectedIndexChanged
         Dim OutPnt(2) As Double
         Dim OutVect(2) As Double
-        Dim TestInt As Integer
-        TestInt = Cmb_ProjVect.SelectedIndex
+        Dim ProjVectTypeIndex As Integer
+        ProjVectTypeIndex = Cmb_ProjVect.SelectedIndex
         ' The type is written to NXCAMSetup at once, as are picks from BtnPoint and BtnLine, so
         ' Cancel does not undo them.
-        NXCAMSetup.ProjVectType = TestInt
+        NXCAMSetup.ProjVectType = ProjVectTypeIndex
 
         ' Copy the stored point and vector before Case 0 overwrites them, so the display uses the
         ' values held on entry.
@@ -112,7 +112,7 @@ Public Class FormCamMoreSetup
         OutVect(1) = NXCAMSetup.jProjVect
         OutVect(2) = NXCAMSetup.kProjVect
 
-        Select Case TestInt
+        Select Case ProjVectTypeIndex
             Case 0  '-ZM 方向
                 ThisSelectPointMessage = "" : ThisSelectVectMessage = "-Z方向"
                 BtnPoint.Enabled = False : BtnLine.Enabled = False
