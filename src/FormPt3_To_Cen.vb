@@ -21,8 +21,8 @@ Public Class FormPt3_To_Cen
 
     Private Sub BtbPickupPoint_Click(sender As Object, e As EventArgs) Handles BtbPickupPoint.Click
         Dim startPoint(2) As Double
-        Dim brech1Point(2) As Double
-        Dim brech2Point(2) As Double
+        Dim secondPoint(2) As Double
+        Dim thirdPoint(2) As Double
         ' The dialog is hidden and disabled so the picks happen in the NX window; both exit paths
         ' below restore it.
         Me.Enabled = False
@@ -34,29 +34,29 @@ Public Class FormPt3_To_Cen
             TextBox_Y1.Text = Math.Round(startPoint(1), 10)
             TextBox_Z1.Text = Math.Round(startPoint(2), 10)
         End If
-        If SelectAcsPosition("请选择第二个点", brech1Point) Then
-            TextBox_X2.Text = Math.Round(brech1Point(0), 10)
-            TextBox_Y2.Text = Math.Round(brech1Point(1), 10)
-            TextBox_Z2.Text = Math.Round(brech1Point(2), 10)
+        If SelectAcsPosition("请选择第二个点", secondPoint) Then
+            TextBox_X2.Text = Math.Round(secondPoint(0), 10)
+            TextBox_Y2.Text = Math.Round(secondPoint(1), 10)
+            TextBox_Z2.Text = Math.Round(secondPoint(2), 10)
         End If
-        If SelectAcsPosition("请选择第三个点", brech2Point) Then
-            TextBox_X3.Text = Math.Round(brech2Point(0), 10)
-            TextBox_Y3.Text = Math.Round(brech2Point(1), 10)
-            TextBox_Z3.Text = Math.Round(brech2Point(2), 10)
+        If SelectAcsPosition("请选择第三个点", thirdPoint) Then
+            TextBox_X3.Text = Math.Round(thirdPoint(0), 10)
+            TextBox_Y3.Text = Math.Round(thirdPoint(1), 10)
+            TextBox_Z3.Text = Math.Round(thirdPoint(2), 10)
         End If
-        Dim arcRadius1 As Double = DistOfTwoPt(startPoint, brech1Point)
-        Dim arcRadius2 As Double = DistOfTwoPt(brech1Point, brech2Point)
-        Dim arcRadius3 As Double = DistOfTwoPt(brech2Point, startPoint)
-        Dim halfLen As Double = 0.5 * (arcRadius1 + arcRadius2 + arcRadius3)
+        Dim sideLen1 As Double = DistOfTwoPt(startPoint, secondPoint)
+        Dim sideLen2 As Double = DistOfTwoPt(secondPoint, thirdPoint)
+        Dim sideLen3 As Double = DistOfTwoPt(thirdPoint, startPoint)
+        Dim halfLen As Double = 0.5 * (sideLen1 + sideLen2 + sideLen3)
         ' Heron's product s(s−a)(s−b)(s−c): zero for coincident or collinear points.
-        If Math.Round(halfLen * (halfLen - arcRadius1) * (halfLen - arcRadius2) * (halfLen - arcRadius3), 9) <= 0 Then
+        If Math.Round(halfLen * (halfLen - sideLen1) * (halfLen - sideLen2) * (halfLen - sideLen3), 9) <= 0 Then
             MsgBox("选择的三个点无法构成圆。请注意 三点不能重合也不能共线！", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "警告")
             Me.Visible = True
             Me.Enabled = True
             Exit Sub
         End If
         Dim cenPt(2) As Double
-        ComputCircLeCenPointByThreePoint(startPoint, brech1Point, brech2Point, cenPt)
+        ComputCircLeCenPointByThreePoint(startPoint, secondPoint, thirdPoint, cenPt)
         TextBox_CenX.Text = Math.Round(cenPt(0), 10)
         TextBox_CenY.Text = Math.Round(cenPt(1), 10)
         TextBox_CenZ.Text = Math.Round(cenPt(2), 10)
