@@ -497,8 +497,8 @@ Public Class FormCreateTireFaceNormalLine
         TempLineData.end_point = New Double(2) {}
         Dim TempPointObjTag As Tag = NXOpen.Tag.Null
         Dim TempLineObjTag As Tag
-        Dim TempVec35free2(2) As Double
-        Dim TempVec35free(2) As Double
+        Dim TempFaceCenter(2) As Double
+        Dim TempNormalVect(2) As Double
         Dim LineLen As Double
         Dim BackAngle As Double, WorkTopAngle As Double
         Dim VentDia As String
@@ -630,22 +630,22 @@ Public Class FormCreateTireFaceNormalLine
                     ' The single-ring update only edits a line that already exists under this name
                     ' and never creates one. The attributes it writes carry no ALL_ prefix.
                     If ufSess.Obj.AskStatus(TempLineObjTag) = 3 Then
-                        TempVec35free2(0) = FaceCenter(0) : TempVec35free2(1) = FaceCenter(1) : TempVec35free2(2) = FaceCenter(2)
-                        TempVec35free(0) = NormalVec(0) : TempVec35free(1) = NormalVec(1) : TempVec35free(2) = NormalVec(2)
+                        TempFaceCenter(0) = FaceCenter(0) : TempFaceCenter(1) = FaceCenter(1) : TempFaceCenter(2) = FaceCenter(2)
+                        TempNormalVect(0) = NormalVec(0) : TempNormalVect(1) = NormalVec(1) : TempNormalVect(2) = NormalVec(2)
                         ' The edited line ends up where the full update would draw it: in the
                         ' radial plane on the X axis, shared by all holes of this radius.
-                        Call Rot_z(TempVec35free, -TopAngle)
-                        Call Rot_z(TempVec35free2, -TopAngle)
-                        Call MapVectWCS_to_ACS(TempVec35free)
-                        Call MapWCS_to_ACS(TempVec35free2)
-                        Call UnitVect(TempVec35free)
+                        Call Rot_z(TempNormalVect, -TopAngle)
+                        Call Rot_z(TempFaceCenter, -TopAngle)
+                        Call MapVectWCS_to_ACS(TempNormalVect)
+                        Call MapWCS_to_ACS(TempFaceCenter)
+                        Call UnitVect(TempNormalVect)
 
-                        TempLineData.start_point(0) = TempVec35free2(0) - VentLengthDown * TempVec35free(0)
-                        TempLineData.start_point(1) = TempVec35free2(1) - VentLengthDown * TempVec35free(1)
-                        TempLineData.start_point(2) = TempVec35free2(2) - VentLengthDown * TempVec35free(2)
-                        TempLineData.end_point(0) = TempVec35free2(0) + VentLengthUp * TempVec35free(0)
-                        TempLineData.end_point(1) = TempVec35free2(1) + VentLengthUp * TempVec35free(1)
-                        TempLineData.end_point(2) = TempVec35free2(2) + VentLengthUp * TempVec35free(2)
+                        TempLineData.start_point(0) = TempFaceCenter(0) - VentLengthDown * TempNormalVect(0)
+                        TempLineData.start_point(1) = TempFaceCenter(1) - VentLengthDown * TempNormalVect(1)
+                        TempLineData.start_point(2) = TempFaceCenter(2) - VentLengthDown * TempNormalVect(2)
+                        TempLineData.end_point(0) = TempFaceCenter(0) + VentLengthUp * TempNormalVect(0)
+                        TempLineData.end_point(1) = TempFaceCenter(1) + VentLengthUp * TempNormalVect(1)
+                        TempLineData.end_point(2) = TempFaceCenter(2) + VentLengthUp * TempNormalVect(2)
 
                         Call ufSess.Curve.EditLineData(TempLineObjTag, TempLineData)
                         Call ufSess.Obj.SetLineWidth(TempLineObjTag, 2)
@@ -653,20 +653,20 @@ Public Class FormCreateTireFaceNormalLine
                         Call ufSess.Obj.SetColor(TempLineObjTag, TheVentHoleColor)
                         Call ufSess.Obj.SetName(TempLineObjTag, "ZXLINE" & TempName)
 
-                        Dim ff As NXOpen.Line = NXOpen.Utilities.NXObjectManager.Get(TempLineObjTag)
+                        Dim VentAxisLine As NXOpen.Line = NXOpen.Utilities.NXObjectManager.Get(TempLineObjTag)
                         '''设置客户属性
                         TheAttribInfo.Title = "TextBoxTopLen"
                         TheAttribInfo.StringValue = TextBoxTopLen.Text
-                        ff.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
+                        VentAxisLine.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TextBoxBottomLen"
                         TheAttribInfo.StringValue = TextBoxBottomLen.Text
-                        ff.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
+                        VentAxisLine.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TextBoxVentDia"
                         TheAttribInfo.StringValue = TextBoxVentDia.Text
-                        ff.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
+                        VentAxisLine.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TextBoxBackAngle"
                         TheAttribInfo.StringValue = TextBoxBackAngle.Text
-                        ff.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
+                        VentAxisLine.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                     End If
 
                     ' These are mapped to absolute only after the reference line has used its WCS
@@ -744,8 +744,8 @@ Public Class FormCreateTireFaceNormalLine
         Dim TempUGLineTag() As Tag
         Dim FirstNameCount As Integer
         Dim HoleExistSign As New Collection
-        Dim TempVec35free2(2) As Double
-        Dim TempVec35free(2) As Double
+        Dim TempFaceCenter(2) As Double
+        Dim TempNormalVect(2) As Double
         Dim LineLen As Double
         Dim BackAngle As Double, WorkTopAngle As Double
         Dim TempName As String, FirstName As String = "", TempLine As Line = Nothing, FirstLine As Line = Nothing
@@ -866,26 +866,26 @@ Public Class FormCreateTireFaceNormalLine
                             Call ufSess.Obj.DeleteObject(TempLineObjTag)
                             TempLineObjTag = NXOpen.Tag.Null
                         End If
-                        TempVec35free2(0) = FaceCenter(0) : TempVec35free2(1) = FaceCenter(1) : TempVec35free2(2) = FaceCenter(2)
-                        TempVec35free(0) = NormalVec(0) : TempVec35free(1) = NormalVec(1) : TempVec35free(2) = NormalVec(2)
+                        TempFaceCenter(0) = FaceCenter(0) : TempFaceCenter(1) = FaceCenter(1) : TempFaceCenter(2) = FaceCenter(2)
+                        TempNormalVect(0) = NormalVec(0) : TempNormalVect(1) = NormalVec(1) : TempNormalVect(2) = NormalVec(2)
                         ' Turning the face point and normal by -TopAngle brings every hole of a
                         ' ring into the same radial plane on the X axis. As a result, all holes of
                         ' one radius produce one line in one place.
-                        Call Rot_z(TempVec35free, -TopAngle)
-                        Call Rot_z(TempVec35free2, -TopAngle)
-                        Call MapVectWCS_to_ACS(TempVec35free)
-                        Call MapWCS_to_ACS(TempVec35free2)
-                        Call UnitVect(TempVec35free)
+                        Call Rot_z(TempNormalVect, -TopAngle)
+                        Call Rot_z(TempFaceCenter, -TopAngle)
+                        Call MapVectWCS_to_ACS(TempNormalVect)
+                        Call MapWCS_to_ACS(TempFaceCenter)
+                        Call UnitVect(TempNormalVect)
 
                         ' The line runs from VentLengthDown below the face point to VentLengthUp
                         ' above it, along the unit normal. Example: point (50, 0, 10), normal (0,
                         ' 0, 1), up 20 and down 100 give a line from (50, 0, -90) to (50, 0, 30).
-                        TempLineData.start_point(0) = TempVec35free2(0) - VentLengthDown * TempVec35free(0)
-                        TempLineData.start_point(1) = TempVec35free2(1) - VentLengthDown * TempVec35free(1)
-                        TempLineData.start_point(2) = TempVec35free2(2) - VentLengthDown * TempVec35free(2)
-                        TempLineData.end_point(0) = TempVec35free2(0) + VentLengthUp * TempVec35free(0)
-                        TempLineData.end_point(1) = TempVec35free2(1) + VentLengthUp * TempVec35free(1)
-                        TempLineData.end_point(2) = TempVec35free2(2) + VentLengthUp * TempVec35free(2)
+                        TempLineData.start_point(0) = TempFaceCenter(0) - VentLengthDown * TempNormalVect(0)
+                        TempLineData.start_point(1) = TempFaceCenter(1) - VentLengthDown * TempNormalVect(1)
+                        TempLineData.start_point(2) = TempFaceCenter(2) - VentLengthDown * TempNormalVect(2)
+                        TempLineData.end_point(0) = TempFaceCenter(0) + VentLengthUp * TempNormalVect(0)
+                        TempLineData.end_point(1) = TempFaceCenter(1) + VentLengthUp * TempNormalVect(1)
+                        TempLineData.end_point(2) = TempFaceCenter(2) + VentLengthUp * TempNormalVect(2)
 
                         Call ufSess.Curve.CreateLine(TempLineData, TempLineObjTag)
                         Call ufSess.Obj.SetLineWidth(TempLineObjTag, 2)
