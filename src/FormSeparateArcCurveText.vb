@@ -1161,11 +1161,11 @@ Public Class FormSeparateArcCurveText
             End Try
 
             ' Removes empty groups and any leftover highlighting after the build.
-            Dim Objparoplessclean = TheSess.NewPartCleanup()
-            Objparoplessclean.TurnOffHighlighting = True
-            Objparoplessclean.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
-            Objparoplessclean.DoCleanup()
-            Objparoplessclean.Dispose()
+            Dim EmptyGroupCleanup = TheSess.NewPartCleanup()
+            EmptyGroupCleanup.TurnOffHighlighting = True
+            EmptyGroupCleanup.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
+            EmptyGroupCleanup.DoCleanup()
+            EmptyGroupCleanup.Dispose()
 
         Catch Err As Exception
             MsgBox(Err.ToString())
@@ -1300,7 +1300,7 @@ Public Class FormSeparateArcCurveText
     ''' that carry TheSeparationArcTextId are loaded.
     ''' </summary>
     Private Sub LabelSelectExistSeparationText_Click(sender As Object, e As EventArgs) Handles LabelSelectExistSeparationText.Click
-        Dim ifIntLoc As Boolean = False
+        Dim KeepHighlighted As Boolean = False
         Dim MaskArray(0) As Selection.MaskTriple
         Dim ThenXOpen_TaggedObject As TaggedObject = Nothing
         Dim ThisGroupObj As Group = Nothing
@@ -1314,7 +1314,7 @@ Public Class FormSeparateArcCurveText
         Me.Visible = False
 
         Try
-            Dim Response As Selection.Response = SelectSingleObj("选择圆弧重排文字话框", "选择圆弧重排文字", ifIntLoc, MaskArray, ThenXOpen_TaggedObject)
+            Dim Response As Selection.Response = SelectSingleObj("选择圆弧重排文字话框", "选择圆弧重排文字", KeepHighlighted, MaskArray, ThenXOpen_TaggedObject)
 
             If Response = Selection.Response.ObjectSelected Then
                 Dim ObjSubType As Integer
@@ -1484,7 +1484,7 @@ Public Class FormSeparateArcCurveText
     ''' Update builds a new group and leaves any earlier result in place.
     ''' </summary>
     Private Sub LabelSelectArcText_Click(sender As Object, e As EventArgs) Handles LabelSelectArcText.Click
-        Dim ifIntLoc As Boolean = False
+        Dim KeepHighlighted As Boolean = False
         Dim MaskArray(5) As Selection.MaskTriple
         Dim SelectObjIndex As NXObject() = Nothing
         Dim NewSelectObjIndex As Integer = -1
@@ -1520,7 +1520,7 @@ Public Class FormSeparateArcCurveText
 
         Try
             LocalIniTextCurveIndex = -1
-            If SelectNXObjects(TempCh_1, ifIntLoc, MaskArray, SelectObjIndex) Then
+            If SelectNXObjects(TempCh_1, KeepHighlighted, MaskArray, SelectObjIndex) Then
                 LocalIniTextCurveIndex = -1
                 TheDeleteIndex = -1
                 LocalGroupName = ""
@@ -1552,7 +1552,7 @@ Public Class FormSeparateArcCurveText
     ''' highlighted during selection and are unhighlighted in Finally.
     ''' </summary>
     Private Sub LabelAddText_Click(sender As Object, e As EventArgs) Handles LabelAddText.Click
-        Dim ifIntLoc As Boolean = True
+        Dim KeepHighlighted As Boolean = True
         Dim MaskArray(5) As Selection.MaskTriple
         Dim SelectObjIndex As NXObject() = Nothing
 
@@ -1564,11 +1564,11 @@ Public Class FormSeparateArcCurveText
             Me.Enabled = False
             Me.SendToBack()
             Me.Visible = False
-            Dim Objparoplessclean1 = TheSess.NewPartCleanup()
-            Objparoplessclean1.TurnOffHighlighting = True
-            Objparoplessclean1.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
-            Objparoplessclean1.DoCleanup()
-            Objparoplessclean1.Dispose()
+            Dim EmptyGroupCleanup1 = TheSess.NewPartCleanup()
+            EmptyGroupCleanup1.TurnOffHighlighting = True
+            EmptyGroupCleanup1.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
+            EmptyGroupCleanup1.DoCleanup()
+            EmptyGroupCleanup1.Dispose()
             ufSess.Disp.Refresh()
 
             Call HighLightObj(LocalIniSelectedNXObjTag, LocalIniTextCurveIndex, 1)
@@ -1600,7 +1600,7 @@ Public Class FormSeparateArcCurveText
             TempCh_1 = "将选择要添加的曲线文字"
             Do While IfShowSelectForm = True
 
-                IfShowSelectForm = SelectNXObjects(TempCh_1, ifIntLoc, MaskArray, SelectObjIndex)
+                IfShowSelectForm = SelectNXObjects(TempCh_1, KeepHighlighted, MaskArray, SelectObjIndex)
 
                 If IfShowSelectForm = False Then
                     Exit Do
@@ -1632,11 +1632,11 @@ Public Class FormSeparateArcCurveText
 
             Call HighLightObj(LocalIniSelectedNXObjTag, LocalIniTextCurveIndex, 0)
 
-            Dim TempObjparoplessclean1 = TheSess.NewPartCleanup()
-            TempObjparoplessclean1.TurnOffHighlighting = True
-            TempObjparoplessclean1.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
-            TempObjparoplessclean1.DoCleanup()
-            TempObjparoplessclean1.Dispose()
+            Dim TempEmptyGroupCleanup1 = TheSess.NewPartCleanup()
+            TempEmptyGroupCleanup1.TurnOffHighlighting = True
+            TempEmptyGroupCleanup1.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
+            TempEmptyGroupCleanup1.DoCleanup()
+            TempEmptyGroupCleanup1.Dispose()
         End Try
 
     End Sub
@@ -1647,7 +1647,7 @@ Public Class FormSeparateArcCurveText
             Exit Sub
         End If
 
-        Dim ifIntLoc As Boolean = False
+        Dim KeepHighlighted As Boolean = False
         Dim MaskArray(5) As Selection.MaskTriple
         Dim SelectObjIndex As NXObject() = Nothing
         Dim iii, jjj As Integer
@@ -1657,11 +1657,11 @@ Public Class FormSeparateArcCurveText
             Me.Enabled = False
             Me.SendToBack()
             Me.Visible = False
-            Dim Objparoplessclean = TheSess.NewPartCleanup()
-            Objparoplessclean.TurnOffHighlighting = True
-            Objparoplessclean.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
-            Objparoplessclean.DoCleanup()
-            Objparoplessclean.Dispose()
+            Dim EmptyGroupCleanup = TheSess.NewPartCleanup()
+            EmptyGroupCleanup.TurnOffHighlighting = True
+            EmptyGroupCleanup.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
+            EmptyGroupCleanup.DoCleanup()
+            EmptyGroupCleanup.Dispose()
             Call PreViewSeparation()
 
             MaskArray(0).Type = UFConstants.UF_line_type
@@ -1692,7 +1692,7 @@ Public Class FormSeparateArcCurveText
             SelectObjIndex = Nothing
             Do While IfShowSelectForm = True
 
-                IfShowSelectForm = SelectNXObjects(TempCh_1, ifIntLoc, MaskArray, SelectObjIndex)
+                IfShowSelectForm = SelectNXObjects(TempCh_1, KeepHighlighted, MaskArray, SelectObjIndex)
                 If IfShowSelectForm = False Then
                     Exit Do
                 End If
@@ -1718,11 +1718,11 @@ Public Class FormSeparateArcCurveText
         Catch ex As Exception
 
         Finally
-            Dim TempObjparoplessclean = TheSess.NewPartCleanup()
-            TempObjparoplessclean.TurnOffHighlighting = True
-            TempObjparoplessclean.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
-            TempObjparoplessclean.DoCleanup()
-            TempObjparoplessclean.Dispose()
+            Dim TempEmptyGroupCleanup = TheSess.NewPartCleanup()
+            TempEmptyGroupCleanup.TurnOffHighlighting = True
+            TempEmptyGroupCleanup.GroupsToDelete = PartCleanup.DeleteGroups.GroupsEmpty
+            TempEmptyGroupCleanup.DoCleanup()
+            TempEmptyGroupCleanup.Dispose()
             Me.Enabled = True
             Me.Visible = True
             Me.BringToFront()
