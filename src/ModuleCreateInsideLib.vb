@@ -1266,12 +1266,12 @@ Module ModuleCreateInsideLib
                             TheAskDistanceTolerane = NX_Tolerance
                         End If
                         TheLibWriter.WriteLine("\" + TheChar)
-                        Dim TheMincnObject As NXObject
-                        TheMincnObject = NXObjectManager.Get(InsideCharCurve(Loop1).CenterLineTag)
+                        Dim TheCenterLineObject As NXObject
+                        TheCenterLineObject = NXObjectManager.Get(InsideCharCurve(Loop1).CenterLineTag)
                         ' A center line no longer than 0.5 is written as width 0 only when its
                         ' "CharWidth_0_ID" attribute contains "true", ignoring case.
                         If TheLength <= 0.5 Then
-                            If TheMincnObject.HasUserAttribute("CharWidth_0_ID", NXObject.AttributeType.String, -1) AndAlso TheMincnObject.GetUserAttribute("CharWidth_0_ID", NXObject.AttributeType.String, -1).StringValue.ToLower.Contains("true") Then
+                            If TheCenterLineObject.HasUserAttribute("CharWidth_0_ID", NXObject.AttributeType.String, -1) AndAlso TheCenterLineObject.GetUserAttribute("CharWidth_0_ID", NXObject.AttributeType.String, -1).StringValue.ToLower.Contains("true") Then
                                 TheLength = 0.0#
                             End If
                         End If
