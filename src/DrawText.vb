@@ -290,10 +290,10 @@ Module DrawText
             ' file always ends with the space entry.
             If BeCanSaveFontToHard Then
                 If Not BeFindSpace Then
-                    Dim TheSpaceTopat100Point As New System.Drawing.Point(0, 0)
+                    Dim TheSpaceOrigin As New System.Drawing.Point(0, 0)
                     Dim TheSpaceStringFormat As StringFormat = StringFormat.GenericTypographic
                     Dim TheSpacePath As GraphicsPath = New GraphicsPath(Drawing2D.FillMode.Alternate)
-                    TheSpacePath.AddString(SpaceCharDefaultWidthBy, TheFontToChange.FontFamily, TheFontToChange.Style, TheFontToChange.SizeInPoints, TheSpaceTopat100Point, TheSpaceStringFormat)
+                    TheSpacePath.AddString(SpaceCharDefaultWidthBy, TheFontToChange.FontFamily, TheFontToChange.Style, TheFontToChange.SizeInPoints, TheSpaceOrigin, TheSpaceStringFormat)
                     Dim MyPathIterSpace As New GraphicsPathIterator(TheSpacePath)
                     Dim TheBoundSpace As New RectangleF
                     TheBoundSpace = TheSpacePath.GetBounds()
@@ -442,7 +442,7 @@ Module DrawText
         Dim myStr As String
         Dim a0 As Double = 1
         Dim a1 As Double = 0
-        Dim heta As Double = 0
+        Dim TangentAngle As Double = 0
         For i = 0 To LineNum   '将Line数据存入Library
             TheWriter.WriteLine(TheLine(i).sPt_x.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheLine(i).sPt_y.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
             TheLine(i).ePt_x.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & TheLine(i).ePt_y.ToString(System.Globalization.CultureInfo.InvariantCulture))
@@ -466,16 +466,16 @@ Module DrawText
 
                 ' Start tangent angle from P0 to P1, in degrees, in the range -180 to 180. If the
                 ' two points are equal, Atan2 returns 0.
-                heta = 180 / Math.PI * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
-                myStr = myStr & heta.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+                TangentAngle = 180 / Math.PI * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
+                myStr = myStr & TangentAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
 
                 a0 = Vu_Value(TheSpline(i).SplPt(0, 0), TheSpline(i).SplPt(1, 0), TheSpline(i).SplPt(2, 0), TheSpline(i).SplPt(3, 0))
                 a1 = Vu_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
 
-                heta = 180 / Math.PI * Math.Atan2(a1, a0)
-                myStr = myStr & heta.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
-                heta = 180 / Math.PI * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
-                myStr = myStr & heta.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                TangentAngle = 180 / Math.PI * Math.Atan2(a1, a0)
+                myStr = myStr & TangentAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+                TangentAngle = 180 / Math.PI * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
+                myStr = myStr & TangentAngle.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheWriter.WriteLine(myStr)
             Next
         Else    '使用4个控制点的字符曲线数据
