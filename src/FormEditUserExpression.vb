@@ -1013,14 +1013,14 @@ Public Class FormEditUserExpression
                 QueneItems(QueneIndex) = ListItems(ThisIndex)
                 QueneIndex = QueneIndex + 1
             Next
-            ItemsIndex(QueneItems, 0, ListCount - ThisCount - 1)
+            SortItemsByColumn(QueneItems, 0, ListCount - ThisCount - 1)
             Me.ListViewMain.Items.Clear()
             Me.ListViewMain.Items.AddRange(QueneItems)
 
         Else
             ' Every row has Text plus two subitems, so SubItems(1) and SubItems(2) exist for the
             ' sort.
-            ItemsIndex(ListItems, ColumnIndex, ListCount - 1)
+            SortItemsByColumn(ListItems, ColumnIndex, ListCount - 1)
             Me.ListViewMain.Items.Clear()
             Me.ListViewMain.Items.AddRange(ListItems)
         End If
@@ -1046,7 +1046,7 @@ Public Class FormEditUserExpression
     ''' not the count. BackItems is a snapshot taken first, because ThisItems is overwritten while
     ''' the sorted positions are read back.
     ''' </summary>
-    Private Sub ItemsIndex(ByRef ThisItems() As ListViewItem, ColumnIndex As Int32, ThisCount As Int32)
+    Private Sub SortItemsByColumn(ByRef ThisItems() As ListViewItem, ColumnIndex As Int32, ThisCount As Int32)
         Dim ThisIndex As Int32 = 0
         Dim PositonArray(ThisCount) As Int32
         Dim BackItems(ThisCount) As ListViewItem
