@@ -625,18 +625,18 @@ Module CreatFontOnline
                 SplinePoles(7) = xTangent(1)
                 SplinePoles(8) = TheSpline(i).SplPt(3, 0)
                 SplinePoles(9) = TheSpline(i).SplPt(3, 1)
-                ' 57.29577951308232 is degrees per radian. The angle is turned back into radians
-                ' with 0.017453292519943295 further down, so the start tangent becomes the unit
+                ' EndOfPi is degrees per radian. The angle is turned back into radians
+                ' with PiDivBy180 further down, so the start tangent becomes the unit
                 ' direction of P1 - P0. When P1 equals P0, Atan2(0, 0) is 0 and the tangent is (1,
                 ' 0).
-                TempAngle = 57.29577951308232 * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
+                TempAngle = EndOfPi * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
                 SplinePoles(10) = TempAngle
                 vu = Vu_Value(TheSpline(i).SplPt(0, 0), TheSpline(i).SplPt(1, 0), TheSpline(i).SplPt(2, 0), TheSpline(i).SplPt(3, 0))
 
                 vu2 = Vu_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
-                TempAngle = 57.29577951308232 * Math.Atan2(vu2, vu)
+                TempAngle = EndOfPi * Math.Atan2(vu2, vu)
                 SplinePoles(11) = TempAngle
-                TempAngle = 57.29577951308232 * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
+                TempAngle = EndOfPi * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
                 SplinePoles(12) = TempAngle
                 ThisCharLib(ThisAsc).SplineObj(i + 1).NumPoint = 5
                 ThisCharLib(ThisAsc).SplineObj(i + 1).NewSpline = False
@@ -666,21 +666,21 @@ Module CreatFontOnline
                 ThisCharLib(ThisAsc).SplineObj(i + 1).zPt(4) = 0.0
 
                 ThisCharLib(ThisAsc).SplineObj(i + 1).zPt(5) = 0.0
-                ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(1) = Math.Cos(0.017453292519943295 * SplinePoles(10))
+                ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(1) = Math.Cos(PiDivBy180 * SplinePoles(10))
                 ' The middle tangents are chords rather than angles: point 3 minus point 1 here,
                 ' and point 5 minus point 3 for the fourth.
                 ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(2) = SplinePoles(4) - SplinePoles(0)
-                ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(3) = Math.Cos(0.017453292519943295 * SplinePoles(11))
+                ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(3) = Math.Cos(PiDivBy180 * SplinePoles(11))
                 ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(4) = SplinePoles(8) - SplinePoles(4)
 
-                ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(5) = Math.Cos(0.017453292519943295 * SplinePoles(12))
+                ThisCharLib(ThisAsc).SplineObj(i + 1).xTan(5) = Math.Cos(PiDivBy180 * SplinePoles(12))
 
-                ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(1) = Math.Sin(0.017453292519943295 * SplinePoles(10))
+                ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(1) = Math.Sin(PiDivBy180 * SplinePoles(10))
                 ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(2) = SplinePoles(5) - SplinePoles(1)
-                ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(3) = Math.Sin(0.017453292519943295 * SplinePoles(11))
+                ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(3) = Math.Sin(PiDivBy180 * SplinePoles(11))
                 ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(4) = SplinePoles(9) - SplinePoles(5)
 
-                ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(5) = Math.Sin(0.017453292519943295 * SplinePoles(12))
+                ThisCharLib(ThisAsc).SplineObj(i + 1).yTan(5) = Math.Sin(PiDivBy180 * SplinePoles(12))
 
                 ThisCharLib(ThisAsc).SplineObj(i + 1).zTan(1) = 0.0
                 ThisCharLib(ThisAsc).SplineObj(i + 1).zTan(2) = 0.0

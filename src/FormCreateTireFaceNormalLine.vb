@@ -602,7 +602,7 @@ Public Class FormCreateTireFaceNormalLine
                 If GetWcsFaceNormalByPoint(ArcCenterABS, NormalVec, FaceCenter) = True Then          '根据排气孔的中心点，得到胎侧的法向和中心点
                     UnitVect(NormalVec)
                     If BackAngle <> 0 Then
-                        AngleToDeal = PI / 180 * BackAngle
+                        AngleToDeal = PiDivBy180 * BackAngle
                         WorkTopAngle = VectAngle(NormalVec, ZVectWCS)
                         ' The tilt is clamped to the normal's angle from WCS Z, so it never
                         ' exceeds that angle. Example: BackAngle 10 gives 0.1745 rad, but a normal
@@ -838,7 +838,7 @@ Public Class FormCreateTireFaceNormalLine
                 If GetWcsFaceNormalByPoint(ArcCenterABS, NormalVec, FaceCenter) = True Then          '根据排气孔的中心点，得到胎侧的法向和中心点
                     UnitVect(NormalVec)
                     If BackAngle <> 0 Then
-                        AngleToDeal = PI / 180 * BackAngle
+                        AngleToDeal = PiDivBy180 * BackAngle
                         WorkTopAngle = VectAngle(NormalVec, ZVectWCS)
                         If AngleToDeal > WorkTopAngle Then AngleToDeal = WorkTopAngle
 

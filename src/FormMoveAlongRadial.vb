@@ -20,7 +20,7 @@ Public Class FormMoveAlongRadial
         gate.TheMainForm.Visible = False
         ' The radial direction is the total angle plus the phase, in degrees, turned into a unit
         ' vector in the XY plane.
-        Dim ThisAngle As Double = (CDbl(gate.TheMainForm.TextBox_TotalAngle.Text) + CDbl(gate.TheMainForm.TextBoxPhase.Text)) * (Math.PI / 180)
+        Dim ThisAngle As Double = (CDbl(gate.TheMainForm.TextBox_TotalAngle.Text) + CDbl(gate.TheMainForm.TextBoxPhase.Text)) * PiDivBy180
         iThis = Math.Cos(ThisAngle)
         jThis = Math.Sin(ThisAngle)
         kThis = 0

@@ -306,9 +306,9 @@ Public Class FormSelectDalbezoMillTool
                 Dim ParmR1 As Double = 0.0#
                 ' With no taper the factor is tan(45°) = 1, so the corner radius must equal half
                 ' the diameter for a ball end (D=10, R1=5 gives "BEM10"). A taper of B changes it
-                ' to tan((90-B)/2): B=10 gives tan(40°) ≈ 0.839. 0.017453292519943295 is π/180,
+                ' to tan((90-B)/2): B=10 gives tan(40°) ≈ 0.839. PiDivBy180 is π/180,
                 ' degrees to radians.
-                ParmR1 = cr * Math.Tan(0.5 * (90 - TapAng) * 0.017453292519943295)
+                ParmR1 = cr * Math.Tan(0.5 * (90 - TapAng) * PiDivBy180)
                 If Math.Round(ParmR1, 3) = Math.Round(0.5 * ToolDia, 3) Then
                     LocalToolName = "BEM" & ToolDia.ToString()
                 ElseIf Math.Round(ParmR1, 3) < Math.Round(0.5 * ToolDia, 3) Then
@@ -370,7 +370,7 @@ Public Class FormSelectDalbezoMillTool
             ' The chamfer needs 0.5·D·tan(B) ≥ C. D=20 and B=45 give 10, so C=8 passes and C=12
             ' does not. A failing set gets the bare "CHF" name here, and BtnApply_Click refuses to
             ' create it.
-            If 0.5 * ToolDia * Math.Tan(0.017453292519943295 * ChmfAngle) < ChmfLen Then
+            If 0.5 * ToolDia * Math.Tan(PiDivBy180 * ChmfAngle) < ChmfLen Then
                 LocalToolName = "CHF"
             Else
                 LocalToolName = "CHF" & ToolDia.ToString() & "C" & ChmfLen & "B" & ChmfAngle
@@ -506,7 +506,7 @@ Public Class FormSelectDalbezoMillTool
 
             ' This is the same geometric test as in SetupToolAutoName. It runs before the name
             ' checks, so a conflicting set never reaches the duplicate search.
-            If 0.5 * ToolDia * Math.Tan(0.017453292519943295 * ChmfAngle) < ChmfLen Then
+            If 0.5 * ToolDia * Math.Tan(PiDivBy180 * ChmfAngle) < ChmfLen Then
 
 
                 MsgBox("刀具参数相互冲突！请按下述方法中的一个或多个解决：" & vbCrLf &
@@ -616,7 +616,7 @@ Public Class FormSelectDalbezoMillTool
     Private Sub TextBoxDrill_ToolDia_TextChanged(sender As Object, e As EventArgs) Handles TextBoxDrill_ToolDia.TextChanged
         ' Tip length is 0.5·D·tan(90° - PA/2). D=12 and PA=118 give 6·tan(31°) ≈ 3.6052, the value
         ' the designer and SetDrillToolToDefault put in the read-only box.
-        Dim TipLen As Double = 0.5 * Val(TextBoxDrill_ToolDia.Text) * Math.Tan(0.017453292519943295 * (90 - 0.5 * Val(TextBoxDrill_TipAngle.Text)))
+        Dim TipLen As Double = 0.5 * Val(TextBoxDrill_ToolDia.Text) * Math.Tan(PiDivBy180 * (90 - 0.5 * Val(TextBoxDrill_TipAngle.Text)))
         TextBoxDrill_TipLen.Text = Math.Round(TipLen, 12).ToString()
         If LocalAutoToolNameID Then
             SetupToolAutoName()
@@ -628,7 +628,7 @@ Public Class FormSelectDalbezoMillTool
     ''' length.
     ''' </summary>
     Private Sub TextBoxDrill_TipAngle_TextChanged(sender As Object, e As EventArgs) Handles TextBoxDrill_TipAngle.TextChanged
-        Dim TipLen As Double = 0.5 * Val(TextBoxDrill_ToolDia.Text) * Math.Tan(0.017453292519943295 * (90 - 0.5 * Val(TextBoxDrill_TipAngle.Text)))
+        Dim TipLen As Double = 0.5 * Val(TextBoxDrill_ToolDia.Text) * Math.Tan(PiDivBy180 * (90 - 0.5 * Val(TextBoxDrill_TipAngle.Text)))
         TextBoxDrill_TipLen.Text = Math.Round(TipLen, 12).ToString()
         If LocalAutoToolNameID Then
             SetupToolAutoName()

@@ -137,7 +137,7 @@ Public Class FormSeparateArcCurveText
                 ' The angle between the normal and Z is converted to degrees. Above 90 it is
                 ' folded, so an upward and a downward normal give the same scale. Example: a 30°
                 ' tilt gives cos 30° ≈ 0.866.
-                TempTheta = VectAngle(0, 0, 1, TheFaceNormal(0), TheFaceNormal(1), TheFaceNormal(2)) * 57.29577951308232
+                TempTheta = VectAngle(0, 0, 1, TheFaceNormal(0), TheFaceNormal(1), TheFaceNormal(2)) * EndOfPi
 
                 If TempTheta > 90 Then
                     TempTheta = 180 - TempTheta
@@ -150,7 +150,7 @@ Public Class FormSeparateArcCurveText
                     System.IO.File.Delete(TheVBtoGripPathName + "\NormalFaceValue.txt")
                 End If
 
-                LocalNormalScale = Math.Cos(0.017453292519943295 * TempTheta)
+                LocalNormalScale = Math.Cos(PiDivBy180 * TempTheta)
 
             Catch Ex As Exception
                 LocalNormalScale = 1
@@ -371,7 +371,7 @@ Public Class FormSeparateArcCurveText
                             ' The parameter has to count from the base-radius end. If the
                             ' projected curve runs opposite to the planar base→initial direction
                             ' (angle above 90°), the complement is used instead.
-                            If 57.29577951308232 * VectAngle(TempDeltaVect, TempCurveSideVect) > 90 Then
+                            If EndOfPi * VectAngle(TempDeltaVect, TempCurveSideVect) > 90 Then
                                 ArcLengthPercent = 1 - ArcLengthPercent
 
                             End If
@@ -654,12 +654,12 @@ Public Class FormSeparateArcCurveText
                         ' the sign test, so a character sitting on the anchor (for example −1e-9
                         ' rad) is not pushed a full turn away.
                         If LocalLocationType = 0 Then
-                            If Math.Round(57.29577951308232 * RoateTheta, 5) < 0 Then
+                            If Math.Round(EndOfPi * RoateTheta, 5) < 0 Then
                                 RoateTheta = 2 * Math.PI + RoateTheta
                             End If
                         End If
                         If LocalLocationType = 2 Then
-                            If Math.Round(57.29577951308232 * RoateTheta, 5) > 0 Then
+                            If Math.Round(EndOfPi * RoateTheta, 5) > 0 Then
                                 RoateTheta = RoateTheta - 2 * Math.PI
                             End If
 
@@ -791,7 +791,7 @@ Public Class FormSeparateArcCurveText
 
                         ' The character width is its angular span (in degrees) converted to arc
                         ' length at the new radius. For example, 2° at 235 gives about 8.20.
-                        Dim IfScaleX As Double = NewcRadius * 0.017453292519943295 * (SeparationCurveTextArray(SeparationIndex).xaMax - SeparationCurveTextArray(SeparationIndex).xaMin)
+                        Dim IfScaleX As Double = NewcRadius * PiDivBy180 * (SeparationCurveTextArray(SeparationIndex).xaMax - SeparationCurveTextArray(SeparationIndex).xaMin)
                         Dim NewIfScaleX As Double = IfScaleX - TheMirrorTextWidth
                         If NewIfScaleX > 1.5 * TheMirrorTextWidth Then
                             ApplyXScale = NewIfScaleX / IfScaleX
@@ -932,7 +932,7 @@ Public Class FormSeparateArcCurveText
                         ' to half a width right, and a vertical line closes the right end.
                         ' Example: height 5 and width 4 give lines from x−15 to x+2.
                         If SeparationIndex = 0 Then
-                            TheArcLength_Dividend = 0.017453292519943295 * (SeparationCurveTextArray(0).xaMax - SeparationCurveTextArray(0).xaMin) * TempRadius
+                            TheArcLength_Dividend = PiDivBy180 * (SeparationCurveTextArray(0).xaMax - SeparationCurveTextArray(0).xaMin) * TempRadius
                             TheRadius_Dividend = (SeparationCurveTextArray(0).yrMax - SeparationCurveTextArray(0).yrMin)
 
                             TempPoint1(0) = ThePoint(0) - 3 * TheRadius_Dividend

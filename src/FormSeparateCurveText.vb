@@ -144,7 +144,7 @@ Public Class FormSeparateCurveText
 
             ' Point on the arrangement circle in the main form's centre frame. For example, angle
             ' 30 with phase 60 gives 90°, i.e. (cx, cy + R, cz).
-            RadAngle = PI / 180 * (Val(TextBoxAngle.Text) + Val(TheMainForm.TextBoxPhase.Text))
+            RadAngle = PiDivBy180 * (Val(TextBoxAngle.Text) + Val(TheMainForm.TextBoxPhase.Text))
             TheNormalPt(0) = LocalCenter(0) + RadValue * Cos(RadAngle)
             TheNormalPt(1) = LocalCenter(1) + RadValue * Sin(RadAngle)
             TheNormalPt(2) = LocalCenter(2)
@@ -174,7 +174,7 @@ Public Class FormSeparateCurveText
                 ' The result file is removed after reading so a later failed run cannot pick up
                 ' this value.
                 If (File.Exists(TheVBtoGripPathName & "\NormalFaceValue.txt")) Then File.Delete(TheVBtoGripPathName & "\NormalFaceValue.txt")
-                LocalNormalScale = Cos(PI / 180 * TheCosAngle)
+                LocalNormalScale = Cos(PiDivBy180 * TheCosAngle)
             Catch ex As Exception
                 LocalNormalScale = 1.0
             End Try
@@ -387,7 +387,7 @@ Public Class FormSeparateCurveText
                     Call MoveObjByTwoCsys(CenPtStart, IniCharxVect, IniCharyVect, CenPtStart, xVectStart, yVectStart, TheCharSeparateStruct(CharLabel).CurveTag, TheCharSeparateStruct(CharLabel).CurveIndex)
 
                     '获取字符定位点
-                    CutTheta = PI / 180 * (TextWidthAngle + TextPhaseAngle) - (TheCharSeparateStruct(CharLabel).xaMin + TheCharSeparateStruct(CharLabel).xaMax) / 2 / TheCircRad
+                    CutTheta = PiDivBy180 * (TextWidthAngle + TextPhaseAngle) - (TheCharSeparateStruct(CharLabel).xaMin + TheCharSeparateStruct(CharLabel).xaMax) / 2 / TheCircRad
 
                     ' Radial unit vector in WCS at the character's angle. It becomes the
                     ' character's y axis, so the text's up direction points away from the circle
@@ -784,7 +784,7 @@ Public Class FormSeparateCurveText
             RefPt(2) = Val(TheMainForm.TextBox_Z.Text)
             ' The main form's phase is subtracted because every later use adds it back. For
             ' example, a point at 45° with phase 30 stores 15.
-            TextBoxAngle.Text = ((180.0 / Math.PI * Math.Atan2(TheRadPt(1) - RefPt(1), TheRadPt(0) - RefPt(0))) - TheCsysPhase).ToString
+            TextBoxAngle.Text = ((EndOfPi * Math.Atan2(TheRadPt(1) - RefPt(1), TheRadPt(0) - RefPt(0))) - TheCsysPhase).ToString
         End If
         Me.Enabled = True
         Me.Visible = True
@@ -926,7 +926,7 @@ Public Class FormSeparateCurveText
             GetLineVector("选择文字的倾斜角矢量", TheObjVect, TheActPt)
             ufSess.Disp.Refresh()
             ufSess.Disp.Conehead(-1, TheActPt, TheObjVect, 0)
-            Dim TheSlantAngle As Double = 180 / PI * VectAngle(TheObjVect, RefxVect)
+            Dim TheSlantAngle As Double = EndOfPi * VectAngle(TheObjVect, RefxVect)
             ' Folds the picked direction into [0, 90) and flips the vector to match, so the sign
             ' test below uses the folded direction. For example, 100° becomes 80°.
             If TheSlantAngle >= 90 Then
@@ -936,7 +936,7 @@ Public Class FormSeparateCurveText
                 TheObjVect(2) = -TheObjVect(2)
             End If
             ' Negative when the folded slant direction points against the text line direction.
-            If 180 / PI * VectAngle(TheObjVect, LocalLineVect) > 90 Then
+            If EndOfPi * VectAngle(TheObjVect, LocalLineVect) > 90 Then
                 TheSlantAngle = -TheSlantAngle
             End If
             TextBoxLineTextSlantAngle.Text = (Math.Round(TheSlantAngle, 12)).ToString

@@ -112,16 +112,16 @@ Module ModuleCreateInsideLib
         ' counterclockwise on the circle, so the arc starts at sPt. Otherwise the counterclockwise
         ' arc starts at ePt, and the flag tells the caller to swap the endpoints.
         If theTmpVect(2) > 0.0 Then
-            stAngle = 180.0 / PI * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
+            stAngle = EndOfPi * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
             ThisSpt_Change_Ept = False
         Else
-            stAngle = 180.0 / PI * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
+            stAngle = EndOfPi * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
             ThisSpt_Change_Ept = True
         End If
         If ThisSpt_Change_Ept Then
-            TheAngle1 = 180.0 / PI * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
+            TheAngle1 = EndOfPi * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
         Else
-            TheAngle1 = 180.0 / PI * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
+            TheAngle1 = EndOfPi * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
         End If
         ' The sweep is the counterclockwise turn from the start angle to the other endpoint, in
         ' degrees, kept in the range (0, 360].
@@ -752,16 +752,16 @@ Module ModuleCreateInsideLib
                                     ' Points 1, 3 and 5 take unit tangents from angles in degrees
                                     ' (values 10 to 12), so 90 gives (0,1). Points 2 and 4 take
                                     ' the chord between their neighbours, for example P3 - P1.
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(1) = CDbl(System.Math.Cos(PI / 180.0 * ListLineInfo(10)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(1) = CDbl(System.Math.Cos(PiDivBy180 * ListLineInfo(10)))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(2) = ListLineInfo(4) - ListLineInfo(0)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(3) = CDbl(System.Math.Cos(PI / 180.0 * ListLineInfo(11)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(3) = CDbl(System.Math.Cos(PiDivBy180 * ListLineInfo(11)))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(4) = ListLineInfo(8) - ListLineInfo(4)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(5) = CDbl(System.Math.Cos(PI / 180.0 * ListLineInfo(12)))
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(1) = CDbl(System.Math.Sin(PI / 180.0 * ListLineInfo(10)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(5) = CDbl(System.Math.Cos(PiDivBy180 * ListLineInfo(12)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(1) = CDbl(System.Math.Sin(PiDivBy180 * ListLineInfo(10)))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(2) = ListLineInfo(5) - ListLineInfo(1)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(3) = CDbl(System.Math.Sin(PI / 180.0 * ListLineInfo(11)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(3) = CDbl(System.Math.Sin(PiDivBy180 * ListLineInfo(11)))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(4) = ListLineInfo(9) - ListLineInfo(5)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(5) = CDbl(System.Math.Sin(PI / 180.0 * ListLineInfo(12)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(5) = CDbl(System.Math.Sin(PiDivBy180 * ListLineInfo(12)))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).zTan(1) = 0.0
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).zTan(2) = 0.0
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).zTan(3) = 0.0
