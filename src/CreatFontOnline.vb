@@ -557,11 +557,11 @@ Module CreatFontOnline
                     ufSess.Obj.AskTypeAndSubtype(objectTags(LL), TypeGet, SubTypeGet)
                     ' Type 3 tags go to the line list and type 9 tags to the spline list; any
                     ' other type is dropped.
-                    If TypeGet = 3 Then
+                    If TypeGet = UFConstants.UF_line_type Then
                         ThisLineIndex = ThisLineIndex + 1
                         ThisLineTag(ThisLineIndex) = objectTags(LL)
                     End If
-                    If TypeGet = 9 Then
+                    If TypeGet = UFConstants.UF_spline_type Then
                         ThisSplineIndex = ThisSplineIndex + 1
                         ThisSplineTag(ThisSplineIndex) = objectTags(LL)
                     End If

@@ -37,7 +37,7 @@ Public Class FormCheckCurveLoop
             Scope(1).Type = UFConstants.UF_circle_type
             Scope(1).Subtype = 2
             Scope(1).SolidBodySubtype = 0
-            Scope(2).Type = 9
+            Scope(2).Type = UFConstants.UF_spline_type
             Scope(2).Subtype = 0
             Scope(2).SolidBodySubtype = 0
 

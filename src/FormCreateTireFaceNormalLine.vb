@@ -426,7 +426,7 @@ Public Class FormCreateTireFaceNormalLine
 
                             ObjTag = NXOpen.Tag.Null
                             Call ufSess.Obj.CycleByName("ZXLINE" & TempString, ObjTag)
-                            If ufSess.Obj.AskStatus(ObjTag) = 3 Then
+                            If ufSess.Obj.AskStatus(ObjTag) = UFConstants.UF_OBJ_ALIVE Then
                                 Call ufSess.Obj.DeleteObject(ObjTag)
                                 ObjTag = NXOpen.Tag.Null
                             End If
@@ -629,7 +629,7 @@ Public Class FormCreateTireFaceNormalLine
                     Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "ZXLINE" & TempName, UFConstants.UF_line_type, False, TempLineObjTag)
                     ' The single-ring update only edits a line that already exists under this name
                     ' and never creates one. The attributes it writes carry no ALL_ prefix.
-                    If ufSess.Obj.AskStatus(TempLineObjTag) = 3 Then
+                    If ufSess.Obj.AskStatus(TempLineObjTag) = UFConstants.UF_OBJ_ALIVE Then
                         TempFaceCenter(0) = FaceCenter(0) : TempFaceCenter(1) = FaceCenter(1) : TempFaceCenter(2) = FaceCenter(2)
                         TempNormalVect(0) = NormalVec(0) : TempNormalVect(1) = NormalVec(1) : TempNormalVect(2) = NormalVec(2)
                         ' The edited line ends up where the full update would draw it: in the
@@ -649,7 +649,7 @@ Public Class FormCreateTireFaceNormalLine
 
                         Call ufSess.Curve.EditLineData(TempLineObjTag, TempLineData)
                         Call ufSess.Obj.SetLineWidth(TempLineObjTag, 2)
-                        Call ufSess.Obj.SetFont(TempLineObjTag, 3)
+                        Call ufSess.Obj.SetFont(TempLineObjTag, UFConstants.UF_OBJ_FONT_PHANTOM)
                         Call ufSess.Obj.SetColor(TempLineObjTag, TheVentHoleColor)
                         Call ufSess.Obj.SetName(TempLineObjTag, "ZXLINE" & TempName)
 
@@ -860,7 +860,7 @@ Public Class FormCreateTireFaceNormalLine
 
                         TempLineObjTag = NXOpen.Tag.Null
                         Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "ZXLINE" & TempName, UFConstants.UF_line_type, False, TempLineObjTag)
-                        If ufSess.Obj.AskStatus(TempLineObjTag) = 3 Then
+                        If ufSess.Obj.AskStatus(TempLineObjTag) = UFConstants.UF_OBJ_ALIVE Then
                             ' The line from an earlier run is deleted and recreated, so none of
                             ' its old attributes survive.
                             Call ufSess.Obj.DeleteObject(TempLineObjTag)
@@ -889,7 +889,7 @@ Public Class FormCreateTireFaceNormalLine
 
                         Call ufSess.Curve.CreateLine(TempLineData, TempLineObjTag)
                         Call ufSess.Obj.SetLineWidth(TempLineObjTag, 2)
-                        Call ufSess.Obj.SetFont(TempLineObjTag, 3)
+                        Call ufSess.Obj.SetFont(TempLineObjTag, UFConstants.UF_OBJ_FONT_PHANTOM)
                         Call ufSess.Obj.SetColor(TempLineObjTag, TheVentHoleColor)
                         Call ufSess.Obj.SetName(TempLineObjTag, "ZXLINE" & TempName)
                         FirstNameCount += 1
@@ -1056,7 +1056,7 @@ Public Class FormCreateTireFaceNormalLine
 
                     TempLineObjTag = NXOpen.Tag.Null
                     Call ufSess.Obj.CycleByNameAndType(WorkPartTag, "ZXLINE" & TempName, UFConstants.UF_line_type, False, TempLineObjTag)
-                    If ufSess.Obj.AskStatus(TempLineObjTag) = 3 Then
+                    If ufSess.Obj.AskStatus(TempLineObjTag) = UFConstants.UF_OBJ_ALIVE Then
                         Call ufSess.Obj.DeleteObject(TempLineObjTag)
                         TempLineObjTag = NXOpen.Tag.Null
                     End If

@@ -46,7 +46,7 @@ Public Class FormCurveLength
             ' Removes the highlight from the previous curve before a new pick; the status check
             ' skips a tag that is unset or no longer alive.
             If gate.ufSess.Obj.AskStatus(ThisLocalCurveToAskLen_Tag) = UFConstants.UF_OBJ_ALIVE Then
-                gate.ufSess.Disp.SetHighlight(ThisLocalCurveToAskLen_Tag, 0)
+                gate.ufSess.Disp.SetHighlight(ThisLocalCurveToAskLen_Tag, UFConstants.UF_DISP_UNHIGHLIGHT)
             End If
             If gate.SelectSingleObj(AstringMessage, AstringTitle, ApromptMust, AmaskArray, AselectedObject) =
                 Selection.Response.ObjectSelected Then
@@ -94,7 +94,7 @@ Public Class FormCurveLength
     ''' </summary>
     Private Sub FormCurveLength_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         If gate.ufSess.Obj.AskStatus(ThisLocalCurveToAskLen_Tag) = UFConstants.UF_OBJ_ALIVE Then
-            gate.ufSess.Disp.SetHighlight(ThisLocalCurveToAskLen_Tag, 0)
+            gate.ufSess.Disp.SetHighlight(ThisLocalCurveToAskLen_Tag, UFConstants.UF_DISP_UNHIGHLIGHT)
         End If
         Me.Owner.Visible = True
         Me.Owner.Enabled = True

@@ -393,8 +393,8 @@ Public Class FormSeparateArcCurveText
                     Finally
                         ' Temporary construction curves are deleted on success, on a message exit
                         ' and on an exception.
-                        If ufSess.Obj.AskStatus(TheTempCopyCurveTag(0)) = 3 Then ufSess.Obj.DeleteObject(TheTempCopyCurveTag(0))
-                        If TheTempProjectCurTag IsNot Nothing AndAlso TheTempProjectCurTag.Length > 0 AndAlso ufSess.Obj.AskStatus(TheTempProjectCurTag(0)) = 3 Then ufSess.Obj.DeleteObject(TheTempProjectCurTag(0))
+                        If ufSess.Obj.AskStatus(TheTempCopyCurveTag(0)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(TheTempCopyCurveTag(0))
+                        If TheTempProjectCurTag IsNot Nothing AndAlso TheTempProjectCurTag.Length > 0 AndAlso ufSess.Obj.AskStatus(TheTempProjectCurTag(0)) = UFConstants.UF_OBJ_ALIVE Then ufSess.Obj.DeleteObject(TheTempProjectCurTag(0))
                     End Try
 
                 End If
@@ -1049,7 +1049,7 @@ Public Class FormSeparateArcCurveText
                     For SeparationLineindex = 0 To SeparationCurveTextIndex
                         ' Only axis lines that exist are grouped. Slots whose line was never
                         ' created are skipped by the status check.
-                        If ufSess.Obj.AskStatus(SeparationCurveTextArray(SeparationLineindex).NormalLineTag) = 3 Then
+                        If ufSess.Obj.AskStatus(SeparationCurveTextArray(SeparationLineindex).NormalLineTag) = UFConstants.UF_OBJ_ALIVE Then
                             ufSess.Group.AddMemberToGroup(SeparationCurveTextArray(SeparationLineindex).NormalLineTag, SeparateTextGroupTag)
                             CollectDeleteObj(SeparationCurveTextArray(SeparationLineindex).NormalLineTag)
                         End If

@@ -75,7 +75,7 @@ Public Class FormSeparateCurveText
         LocalLineVect(2) = 0.0
         LocalIniTextCurveIndex = -1
         ' One undo mark per form session. Each deletion of the previous result updates against it.
-        LocalUndoMarkId_SeparateText = TheSess.SetUndoMark(CType(0, Session.MarkVisibility), "DeleteLastSeparateText")
+        LocalUndoMarkId_SeparateText = TheSess.SetUndoMark(Session.MarkVisibility.Invisible, "DeleteLastSeparateText")
         ' An empty delete list means the first update deletes nothing.
         TheDeleteIndex = -1
         TheDeleteObj = Nothing
@@ -434,7 +434,7 @@ Public Class FormSeparateCurveText
                                     ufSess.Obj.SetLayer(TheCharSeparateStruct(CharLabel).NormalLineTag, WorkLayerId)
                                 End If
                                 ufSess.Obj.SetLineWidth(TheCharSeparateStruct(CharLabel).NormalLineTag, 2)
-                                ufSess.Obj.SetFont(TheCharSeparateStruct(CharLabel).NormalLineTag, 4)
+                                ufSess.Obj.SetFont(TheCharSeparateStruct(CharLabel).NormalLineTag, UFConstants.UF_OBJ_FONT_CENTERLINE)
                                 ufSess.Obj.SetColor(TheCharSeparateStruct(CharLabel).NormalLineTag, TheCenterLineColor)
                                 ufSess.Obj.SetName(TheCharSeparateStruct(CharLabel).NormalLineTag, "SeparationTextCurveCenter_LINE")
                             End If
@@ -601,8 +601,8 @@ Public Class FormSeparateCurveText
         Dim TheDispProp As New UFObj.DispProps
         '******************************************************************************
         ThisCurveIndex = -1
-        If ThisGroupObj.HasUserAttribute(ThisMainTitle & "_AllIndex", CType(5, NXOpen.NXObject.AttributeType), -1) = True Then
-            Index_LastIniTextHandle = CInt(ThisGroupObj.GetUserAttribute(ThisMainTitle & "_AllIndex", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
+        If ThisGroupObj.HasUserAttribute(ThisMainTitle & "_AllIndex", NXOpen.NXObject.AttributeType.String, -1) = True Then
+            Index_LastIniTextHandle = CInt(ThisGroupObj.GetUserAttribute(ThisMainTitle & "_AllIndex", NXOpen.NXObject.AttributeType.String, -1).StringValue)
             If Index_LastIniTextHandle >= 0 Then
                 ReDim ThisCurveTag(0 To Index_LastIniTextHandle)
                 '*****************************************************
@@ -633,14 +633,14 @@ Public Class FormSeparateCurveText
     ''' "TextBoxStepLen".
     ''' </summary>
     Sub GetControlParamFromGroupAttrib(ByVal ThisGroupObj As Group)
-        If ThisGroupObj.HasUserAttribute("TextBoxStepLen", CType(5, NXOpen.NXObject.AttributeType), -1) = False Then Exit Sub
+        If ThisGroupObj.HasUserAttribute("TextBoxStepLen", NXOpen.NXObject.AttributeType.String, -1) = False Then Exit Sub
         '*********************************************
         CheckBoxIniColor.Checked = True
         Try
-            TextBoxStepLen.Text = ThisGroupObj.GetUserAttribute("TextBoxStepLen", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue
-            TextBoxRadius.Text = ThisGroupObj.GetUserAttribute("TextBoxRadius", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue
-            TextBoxAngle.Text = ThisGroupObj.GetUserAttribute("TextBoxAngle", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue
-            CheckBoxUseNormalAngle.Checked = ThisGroupObj.GetUserAttribute("CheckBoxUseNormalAngle", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue.ToLower.Contains("true")
+            TextBoxStepLen.Text = ThisGroupObj.GetUserAttribute("TextBoxStepLen", NXOpen.NXObject.AttributeType.String, -1).StringValue
+            TextBoxRadius.Text = ThisGroupObj.GetUserAttribute("TextBoxRadius", NXOpen.NXObject.AttributeType.String, -1).StringValue
+            TextBoxAngle.Text = ThisGroupObj.GetUserAttribute("TextBoxAngle", NXOpen.NXObject.AttributeType.String, -1).StringValue
+            CheckBoxUseNormalAngle.Checked = ThisGroupObj.GetUserAttribute("CheckBoxUseNormalAngle", NXOpen.NXObject.AttributeType.String, -1).StringValue.ToLower.Contains("true")
 
             Call GetSeparationIniTextCurve(ThisGroupObj, "TheSeparationText", LocalIniSelectedNXObjTag, LocalIniTextCurveIndex)
             TheDeleteIndex = -1
@@ -654,20 +654,20 @@ Public Class FormSeparateCurveText
             For GroupLabel = 0 To TheDeleteIndex
                 TheDeleteObj(GroupLabel) = NXObjectManager.Get(TheDeleteTag(GroupLabel))
             Next
-            LocalLineVect(0) = Val(ThisGroupObj.GetUserAttribute("LocalLineVect_X", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
-            LocalLineVect(1) = Val(ThisGroupObj.GetUserAttribute("LocalLineVect_Y", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
-            LocalLineVect(2) = Val(ThisGroupObj.GetUserAttribute("LocalLineVect_Z", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
-            LocalLinePt(0) = Val(ThisGroupObj.GetUserAttribute("LocalLinePt_X", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
-            LocalLinePt(1) = Val(ThisGroupObj.GetUserAttribute("LocalLinePt_Y", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
-            LocalLinePt(2) = Val(ThisGroupObj.GetUserAttribute("LocalLinePt_Z", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue)
-            TextBoxLineTextSlantAngle.Text = ThisGroupObj.GetUserAttribute("TextBoxLineTextSlantAngle", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue
+            LocalLineVect(0) = Val(ThisGroupObj.GetUserAttribute("LocalLineVect_X", NXOpen.NXObject.AttributeType.String, -1).StringValue)
+            LocalLineVect(1) = Val(ThisGroupObj.GetUserAttribute("LocalLineVect_Y", NXOpen.NXObject.AttributeType.String, -1).StringValue)
+            LocalLineVect(2) = Val(ThisGroupObj.GetUserAttribute("LocalLineVect_Z", NXOpen.NXObject.AttributeType.String, -1).StringValue)
+            LocalLinePt(0) = Val(ThisGroupObj.GetUserAttribute("LocalLinePt_X", NXOpen.NXObject.AttributeType.String, -1).StringValue)
+            LocalLinePt(1) = Val(ThisGroupObj.GetUserAttribute("LocalLinePt_Y", NXOpen.NXObject.AttributeType.String, -1).StringValue)
+            LocalLinePt(2) = Val(ThisGroupObj.GetUserAttribute("LocalLinePt_Z", NXOpen.NXObject.AttributeType.String, -1).StringValue)
+            TextBoxLineTextSlantAngle.Text = ThisGroupObj.GetUserAttribute("TextBoxLineTextSlantAngle", NXOpen.NXObject.AttributeType.String, -1).StringValue
             ' The two radio buttons are exclusive. Checking the work layer first makes it the
             ' fallback when RdbSpecify is read as false.
             RdbWorkLayer.Checked = True
-            RdbSpecify.Checked = ThisGroupObj.GetUserAttribute("RdbSpecify", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue.ToLower.Contains("true")
-            TextBoxLayer.Text = ThisGroupObj.GetUserAttribute("TextBoxLayer", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue
-            TextBoxLineWidth.Text = ThisGroupObj.GetUserAttribute("TextBoxLineWidth", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue
-            CheckBoxIniColor.Checked = ThisGroupObj.GetUserAttribute("CheckBoxIniColor", CType(5, NXOpen.NXObject.AttributeType), -1).StringValue.ToLower.Contains("true")
+            RdbSpecify.Checked = ThisGroupObj.GetUserAttribute("RdbSpecify", NXOpen.NXObject.AttributeType.String, -1).StringValue.ToLower.Contains("true")
+            TextBoxLayer.Text = ThisGroupObj.GetUserAttribute("TextBoxLayer", NXOpen.NXObject.AttributeType.String, -1).StringValue
+            TextBoxLineWidth.Text = ThisGroupObj.GetUserAttribute("TextBoxLineWidth", NXOpen.NXObject.AttributeType.String, -1).StringValue
+            CheckBoxIniColor.Checked = ThisGroupObj.GetUserAttribute("CheckBoxIniColor", NXOpen.NXObject.AttributeType.String, -1).StringValue.ToLower.Contains("true")
         Catch ex As Exception
 
         End Try
@@ -699,7 +699,7 @@ Public Class FormSeparateCurveText
                     ufSess.Group.AskGroupOfTag(SelectObj.Tag, TheGroupTag)
                     ThisGroupObb = NXObjectManager.Get(TheGroupTag)
                 End If
-                If ThisGroupObb.HasUserAttribute("TheSeparationTextId", CType(5, NXOpen.NXObject.AttributeType), -1) = False Then
+                If ThisGroupObb.HasUserAttribute("TheSeparationTextId", NXOpen.NXObject.AttributeType.String, -1) = False Then
                     MsgBox("选择的不是直线重排文字！", MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "提示")
                     Me.Visible = True
                     Me.Enabled = True
@@ -845,7 +845,7 @@ Public Class FormSeparateCurveText
         Dim CenxVect(2) As Double
         Dim CenyVect(2) As Double
         Dim TheDispProp As New UFObj.DispProps
-        TheDispProp.font = 3
+        TheDispProp.font = UFConstants.UF_OBJ_FONT_PHANTOM
         Dim ThisCSysTag As Tag
         Dim CharSlantAngle As Double = ThisSlantAngle * PI / 180
         ufSess.View.AskWorkView(ThisCSysTag)
