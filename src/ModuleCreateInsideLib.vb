@@ -752,16 +752,16 @@ Module ModuleCreateInsideLib
                                     ' Points 1, 3 and 5 take unit tangents from angles in degrees
                                     ' (values 10 to 12), so 90 gives (0,1). Points 2 and 4 take
                                     ' the chord between their neighbours, for example P3 - P1.
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(1) = CDbl(System.Math.Cos(PiDivBy180 * ListLineInfo(10)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(1) = System.Math.Cos(PiDivBy180 * ListLineInfo(10))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(2) = ListLineInfo(4) - ListLineInfo(0)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(3) = CDbl(System.Math.Cos(PiDivBy180 * ListLineInfo(11)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(3) = System.Math.Cos(PiDivBy180 * ListLineInfo(11))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(4) = ListLineInfo(8) - ListLineInfo(4)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(5) = CDbl(System.Math.Cos(PiDivBy180 * ListLineInfo(12)))
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(1) = CDbl(System.Math.Sin(PiDivBy180 * ListLineInfo(10)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).xTan(5) = System.Math.Cos(PiDivBy180 * ListLineInfo(12))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(1) = System.Math.Sin(PiDivBy180 * ListLineInfo(10))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(2) = ListLineInfo(5) - ListLineInfo(1)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(3) = CDbl(System.Math.Sin(PiDivBy180 * ListLineInfo(11)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(3) = System.Math.Sin(PiDivBy180 * ListLineInfo(11))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(4) = ListLineInfo(9) - ListLineInfo(5)
-                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(5) = CDbl(System.Math.Sin(PiDivBy180 * ListLineInfo(12)))
+                                    ThisChar(ThisAscW).SplineObj(NumSpline1).yTan(5) = System.Math.Sin(PiDivBy180 * ListLineInfo(12))
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).zTan(1) = 0.0
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).zTan(2) = 0.0
                                     ThisChar(ThisAscW).SplineObj(NumSpline1).zTan(3) = 0.0
