@@ -216,8 +216,7 @@ Module CreatFontOnline
                             endIndex1 = StartIndex
                             Do
                                 NextPathTypeRun(ThePath.PathTypes, EndIndex, PathType, startIndex1, endIndex1)
-                                Dim GmpType As Drawing2D.PathPointType = CType(PathType, Drawing2D.PathPointType)
-                                Select Case GmpType
+                                Select Case CType(PathType, Drawing2D.PathPointType)
                                     Case Drawing2D.PathPointType.Line
                                         CreateLinearPathOnline(startIndex1, endIndex1)
                                     Case Drawing2D.PathPointType.Bezier

@@ -1385,8 +1385,7 @@ Public Class FormEditUserExpression
     ''' text. Update runs in every case, including after a failed edit.
     ''' </summary>
     Private Sub BtnApply_Click(sender As Object, e As EventArgs) Handles BtnApply.Click
-        Dim ThisEditSuccess As Boolean = EditExpression()
-        If ThisEditSuccess Then
+        If EditExpression() Then
             If gate.TheMainForm.RtBox1.Text <> "" Then
                 gate.TheMainForm.StartTypeUpdateArcText()
             End If
@@ -1397,10 +1396,9 @@ Public Class FormEditUserExpression
 
     Private Sub TextBoxExp_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxExp.KeyDown
         If e.KeyCode = Keys.Enter Then
-            Dim ThisE As System.EventArgs = Nothing
             ' Enter in the expression box acts as Apply. BtnApply_Click does not read its
             ' arguments, so passing Nothing is enough.
-            Me.BtnApply_Click(sender, ThisE)
+            Me.BtnApply_Click(sender, Nothing)
         End If
     End Sub
 

@@ -77,8 +77,7 @@ Public Class FormPt3_To_Cen
         Dim disp As UFObj.DispProps
         Dim view_tag As Tag = NXOpen.Tag.Null
         Call ufSess.View.AskWorkView(view_tag)
-        Dim markid As UFDisp.PolyMarker = CType(60, UFDisp.PolyMarker)
         ' The temporary marker only highlights the point created above.
-        Call ufSess.Disp.DisplayTemporaryPoint(view_tag, CType(4, UFDisp.ViewType), cenPt, disp, markid)
+        Call ufSess.Disp.DisplayTemporaryPoint(view_tag, CType(4, UFDisp.ViewType), cenPt, disp, CType(60, UFDisp.PolyMarker))
     End Sub
 End Class
