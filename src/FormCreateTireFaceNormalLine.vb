@@ -1209,8 +1209,8 @@ Public Class FormCreateTireFaceNormalLine
             Loop
 
             ' Ring 0 was already gathered above under FirstHoleName, so this loop starts at 1.
-            Dim M As Integer = CInt(FirstLine.GetUserAttribute("HoleNameIndex", NXObject.AttributeType.String, -1).StringValue)
-            For i = 1 To M
+            Dim LastHoleNameIndex As Integer = CInt(FirstLine.GetUserAttribute("HoleNameIndex", NXObject.AttributeType.String, -1).StringValue)
+            For i = 1 To LastHoleNameIndex
                 HoleName = FirstLine.GetUserAttribute("HoleName_" & i.ToString, NXObject.AttributeType.String, -1).StringValue
 
                 Call AddHoleCirclesAndPoints(WorkPartTag, HoleName)
