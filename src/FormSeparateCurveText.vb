@@ -149,11 +149,11 @@ Public Class FormSeparateCurveText
             TheNormalPt(1) = LocalCenter(1) + RadValue * Sin(RadAngle)
             TheNormalPt(2) = LocalCenter(2)
             ' Overwritten on each call; the GRIP program reads the point from this file.
-            Dim CreditFile As New System.IO.StreamWriter(TheVBtoGripPathName & "\NormalFacePointName.txt", False, System.Text.Encoding.Default)
-            CreditFile.WriteLine(Math.Round(TheNormalPt(0), 12))
-            CreditFile.WriteLine(Math.Round(TheNormalPt(1), 12))
-            CreditFile.WriteLine(Math.Round(TheNormalPt(2), 12))
-            CreditFile.Close()
+            Dim NormalPointWriter As New System.IO.StreamWriter(TheVBtoGripPathName & "\NormalFacePointName.txt", False, System.Text.Encoding.Default)
+            NormalPointWriter.WriteLine(Math.Round(TheNormalPt(0), 12))
+            NormalPointWriter.WriteLine(Math.Round(TheNormalPt(1), 12))
+            NormalPointWriter.WriteLine(Math.Round(TheNormalPt(2), 12))
+            NormalPointWriter.Close()
             Try
                 Dim TheParameters(0) As Object
                 TheParameters(0) = "0"
