@@ -601,7 +601,7 @@ Public Class FormSeparateArcCurveText
                         OrignalTheta = Math.Atan2(Vect1_WCS(1), Vect1_WCS(0))
                         If PtIndex > 0 Then
                             If OrignalTheta < 0 Then
-                                OrignalTheta = OrignalTheta + 2 * Math.PI
+                                OrignalTheta = OrignalTheta + PI_2
                             End If
                         End If
 
@@ -655,12 +655,12 @@ Public Class FormSeparateArcCurveText
                         ' rad) is not pushed a full turn away.
                         If LocalLocationType = 0 Then
                             If Math.Round(EndOfPi * RoateTheta, 5) < 0 Then
-                                RoateTheta = 2 * Math.PI + RoateTheta
+                                RoateTheta = PI_2 + RoateTheta
                             End If
                         End If
                         If LocalLocationType = 2 Then
                             If Math.Round(EndOfPi * RoateTheta, 5) > 0 Then
-                                RoateTheta = RoateTheta - 2 * Math.PI
+                                RoateTheta = RoateTheta - PI_2
                             End If
 
                         End If
