@@ -38,7 +38,7 @@ Public Class CreatUserFontForm
 
     ''' <summary>Empties the queue, one character at a time, and writes the characters picked into ThisFileName.</summary>
     Public Function CreatFontToFile(ByVal ThisFileName As String) As Boolean
-        Dim CharCurve(65535) As InsideCharCurveStruct
+        Dim CharCurve(TheWindowsCharUpBoundary) As InsideCharCurveStruct
         Dim CurveMask(3) As Selection.MaskTriple
         CurveMask(0).Type = UFConstants.UF_line_type
         CurveMask(1).Type = UFConstants.UF_circle_type

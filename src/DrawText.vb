@@ -164,12 +164,12 @@ Module DrawText
         Dim Theheigth1 As Double
         Dim Theheigth2 As Double
         Dim BeFindSpace As Boolean = False
-        Dim UnitFont(65535) As Comput.UnitFontFormat
+        Dim UnitFont(TheWindowsCharUpBoundary) As Comput.UnitFontFormat
         Dim ChartoIndex As Integer
         Dim Charto As Integer
         Try
             '初始化FontLibrary
-            For ChartoIndex = 0 To 65535
+            For ChartoIndex = 0 To TheWindowsCharUpBoundary
                 UnitFont(ChartoIndex).BeInput = False   '未输入
                 UnitFont(ChartoIndex).CharSlantAngle = 0
             Next
@@ -322,7 +322,7 @@ Module DrawText
         Dim BeCanSaveFontToHard As Boolean = False
         Dim TheSpaceCharWidth As Double = 6.18
         Dim BeFindSpace As Boolean = False
-        Dim UnitFont(65535) As Comput.UnitFontFormat
+        Dim UnitFont(TheWindowsCharUpBoundary) As Comput.UnitFontFormat
         Dim ChartoIndex As Integer
         Dim Charto As Integer
 
@@ -334,7 +334,7 @@ Module DrawText
         Dim thenewLineIndex As Integer, thenewSplineIndex As Integer
         Try
             '初始化FontLibrary
-            For ChartoIndex = 0 To 65535
+            For ChartoIndex = 0 To TheWindowsCharUpBoundary
                 UnitFont(ChartoIndex).BeInput = False   '未输入
                 UnitFont(ChartoIndex).CharSlantAngle = 0
             Next

@@ -17,13 +17,13 @@ Public Class FormCharComb
         Dim BoxStr(,) As Double = BoxCombStrValue(TheLocalTempBox)
         Dim BoxSpace(,) As Double = BoxCombSpaceValue(TheLocalTempBox)
         Dim BoxHide() As DistHideCharType = BoxDistHideChar(TheLocalTempBox)
-        For i = 0 To 126
-            For j = 0 To 126
+        For i = 0 To ThePairOfCharBoundary
+            For j = 0 To ThePairOfCharBoundary
                 TheTransCombStrValue(i, j) = BoxStr(i, j)
                 TheTransCombSpaceValue(i, j) = BoxSpace(i, j)
             Next
         Next
-        For i = 0 To 65535
+        For i = 0 To TheWindowsCharUpBoundary
             TheTransDistHideChar(i) = BoxHide(i)
         Next
         CheckBoxUseVarSpaceChar.Checked = TheTextFormatParam(TheLocalTempBox - 1).UseComboCharDistance
@@ -100,15 +100,15 @@ Public Class FormCharComb
         Dim BoxStr(,) As Double = BoxCombStrValue(TheLocalTempBox)
         Dim BoxSpace(,) As Double = BoxCombSpaceValue(TheLocalTempBox)
         Dim BoxHide() As DistHideCharType = BoxDistHideChar(TheLocalTempBox)
-        For i = 0 To 126
-            For j = 0 To 126
+        For i = 0 To ThePairOfCharBoundary
+            For j = 0 To ThePairOfCharBoundary
                 BoxStr(i, j) = TheTransCombStrValue(i, j)
                 BoxSpace(i, j) = TheTransCombSpaceValue(i, j)
                 CombStrValue(i, j) = TheTransCombStrValue(i, j)
                 CombSpaceValue(i, j) = TheTransCombSpaceValue(i, j)
             Next
         Next
-        For i = 0 To 65535
+        For i = 0 To TheWindowsCharUpBoundary
             BoxHide(i) = TheTransDistHideChar(i)
             DistHideChar(i) = TheTransDistHideChar(i)
         Next

@@ -65,9 +65,9 @@ Module ModuleCreateInsideLib
         Public SplineTag() As Tag
         Public SplineIndex As Integer
     End Structure
-    Public TheInsideCharCurve1(65535) As InsideCharCurveStruct
-    Public TheInsideCharCurve2(65535) As InsideCharCurveStruct
-    Public TheInsideCharCurveOnLine(65535) As InsideCharCurveStruct
+    Public TheInsideCharCurve1(TheWindowsCharUpBoundary) As InsideCharCurveStruct
+    Public TheInsideCharCurve2(TheWindowsCharUpBoundary) As InsideCharCurveStruct
+    Public TheInsideCharCurveOnLine(TheWindowsCharUpBoundary) As InsideCharCurveStruct
 
     Public Structure SplineDataStruct
         Public xPt As Double
@@ -1063,7 +1063,7 @@ Module ModuleCreateInsideLib
         ' Every slot is reset first, so characters missing from the library keep tag 0 and index
         ' -1. WriteOutSideFontLib skips those characters. The part-level axes are the default, and
         ' they are zero when the part has none.
-        For Loop1 = 0 To 65535
+        For Loop1 = 0 To TheWindowsCharUpBoundary
             InsideCharCurve(Loop1).CenterLineTag = 0
             InsideCharCurve(Loop1).PointIndex = -1
             InsideCharCurve(Loop1).LineIndex = -1
@@ -1226,7 +1226,7 @@ Module ModuleCreateInsideLib
 
             ObjectTextTempStr = SetNowTimeString() & "FNT"
 
-            For Loop1 = 0 To 65535
+            For Loop1 = 0 To TheWindowsCharUpBoundary
                 If InsideCharCurve(Loop1).CenterLineTag <> 0 Then
 
                     ' The slant header is taken once, from the first character that has a center
