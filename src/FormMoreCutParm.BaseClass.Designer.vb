@@ -1,4 +1,0 @@
-Partial Class FormMoreCutParm
-    Inherits System.Windows.Forms.Form
-
-End Class

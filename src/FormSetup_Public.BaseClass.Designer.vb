@@ -1,4 +1,0 @@
-Partial Class FormSetup_Public
-    Inherits System.Windows.Forms.Form
-
-End Class
