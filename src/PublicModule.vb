@@ -11,7 +11,7 @@ Public Module PublicModule
         Jalmenex = 3
     End Enum
 
-    ''' <summary>Set under the Jalmenex default model (FormMain.2.vb).</summary>
+    ''' <summary>Set under the Jalmenex default model (FormMain.SetPublicData.vb).</summary>
     Public UseLibJalmenexSetup As Boolean = False
 
     ''' <summary>The null tag, as Tag.Null.</summary>
