@@ -19,7 +19,7 @@ Public Class FormArcAlignPosition
     ''' Closes the dialog when there is no display part, no open part, or the display part is no
     ''' longer the one the program started from. Any exception is swallowed, so the form stays open.
     ''' </summary>
-    Private Sub FormMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FormArcAlignPosition_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             If gate.TheSess.Parts.Display Is Nothing Then
                 gate.TheFlagForm.Close() : Me.Dispose()

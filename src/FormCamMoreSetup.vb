@@ -7,7 +7,7 @@ Public Class FormCamMoreSetup
     Dim ThisSelectPointMessage As String
     Dim ThisSelectVectMessage As String
 
-    Private Sub FormMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FormCamMoreSetup_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Try
             ' Everything closes if no part is displayed or the display part is no longer the one
             ' the program started from.

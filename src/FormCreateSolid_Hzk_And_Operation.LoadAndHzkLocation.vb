@@ -21,7 +21,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub FormMain_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FormCreateSolid_Hzk_And_Operation_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             ' The dialog closes itself when there is no display part, when no parts are loaded, or
             ' when the display part is no longer the one it started from.

@@ -31,7 +31,7 @@ Public Class FormCreateTireFaceNormalLine
     End Sub
 
 #End Region
-    Private Sub FormMain_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub FormCreateTireFaceNormalLine_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Try
             ' The dialog cannot work without a display part, so it closes itself.
             If TheSess.Parts.Display Is Nothing Then '零件关闭

@@ -35,7 +35,7 @@ Public Class FormSeparateArcCurveText
     ''' Closes the dialog when no part is displayed, no part is open, or the displayed part is not
     ''' the one the tool started from. Exceptions are ignored.
     ''' </summary>
-    Private Sub FormMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FormSeparateArcCurveText_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()

@@ -37,7 +37,7 @@ Public Class FormSeparateCurveText
     ''' Closes this form, together with TheFlagForm, when no part is displayed, no part is loaded,
     ''' or the displayed part is not the one the tool started in. Errors are ignored.
     ''' </summary>
-    Private Sub FormMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FormSeparateCurveText_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             If TheSess.Parts.Display Is Nothing Then
                 TheFlagForm.Close()
