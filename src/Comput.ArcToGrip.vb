@@ -3,7 +3,7 @@ Imports System.Math
 
 Partial Module Comput
     ''' <summary>
-    ''' Degrees-to-radians factor; EndOfPi is its inverse, 180/π, used to write angles in degrees.
+    ''' Degrees-to-radians factor; RadianToDegree is its inverse, 180/π, used to write angles in degrees.
     ''' </summary>
     ''' <summary>
     ''' Number of decimals kept when a scale factor is rounded before being compared with 1.
@@ -159,7 +159,7 @@ Partial Module Comput
             Radius *= ThisFac
         End If
         ' Record layout: radius, start angle, end angle, center x, y, z.
-        DefStringBuilder.Append(Radius.ToString & "," & (stAngle * EndOfPi).ToString & "," & (edAngle * EndOfPi).ToString & "," & cPt(0).ToString & _
+        DefStringBuilder.Append(Radius.ToString & "," & (stAngle * RadianToDegree).ToString & "," & (edAngle * RadianToDegree).ToString & "," & cPt(0).ToString & _
             "," & cPt(1).ToString & "," & cPt(2).ToString & vbLf)
     End Sub
 
@@ -201,7 +201,7 @@ Partial Module Comput
         If DrawTextToIni And gate.StartWidthIniText Then
             Radius *= ThisFac
         End If
-        DefStringBuilder.Append(Radius.ToString & "," & (stAngle * EndOfPi).ToString & "," & (edAngle * EndOfPi).ToString & "," & cPt(0).ToString & _
+        DefStringBuilder.Append(Radius.ToString & "," & (stAngle * RadianToDegree).ToString & "," & (edAngle * RadianToDegree).ToString & "," & cPt(0).ToString & _
             "," & cPt(1).ToString & "," & cPt(2).ToString & vbLf)
     End Sub
 
@@ -225,7 +225,7 @@ Partial Module Comput
         ' TheTextFormatParam(CurrentBox - 1) must be valid even when text is not on an arc. A true
         ' arc is kept only for spans of at least 2 degrees with no scaling, normal-angle factor or
         ' rotation. Any other case goes through the per-point mapping below.
-        If DrawTextToArc And OptIdcate(0) And (EndOfPi * (edAngle - stAngle) >= 2) And Round(NormalAngleFac, RoundRemain) = 1 And Round(ThisHorTotalScale, RoundRemain) = 1 And Round(RotateAngle(ThisColorNum), 9) = 0 And (Not TheTextFormatParam(CurrentBox - 1).UseAutoNormalAngle Or UG_Curve.TheTireSideFaceIndex < 0) Then
+        If DrawTextToArc And OptIdcate(0) And (RadianToDegree * (edAngle - stAngle) >= 2) And Round(NormalAngleFac, RoundRemain) = 1 And Round(ThisHorTotalScale, RoundRemain) = 1 And Round(RotateAngle(ThisColorNum), 9) = 0 And (Not TheTextFormatParam(CurrentBox - 1).UseAutoNormalAngle Or UG_Curve.TheTireSideFaceIndex < 0) Then
             PtComputOnly(sPt, ThisFac, ThisHorTotalScale, GetNowNormalFac(sPt, Index), ThisColorNum)
             PtOnlyRot(sPt, Index)
             PtComputOnly(ePt, ThisFac, ThisHorTotalScale, GetNowNormalFac(ePt, Index), ThisColorNum)

@@ -490,7 +490,7 @@ Partial Module Comput
         ' This is the angle in degrees between WCS Z, in absolute terms, and the arc's own Z.
         ' Under 90 the arc's start as seen in the WCS is curve parameter 0; otherwise it is
         ' parameter 1.
-        Dim Zvect_WOAngle As Double = EndOfPi * VectAngle(Zvect, WcsZvect), StartAngle As Double, EndAngle As Double, ThisPoint(2) As Double
+        Dim Zvect_WOAngle As Double = RadianToDegree * VectAngle(Zvect, WcsZvect), StartAngle As Double, EndAngle As Double, ThisPoint(2) As Double
 
         If Zvect_WOAngle < 90 Then
             AskCurvePt(ThisArcTag, 0, ThisPoint)
@@ -510,7 +510,7 @@ Partial Module Comput
         ' The arc is left unchanged when three things hold: its normal points with WCS Z, its
         ' start angle agrees within a tenth of the angle tolerance in degrees, and its absolute
         ' centre matches its stored centre within a hundredth of the distance tolerance.
-        If Zvect_WOAngle < 90 And System.Math.Abs(EndOfPi * (ArcParal.start_angle - StartAngle)) < 0.1 * NXAngleDegree_Tolerance And DistOfTwoPt(ThisNewPt, ArcParal.arc_center) < 0.01 * NXDist_Tolerance Then
+        If Zvect_WOAngle < 90 And System.Math.Abs(RadianToDegree * (ArcParal.start_angle - StartAngle)) < 0.1 * NXAngleDegree_Tolerance And DistOfTwoPt(ThisNewPt, ArcParal.arc_center) < 0.01 * NXDist_Tolerance Then
             Exit Sub
         End If
 

@@ -390,7 +390,7 @@ Partial Module Comput
             Dim ArcTextYScale As Double
             ' This is the angular step in degrees that spans StepLen of arc at Radius. Example:
             ' StepLen 5 at Radius 100 gives 2.865 degrees.
-            ArcAngle = EndOfPi * StepLen / Radius
+            ArcAngle = RadianToDegree * StepLen / Radius
             Dim ThisIniCurveStruct() As SeparatorIniCurveStruct
             ReDim ThisIniCurveStruct(ThisInputIndex)
             Dim ThisInputPtNum As Integer
@@ -430,7 +430,7 @@ Partial Module Comput
                     ' angle by (r - Radius) * tan(SlantAngle) / Radius. Example: Radius 100, r 105
                     ' and SlantAngle 10 give 0.00882 rad, about 0.505 degrees.
                     DeltaAngle = (CalRadius - Radius) * Tan(PiDivBy180 * SlantAngle) / Radius
-                    DeltaX = EndOfPi * (Atan2(ThisPtValueMap(1), ThisPtValueMap(0)) + DeltaAngle)
+                    DeltaX = RadianToDegree * (Atan2(ThisPtValueMap(1), ThisPtValueMap(0)) + DeltaAngle)
                     ' Angles are rounded to NumOutFormat decimal places before they are stored and
                     ' compared.
                     DeltaX = Round(DeltaX, NumOutFormat)
@@ -555,7 +555,7 @@ Partial Module Comput
                 nVect(1) = Sin(0.008726646259971648 * (ThisPtValueCalRadius(0) + ThisPtValueCalRadius(1)))
                 nVect(2) = 0.0#
                 If BreakPointExist = True Then
-                    DeltaAngle = EndOfPi * VectAngle(nVect, cVect)
+                    DeltaAngle = RadianToDegree * VectAngle(nVect, cVect)
                     If DeltaAngle > 60.0# And DeltaAngle < 120.0# Then
                         Rot_z(cVect, 0.5 * Pi)
                         UnitVect(cVect)
@@ -772,14 +772,14 @@ Partial Module Comput
                 nVect(2) = 0.0#
 
                 If BreakPointExist = True Then
-                    DeltaAngle = EndOfPi * VectAngle(nVect, cVect)
+                    DeltaAngle = RadianToDegree * VectAngle(nVect, cVect)
                     ' A tangent between 60 and 120 degrees from the radial direction is given a
                     ' quarter turn and measured again. Example: 95 degrees becomes about 5 or 175.
                     If DeltaAngle > 60.0# And DeltaAngle < 120.0# Then
                         '中间线条外法线与平均法线之间夹角不是太大
                         Rot_z(cVect, 0.5 * Pi)
                         UnitVect(cVect)
-                        DeltaAngle = EndOfPi * VectAngle(nVect, cVect)
+                        DeltaAngle = RadianToDegree * VectAngle(nVect, cVect)
                     End If
                     ' Within 30 degrees the tangent direction is used as it is, and beyond 150
                     ' degrees it is reversed. Between 30 and 60, or between 120 and 150, the mean

@@ -384,7 +384,7 @@ Partial Module Comput
                             ' Within 0.5° of horizontal, HorLine_OutToLine gives a straight line
                             ' through the bent ends. Otherwise the start, mid and end points are
                             ' bent to decide between a line and an arc.
-                            If tmpSlope * EndOfPi <= (0.5) Then
+                            If tmpSlope * RadianToDegree <= (0.5) Then
                                 If HorLine_OutToLine = True Then
                                     PtComput(tmpPt, tmpScale, Index, tmpHorScale, GetNowNormalFac(tmpPt, Index), ThisColorNum)
                                     PtRotateComput(tmpPt)
@@ -445,7 +445,7 @@ Partial Module Comput
                                 ' (89.5° or more) or a short one (under 0.5 glyph units) stays
                                 ' straight unless AllLine_OutToSpline1 is set. Every other slanted
                                 ' stroke is resampled into a spline.
-                                If ((tmpSlope * EndOfPi) >= (90.0# - 0.5) OrElse GetDistance(tmpPt, tmpPt1) < 0.5) And AllLine_OutToSpline1 = False Or SlantLine_OutToLine = True Then
+                                If ((tmpSlope * RadianToDegree) >= (90.0# - 0.5) OrElse GetDistance(tmpPt, tmpPt1) < 0.5) And AllLine_OutToSpline1 = False Or SlantLine_OutToLine = True Then
                                     PtComput(tmpPt, tmpScale, Index, tmpHorScale, GetNowNormalFac(tmpPt, Index), ThisColorNum)
                                     PtRotateComput(tmpPt)
                                     PtComput(tmpPt1, tmpScale, Index, tmpHorScale, GetNowNormalFac(tmpPt1, Index), ThisColorNum)
@@ -462,7 +462,7 @@ Partial Module Comput
                             ' non-vertical stroke while SlantLine_OutToLine is off becomes a
                             ' spline. Only near-vertical strokes, or slanted ones with
                             ' SlantLine_OutToLine on, stay straight.
-                            If tmpSlope * EndOfPi < (0.5) Or GetDistance(tmpPt, tmpPt1) <= 0.5 Or (tmpSlope * EndOfPi < (90.0# - 0.5) And SlantLine_OutToLine = False) Then
+                            If tmpSlope * RadianToDegree < (0.5) Or GetDistance(tmpPt, tmpPt1) <= 0.5 Or (tmpSlope * RadianToDegree < (90.0# - 0.5) And SlantLine_OutToLine = False) Then
                                 Dim NewLine As UnitFontFormat
                                 NewLine = New UnitFontFormat()
                                 Call GetNewCharByLine(NewLine, tmpPt, tmpPt1, ThisChar(ThisAsc).LineObj(j).ColorDefault, ThisChar(ThisAsc).LineObj(j).LayerDefault, ThisChar(ThisAsc).LineObj(j).FontDefault, ThisChar(ThisAsc).UnitHeigh, ThisChar(ThisAsc).UnitWith, AddtionNum)

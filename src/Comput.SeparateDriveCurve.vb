@@ -165,7 +165,7 @@ Partial Module Comput
 
                     ' Angle in degrees, rounded to NumOutFormat decimals so that values meant to
                     ' match compare equal in the span tests of the sweep.
-                    TempCurveAngle = Round(EndOfPi * (Atan2(TempPt(1), TempPt(0)) + Reset_Angle), NumOutFormat)
+                    TempCurveAngle = Round(RadianToDegree * (Atan2(TempPt(1), TempPt(0)) + Reset_Angle), NumOutFormat)
 
                     If SeparateIndex3 = 0 Then
                         CurveMinAngle = TempCurveAngle
@@ -217,7 +217,7 @@ Partial Module Comput
 
             ' Arc length StepLen converted to degrees at the radius. Example: 0.5 at radius 50
             ' gives about 0.573°.
-            ThisAngleStep = EndOfPi * StepLen / ThisRadius
+            ThisAngleStep = RadianToDegree * StepLen / ThisRadius
 
             ReDim ThisVectAngle(ThisInputIndex)
 
@@ -542,9 +542,9 @@ Partial Module Comput
                     ' and 180°, both directions give values from 0° to 360°. Example: a group at
                     ' 10° gets 190 clockwise and 170 counter-clockwise.
                     If Chk_CW Then
-                        ThisCenterAngle = 180.0# + EndOfPi * Atan2(ThisCurveCenterPt(1), ThisCurveCenterPt(0))
+                        ThisCenterAngle = 180.0# + RadianToDegree * Atan2(ThisCurveCenterPt(1), ThisCurveCenterPt(0))
                     Else
-                        ThisCenterAngle = 180.0# - EndOfPi * Atan2(ThisCurveCenterPt(1), ThisCurveCenterPt(0))
+                        ThisCenterAngle = 180.0# - RadianToDegree * Atan2(ThisCurveCenterPt(1), ThisCurveCenterPt(0))
                     End If
                     TheAttribInfo.Title = "TheSeparateDriveCenterAngle"
                     ' Three integer and three decimal digits with the point replaced, e.g. 5.25

@@ -499,7 +499,7 @@ Partial Module Comput
         ' The angle at sPt2 between the chords to sPt1 and sPt3 nears 180 degrees as the three
         ' points become collinear. From 179.5 degrees on, the arc is written as a straight line
         ' instead.
-        If EndOfPi * VectAngle(sPt1(0) - sPt2(0), sPt1(1) - sPt2(1), sPt1(2) - sPt2(2), sPt3(0) - sPt2(0), sPt3(1) - sPt2(1), sPt3(2) - sPt2(2)) >= 179.5 Then
+        If RadianToDegree * VectAngle(sPt1(0) - sPt2(0), sPt1(1) - sPt2(1), sPt1(2) - sPt2(2), sPt3(0) - sPt2(0), sPt3(1) - sPt2(1), sPt3(2) - sPt2(2)) >= 179.5 Then
             LineOut(sPt1, sPt3, ThisAddition)
         Else
 
@@ -554,7 +554,7 @@ Partial Module Comput
             ' with ArcMaxExplodeAngle 10 gives 9 segments: the start point, 8 rotated interior
             ' points and the end point. There are never fewer than 2 segments, so at least one
             ' interior point is written.
-            iNum = CInt(EndOfPi * TheAngle / ArcMaxExplodeAngle)
+            iNum = CInt(RadianToDegree * TheAngle / ArcMaxExplodeAngle)
             If iNum < 2 Then iNum = 2
             TheRotAngle = TheAngle / iNum
 

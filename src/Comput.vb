@@ -52,9 +52,9 @@ Partial Module Comput
     ''' </summary>
     Public Const PiDivBy180 As Double = PI / 180
     ''' <summary>
-    ''' Radians to degrees: (PI / 2) * EndOfPi = 90.
+    ''' Radians to degrees: (PI / 2) * RadianToDegree = 90.
     ''' </summary>
-    Public Const EndOfPi As Double = 180 / Math.PI
+    Public Const RadianToDegree As Double = 180 / Math.PI
     Public Const RoundRemain As Int32 = 10
     Public Const RoundTolearnce As Double = 0.00001
     Public TheLineTolearnce As Double

@@ -624,18 +624,18 @@ Module CreatFontOnline
                 SplinePoles(7) = xTangent(1)
                 SplinePoles(8) = TheSpline(i).SplPt(3, 0)
                 SplinePoles(9) = TheSpline(i).SplPt(3, 1)
-                ' EndOfPi is degrees per radian. The angle is turned back into radians
+                ' RadianToDegree is degrees per radian. The angle is turned back into radians
                 ' with PiDivBy180 further down, so the start tangent becomes the unit
                 ' direction of P1 - P0. When P1 equals P0, Atan2(0, 0) is 0 and the tangent is (1,
                 ' 0).
-                TempAngle = EndOfPi * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
+                TempAngle = RadianToDegree * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
                 SplinePoles(10) = TempAngle
                 vu = Vu_Value(TheSpline(i).SplPt(0, 0), TheSpline(i).SplPt(1, 0), TheSpline(i).SplPt(2, 0), TheSpline(i).SplPt(3, 0))
 
                 vu2 = Vu_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
-                TempAngle = EndOfPi * Math.Atan2(vu2, vu)
+                TempAngle = RadianToDegree * Math.Atan2(vu2, vu)
                 SplinePoles(11) = TempAngle
-                TempAngle = EndOfPi * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
+                TempAngle = RadianToDegree * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
                 SplinePoles(12) = TempAngle
                 ThisCharLib(ThisAsc).SplineObj(i + 1).NumPoint = 5
                 ThisCharLib(ThisAsc).SplineObj(i + 1).NewSpline = False

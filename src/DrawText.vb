@@ -466,15 +466,15 @@ Module DrawText
 
                 ' Start tangent angle from P0 to P1, in degrees, in the range -180 to 180. If the
                 ' two points are equal, Atan2 returns 0.
-                TangentAngle = EndOfPi * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
+                TangentAngle = RadianToDegree * Math.Atan2(TheSpline(i).SplPt(1, 1) - TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 0) - TheSpline(i).SplPt(0, 0))
                 myStr = myStr & TangentAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
 
                 a0 = Vu_Value(TheSpline(i).SplPt(0, 0), TheSpline(i).SplPt(1, 0), TheSpline(i).SplPt(2, 0), TheSpline(i).SplPt(3, 0))
                 a1 = Vu_Value(TheSpline(i).SplPt(0, 1), TheSpline(i).SplPt(1, 1), TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 1))
 
-                TangentAngle = EndOfPi * Math.Atan2(a1, a0)
+                TangentAngle = RadianToDegree * Math.Atan2(a1, a0)
                 myStr = myStr & TangentAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
-                TangentAngle = EndOfPi * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
+                TangentAngle = RadianToDegree * Math.Atan2(TheSpline(i).SplPt(3, 1) - TheSpline(i).SplPt(2, 1), TheSpline(i).SplPt(3, 0) - TheSpline(i).SplPt(2, 0))
                 myStr = myStr & TangentAngle.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TheWriter.WriteLine(myStr)
             Next

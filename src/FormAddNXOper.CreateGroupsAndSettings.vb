@@ -1040,7 +1040,7 @@ Partial Public Class FormAddNXOper
         Try
             Me.Visible = False
             If SelectWcsPosition("拾取排序的起始点", ThisPoint) Then
-                Dim ThisAngle As Double = Comput.EndOfPi * Math.Atan2(ThisPoint(1) - Val(TextBox_Y.Text), ThisPoint(0) - Val(TextBox_X.Text))
+                Dim ThisAngle As Double = Comput.RadianToDegree * Math.Atan2(ThisPoint(1) - Val(TextBox_Y.Text), ThisPoint(0) - Val(TextBox_X.Text))
                 If ThisAngle < 0 Then ThisAngle += 360
                 CheckBox_AutoStartAngle.Checked = False
                 TextBox_StartAngle.Text = Math.Round(ThisAngle, 6).ToString

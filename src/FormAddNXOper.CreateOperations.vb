@@ -463,10 +463,10 @@ Partial Public Class FormAddNXOper
 
                                 UG_Curve.AskFaceParam(WorkpieceFaceTag(0), ThisMidPt, FaceParams)
                                 UG_Curve.AskFaceNormal(WorkpieceFaceTag(0), FaceParams(0), FaceParams(1), FaceNormal)
-                                ' EndOfPi is 180/π, which converts the returned radians
+                                ' RadianToDegree is 180/π, which converts the returned radians
                                 ' to degrees. A face normal more than 90° from the stored
                                 ' character vector makes CylinderVectScale -1.
-                                If Comput.VectAngle(FaceNormal, ThisVect) * Comput.EndOfPi > 90 Then
+                                If Comput.VectAngle(FaceNormal, ThisVect) * Comput.RadianToDegree > 90 Then
                                     NXCAMSetup.CylinderVectScale = -1
                                 Else
                                     NXCAMSetup.CylinderVectScale = 1
@@ -485,7 +485,7 @@ Partial Public Class FormAddNXOper
                                     TheNullVect(2) = 0
 
                                     Comput.UnitVect(TheNullVect)
-                                    If Comput.VectAngle(TheNullVect, FaceNormal) * Comput.EndOfPi < 90 Then
+                                    If Comput.VectAngle(TheNullVect, FaceNormal) * Comput.RadianToDegree < 90 Then
                                         NXCAMSetup.InsertToolAxisAngle = 90
                                         TextBoxInsertToolAngle.Text = "90"
                                     Else

@@ -199,7 +199,7 @@ Partial Public Class FormAddNXOper
                     ' 0 to 360, so the zero direction is the temporary -X axis. With a start angle
                     ' of 90 the axis X points at -90 degrees, so zero lies at +90 of the original
                     ' WCS, the angle that was typed.
-                    ThisCurveStruct(i).Angle = Comput.EndOfPi * Math.Atan2((ThisCenterPoint(1) - OldAcsWcsCenter(1)), (ThisCenterPoint(0) - OldAcsWcsCenter(0)))
+                    ThisCurveStruct(i).Angle = Comput.RadianToDegree * Math.Atan2((ThisCenterPoint(1) - OldAcsWcsCenter(1)), (ThisCenterPoint(0) - OldAcsWcsCenter(0)))
                     ThisCurveStruct(i).Angle = ThisCurveStruct(i).Angle + 180
                     ThisCurveStruct(i).Radius = AskTwoPointDistance(OldAcsWcsCenter, ThisCenterPoint)
                     '测试整理轮廓需要数值 2017.07
@@ -336,7 +336,7 @@ Partial Public Class FormAddNXOper
                 ThisCharPoint(2) = ThisFinallCamDriveStruct(SumIndex).zCharCen
                 Comput.MapACS_to_WCS(ThisCharPoint)
                 Comput.Rot_z(ThisCharPoint, -Point0Angle)
-                ThisFinallCamDriveStruct(SumIndex).Angle = -Comput.EndOfPi * Math.Atan2(ThisCharPoint(1), ThisCharPoint(0))
+                ThisFinallCamDriveStruct(SumIndex).Angle = -Comput.RadianToDegree * Math.Atan2(ThisCharPoint(1), ThisCharPoint(0))
             Next
         Catch ex As Exception
         End Try

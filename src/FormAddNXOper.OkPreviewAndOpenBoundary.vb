@@ -136,7 +136,7 @@ Partial Public Class FormAddNXOper
             TempDriveMax(0) = NXCAMSetup.iProjVect
             TempDriveMax(1) = NXCAMSetup.jProjVect
             TempDriveMax(2) = NXCAMSetup.kProjVect
-            tolerance1 = Comput.EndOfPi * VectAngle(TempDriveMin, TempDriveMax)
+            tolerance1 = Comput.RadianToDegree * VectAngle(TempDriveMin, TempDriveMax)
 
             If NXCAMSetup.Use_3_1_ID = False And tolerance1 > angleTolerance Then
                 ShowSingleWarningNXMessage("提示", "注意：驱动投影矢量不是默认的-ZM，请确认意刀路位置是否正确！")

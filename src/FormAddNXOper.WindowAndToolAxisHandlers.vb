@@ -498,7 +498,7 @@ Partial Public Class FormAddNXOper
             ' For a point at (10,0,0), the vector (1,0,1) gives 45 and (0,0,1) gives 0.
             theAng = Math.Atan2(ThisPoint(1), ThisPoint(0))
             Rot_z(ThisToolVector, -theAng)
-            NXCAMSetup.InsertToolAxisAngle = Comput.EndOfPi * Math.Atan2(ThisToolVector(0), ThisToolVector(2))
+            NXCAMSetup.InsertToolAxisAngle = Comput.RadianToDegree * Math.Atan2(ThisToolVector(0), ThisToolVector(2))
             TextBoxInsertToolAngle.Text = NXCAMSetup.InsertToolAxisAngle.ToString
         Catch ex As Exception
         Finally

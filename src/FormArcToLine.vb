@@ -322,7 +322,7 @@ Public Class FormArcToLine
                     ' CInt rounds to the nearest integer, ties to even. Example: a 50° arc with
                     ' ArcMaxExplodeAngle 10 gives 5 segments and 6 sampled points. Spans under
                     ' half a step, or negative spans, fall back to one segment.
-                    SubArcNum = CInt((ThisArc.edAngle - ThisArc.stAngle) * EndOfPi / ArcMaxExplodeAngle)     '获取理论最大角度下，要分成的段数
+                    SubArcNum = CInt((ThisArc.edAngle - ThisArc.stAngle) * RadianToDegree / ArcMaxExplodeAngle)     '获取理论最大角度下，要分成的段数
                     If SubArcNum < 1 Then SubArcNum = 1                                                            '至少不能小于1
                     ThisSubStepLen = (ThisArc.edAngle - ThisArc.stAngle) / SubArcNum                               '等分圆心角，获取每段跨度，以便创建样条
                     Dim j As Integer
@@ -671,7 +671,7 @@ Public Class FormArcToLine
                     ThisArc.ePt_y = TempCurveInfo(2) + TempCurveInfo(4) * Math.Sin(TempCurveInfo(3))
                     ThisArc.ePt_z = 0.0#
 
-                    SubArcNum = CInt((ThisArc.edAngle - ThisArc.stAngle) * EndOfPi / ArcMaxExplodeAngle)     '获取理论最大角度下，要分成的段数
+                    SubArcNum = CInt((ThisArc.edAngle - ThisArc.stAngle) * RadianToDegree / ArcMaxExplodeAngle)     '获取理论最大角度下，要分成的段数
                     If SubArcNum < 1 Then SubArcNum = 1                                                            '至少不能小于1
                     StepAngle = (ThisArc.edAngle - ThisArc.stAngle) / SubArcNum                               '等分圆心角，获取每段跨度，以便创建样条
                     ' CreateSpline_ug_Curve receives the last index, so the array holds SubArcNum

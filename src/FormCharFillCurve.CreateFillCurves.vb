@@ -421,8 +421,8 @@ Partial Public Class FormCharFillCurve
                 Next
                 Call Module_CreatCurve.GetCurvesMaxMinFillAngle(UserObj2, LocalUserDefineIndex, LocalFillRotateCenPt, UserObjMaxAngle2, UserObjMaxCurveWidthAngle, UserObjMinAngle2, UserObjMaxCurveWidth, UserObjMinCurveWidth)
             End If
-            MsgBox("MaxAngle = " & (EndOfPi * (UserObjMaxAngle - UserObjMinAngle)).ToString)
-            WholeCircleDelatAngle = Math.Round(EndOfPi * (UserObjMaxAngle - UserObjMinAngle + UserObjMaxAngle2 - UserObjMinAngle2 + FillCurveWidthDelat), 5)
+            MsgBox("MaxAngle = " & (RadianToDegree * (UserObjMaxAngle - UserObjMinAngle)).ToString)
+            WholeCircleDelatAngle = Math.Round(RadianToDegree * (UserObjMaxAngle - UserObjMinAngle + UserObjMaxAngle2 - UserObjMinAngle2 + FillCurveWidthDelat), 5)
             If WholeCircleDelatAngle > 360 Then
                 WholeCircleDelatAngle = 360
             End If

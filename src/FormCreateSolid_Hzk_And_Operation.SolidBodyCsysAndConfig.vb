@@ -124,7 +124,7 @@ Partial Public Class FormCreateSolid_Hzk_And_Operation
             If BodyFaces Is Nothing Then Continue For
             For Each FaceTag As Tag In BodyFaces
                 ufSess.Modl.AskFaceProps(FaceTag, Pdim, VertPt, U1, V1, U2, V2, FaceNorm, Radii)
-                Dim AngleValue As Double = Comput.EndOfPi * VectAngle(FaceNorm, ThisExtrudeVect)
+                Dim AngleValue As Double = Comput.RadianToDegree * VectAngle(FaceNorm, ThisExtrudeVect)
                 If AngleValue >= 75.0 And AngleValue <= 105.0 Then SideFace.Add(CType(NXObjectManager.Get(FaceTag), Face))
             Next
         Next

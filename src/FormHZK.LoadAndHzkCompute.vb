@@ -313,7 +313,7 @@ Partial Public Class FormHZK
                 TextBoxArcAngle.Focus()
                 ' For FixedType 3, FixedLength holds radians and the box shows degrees. For
                 ' example, 0.5236 becomes about 30.0.
-                TextBoxArcAngle.Text = EndOfPi * Comput.HZK_Data_Now.FixedLength
+                TextBoxArcAngle.Text = RadianToDegree * Comput.HZK_Data_Now.FixedLength
                 TextBoxArcAngle_TextChanged(sender, e)
                 TextBoxArcAngle.BackColor = SystemColors.Window
                 TextBoxTotalLen_F.SelectionLength = 0
@@ -435,7 +435,7 @@ Partial Public Class FormHZK
         If Comput.HZK_Data_Now.FixedType = 3 Then
             TextBoxArcAngle.ReadOnly = False
             TextBoxArcAngle.Focus()
-            TextBoxArcAngle.Text = EndOfPi * Comput.HZK_Data_Now.FixedLength
+            TextBoxArcAngle.Text = RadianToDegree * Comput.HZK_Data_Now.FixedLength
             TextBoxArcAngle_TextChanged(Nothing, Nothing)
             TextBoxArcAngle.BackColor = SystemColors.Window
             TextBoxTotalLen_F.SelectionLength = 0
@@ -513,7 +513,7 @@ Partial Public Class FormHZK
         If Comput.HZK_Data_Now.FixedType = 3 Then
             TextBoxArcAngle.ReadOnly = False
             TextBoxArcAngle.Focus()
-            TextBoxArcAngle.Text = EndOfPi * Comput.HZK_Data_Now.FixedLength
+            TextBoxArcAngle.Text = RadianToDegree * Comput.HZK_Data_Now.FixedLength
             TextBoxArcAngle_TextChanged(Nothing, Nothing)
             TextBoxArcAngle.BackColor = SystemColors.Window
             TextBoxTotalLen_F.SelectionLength = 0

@@ -214,7 +214,7 @@ Partial Public Class FormHZK
                 ' The arc-length lock is turned into an angle in degrees at the offset radius.
                 ' This needs CenterRadius, which is set earlier in this method. Example: arc 10 at
                 ' radius 100 gives 5.73°.
-                HZK_Data_Now.AngleDelat = EndOfPi * GetValueFromExpression(HZK_Data_Now.ArcLenDelat, 0) / (HZK_Data_Now.CenterRadius + GetValueFromExpression(HZK_Data_Now.RadiusDelat, 0))
+                HZK_Data_Now.AngleDelat = RadianToDegree * GetValueFromExpression(HZK_Data_Now.ArcLenDelat, 0) / (HZK_Data_Now.CenterRadius + GetValueFromExpression(HZK_Data_Now.RadiusDelat, 0))
                 TextBox_AngDelat.Text = HZK_Data_Now.AngleDelat.ToString
             End If
 
@@ -260,7 +260,7 @@ Partial Public Class FormHZK
             If Not TextBoxLen.Focused Then TextBoxLen.Text = (2 * (Radius_HZK_Now + ThisRadiusDelat) * Sin(0.5 * AngleDelat)).ToString
 
 
-            If Not TextBoxArcAngle.Focused Then TextBoxArcAngle.Text = EndOfPi * AngleDelat
+            If Not TextBoxArcAngle.Focused Then TextBoxArcAngle.Text = RadianToDegree * AngleDelat
 
 
             If HZK_Data_Now.Type = 1 Then

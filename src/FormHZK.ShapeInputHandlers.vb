@@ -83,7 +83,7 @@ Partial Public Class FormHZK
                 Dim DY As Double = PT1(1) - Val(TheMainForm.TextBox_Y.Text)
                 ' Angle of the pick about the centre, in degrees, minus phase and rotation.
                 ' Example: relative point (0, 10), phase 30, rotation 0 gives 60.
-                Angnow = EndOfPi * Atan2(DY, DX) - Val(TheMainForm.TextBoxPhase.Text) - Val(TheMainForm.TextBox_RotAngle.Text)
+                Angnow = RadianToDegree * Atan2(DY, DX) - Val(TheMainForm.TextBoxPhase.Text) - Val(TheMainForm.TextBox_RotAngle.Text)
                 ' These loops only bring the value into [-360, 360]. 400 becomes 40, and -360 is
                 ' kept as it is.
                 While Angnow > 360
@@ -125,7 +125,7 @@ Partial Public Class FormHZK
                 If AngNeed < -PI * 2 Then
                     AngNeed += PI * 2
                 End If
-                TextBox_AngDelat.Text = Format(EndOfPi * AngNeed + AngDianNow, "0.0#######")
+                TextBox_AngDelat.Text = Format(RadianToDegree * AngNeed + AngDianNow, "0.0#######")
                 '应用
                 BtnApply_Click(sender, e)
             End While

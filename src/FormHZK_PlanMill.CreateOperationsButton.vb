@@ -719,7 +719,7 @@ Partial Public Class FormHZK_PlanMill
                     If Math.Round(TempMaxDist1, 3) > 0.0 Then
                         TempMaxDist = TempMaxLayer * TempMaxDist1
                     End If
-                    TheArctext_MillPlanner.EnageClampAngle = EndOfPi * Math.Atan(Mill_K_Type_VerTotalDepth / TempMaxDist)
+                    TheArctext_MillPlanner.EnageClampAngle = RadianToDegree * Math.Atan(Mill_K_Type_VerTotalDepth / TempMaxDist)
                     TextBoxClampAngle.Text = TheArctext_MillPlanner.EnageClampAngle.ToString
                 End If
 

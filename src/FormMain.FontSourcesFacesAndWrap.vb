@@ -454,7 +454,7 @@ Partial Public Class FormMain
                 ' Angle between the face normal and +Z, in degrees. It is folded into 0..90 so a
                 ' flipped normal gives the same value: a normal of (0,0,-1) gives 180, which
                 ' becomes 0.
-                myNormalAngle = VectAngle(0, 0, 1, theFaceZDirect(0), theFaceZDirect(1), theFaceZDirect(2)) * EndOfPi
+                myNormalAngle = VectAngle(0, 0, 1, theFaceZDirect(0), theFaceZDirect(1), theFaceZDirect(2)) * RadianToDegree
                 If myNormalAngle > 90.0 Then
                     myNormalAngle = 180.0 - myNormalAngle
                 End If
@@ -490,7 +490,7 @@ Partial Public Class FormMain
         ' so Acos below always gets a value in its domain.
         If myValue <= 0.0 Or myValue > 1.0 Then MsgBox("压缩系数错误！取值范围应该在0和1之间！", CType(vbCritical + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), "输入数据出错") : Exit Sub
         ' Inverse of the default above: a factor of 0.5 gives 60 degrees, and 1 gives 0.
-        TextBoxNormalAngle.Text = (EndOfPi * Math.Acos((myValue))).ToString
+        TextBoxNormalAngle.Text = (RadianToDegree * Math.Acos((myValue))).ToString
     End Sub
 
     Private Sub ScaleTransCurveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScaleTransCurveToolStripMenuItem.Click

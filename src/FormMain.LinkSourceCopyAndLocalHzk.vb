@@ -242,7 +242,7 @@ Partial Public Class FormMain
             ' Converts the arc length to an angle in degrees at the offset radius. For example, an
             ' arc length of 10 at a radius of 50 plus 0 gives 180/π × 0.2 ≈ 11.46. A zero divisor
             ' gives infinity rather than an error.
-            TempHZK.AngleDelat = EndOfPi * GetValueFromExpression(TempHZK.ArcLenDelat, 0) / (TempHZK.CenterRadius + GetValueFromExpression(TempHZK.RadiusDelat, 0))
+            TempHZK.AngleDelat = RadianToDegree * GetValueFromExpression(TempHZK.ArcLenDelat, 0) / (TempHZK.CenterRadius + GetValueFromExpression(TempHZK.RadiusDelat, 0))
         End If
 
 

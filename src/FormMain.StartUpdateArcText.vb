@@ -747,7 +747,7 @@ Partial Public Class FormMain
                                     MapWCS_to_ACS(TempPoint_ACS2)
 
                                     If DraftLabelTextRot Then
-                                        SetDraftDate(TheTextGenAngle * EndOfPi - TextPhase, TheFillColor)
+                                        SetDraftDate(TheTextGenAngle * RadianToDegree - TextPhase, TheFillColor)
                                     Else
                                         SetDraftDate(0.000, TheFillColor)
                                     End If
@@ -792,9 +792,9 @@ Partial Public Class FormMain
                             ' A is the label angle in degrees. Amax and Amin add and subtract half
                             ' the text arc angle. For example, Phase 0.5 rad, length 100 and
                             ' radius 200 give ±0.25 rad, so Amax is 42.972 and Amin is 14.324.
-                            TheLabeText(1) = "R=" + Round(Abs(Radius_0), 3).ToString + " A=" + Round(Phase * EndOfPi, 3).ToString + "<$s>"
-                            TheLabeText(2) = "Rmax=" + Round(Abs(Radius_Max), 3).ToString + " Amax=" + Round((Phase + 0.5 * TheAllTextLen / Radius_0) * EndOfPi, 3).ToString + "<$s>"
-                            TheLabeText(3) = "Rmin=" + Round(Abs(Radius_Min), 3).ToString + " Amin=" + Round((Phase - 0.5 * TheAllTextLen / Radius_0) * EndOfPi, 3).ToString + "<$s>"
+                            TheLabeText(1) = "R=" + Round(Abs(Radius_0), 3).ToString + " A=" + Round(Phase * RadianToDegree, 3).ToString + "<$s>"
+                            TheLabeText(2) = "Rmax=" + Round(Abs(Radius_Max), 3).ToString + " Amax=" + Round((Phase + 0.5 * TheAllTextLen / Radius_0) * RadianToDegree, 3).ToString + "<$s>"
+                            TheLabeText(3) = "Rmin=" + Round(Abs(Radius_Min), 3).ToString + " Amin=" + Round((Phase - 0.5 * TheAllTextLen / Radius_0) * RadianToDegree, 3).ToString + "<$s>"
 
                             ArrowPoint_ACS(0) = RotCenterPoint(0) + Abs(Radius_0) * Cos(Phase)
                             ArrowPoint_ACS(1) = RotCenterPoint(1) + Abs(Radius_0) * Sin(Phase)
@@ -807,7 +807,7 @@ Partial Public Class FormMain
                             MapWCS_to_ACS(TextAreaPoint_ACS)
 
                             If DraftLabelTextRot Then
-                                SetDraftDate(Phase * EndOfPi - TextPhase, TheFillColor)
+                                SetDraftDate(Phase * RadianToDegree - TextPhase, TheFillColor)
                             Else
                                 SetDraftDate(0.000, TheFillColor)
                             End If
@@ -1059,7 +1059,7 @@ Partial Public Class FormMain
                         TheAttribInfo.StringValue = TheTotalRadiusForArc.ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TheTextTotalAngle"
-                        TheAttribInfo.StringValue = (TotalPhaseRadians * EndOfPi).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                        TheAttribInfo.StringValue = (TotalPhaseRadians * RadianToDegree).ToString(System.Globalization.CultureInfo.InvariantCulture)
                         TheTextGroupObj.SetUserAttribute(TheAttribInfo, NXOpen.Update.Option.Now)
                         TheAttribInfo.Title = "TheTotalTextCenLen"
                         TheAttribInfo.StringValue = TheTotalArcLen.ToString(System.Globalization.CultureInfo.InvariantCulture)

@@ -1437,17 +1437,17 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
                         ' reference plus phase 0 and Angle_2 -0.3 rad give A2 = 17.19. A block
                         ' that is empty in this run keeps its earlier Angle_n, so its A and PL
                         ' values repeat the old numbers.
-                        gate.ufSess.Modl.EditExp("A0=" & ((LocationTransLineTextAngle + ThePhase) * EndOfPi).ToString)
-                        gate.ufSess.Modl.EditExp("A1=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_1)).ToString)
-                        gate.ufSess.Modl.EditExp("A2=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_2)).ToString)
-                        gate.ufSess.Modl.EditExp("A3=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_3)).ToString)
-                        gate.ufSess.Modl.EditExp("A4=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_4)).ToString)
-                        gate.ufSess.Modl.EditExp("A5=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_5)).ToString)
-                        gate.ufSess.Modl.EditExp("A6=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_6)).ToString)
-                        gate.ufSess.Modl.EditExp("A7=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_7)).ToString)
-                        gate.ufSess.Modl.EditExp("A8=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_8)).ToString)
-                        gate.ufSess.Modl.EditExp("A9=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_9)).ToString)
-                        gate.ufSess.Modl.EditExp("A10=" & (EndOfPi * (TheAngleRot + ThePhase - Angle_10)).ToString)
+                        gate.ufSess.Modl.EditExp("A0=" & ((LocationTransLineTextAngle + ThePhase) * RadianToDegree).ToString)
+                        gate.ufSess.Modl.EditExp("A1=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_1)).ToString)
+                        gate.ufSess.Modl.EditExp("A2=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_2)).ToString)
+                        gate.ufSess.Modl.EditExp("A3=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_3)).ToString)
+                        gate.ufSess.Modl.EditExp("A4=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_4)).ToString)
+                        gate.ufSess.Modl.EditExp("A5=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_5)).ToString)
+                        gate.ufSess.Modl.EditExp("A6=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_6)).ToString)
+                        gate.ufSess.Modl.EditExp("A7=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_7)).ToString)
+                        gate.ufSess.Modl.EditExp("A8=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_8)).ToString)
+                        gate.ufSess.Modl.EditExp("A9=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_9)).ToString)
+                        gate.ufSess.Modl.EditExp("A10=" & (RadianToDegree * (TheAngleRot + ThePhase - Angle_10)).ToString)
                     Catch ex As Exception
 
                     End Try
@@ -1532,7 +1532,7 @@ Label_AutoCreatText: '自动创建文字文件自带尺寸
 
                         ' This is the counted blocks' centre relative to the user rotation, in
                         ' degrees, folded once into -180 to 180. For example, 200 becomes -160.
-                        Dim TempRadAngle As Double = EndOfPi * (TotalRotAngle - ThePhase) - USERangel
+                        Dim TempRadAngle As Double = RadianToDegree * (TotalRotAngle - ThePhase) - USERangel
 
                         If TempRadAngle > 180 Then TempRadAngle = TempRadAngle - 360
                         If TempRadAngle < -180 Then TempRadAngle = TempRadAngle + 360

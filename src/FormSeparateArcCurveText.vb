@@ -137,7 +137,7 @@ Public Class FormSeparateArcCurveText
                 ' The angle between the normal and Z is converted to degrees. Above 90 it is
                 ' folded, so an upward and a downward normal give the same scale. Example: a 30°
                 ' tilt gives cos 30° ≈ 0.866.
-                TempTheta = VectAngle(0, 0, 1, TheFaceNormal(0), TheFaceNormal(1), TheFaceNormal(2)) * EndOfPi
+                TempTheta = VectAngle(0, 0, 1, TheFaceNormal(0), TheFaceNormal(1), TheFaceNormal(2)) * RadianToDegree
 
                 If TempTheta > 90 Then
                     TempTheta = 180 - TempTheta
@@ -371,7 +371,7 @@ Public Class FormSeparateArcCurveText
                             ' The parameter has to count from the base-radius end. If the
                             ' projected curve runs opposite to the planar base→initial direction
                             ' (angle above 90°), the complement is used instead.
-                            If EndOfPi * VectAngle(TempDeltaVect, TempCurveSideVect) > 90 Then
+                            If RadianToDegree * VectAngle(TempDeltaVect, TempCurveSideVect) > 90 Then
                                 ArcLengthPercent = 1 - ArcLengthPercent
 
                             End If
@@ -654,12 +654,12 @@ Public Class FormSeparateArcCurveText
                         ' the sign test, so a character sitting on the anchor (for example −1e-9
                         ' rad) is not pushed a full turn away.
                         If LocalLocationType = 0 Then
-                            If Math.Round(EndOfPi * RoateTheta, 5) < 0 Then
+                            If Math.Round(RadianToDegree * RoateTheta, 5) < 0 Then
                                 RoateTheta = PI_2 + RoateTheta
                             End If
                         End If
                         If LocalLocationType = 2 Then
-                            If Math.Round(EndOfPi * RoateTheta, 5) > 0 Then
+                            If Math.Round(RadianToDegree * RoateTheta, 5) > 0 Then
                                 RoateTheta = RoateTheta - PI_2
                             End If
 

@@ -784,7 +784,7 @@ Public Class FormSeparateCurveText
             RefPt(2) = Val(TheMainForm.TextBox_Z.Text)
             ' The main form's phase is subtracted because every later use adds it back. For
             ' example, a point at 45° with phase 30 stores 15.
-            TextBoxAngle.Text = ((EndOfPi * Math.Atan2(TheRadPt(1) - RefPt(1), TheRadPt(0) - RefPt(0))) - TheCsysPhase).ToString
+            TextBoxAngle.Text = ((RadianToDegree * Math.Atan2(TheRadPt(1) - RefPt(1), TheRadPt(0) - RefPt(0))) - TheCsysPhase).ToString
         End If
         Me.Enabled = True
         Me.Visible = True
@@ -926,7 +926,7 @@ Public Class FormSeparateCurveText
             GetLineVector("选择文字的倾斜角矢量", TheObjVect, TheActPt)
             ufSess.Disp.Refresh()
             ufSess.Disp.Conehead(-1, TheActPt, TheObjVect, 0)
-            Dim TheSlantAngle As Double = EndOfPi * VectAngle(TheObjVect, RefxVect)
+            Dim TheSlantAngle As Double = RadianToDegree * VectAngle(TheObjVect, RefxVect)
             ' Folds the picked direction into [0, 90) and flips the vector to match, so the sign
             ' test below uses the folded direction. For example, 100° becomes 80°.
             If TheSlantAngle >= 90 Then
@@ -936,7 +936,7 @@ Public Class FormSeparateCurveText
                 TheObjVect(2) = -TheObjVect(2)
             End If
             ' Negative when the folded slant direction points against the text line direction.
-            If EndOfPi * VectAngle(TheObjVect, LocalLineVect) > 90 Then
+            If RadianToDegree * VectAngle(TheObjVect, LocalLineVect) > 90 Then
                 TheSlantAngle = -TheSlantAngle
             End If
             TextBoxLineTextSlantAngle.Text = (Math.Round(TheSlantAngle, 12)).ToString

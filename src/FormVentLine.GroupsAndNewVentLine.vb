@@ -316,7 +316,7 @@ Partial Public Class FormVentLine
             ' The line must point within that half angle of the text direction, and the text band
             ' from Radius - Heigth/2 to Radius + Heigth/2 must overlap the span from StartDist to
             ' EndDist. This treats sPt as the end nearer the rotation centre.
-            If (EndOfPi * VectAngle(UnitVect, LocalVect)) < HalfTextAngle And (TheTextGroupData(i).Radius + 0.5 * TheTextGroupData(i).Heigth >= StartDist And TheTextGroupData(i).Radius - 0.5 * TheTextGroupData(i).Heigth <= EndDist) Then
+            If (RadianToDegree * VectAngle(UnitVect, LocalVect)) < HalfTextAngle And (TheTextGroupData(i).Radius + 0.5 * TheTextGroupData(i).Heigth >= StartDist And TheTextGroupData(i).Radius - 0.5 * TheTextGroupData(i).Heigth <= EndDist) Then
                 LocalGapDataIndex = LocalGapDataIndex + 1
                 ' The gap list starts with 20 slots and grows one slot at a time beyond that.
                 If LocalGapDataIndex > LocalGapDataBoundary Then ReDim Preserve LocalVentGapData(LocalGapDataIndex)

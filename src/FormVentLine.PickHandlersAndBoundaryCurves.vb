@@ -221,7 +221,7 @@ Partial Public Class FormVentLine
             ' Atan2 already returns an angle in (-180, 180], so the loops below only guard the
             ' range. Center (10,0) and pick (10,5) give 90; pick (5,0) gives 180; a pick on the
             ' center gives 0.
-            tmpAngle = EndOfPi * Math.Atan2(Offset2, Offset)
+            tmpAngle = RadianToDegree * Math.Atan2(Offset2, Offset)
             While tmpAngle < -180.0
                 tmpAngle = tmpAngle + 360.0
             End While
@@ -247,7 +247,7 @@ Partial Public Class FormVentLine
         If gate.SelectWcsPosition("请选排气线的角度零点", basePt) Then
             Offset = basePt(0) - Val(TextBox_X.Text)
             Offset2 = basePt(1) - Val(TextBox_Y.Text)
-            tmpAngle = EndOfPi * Math.Atan2(Offset2, Offset)
+            tmpAngle = RadianToDegree * Math.Atan2(Offset2, Offset)
             While tmpAngle < -180.0
                 tmpAngle = tmpAngle + 360.0
             End While

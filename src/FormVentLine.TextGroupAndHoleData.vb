@@ -185,8 +185,8 @@ Partial Public Class FormVentLine
                         TextGroupData.RotCenPt_Wcs_z = Val(GroupComp.GetUserAttribute("RotCenPt_Z", NXObject.AttributeType.String, -1).StringValue)
 
                         ' Angles are in degrees, to match the 3-decimal rounding test below.
-                        DeltaAngle1 = EndOfPi * VectAngle(XVect_Wcs(0), XVect_Wcs(1), XVect_Wcs(2), TextGroupData.WcsXvect_Acs_x, TextGroupData.WcsXvect_Acs_y, TextGroupData.WcsXvect_Acs_z)
-                        DeltaAngle2 = EndOfPi * VectAngle(YVect_Wcs(0), YVect_Wcs(1), YVect_Wcs(2), TextGroupData.WcsYvect_Acs_x, TextGroupData.WcsYvect_Acs_y, TextGroupData.WcsYvect_Acs_z)
+                        DeltaAngle1 = RadianToDegree * VectAngle(XVect_Wcs(0), XVect_Wcs(1), XVect_Wcs(2), TextGroupData.WcsXvect_Acs_x, TextGroupData.WcsXvect_Acs_y, TextGroupData.WcsXvect_Acs_z)
+                        DeltaAngle2 = RadianToDegree * VectAngle(YVect_Wcs(0), YVect_Wcs(1), YVect_Wcs(2), TextGroupData.WcsYvect_Acs_x, TextGroupData.WcsYvect_Acs_y, TextGroupData.WcsYvect_Acs_z)
 
                         CircleCen_Wcs(0) = TextGroupData.WcsIniPt_Acs_x
                         CircleCen_Wcs(1) = TextGroupData.WcsIniPt_Acs_y
@@ -294,7 +294,7 @@ Partial Public Class FormVentLine
             ' A hole overlaps only when both its angle and its radius fall strictly inside the
             ' text band. With Radius 50, Heigth 6 and OffsetDist 1, the band is 46 to 54. A hole
             ' exactly on an edge does not count as overlapping.
-            If EndOfPi * VectAngle(ThisVect1, ThisVect2) < HoleWidth And HoleLocationRad < TheTextGroupData(IndexI).Radius + 0.5 * TheTextGroupData(IndexI).Heigth + TheAirVentHoleBaseData.OffsetDist And HoleLocationRad > TheTextGroupData(IndexI).Radius - 0.5 * TheTextGroupData(IndexI).Heigth - TheAirVentHoleBaseData.OffsetDist Then
+            If RadianToDegree * VectAngle(ThisVect1, ThisVect2) < HoleWidth And HoleLocationRad < TheTextGroupData(IndexI).Radius + 0.5 * TheTextGroupData(IndexI).Heigth + TheAirVentHoleBaseData.OffsetDist And HoleLocationRad > TheTextGroupData(IndexI).Radius - 0.5 * TheTextGroupData(IndexI).Heigth - TheAirVentHoleBaseData.OffsetDist Then
                 HoleLocationOverLap = True
                 Exit For
             End If

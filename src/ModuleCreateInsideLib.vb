@@ -112,16 +112,16 @@ Module ModuleCreateInsideLib
         ' counterclockwise on the circle, so the arc starts at sPt. Otherwise the counterclockwise
         ' arc starts at ePt, and the flag tells the caller to swap the endpoints.
         If theTmpVect(2) > 0.0 Then
-            stAngle = EndOfPi * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
+            stAngle = RadianToDegree * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
             ThisSpt_Change_Ept = False
         Else
-            stAngle = EndOfPi * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
+            stAngle = RadianToDegree * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
             ThisSpt_Change_Ept = True
         End If
         If ThisSpt_Change_Ept Then
-            TheAngle1 = EndOfPi * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
+            TheAngle1 = RadianToDegree * System.Math.Atan2(sPt(1) - cPt(1), sPt(0) - cPt(0))
         Else
-            TheAngle1 = EndOfPi * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
+            TheAngle1 = RadianToDegree * System.Math.Atan2(ePt(1) - cPt(1), ePt(0) - cPt(0))
         End If
         ' The sweep is the counterclockwise turn from the start angle to the other endpoint, in
         ' degrees, kept in the range (0, 360].

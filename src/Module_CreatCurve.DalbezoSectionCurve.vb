@@ -186,7 +186,7 @@ Partial Module Module_CreatCurve
                     TheStr1 = "A"
                     ' Type 3 holds an angle in radians and is shown in degrees. For example, 0.5
                     ' becomes "A3=28.648".
-                    dimension = Math.Round(ThisHzk.FixedLength * Comput.EndOfPi, 3)   '弧度转角度
+                    dimension = Math.Round(ThisHzk.FixedLength * Comput.RadianToDegree, 3)   '弧度转角度
                 End If
                 TheDalbezoLengthData8.DisplayMessage = TheStr1 & ThisHzk.FixedType.ToString & "=" & dimension.ToString
             End If

@@ -47,9 +47,9 @@ Partial Module Module_CreatCurve
                 ' point nearest ThisOriPt, so the angle measured is between the face normal and
                 ' the pull direction.
                 ufSess.Modl.AskFaceProps(sel1(i), inParam, rRadius, roInitial, rNormal, rTangent, rCurvature, rDirn, rRadData)
-                ' Comput.EndOfPi is 180/π, so a radian result becomes degrees; for example
+                ' Comput.RadianToDegree is 180/π, so a radian result becomes degrees; for example
                 ' 1.5708 gives 90.
-                Dim ThisFaceNormalAngle As Double = Comput.EndOfPi * Comput.VectAngle(rDirn, ThisDirection)
+                Dim ThisFaceNormalAngle As Double = Comput.RadianToDegree * Comput.VectAngle(rDirn, ThisDirection)
                 ' Faces whose normal is within 70° of the direction are held stationary. Faces
                 ' from 75° to 105° are drafted. Faces from 70° to 75°, and those beyond 105° such
                 ' as downward faces, are left out of both sets.

@@ -205,7 +205,7 @@ Partial Module Module_NX_CAM
                     TempPtCurveStart(0) = TempPtCurveStart(0) - NXCAMSetup.xCenterPoint
                     TempPtCurveStart(1) = TempPtCurveStart(1) - NXCAMSetup.yCenterPoint
                     TempPtCurveStart(2) = TempPtCurveStart(2) - NXCAMSetup.zCenterPoint
-                    NXCAMSetup.ProgramStartAngle = (EndOfPi * System.Math.Atan2(TempPtCurveStart(1), TempPtCurveStart(0))) + 180
+                    NXCAMSetup.ProgramStartAngle = (RadianToDegree * System.Math.Atan2(TempPtCurveStart(1), TempPtCurveStart(0))) + 180
                 End If
 
                 ModuleCreateInsideLib.TheAttribInfo.Title = DriveCurveConnectAttrib
@@ -492,7 +492,7 @@ Partial Module Module_NX_CAM
                     For i = 0 To WholeTempCurveNum
 
                         '全部改为360°
-                        CamDriveCurveObjStruct(i).Angle = EndOfPi * (CamDriveCurveObjStruct(i).Angle + PI_2)
+                        CamDriveCurveObjStruct(i).Angle = RadianToDegree * (CamDriveCurveObjStruct(i).Angle + PI_2)
                         If NXCAMSetup.Circle_CW = False Then
                             ' For counter-clockwise order the key is mirrored as 3600 minus the
                             ' angle. That reverses the ascending sort and stays positive, since
@@ -1358,7 +1358,7 @@ Partial Module Module_NX_CAM
 
                 ' The middle of the smallest and largest start-point angle, in degrees. For
                 ' example, -1.0 and 2.0 rad give 0.5 rad, about 28.65°.
-                FileForOperNameID.WriteLine(NowCurveRange * EndOfPi)
+                FileForOperNameID.WriteLine(NowCurveRange * RadianToDegree)
                 FileForOperNameID.WriteLine(NXCAMSetup.ToolTaperAngle)
                 FileForOperNameID.WriteLine(NXCAMSetup.MillToolTipAngle)
 

@@ -158,10 +158,10 @@ Partial Module Module_NX_CAM
                 MoveLength = 0.25 * DistOfTwoPt(endPt1, startPt1)
                 Rot_z(startPt1, -RotZAng)
                 Rot_z(endPt1, -RotZAng)
-                ' EndOfPi is 180/π. StartPER holds endPt1's angle and EndPER holds
+                ' RadianToDegree is 180/π. StartPER holds endPt1's angle and EndPER holds
                 ' startPt1's angle, both in degrees.
-                StartPER = EndOfPi * Atan2(endPt1(1), endPt1(0))
-                EndPER = EndOfPi * Atan2(startPt1(1), startPt1(0))
+                StartPER = RadianToDegree * Atan2(endPt1(1), endPt1(0))
+                EndPER = RadianToDegree * Atan2(startPt1(1), startPt1(0))
 
                 ' CurveIndex is the last valid index into CurvTag, so CurveList holds CurveIndex +
                 ' 1 curves.

@@ -248,7 +248,7 @@ Partial Module Module_NX_CAM
                     Call Rot_z(TempFaceNormalVect, -Work_1stRv)
                     ' Only the X and Z components of the rotated unit normal count. Example: (0.5,
                     ' 0.2, 0.866) gives about 30°. The result lies in -180..180.
-                    NXCAMSetup.InsertToolAxisAngle = EndOfPi * System.Math.Atan2(TempFaceNormalVect(0), TempFaceNormalVect(2))
+                    NXCAMSetup.InsertToolAxisAngle = RadianToDegree * System.Math.Atan2(TempFaceNormalVect(0), TempFaceNormalVect(2))
                 End If
             Else
                 MsgBox("自动中心角提取失败！请确认在主界面已经选择了胎侧曲面。中心角按0度处理。", vbOKOnly + vbQuestion + vbCritical + vbMsgBoxSetForeground, "警告")
@@ -494,7 +494,7 @@ Partial Module Module_NX_CAM
                     Else
                         Call UnitVect(tp_AxisVect)
                         Call Rot_z(tp_AxisVect, -Work_1stRv)
-                        NXCAMSetup.InsertToolAxisAngle = EndOfPi * System.Math.Atan2(tp_AxisVect(0), tp_AxisVect(2))
+                        NXCAMSetup.InsertToolAxisAngle = RadianToDegree * System.Math.Atan2(tp_AxisVect(0), tp_AxisVect(2))
                     End If
                 Else
                     MsgBox("自动中心角提取失败！请确认在主界面已经选择了胎侧曲面。中心角按0度处理。", vbOKOnly + vbQuestion + vbCritical + vbMsgBoxSetForeground, "警告")
@@ -513,7 +513,7 @@ Partial Module Module_NX_CAM
                 Work_1stRv = System.Math.Atan2(tp_AxisCenterPt(1), tp_AxisCenterPt(0))
                 Call UnitVect(tp_AxisVect)
                 Call Rot_z(tp_AxisVect, -Work_1stRv)
-                NXCAMSetup.InsertToolAxisAngle = EndOfPi * System.Math.Atan2(tp_AxisVect(0), tp_AxisVect(2))
+                NXCAMSetup.InsertToolAxisAngle = RadianToDegree * System.Math.Atan2(tp_AxisVect(0), tp_AxisVect(2))
             End If
 
         End If

@@ -574,7 +574,7 @@ Partial Module UG_Curve
                 If FillCurveUnitDistType = 1 Then
                     ' Example: a span of 0.5 rad (28.65°) with a 5° unit gives CInt(5.73) + 1 = 7,
                     ' and EndAngle moves to StartAngle + 35°.
-                    CurveTempNum = CInt(EndOfPi * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
+                    CurveTempNum = CInt(RadianToDegree * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
                     EndAngle = StartAngle + CurveTempNum * CharFill_UnitAngle * PiDivBy180
                 End If
 
@@ -702,7 +702,7 @@ Partial Module UG_Curve
 
                 Dim CurveTempNum As Integer = (EndAngle - StartAngle) * ThisCenPtDist / CharFillLineDist
                 If FillCurveUnitDistType = 1 Then
-                    CurveTempNum = CInt(EndOfPi * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
+                    CurveTempNum = CInt(RadianToDegree * (EndAngle - StartAngle) / CharFill_UnitAngle) + 1
                     EndAngle = StartAngle + CurveTempNum * CharFill_UnitAngle * PiDivBy180
                 End If
 
@@ -814,7 +814,7 @@ Partial Module UG_Curve
                 Dim TheUseFillNum1 As Integer
                 TheUseFillNum1 = ThisStart_EndAngle * ThisCenPtDist / CharFillLineDist
                 If FillCurveUnitDistType = 1 Then
-                    TheUseFillNum1 = CInt(EndOfPi * ThisStart_EndAngle / CharFill_UnitAngle) + 1
+                    TheUseFillNum1 = CInt(RadianToDegree * ThisStart_EndAngle / CharFill_UnitAngle) + 1
                     ThisStart_EndAngle = TheUseFillNum1 * CharFill_UnitAngle * PiDivBy180
                 End If
 
@@ -824,7 +824,7 @@ Partial Module UG_Curve
 
                 ' Unlike the line fills, CurveAngle is in degrees here, matching the degree angle
                 ' passed to RotObjByVect.
-                CurveAngle = EndOfPi * ThisStart_EndAngle / TheUseFillNum1
+                CurveAngle = RadianToDegree * ThisStart_EndAngle / TheUseFillNum1
                 TheUseFillNum1 = TheUseFillNum1 - 1
 
                 ' Sized for every copy plus spare slots, then resized to the real count after the
@@ -844,7 +844,7 @@ Partial Module UG_Curve
                     Else
                         ' Turns the user curves by HarfUseFillAngle less half of
                         ' ThisStart_EndAngle, converted to degrees, plus the start offset.
-                        RotObjByVect(TheCurveOrginWcs, TheCurveZVectWcs, EndOfPi * (HarfUseFillAngle - 0.5 * (ThisStart_EndAngle)) + CharFillLineStartAngleDelat, UserCurveTag, 2, NewThisCurveTag)
+                        RotObjByVect(TheCurveOrginWcs, TheCurveZVectWcs, RadianToDegree * (HarfUseFillAngle - 0.5 * (ThisStart_EndAngle)) + CharFillLineStartAngleDelat, UserCurveTag, 2, NewThisCurveTag)
 
                     End If
 

@@ -221,7 +221,7 @@ Partial Module UG_Curve
                 For i = 0 To CurveNum
                     ' Radii grow by CharFillLineDist from the inner radius plus the start offset.
                     ' The angles are passed in degrees.
-                    CreateArc_ug_Curve(RotCenPt, ThisArcRdius + (CharFillLineStartDelat + i * CharFillLineDist), ThisAngle1 * EndOfPi, ThisAngle2 * EndOfPi, CurveTag(i))
+                    CreateArc_ug_Curve(RotCenPt, ThisArcRdius + (CharFillLineStartDelat + i * CharFillLineDist), ThisAngle1 * RadianToDegree, ThisAngle2 * RadianToDegree, CurveTag(i))
                 Next
             Case 2      '----------极坐标放射范成法------------------调整了角度、在原来曲线基础上2011.3.6
                 j = 0
@@ -455,7 +455,7 @@ Partial Module UG_Curve
                         NewCurveTag(i) = ThisCurveTag(i)
                     Next
                 Else
-                    RotObjByVect(TheDir, ThisPt0, EndOfPi * ThisAngle01, ThisCurveTag, 2, NewCurveTag)
+                    RotObjByVect(TheDir, ThisPt0, RadianToDegree * ThisAngle01, ThisCurveTag, 2, NewCurveTag)
                 End If
                 ThisScale = CharFillLineDist
                 ' For a single line, the step along the copy direction is widened by 1 / cos so

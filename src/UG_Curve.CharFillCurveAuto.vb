@@ -35,7 +35,7 @@ Partial Module UG_Curve
                     CharRadius = GetValueFromExpression(TheDistSpecifyRadStr, 235)
             End Select
             Dim UnitAngle As Double = 0.5
-            If CharRadius > 0 Then UnitAngle = EndOfPi * FillLineDist / CharRadius
+            If CharRadius > 0 Then UnitAngle = RadianToDegree * FillLineDist / CharRadius
             CreatCharFillCurve(FillLineType, CharLen, CharWidth, CharCenPt, FillLineAngle, FillLineDist, FillLineStartDelat, 0.0, 0.0,
                                FillLineTag, FillLineIndex, RotCenPt, ToArc, FillDistType, Nothing, -1, UnitAngle, False)
             Exit Sub
@@ -70,7 +70,7 @@ Partial Module UG_Curve
         Dim AxisDir() As Double = {AxisTop(0) - AxisPt(0), AxisTop(1) - AxisPt(1), AxisTop(2) - AxisPt(2)}
         UnitVect(AxisDir)
         Dim TurnedTag(SeedIndex) As Tag
-        RotObjByVect(AxisPt, AxisDir, EndOfPi * (CharAngle - SeedAngle), SeedTag, 2, TurnedTag)
+        RotObjByVect(AxisPt, AxisDir, RadianToDegree * (CharAngle - SeedAngle), SeedTag, 2, TurnedTag)
 
         ' Copies along the tangent of the character's arc, centred on it and spanning its diagonal
         ' with one spacing to spare on each side.

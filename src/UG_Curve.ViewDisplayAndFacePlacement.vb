@@ -308,7 +308,7 @@ Partial Module UG_Curve
                     'TheCenterWcs 工作坐标下的点
                     AskFaceParam(TempOneSelSurface(0), TheCenterWcs, TempOneTransUV)
                     AskFaceNormal(TempOneSelSurface(0), TempOneTransUV(0), TempOneTransUV(1), FaceNormal_P)  '创建投影点时的坐标系和当前坐标系无关
-                    TempAngle = EndOfPi * Comput.VectAngle(FromDownPlanVect, FaceNormal_P)
+                    TempAngle = RadianToDegree * Comput.VectAngle(FromDownPlanVect, FaceNormal_P)
 
                     ' Flip the normal when it lies within 90 degrees of the downward projection
                     ' direction, so it always points back against that direction, away from the
@@ -536,7 +536,7 @@ Partial Module UG_Curve
                     'TheCenterWcs 工作坐标下的点
                     AskFaceParam(TempOneSelSurface(0), TheCenterWcs, TempOneTransUV)
                     AskFaceNormal(TempOneSelSurface(0), TempOneTransUV(0), TempOneTransUV(1), FaceNormal_P)  '创建投影点时的坐标系和当前坐标系无关
-                    If EndOfPi * Comput.VectAngle(FromDownPlanVect, FaceNormal_P) < 90 Then
+                    If RadianToDegree * Comput.VectAngle(FromDownPlanVect, FaceNormal_P) < 90 Then
                         FaceNormal_P(0) = -FaceNormal_P(0)
                         FaceNormal_P(1) = -FaceNormal_P(1)
                         FaceNormal_P(2) = -FaceNormal_P(2)

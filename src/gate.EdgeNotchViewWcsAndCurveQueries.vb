@@ -126,8 +126,8 @@ Partial Module gate
         UnitVect(EndTo_End1_RadiusVect)
 
         '第三步，求面一和面二之间对应点的偏置方向
-        RadiusAngle1 = EndOfPi * VectAngle(End1_FaceRadiusAngle_Vect, StartTo_Start1_RadiusVect)
-        RadiusAngle2 = EndOfPi * VectAngle(Start1_FaceRadiusAngle_Vect, EndTo_End1_RadiusVect)
+        RadiusAngle1 = RadianToDegree * VectAngle(End1_FaceRadiusAngle_Vect, StartTo_Start1_RadiusVect)
+        RadiusAngle2 = RadianToDegree * VectAngle(Start1_FaceRadiusAngle_Vect, EndTo_End1_RadiusVect)
 
         '如果图素的半径为负，那么，RadiusAngle1和RadiusAngle2都必须小于90度
 
@@ -150,7 +150,7 @@ Partial Module gate
         '判断缺口竖角是不是大于最大缺口竖角
         If AskBodyEdgeNotch = True Then
             Dim RealNotchAngle As Double
-            RealNotchAngle = EndOfPi * VectAngle(StartTo_Start1_RadiusVect, EndTo_End1_RadiusVect)
+            RealNotchAngle = RadianToDegree * VectAngle(StartTo_Start1_RadiusVect, EndTo_End1_RadiusVect)
             If UseMaxNotchAngle = True Then
                 If RealNotchAngle > MaxNotchAngle Then
                     AskBodyEdgeNotch = False
@@ -564,7 +564,7 @@ Partial Module gate
         jthevect(1) = iniPt(1) - ThisRotCenpt(1)
         jthevect(2) = iniPt(2) - ThisRotCenpt(2)
 
-        ThisAngleOfTwoVect = EndOfPi * VectAngle(jthevect, ivect)
+        ThisAngleOfTwoVect = RadianToDegree * VectAngle(jthevect, ivect)
 
         ' The axes are built from the radial direction only when iniPt is at least 10 from the
         ' rotation center and that direction is 3 to 177 degrees from Z, so not close to parallel.
@@ -616,7 +616,7 @@ Partial Module gate
         jthevect(1) = iniPt(1) - ThisRotCenPt(1)
         jthevect(2) = iniPt(2) - ThisRotCenPt(2)
 
-        ThisAngleOfTwoVect = EndOfPi * VectAngle(jthevect, ivect)
+        ThisAngleOfTwoVect = RadianToDegree * VectAngle(jthevect, ivect)
 
         If ThisDistOfTwoPt >= 10.0 And ThisAngleOfTwoVect >= 3 And ThisAngleOfTwoVect <= 177 Then
             Dim tWorkView As Tag = Nothing

@@ -123,7 +123,7 @@ Partial Module gate
                         ' turned into degrees. Up to 70 degrees counts as a face toward the
                         ' extrusion direction, 75 to 105 as a side face, and anything between 70
                         ' and 75 or above 105 is not collected.
-                        AngleValue = EndOfPi * VectAngle(FaceNormVect, ExtrudeDirVect)
+                        AngleValue = RadianToDegree * VectAngle(FaceNormVect, ExtrudeDirVect)
                         If AngleValue <= 70.0 Then
                             MateRtFaceIndex = MateRtFaceIndex + 1
                             If MateRtFaceIndex > MaxBodyQuantity Then
@@ -459,7 +459,7 @@ Partial Module gate
                     ' Edges with a chord of 0.2 or less are skipped.
                     If DistOfTwoPt(VertPt1, VertPt2) > 0.2 Then
                         UnitVect(VertPt11)
-                        ThisEdgeVectAng = EndOfPi * VectAngle(VertPt11, ThisExtrudeVect)
+                        ThisEdgeVectAng = RadianToDegree * VectAngle(VertPt11, ThisExtrudeVect)
                         ' Edges within 30 degrees of the extrusion axis in either sense count as
                         ' vertical.
                         If ThisEdgeVectAng < 30 Or ThisEdgeVectAng > 150 Then

@@ -559,7 +559,7 @@ Partial Module gate
                         ' The factor is 180/π, so VectAngle is taken to return radians; for
                         ' example π/2 becomes 90 degrees. Edges at 70 to 110 degrees to
                         ' ThisBodyVect are left unblended.
-                        Angle1 = EndOfPi * Comput.VectAngle(VectEdgeVT, ThisBodyVect)
+                        Angle1 = RadianToDegree * Comput.VectAngle(VectEdgeVT, ThisBodyVect)
                         If Angle1 >= 70.0 And Angle1 <= 110.0 Then 'Pass the Axial
                         Else
                             AskBodyEdgeNotchBool = AskBodyEdgeNotch(ThisEdge(i).Tag, BodyEdgeMiddlePt, ThisRad, UseMaxNotchAngle, MaxNotchAngle, DistanceTolerance)

@@ -117,8 +117,8 @@ Partial Module gate
                                     ' A face counts if, at all three samples, its normal is more
                                     ' than 150 degrees from the curve's start vector or within 30
                                     ' degrees of its end vector.
-                                    Dim IsSideFace As Boolean = (EndOfPi * Comput.VectAngle(Ext05FacePtNormVect, StPtNormVect)) > 150 And (EndOfPi * Comput.VectAngle(Ext50FacePtNormVect, StPtNormVect)) > 150 And (EndOfPi * Comput.VectAngle(Ext95FacePtNormVect, StPtNormVect)) > 150
-                                    IsExtended = (EndOfPi * Comput.VectAngle(Ext05FacePtNormVect, EnPtNormVect)) < 30 And (EndOfPi * Comput.VectAngle(Ext50FacePtNormVect, EnPtNormVect)) < 30 And (EndOfPi * Comput.VectAngle(Ext95FacePtNormVect, EnPtNormVect)) < 30
+                                    Dim IsSideFace As Boolean = (RadianToDegree * Comput.VectAngle(Ext05FacePtNormVect, StPtNormVect)) > 150 And (RadianToDegree * Comput.VectAngle(Ext50FacePtNormVect, StPtNormVect)) > 150 And (RadianToDegree * Comput.VectAngle(Ext95FacePtNormVect, StPtNormVect)) > 150
+                                    IsExtended = (RadianToDegree * Comput.VectAngle(Ext05FacePtNormVect, EnPtNormVect)) < 30 And (RadianToDegree * Comput.VectAngle(Ext50FacePtNormVect, EnPtNormVect)) < 30 And (RadianToDegree * Comput.VectAngle(Ext95FacePtNormVect, EnPtNormVect)) < 30
                                     'Is it near to the vector
                                     If IsSideFace = True Or IsExtended = True Then
                                         TheSideFaceIndex = TheSideFaceIndex + 1
@@ -339,8 +339,8 @@ Partial Module gate
                                     ' All three samples must agree before a face is accepted as an
                                     ' end face, using the same 150 and 30 degree limits as the
                                     ' combined version.
-                                    Dim IsSideFace As Boolean = (EndOfPi * Comput.VectAngle(Ext05FacePtNormVect, StPtNormVect)) > 150 And (EndOfPi * Comput.VectAngle(Ext50FacePtNormVect, StPtNormVect)) > 150 And (EndOfPi * Comput.VectAngle(Ext95FacePtNormVect, StPtNormVect)) > 150
-                                    IsExtended = (EndOfPi * Comput.VectAngle(Ext05FacePtNormVect, EnPtNormVect)) < 30 And (EndOfPi * Comput.VectAngle(Ext50FacePtNormVect, EnPtNormVect)) < 30 And (EndOfPi * Comput.VectAngle(Ext95FacePtNormVect, EnPtNormVect)) < 30
+                                    Dim IsSideFace As Boolean = (RadianToDegree * Comput.VectAngle(Ext05FacePtNormVect, StPtNormVect)) > 150 And (RadianToDegree * Comput.VectAngle(Ext50FacePtNormVect, StPtNormVect)) > 150 And (RadianToDegree * Comput.VectAngle(Ext95FacePtNormVect, StPtNormVect)) > 150
+                                    IsExtended = (RadianToDegree * Comput.VectAngle(Ext05FacePtNormVect, EnPtNormVect)) < 30 And (RadianToDegree * Comput.VectAngle(Ext50FacePtNormVect, EnPtNormVect)) < 30 And (RadianToDegree * Comput.VectAngle(Ext95FacePtNormVect, EnPtNormVect)) < 30
                                     'Is it near to the vector
                                     If IsSideFace = True Or IsExtended = True Then
                                         TheSideFaceIndex = TheSideFaceIndex + 1
