@@ -65,7 +65,7 @@ Public Class FormCreateProgGroup
         gate.ufSess.Cam.OptAskTypes(TypeNumber, MachineToolTypeNames)
         ' Only the first machine tool type is used, so at least one type must exist. Its first
         ' subtype becomes the subtype of the new group.
-        gate.ufSess.Cam.OptAskSubtypes(MachineToolTypeNames(0), UFCam.OptStypeCls.OptStypeClsProgram, TypeNumber, MachineToolSubTypeNames)
+        gate.ufSess.Cam.OptAskSubtypes(MachineToolTypeNames(0), CType(2, UFCam.OptStypeCls), TypeNumber, MachineToolSubTypeNames)
 
         '获取选择的节点
         Dim retval As Integer
