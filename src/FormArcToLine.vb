@@ -426,7 +426,7 @@ Public Class FormArcToLine
             If ThisCharIndex = 0 Then    '是第1个字符， 就记录第个字符中心的弧度
                 ThislocalBaseFirstCharAngle = Math.Atan2(LocalNewFontCpt(1), LocalNewFontCpt(0)) - Math.PI / 2.0
                 If ThislocalBaseFirstCharAngle > Math.PI Then ThislocalBaseFirstCharAngle = ThislocalBaseFirstCharAngle - Math.PI - Math.PI
-                If ThislocalBaseFirstCharAngle < -Math.PI Then ThislocalBaseFirstCharAngle = Math.PI * 2.0 + ThislocalBaseFirstCharAngle
+                If ThislocalBaseFirstCharAngle < -Math.PI Then ThislocalBaseFirstCharAngle = PI_2 + ThislocalBaseFirstCharAngle
                 ThisLocalCenArcLen_Ini = ThislocalBaseFirstCharAngle * LocalFontRadius
             End If
 
@@ -815,7 +815,7 @@ Public Class FormArcToLine
         ' on the negative X side stays continuous. Example: the last angle is 3.1 and this one is
         ' -3.1; the difference is below -π, so this angle becomes -3.1 + 2π ≈ 3.18.
         If ThisLocalCharIndex > 0 Then '是后续的字符，就要考虑上一个字符的角度
-            If ThisAngle - ThisLocalLastAngle > Math.PI Then ThisAngle = ThisAngle - Math.PI * 2.0   '去除掉 可能导致大于180度的跃变
+            If ThisAngle - ThisLocalLastAngle > Math.PI Then ThisAngle = ThisAngle - PI_2   '去除掉 可能导致大于180度的跃变
             If ThisAngle - ThisLocalLastAngle < -Math.PI Then ThisAngle = Math.PI * 2.0 + ThisAngle
         End If
         ' Counterclockwise angles grow, and the sign flip below turns that growth into a move to

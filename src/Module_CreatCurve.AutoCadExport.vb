@@ -312,7 +312,7 @@ Partial Module Module_CreatCurve
                             ' A sweep within PI/1800 (0.1 degree) of a full turn is written as a
                             ' circle rather than an arc. With radius 10, a length above about
                             ' 62.81 counts as closed.
-                            If Temp2XRadian - Temp1XRadian > 2 * PI - PI / 1800 Then
+                            If Temp2XRadian - Temp1XRadian > PI_2 - PI / 1800 Then
                                 '认为是整圆
                                 TheAcadCircle = MoSpace.AddCircle(ThisArcCenPt, ThisArcRadius)
                                 TheAcadCircle.Layer = ThisCurveMainName
@@ -519,7 +519,7 @@ Partial Module Module_CreatCurve
         gate.ufSess.Curve.CreateSimplifiedCurve(1, TheCurveTag, ThisDistTolearnce, NumbTagReturn, TheReturnTag)
         NumbTagReturn = NumbTagReturn - 1
         '连接所有相切曲线
-        Call ConnectTanCurves(TheReturnTag, NumbTagReturn, CurveThinkToTanAngle * (PI / 180), ThisAngleTolearnce, ThisDistTolearnce, True, TheSpline_Type, False, False)
+        Call ConnectTanCurves(TheReturnTag, NumbTagReturn, CurveThinkToTanAngle * PiDivBy180, ThisAngleTolearnce, ThisDistTolearnce, True, TheSpline_Type, False, False)
         Dim ThisAcadEntities(NumbTagReturn) As ZWCAD.ZcadEntity
         Dim TheAcadEntityIndex As Integer = -1
         For TempindexI = 0 To NumbTagReturn
@@ -594,7 +594,7 @@ Partial Module Module_CreatCurve
                     Temp1XRadian = (Atan2(ThisEndPoint(1) - ThisArcCenPt(1), ThisEndPoint(0) - ThisArcCenPt(0)) + 2 * PI) Mod (2 * PI)
                 End If
                 Temp2XRadian = Temp1XRadian + ArcLenth / ThisArcRadius
-                If Temp2XRadian - Temp1XRadian > 2 * PI - PI / 1800 Then
+                If Temp2XRadian - Temp1XRadian > PI_2 - PI / 1800 Then
                     '认为是整圆
                     TheAcadCircle = MoSpace_ZW.AddCircle(ThisArcCenPt, ThisArcRadius)
                     TheAcadCircle.Layer = ThisLayerName

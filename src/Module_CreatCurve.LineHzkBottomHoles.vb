@@ -70,7 +70,7 @@ Partial Module Module_CreatCurve
         ' End clearance grows with the slanted end of the slot. Example: HoleEndDist 5, Width
         ' 20, angle 30 degrees gives 5 + 0.5 * 20 * 0.5 = 10. With angle 0 it equals
         ' HoleEndDist.
-        Dim RealEndDist As Double = ThisHzk.HoleEndDist + 0.5 * ThisHzk.Width * Sin(Dleft_Right_Angle * (PI / 180.0))
+        Dim RealEndDist As Double = ThisHzk.HoleEndDist + 0.5 * ThisHzk.Width * Sin(Dleft_Right_Angle * PiDivBy180)
 
         Try
             Dim TapHoleRadMoveDist As Double = 0
@@ -399,8 +399,8 @@ Partial Module Module_CreatCurve
 
                         ' The length is corrected for slanted ends. With angle 0 both terms
                         ' vanish and TmpArcLen is unchanged.
-                        TmpArcLen = TmpArcLen - (R1 + ThisHzk.HoleAddDist) * Tan(Dleft_Right_Angle * (PI / 180.0)) +
-                                    ThisHzk.CornerRadius * Sin(Dleft_Right_Angle * (PI / 180.0))
+                        TmpArcLen = TmpArcLen - (R1 + ThisHzk.HoleAddDist) * Tan(Dleft_Right_Angle * PiDivBy180) +
+                                    ThisHzk.CornerRadius * Sin(Dleft_Right_Angle * PiDivBy180)
                         Dim vAdd(2) As Double
                         ' The direction is copied because Rot_z turns it in place.
                         ' ThisVect_L_to_R itself must stay unrotated for the along-slot moves.
@@ -427,7 +427,7 @@ Partial Module Module_CreatCurve
                         ' For example, angle 45 degrees and offset 7.5 remove 30, so the
                         ' second hole moves 15 nearer to mPt than the first. With angle 0
                         ' nothing changes.
-                        TmpArcLen = TmpArcLen - 4.0 * ThisHoleMoveLinkLen * Tan(Dleft_Right_Angle * (PI / 180.0))
+                        TmpArcLen = TmpArcLen - 4.0 * ThisHoleMoveLinkLen * Tan(Dleft_Right_Angle * PiDivBy180)
 
                         HzkMoveBasePointIndex = 2
                         ' The mirror position: left along the slot and to the opposite side,
@@ -532,8 +532,8 @@ Partial Module Module_CreatCurve
                             ThisHoleMoveLinkLen = 0.5 * ThisHzk.Width - R1 - ThisHzk.HoleEndDist
                             If ThisHoleMoveLinkLen < 0 Then ThisHoleMoveLinkLen = 0.0
 
-                            TmpArcLen = TmpArcLen - (R1 + ThisHzk.HoleEndDist) * Tan(Dleft_Right_Angle * (PI / 180.0)) +
-                                        ThisHzk.CornerRadius * Sin(Dleft_Right_Angle * (PI / 180.0))
+                            TmpArcLen = TmpArcLen - (R1 + ThisHzk.HoleEndDist) * Tan(Dleft_Right_Angle * PiDivBy180) +
+                                        ThisHzk.CornerRadius * Sin(Dleft_Right_Angle * PiDivBy180)
                             ' The vector is reset from ThisVect_L_to_R before turning, so
                             ' exactly one quarter turn is applied here.
                             tVecL2R(0) = ThisVect_L_to_R(0)
@@ -569,7 +569,7 @@ Partial Module Module_CreatCurve
 
                             ' The same slant shortening as for the first counterbore. With
                             ' angle 0 it leaves TmpArcLen unchanged.
-                            TmpArcLen = TmpArcLen - 4.0 * ThisHoleMoveLinkLen * Tan(Dleft_Right_Angle * (PI / 180.0))
+                            TmpArcLen = TmpArcLen - 4.0 * ThisHoleMoveLinkLen * Tan(Dleft_Right_Angle * PiDivBy180)
 
                             HzkMoveBasePointIndex = 2
                             ThisP(0) = mPt(0) - 0.5 * (TmpArcLen - 2.0 * (R1 + ThisHzk.HoleEndDist)) * ThisVect_L_to_R(0)

@@ -303,9 +303,9 @@ Partial Module Module_CreatCurve
                                 ' Adding 2*PI and taking Mod brings Atan2's result into 0..2*PI;
                                 ' for example, -PI/2 becomes 3*PI/2. Only X and Y are used, so the
                                 ' angle is measured in the XY plane after mapping.
-                                circleStartAngle = (2 * PI + Atan2(SPW(1) - CPW(1), SPW(0) - CPW(0))) Mod (2 * PI)
+                                circleStartAngle = (PI_2 + Atan2(SPW(1) - CPW(1), SPW(0) - CPW(0))) Mod PI_2
                             Else
-                                circleStartAngle = (2 * PI + Atan2(EPW(1) - CPW(1), EPW(0) - CPW(0))) Mod (2 * PI)
+                                circleStartAngle = (PI_2 + Atan2(EPW(1) - CPW(1), EPW(0) - CPW(0))) Mod PI_2
                             End If
                             ' The sweep in radians is arc length over radius. A length of 15.708
                             ' with radius 10 gives 1.5708, a quarter turn.

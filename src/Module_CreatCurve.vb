@@ -439,7 +439,7 @@ Partial Module Module_CreatCurve
             ThisRadius = Radius + Comput.GetValueFromExpression(HZK_Now.RadiusDelat, 235.0)
 
             ' Angle is in radians and AngleDelat is in degrees.
-            AddAngle = Angle + HZK_Now.AngleDelat * (Math.PI / 180.0)
+            AddAngle = Angle + HZK_Now.AngleDelat * PiDivBy180
 
             HZK_Now.CenterAngle = AddAngle
 

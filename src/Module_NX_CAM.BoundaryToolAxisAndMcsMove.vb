@@ -133,7 +133,7 @@ Partial Module Module_NX_CAM
                     ' Rotating by -AutoAngle brings the vector into the XZ plane, so this is the
                     ' tilt from +Z toward the radial direction in degrees; a rotated vector of
                     ' (0.5, 0, 0.866) gives 30. TmpVect3 below turns it back into (sin, 0, cos).
-                    NXCAMSetup.InsertToolAxisAngle = 180 / Math.PI * Math.Atan2(TmpSurfNormPt(0), TmpSurfNormPt(2))
+                    NXCAMSetup.InsertToolAxisAngle = RadianToDegree * Math.Atan2(TmpSurfNormPt(0), TmpSurfNormPt(2))
 
                 End If
 
@@ -149,9 +149,9 @@ Partial Module Module_NX_CAM
 
         ' Tilt vector in the XZ plane; each use below rotates it about Z by the polar angle of the
         ' point, so the axis always leans within that point's radial plane.
-        TmpVect3(0) = Math.Sin(NXCAMSetup.InsertToolAxisAngle * (Math.PI / 180))
+        TmpVect3(0) = Math.Sin(NXCAMSetup.InsertToolAxisAngle * PiDivBy180)
         TmpVect3(1) = 0.0
-        TmpVect3(2) = Math.Cos(NXCAMSetup.InsertToolAxisAngle * (Math.PI / 180))
+        TmpVect3(2) = Math.Cos(NXCAMSetup.InsertToolAxisAngle * PiDivBy180)
         Try
             TmpVect(0) = Pt1.Coordinates.X
             TmpVect(1) = Pt1.Coordinates.Y
@@ -354,7 +354,7 @@ Partial Module Module_NX_CAM
         ufSess.Csys.AskMatrixOfObject(TmpTag1, arc1.matrix_tag)
         ReDim arc1.arc_center(2)
         arc1.start_angle = 0.0
-        arc1.end_angle = 2 * Math.PI
+        arc1.end_angle = PI_2
 
 
         arc1.arc_center(0) = ThisRotPt_Wcs(0)

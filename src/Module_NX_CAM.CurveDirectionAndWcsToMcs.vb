@@ -77,7 +77,7 @@ Partial Module Module_NX_CAM
             ' Angle in degrees between centroid-to-start and centroid-to-first-midpoint. Near 0 or
             ' 180 the cross product has no reliable direction, so the chain is left as is. With
             ' AngleTolerance 1, an angle of 0.5 or 179.6 changes nothing.
-            VecAngle = (180 / PI) * VectAngle(LoopVect, LoopVect1)
+            VecAngle = RadianToDegree * VectAngle(LoopVect, LoopVect1)
             gate.ufSess.Obj.AskName(ThisCamCurveStruct.CurvTag(0), CurveName)
             If VecAngle > AngleTolerance And VecAngle < 180 - AngleTolerance Then
                 Call Vect1XtoVect2(LoopVect, LoopVect1, Vect1XtoVect2Data)

@@ -169,14 +169,14 @@ Partial Module Module_NX_CAM
             ' The normal was turned by -AngleX so it lies in the XZ plane. atan2(x, z) is then its
             ' tilt from +Z toward the radial direction, so a normal of (0.5, 0, 0.866) gives 30
             ' degrees.
-            NXCAMSetup.InsertToolAxisAngle = 180.0 / Math.PI * Math.Atan2(FaceNormVec(0), FaceNormVec(2))
+            NXCAMSetup.InsertToolAxisAngle = RadianToDegree * Math.Atan2(FaceNormVec(0), FaceNormVec(2))
         End If
 NextDo:
         ' This is the tilt vector in the WCS XZ plane, before it is turned to each point's polar
         ' angle. 30 degrees gives (0.5, 0, 0.866); 0 degrees gives a vertical axis (0, 0, 1).
-        Ini_W_Axi(0) = Math.Sin(NXCAMSetup.InsertToolAxisAngle * (Math.PI / 180))
+        Ini_W_Axi(0) = Math.Sin(NXCAMSetup.InsertToolAxisAngle * PiDivBy180)
         Ini_W_Axi(1) = 0.0
-        Ini_W_Axi(2) = Math.Cos(NXCAMSetup.InsertToolAxisAngle * (Math.PI / 180))
+        Ini_W_Axi(2) = Math.Cos(NXCAMSetup.InsertToolAxisAngle * PiDivBy180)
 
         Try
             Ini_U_Axi(0) = PtIni.Coordinates.X
@@ -466,7 +466,7 @@ NextDo:
         Comput.WcsGetNewFromOld(ePt, outPoint, Pv2, vecy, cPt)
         Dim TitaAng As Double = Math.Atan2(outPoint(1), outPoint(0))
         If (TitaAng < 0) Then
-            TitaAng = 2 * Math.PI + TitaAng
+            TitaAng = PI_2 + TitaAng
         End If
         ' This segment angle keeps the gap between chord and arc at ThisChordHeight. Radius 10 and
         ' height 0.1 give 2·acos(0.99) ≈ 0.283 rad, so a half circle takes round(3.14 / 0.283) =

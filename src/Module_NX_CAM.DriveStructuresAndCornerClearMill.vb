@@ -542,9 +542,9 @@ Partial Module Module_NX_CAM
         ' ThisAngleON_ZXPlan is in degrees and tilts the axis away from Z inside the ZX plane. For
         ' example, 0 gives (0,0,1) and 90 gives (1,0,0). The tilted axis is then turned about Z to
         ' the mid angle.
-        ThisToolAxis(0) = Math.Sin(Math.PI / 180 * ThisAngleON_ZXPlan)
+        ThisToolAxis(0) = Math.Sin(PiDivBy180 * ThisAngleON_ZXPlan)
         ThisToolAxis(1) = 0.0
-        ThisToolAxis(2) = Math.Cos(Math.PI / 180 * ThisAngleON_ZXPlan)
+        ThisToolAxis(2) = Math.Cos(PiDivBy180 * ThisAngleON_ZXPlan)
         Rot_z(ThisToolAxis, ThisBottomAxisAngle)
         MapVectWCS_to_ACS(ThisToolAxis)
 

@@ -319,7 +319,7 @@ Partial Module Module_NX_CAM
     ''' narrower one, the mid of MinRv and MaxRv is returned.
     ''' </summary>
     Private Function WrapMidAngleOfDriveCurves(ByVal MinRv As Double, ByVal MaxRv As Double) As Double
-        Dim WrapMinRv As Double = 2 * PI
+        Dim WrapMinRv As Double = PI_2
         Dim WrapMaxRv As Double = 0
         Dim WrapRv As Double
         Dim WrapPt(2) As Double
@@ -329,7 +329,7 @@ Partial Module Module_NX_CAM
                     Call AskCurvePt(WrapTag, WrapPar, WrapPt)
                     Call MapACS_to_WCS(WrapPt)
                     WrapRv = System.Math.Atan2(WrapPt(1), WrapPt(0))
-                    If WrapRv < 0 Then WrapRv = WrapRv + 2 * PI
+                    If WrapRv < 0 Then WrapRv = WrapRv + PI_2
                     If WrapMinRv > WrapRv Then WrapMinRv = WrapRv
                     If WrapMaxRv < WrapRv Then WrapMaxRv = WrapRv
                 Next

@@ -172,7 +172,7 @@ Partial Module Module_NX_CAM
                 End If
 
                 ' Over 90 degrees from +Z means the normal points downward.
-                If (180 / Math.PI) * VectAngle(RuleBaseModePoint, DrillPlaneNormal) > 90 Then
+                If RadianToDegree * VectAngle(RuleBaseModePoint, DrillPlaneNormal) > 90 Then
                     gate.TheNXOpen_UI.NXMessageBox.Show("警告", NXOpen.NXMessageBox.DialogType.Warning, "平面的方向可能有问题！请仔细审核刀轴方向。")
                 End If
                 ZsMax = PlaneCenter(2)

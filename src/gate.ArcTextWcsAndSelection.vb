@@ -491,7 +491,7 @@ Partial Module gate
 
             ' The character code is used as an angle of 2×code degrees. For 'A' (65) this is |sin
             ' 130°| ≈ 0.766, which adds about 7.66e9. The sum does not depend on character order.
-            ThisHZ = Math.Abs(Math.Sin(2 * ThisCharNum / (180 / Math.PI)))
+            ThisHZ = Math.Abs(Math.Sin(2 * ThisCharNum / RadianToDegree))
             loopV = loopV + 10000000000.0 * Math.Abs(ThisHZ)
         Next
         ThisR = loopV
