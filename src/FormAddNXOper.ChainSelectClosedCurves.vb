@@ -179,7 +179,7 @@ Partial Public Class FormAddNXOper
                 ' A result of -2 ends picking. Flow then falls through to recording the groups
                 ' chained so far, because Response is still ObjectSelected.
                 If TheCurveGroupNum = -2 Then '驱动几何体的选区角度小于指定值
-                    ufSess.Disp.SetHighlight(ThisCurveTag, 0)
+                    ufSess.Disp.SetHighlight(ThisCurveTag, UFConstants.UF_DISP_UNHIGHLIGHT)
                     Exit Do
                 ElseIf TheCurveGroupNum >= 0 Then
                     SetHighLightDefinedCurve(TheCurveGroupTag, TheCurveGroupNum, 1) 'highlight them
@@ -569,7 +569,7 @@ Partial Public Class FormAddNXOper
                 ' otherwise the upper bound of TheCurveGroupTag.
                 GetStringsCurve(StringGroupTag, StringGroupNum, LinkTolerance, ThisCurveTag, True, CurveGroupTagID, TheCurveGroupTagIDNum, TheCurveGroupTag, TheCurveGroupNum)
                 If TheCurveGroupNum = -2 Then '驱动几何体的选区角度小于指定值
-                    ufSess.Disp.SetHighlight(ThisCurveTag, 0)
+                    ufSess.Disp.SetHighlight(ThisCurveTag, UFConstants.UF_DISP_UNHIGHLIGHT)
                     Exit Do
                 ElseIf TheCurveGroupNum >= 0 Then
                     SetHighLightDefinedCurve(TheCurveGroupTag, TheCurveGroupNum, 1) 'highlight them

@@ -874,7 +874,7 @@ Partial Public Class FormAddNXOper
                                 ' The temporary line is deleted after each operation whenever the
                                 ' reported status is 3. TempCurveTagCenter keeps its last value
                                 ' across iterations.
-                                If gate.ufSess.Obj.AskStatus(TempCurveTagCenter) = 3 Then
+                                If gate.ufSess.Obj.AskStatus(TempCurveTagCenter) = UFConstants.UF_OBJ_ALIVE Then
                                     gate.ufSess.Obj.DeleteObject(TempCurveTagCenter)
 
                                 End If
@@ -1149,7 +1149,7 @@ Partial Public Class FormAddNXOper
                                 ClearProfile_SortIndex += 1
                                 TheTotalCamOperation(ClearProfile_SortIndex) = TheAttribCamOperation
 
-                                If gate.ufSess.Obj.AskStatus(TempCurveTagCenter) = 3 Then
+                                If gate.ufSess.Obj.AskStatus(TempCurveTagCenter) = UFConstants.UF_OBJ_ALIVE Then
                                     gate.ufSess.Obj.DeleteObject(TempCurveTagCenter)
 
                                 End If

@@ -125,7 +125,7 @@ Partial Public Class FormAddNXOper
                 ' A result of -2 leaves the loop with a non-cancel response. The curves gathered
                 ' so far are still merged and applied below.
                 If addedCurveNum = -2 Then
-                    ufSess.Disp.SetHighlight(curveTag, 0)
+                    ufSess.Disp.SetHighlight(curveTag, UFConstants.UF_DISP_UNHIGHLIGHT)
                     Exit Do
                 ElseIf addedCurveNum >= 0 Then
                     ' This is a form-level number that grows with each accepted chain and persists

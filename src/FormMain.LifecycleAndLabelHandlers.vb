@@ -784,7 +784,7 @@ Partial Public Class FormMain
         If Faces Is Nothing Then Exit Sub
         For Each f As Tag In Faces
             Try
-                ufSess.Disp.SetHighlight(f, 0)
+                ufSess.Disp.SetHighlight(f, UFConstants.UF_DISP_UNHIGHLIGHT)
             Catch ex As Exception
             End Try
         Next
