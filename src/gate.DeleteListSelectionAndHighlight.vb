@@ -368,27 +368,27 @@ Partial Module gate
         ThisBool = False
 
         Dim ThisMaskTriple(5) As Selection.MaskTriple
-        ThisMaskTriple(0).Type = 3
+        ThisMaskTriple(0).Type = UFConstants.UF_line_type
         ThisMaskTriple(0).Subtype = 0
         ThisMaskTriple(0).SolidBodySubtype = 0
 
-        ThisMaskTriple(1).Type = 5
+        ThisMaskTriple(1).Type = UFConstants.UF_circle_type
         ThisMaskTriple(1).Subtype = 2
         ThisMaskTriple(1).SolidBodySubtype = 0
 
-        ThisMaskTriple(2).Type = 9
+        ThisMaskTriple(2).Type = UFConstants.UF_spline_type
         ThisMaskTriple(2).Subtype = 0
         ThisMaskTriple(2).SolidBodySubtype = 0
 
-        ThisMaskTriple(3).Type = 6
+        ThisMaskTriple(3).Type = UFConstants.UF_conic_type
         ThisMaskTriple(3).Subtype = 2
         ThisMaskTriple(3).SolidBodySubtype = 0
 
-        ThisMaskTriple(4).Type = 6
+        ThisMaskTriple(4).Type = UFConstants.UF_conic_type
         ThisMaskTriple(4).Subtype = 4
         ThisMaskTriple(4).SolidBodySubtype = 0
 
-        ThisMaskTriple(5).Type = 6
+        ThisMaskTriple(5).Type = UFConstants.UF_conic_type
         ThisMaskTriple(5).Subtype = 3
         ThisMaskTriple(5).SolidBodySubtype = 0
 
