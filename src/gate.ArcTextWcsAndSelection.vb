@@ -160,22 +160,22 @@ Partial Module gate
         ObjTagNum = -1
         If selectType = 0 Then
             ReDim selectionMask_array(0)
-            selectionMask_array(0).Type = 15
+            selectionMask_array(0).Type = UFConstants.UF_group_type
             selectionMask_array(0).Subtype = 15
             selectionMask_array(0).SolidBodySubtype = 0
         End If
         If selectType = 1 Then
             ReDim selectionMask_array(3)
-            selectionMask_array(0).Type = 15
+            selectionMask_array(0).Type = UFConstants.UF_group_type
             selectionMask_array(0).Subtype = 15
             selectionMask_array(0).SolidBodySubtype = 0
-            selectionMask_array(1).Type = 3
+            selectionMask_array(1).Type = UFConstants.UF_line_type
             selectionMask_array(1).Subtype = 0
             selectionMask_array(1).SolidBodySubtype = 0
-            selectionMask_array(2).Type = 5
+            selectionMask_array(2).Type = UFConstants.UF_circle_type
             selectionMask_array(2).Subtype = 2
             selectionMask_array(2).SolidBodySubtype = 0
-            selectionMask_array(3).Type = 9
+            selectionMask_array(3).Type = UFConstants.UF_spline_type
             selectionMask_array(3).Subtype = 0
             selectionMask_array(3).SolidBodySubtype = 0
         End If
@@ -265,19 +265,19 @@ Partial Module gate
         SelectUgCurveObjOnly = False
         ObjNum = -1
 
-        selectionMask_array(0).Type = 3
+        selectionMask_array(0).Type = UFConstants.UF_line_type
         selectionMask_array(0).Subtype = 0
         selectionMask_array(0).SolidBodySubtype = 0
 
-        selectionMask_array(1).Type = 5
+        selectionMask_array(1).Type = UFConstants.UF_circle_type
         selectionMask_array(1).Subtype = 2
         selectionMask_array(1).SolidBodySubtype = 0
 
-        selectionMask_array(2).Type = 9
+        selectionMask_array(2).Type = UFConstants.UF_spline_type
         selectionMask_array(2).Subtype = 0
         selectionMask_array(2).SolidBodySubtype = 0
 
-        selectionMask_array(3).Type = 6
+        selectionMask_array(3).Type = UFConstants.UF_conic_type
         selectionMask_array(3).Subtype = 2
         selectionMask_array(3).SolidBodySubtype = 0
 
