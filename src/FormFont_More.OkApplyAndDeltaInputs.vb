@@ -190,7 +190,7 @@ Partial Public Class FormFont_More
         TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthValue2(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2)) = TextBox_WValue2.Text
 
         '这一步很关键，针对当前文字文本模板，每个字符对应的偏置延伸赋值，区分为前后两种标号
-        For I = 0 To 65535 Step 1
+        For I = 0 To TheWindowsCharUpBoundary Step 1
             ' Chars whose extension was set one by one (ValueChangedID True) keep it. Every other
             ' code from 0 to 65535 follows the overall value read above, so this loop must run
             ' after those reads.
@@ -317,7 +317,7 @@ Partial Public Class FormFont_More
         Dim I As Integer
 
         If MsgBox("确实要清空当前输入区所有一类字符的起始值吗？", vbQuestion + vbYesNo + vbMsgBoxSetForeground, "提示") = vbNo Then Exit Sub
-        For I = 0 To 65535 Step 1
+        For I = 0 To TheWindowsCharUpBoundary Step 1
             ' Resets every code from 0 to 65535 of class one to offset 0 and scale 1. Class two is
             ' untouched.
             TheTextFormatParam(ThisLocalBox - 1).CharFillLineStartDelat1(I).Delat = 0.0#

@@ -108,7 +108,7 @@ Public Class FormInsertHideChar
             TheDistHideChar10(InsertHideCode).HideCharID = DistHideChar(InsertHideCode).HideCharID
         End If
         ' Only codes 0 to 65534 are inserted. An empty field stores nothing and inserts nothing.
-        If InsertHideCode >= 0 And InsertHideCode < 65535 Then
+        If InsertHideCode >= 0 And InsertHideCode < TheWindowsCharUpBoundary Then
             TheCurrentRichBox.SelectedText = InsertHideChar
             ' This reselects the one character at TheMainInsertLocation so the hidden font and
             ' colour apply to it.
