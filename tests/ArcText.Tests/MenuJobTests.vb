@@ -47,19 +47,12 @@ Public Class MenuJobTests
     ' The click that reaches the draw: what Sample reads while the draw's licence refusal is on screen.
     Private Shared Function AtTheDraw(Of T)(ByVal Click As Action, ByVal Sample As Func(Of T), ByRef Texts As List(Of String)) As T
         Dim Seen As T = Nothing
-        Dim Watch As New Timer With {.Interval = 10}
-        AddHandler Watch.Tick, Sub()
-                                   If Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name.Contains("MessageBox")) Then
-                                       Seen = Sample()
-                                       Watch.Stop()
-                                   End If
-                               End Sub
-        Watch.Start()
-        Try
-            Texts = RunAnswering(Click)
-        Finally
-            Watch.Dispose()
-        End Try
+        Dim Sampled As Boolean = False
+        Texts = RunAnswering(Click, OnMessage:=Sub()
+                                                   If Sampled Then Return
+                                                   Seen = Sample()
+                                                   Sampled = True
+                                               End Sub)
         Return Seen
     End Function
 

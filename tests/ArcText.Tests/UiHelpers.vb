@@ -3,11 +3,12 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Runs code that opens modal windows: a timer on the test thread answers them. Message boxes
-''' are closed (or answered with the button captioned Choice, where they have one) and their texts kept; other
+''' are closed (or answered with the button captioned Choice, where they have one) and their texts kept, OnMessage
+''' running first while each is still on screen; other
 ''' modal forms go to the given handler.
 ''' </summary>
 Public Module UiHelpers
-    Public Function RunAnswering(ByVal Work As Action, Optional ByVal OnForm As Func(Of Form, Boolean) = Nothing, Optional ByVal Choice As String = Nothing) As List(Of String)
+    Public Function RunAnswering(ByVal Work As Action, Optional ByVal OnForm As Func(Of Form, Boolean) = Nothing, Optional ByVal Choice As String = Nothing, Optional ByVal OnMessage As Action = Nothing) As List(Of String)
         Dim Texts As New List(Of String)
         Dim Answered As New HashSet(Of Form)
         Dim TheTimer As New Timer With {.Interval = 100}
@@ -19,6 +20,7 @@ Public Module UiHelpers
                         Dim TextField As FieldInfo = ThisForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         Texts.Add(If(TextField Is Nothing, ThisForm.Text, CStr(TextField.GetValue(ThisForm))))
                         Answered.Add(ThisForm)
+                        If OnMessage IsNot Nothing Then OnMessage()
                         Dim Chosen As Button = ThisForm.Controls.OfType(Of Button)().FirstOrDefault(Function(b) Choice IsNot Nothing AndAlso b.Text.Replace("&", "") = Choice)
                         If Chosen IsNot Nothing Then Chosen.PerformClick() Else ThisForm.Close()
                     ElseIf OnForm IsNot Nothing AndAlso ThisForm.Modal AndAlso OnForm(ThisForm) Then
