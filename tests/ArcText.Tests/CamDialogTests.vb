@@ -203,23 +203,20 @@ Public Class CamDialogTests
     Public Sub ColourFilesSavedWhereTheDecimalSeparatorIsACommaGiveTheColoursBack()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "cam_dialog_comma")
         Directory.CreateDirectory(Folder)
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Try
-            ' What the colour dialog's OK saves: the current colours and the custom colours of the standard dialog.
-            Comput.TextColorRgb(0) = 10 / 255
-            Comput.TheKnownColor(15).G = 128 / 255
-            gate.SaveIniColorFile(Path.Combine(Folder, "lastColorSet.ini"))
-            gate.SaveCostomColorFile(Path.Combine(Folder, "myColor.color"))
-            Comput.TextColorRgb(0) = 0
-            Comput.TheKnownColor(15).G = 0
-            gate.ReadIniColorFile(Path.Combine(Folder, "lastColorSet.ini"))
-            gate.ReadCostomColorFile(Path.Combine(Folder, "myColor.color"))
-            Assert.Equal(10 / 255, Comput.TextColorRgb(0), 6)
-            Assert.Equal(128 / 255, Comput.TheKnownColor(15).G, 6)
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
-        End Try
+        WhereTheDecimalSeparatorIsAComma(
+            Sub()
+                ' What the colour dialog's OK saves: the current colours and the custom colours of the standard dialog.
+                Comput.TextColorRgb(0) = 10 / 255
+                Comput.TheKnownColor(15).G = 128 / 255
+                gate.SaveIniColorFile(Path.Combine(Folder, "lastColorSet.ini"))
+                gate.SaveCostomColorFile(Path.Combine(Folder, "myColor.color"))
+                Comput.TextColorRgb(0) = 0
+                Comput.TheKnownColor(15).G = 0
+                gate.ReadIniColorFile(Path.Combine(Folder, "lastColorSet.ini"))
+                gate.ReadCostomColorFile(Path.Combine(Folder, "myColor.color"))
+                Assert.Equal(10 / 255, Comput.TextColorRgb(0), 6)
+                Assert.Equal(128 / 255, Comput.TheKnownColor(15).G, 6)
+            End Sub)
     End Sub
     <Fact>
     Public Sub OpenBoundaryCurvesTakeTheBoundaryColourAndGetTheirOwnBackWhenCleared()

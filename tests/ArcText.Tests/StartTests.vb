@@ -92,23 +92,23 @@ Public Class StartTests
     <Fact>
     Public Sub ClosedWhereTheDecimalSeparatorIsACommaTheNextStartGetsTheClearanceAndToolBack()
         OpenPartAsTheHostDoes("comma_start.prt")
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Try
-            RunAnswering(Sub() gate.Main())
-            ' Closing the main window saves them to LetArray.ini; the next start reads them from there.
-            Module_CreatCurve.CurveClearnceDist = 0.0254
-            Module_CreatCurve.HzkMainToolDia = 12.5
-            CloseProgram()
-            Module_CreatCurve.CurveClearnceDist = 0
-            Module_CreatCurve.HzkMainToolDia = 0
-            RunAnswering(Sub() gate.Main())
-            Assert.Equal(0.0254, Module_CreatCurve.CurveClearnceDist)
-            Assert.Equal(12.5, Module_CreatCurve.HzkMainToolDia)
-        Finally
-            CloseProgram()
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
-        End Try
+        WhereTheDecimalSeparatorIsAComma(
+            Sub()
+                Try
+                    RunAnswering(Sub() gate.Main())
+                    ' Closing the main window saves them to LetArray.ini; the next start reads them from there.
+                    Module_CreatCurve.CurveClearnceDist = 0.0254
+                    Module_CreatCurve.HzkMainToolDia = 12.5
+                    CloseProgram()
+                    Module_CreatCurve.CurveClearnceDist = 0
+                    Module_CreatCurve.HzkMainToolDia = 0
+                    RunAnswering(Sub() gate.Main())
+                    Assert.Equal(0.0254, Module_CreatCurve.CurveClearnceDist)
+                    Assert.Equal(12.5, Module_CreatCurve.HzkMainToolDia)
+                Finally
+                    CloseProgram()
+                End Try
+            End Sub)
     End Sub
 
 End Class

@@ -83,4 +83,15 @@ Public Module UiHelpers
         Application.DoEvents()
         Return ThisForm
     End Function
+
+    ''' <summary>Runs Work with the thread's culture one whose decimal separator is a comma (de-DE), then puts the culture back.</summary>
+    Public Sub WhereTheDecimalSeparatorIsAComma(ByVal Work As Action)
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Work()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
 End Module

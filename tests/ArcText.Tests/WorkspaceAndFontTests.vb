@@ -361,24 +361,21 @@ Public Class WorkspaceAndFontTests
     <Fact>
     Public Sub WindowsFontConvertedWhereTheDecimalSeparatorIsACommaReadsBackTheSameOutlines()
         Dim Flb As String = Path.Combine(Dir, "comma.flb")
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Try
-            Main.MakeLibToolStripMenuItem.PerformClick()
-            Dim Maker As MakeFontForm = DrawText.TheMakeForm
-            Maker.RichTextBox1.Text = "H"
-            RunAnswering(Sub() Maker.MenuItem6.PerformClick(), Answer(Maker.SaveFileDialog1, Flb))
-            Maker.Close()
-            Dim Glyphs(65535) As Comput.UnitFontFormat
-            Dim Ready As Boolean
-            ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
-            Dim H As Comput.UnitFontFormat = Glyphs(AscW("H"c))
-            Dim Ys = Enumerable.Range(1, H.NumLine).SelectMany(Function(i) {H.LineObj(i).sPt_y, H.LineObj(i).ePt_y}).ToArray()
-            Assert.Equal(5.0, Ys.Max(), 6)
-            Assert.Equal(-5.0, Ys.Min(), 6)
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
-        End Try
+        WhereTheDecimalSeparatorIsAComma(
+            Sub()
+                Main.MakeLibToolStripMenuItem.PerformClick()
+                Dim Maker As MakeFontForm = DrawText.TheMakeForm
+                Maker.RichTextBox1.Text = "H"
+                RunAnswering(Sub() Maker.MenuItem6.PerformClick(), Answer(Maker.SaveFileDialog1, Flb))
+                Maker.Close()
+                Dim Glyphs(65535) As Comput.UnitFontFormat
+                Dim Ready As Boolean
+                ModuleCreateInsideLib.ReadOutFontLibrary(Glyphs, Flb, Ready)
+                Dim H As Comput.UnitFontFormat = Glyphs(AscW("H"c))
+                Dim Ys = Enumerable.Range(1, H.NumLine).SelectMany(Function(i) {H.LineObj(i).sPt_y, H.LineObj(i).ePt_y}).ToArray()
+                Assert.Equal(5.0, Ys.Max(), 6)
+                Assert.Equal(-5.0, Ys.Min(), 6)
+            End Sub)
     End Sub
 
     <Fact>
