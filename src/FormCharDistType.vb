@@ -203,7 +203,7 @@ Public Class FormCharDistType
         TheTextFormatParam(CurrentBox - 1).CharDistLocate = CharDistImageIndex
         ' The file name is built from CharDistImageIndex itself. It has just been stored, so it
         ' equals CharDistLocate.
-        PictureBoxCharDist.Image = Image.FromFile(ThisImagePath + "\p" + CharDistImageIndex.ToString + ".bmp")
+        PictureBoxCharDist.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(ThisImagePath + "\p" + CharDistImageIndex.ToString + ".bmp")))
         SetRemString(TheTextFormatParam(CurrentBox - 1).CharDistLocate)
 
         SetFontJustEnable()
