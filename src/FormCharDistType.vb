@@ -169,7 +169,7 @@ Public Class FormCharDistType
         ' Every selection path sets the label's ImageIndex equal to CharDistLocate, so the label
         ' holds the current choice.
         TheTextFormatParam(CurrentBox - 1).CharDistLocate = LabelEditFontDist.ImageIndex
-        ' The confirmed choice is copied into CharDistImageIndex, which picture clicks step from.
+        ' The confirmed choice is also kept in CharDistImageIndex, as the main window's menu does.
         CharDistImageIndex = TheTextFormatParam(CurrentBox - 1).CharDistLocate
         Me.Close()
     End Sub
@@ -179,6 +179,8 @@ Public Class FormCharDistType
     End Sub
 
     Private Sub PictureBoxCharDist_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBoxCharDist.MouseDown
+        ' Stepping starts from the box's current choice, which Load and the menu items may have set.
+        CharDistImageIndex = TheTextFormatParam(CurrentBox - 1).CharDistLocate
         ' A middle click confirms like OK and returns before any stepping.
         If e.Button = Windows.Forms.MouseButtons.Middle Then
             BtnOk_Click(sender, Nothing)

@@ -100,6 +100,32 @@ Public Class FormJobTests
     End Sub
 
     <Fact>
+    Public Sub ClickOnTheCharacterDistanceTypePreviewStepsOnFromTheItemPickedInItsMenu()
+        OpenPartAsTheHostDoes("dist_step_test.prt")
+        RunAnswering(Sub() gate.Main())
+        Dim Kept As Integer = Comput.TheTextFormatParam(0).CharDistLocate
+        Try
+            Dim Main As FormMain = gate.TheMainForm
+            Main.RtBox1_GotFocus(Nothing, Nothing)
+            Dim Texts = RunAnswering(Sub() GetType(FormMain).GetMethod("LabelEditFontDist_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, {Nothing, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)}),
+                                     Function(f)
+                                         Dim DistType = TryCast(f, FormCharDistType)
+                                         If DistType Is Nothing Then Return False
+                                         DistType.FontJustMenuItem_5.PerformClick()
+                                         ' A left click on the preview steps to the next type.
+                                         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(DistType.PictureBoxCharDist, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                         DistType.BtnOk.PerformClick()
+                                         Return True
+                                     End Function)
+            Assert.Empty(Texts)
+            Assert.Equal(6, Comput.TheTextFormatParam(0).CharDistLocate)
+        Finally
+            CloseProgram()
+            Comput.TheTextFormatParam(0).CharDistLocate = Kept
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NxFontPickerChoiceIsUsedByMakeFontForm()
         Dim Maker = ShowForm(New MakeFontForm)
         Maker.RichTextBox1.Text = "字A"
