@@ -16,20 +16,18 @@ Partial Public Class FormFont_More
 
         '保存设定的高级选项的各个参数
         TheTextFormatParam(ThisLocalBox - 1).AddArcChk1 = Chk_Arc1.Checked
-        ' CDbl and CInt throw on empty or non-numeric text, unlike Val further down, which yields
-        ' 0. A bad entry here stops the save: fields above are already written, and everything
-        ' after keeps its old value.
-        TheTextFormatParam(ThisLocalBox - 1).AddArcRad1 = CDbl(TextBoxRad1.Text) * H1
-        TheTextFormatParam(ThisLocalBox - 1).AddArcNum1 = CInt(TextBoxNum1.Text)
-        TheTextFormatParam(ThisLocalBox - 1).AddArcDlt1 = CDbl(TextBoxDlt1.Text) * H1
-        TheTextFormatParam(ThisLocalBox - 1).AddARcCenHor1 = CDbl(TextBoxHor1.Text) * H1
-        TheTextFormatParam(ThisLocalBox - 1).AddARcCenVer1 = CDbl(TextBoxVer1.Text) * H1
+        ' Empty or non-numeric text yields 0; a number is read in the culture that Load writes it in.
+        TheTextFormatParam(ThisLocalBox - 1).AddArcRad1 = If(IsNumeric(TextBoxRad1.Text), CDbl(TextBoxRad1.Text), 0) * H1
+        TheTextFormatParam(ThisLocalBox - 1).AddArcNum1 = If(IsNumeric(TextBoxNum1.Text), CInt(TextBoxNum1.Text), 0)
+        TheTextFormatParam(ThisLocalBox - 1).AddArcDlt1 = If(IsNumeric(TextBoxDlt1.Text), CDbl(TextBoxDlt1.Text), 0) * H1
+        TheTextFormatParam(ThisLocalBox - 1).AddARcCenHor1 = If(IsNumeric(TextBoxHor1.Text), CDbl(TextBoxHor1.Text), 0) * H1
+        TheTextFormatParam(ThisLocalBox - 1).AddARcCenVer1 = If(IsNumeric(TextBoxVer1.Text), CDbl(TextBoxVer1.Text), 0) * H1
         TheTextFormatParam(ThisLocalBox - 1).AddArcChk2 = Chk_Arc2.Checked
-        TheTextFormatParam(ThisLocalBox - 1).AddArcRad2 = CDbl(TextBoxRad2.Text) * H2
-        TheTextFormatParam(ThisLocalBox - 1).AddArcNum2 = CInt(TextBoxNum2.Text)
-        TheTextFormatParam(ThisLocalBox - 1).AddArcDlt2 = CDbl(TextBoxDlt2.Text) * H2
-        TheTextFormatParam(ThisLocalBox - 1).AddARcCenHor2 = CDbl(TextBoxHor2.Text) * H2
-        TheTextFormatParam(ThisLocalBox - 1).AddARcCenVer2 = CDbl(TextBoxVer2.Text) * H2
+        TheTextFormatParam(ThisLocalBox - 1).AddArcRad2 = If(IsNumeric(TextBoxRad2.Text), CDbl(TextBoxRad2.Text), 0) * H2
+        TheTextFormatParam(ThisLocalBox - 1).AddArcNum2 = If(IsNumeric(TextBoxNum2.Text), CInt(TextBoxNum2.Text), 0)
+        TheTextFormatParam(ThisLocalBox - 1).AddArcDlt2 = If(IsNumeric(TextBoxDlt2.Text), CDbl(TextBoxDlt2.Text), 0) * H2
+        TheTextFormatParam(ThisLocalBox - 1).AddARcCenHor2 = If(IsNumeric(TextBoxHor2.Text), CDbl(TextBoxHor2.Text), 0) * H2
+        TheTextFormatParam(ThisLocalBox - 1).AddARcCenVer2 = If(IsNumeric(TextBoxVer2.Text), CDbl(TextBoxVer2.Text), 0) * H2
 
         TheTextFormatParam(ThisLocalBox - 1).OutLineOffset_ID1 = CheckBox_OffsetValue1.Checked
         TheTextFormatParam(ThisLocalBox - 1).OutLineOffset_Value1 = Val(TextBox_OffsetValue1.Text)

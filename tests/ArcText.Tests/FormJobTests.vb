@@ -71,6 +71,30 @@ Public Class FormJobTests
         End Try
     End Sub
 
+    <Theory>
+    <InlineData("TextBoxRad1")>
+    Public Sub AdvancedSettingsWithABoxLeftEmptyStillStoreTheSettingsAfterIt(ByVal Box As String)
+        OpenPartAsTheHostDoes("more_arc_test.prt")
+        RunAnswering(Sub() gate.Main())
+        Dim Kept As Double = UG_Curve.CharHoleDia
+        Try
+            gate.TheMainForm.RtBox1_GotFocus(Nothing, Nothing)
+            RunAnswering(Sub() GetType(FormMain).GetMethod("Label_More_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(gate.TheMainForm, {Nothing, EventArgs.Empty}),
+                         Function(f)
+                             Dim More = TryCast(f, FormFont_More)
+                             If More Is Nothing Then Return False
+                             More.Controls.Find(Box, True)(0).Text = ""
+                             More.TextBoxCharHoleDia.Text = "2.5"
+                             More.BtnOk.PerformClick()
+                             Return True
+                         End Function)
+            Assert.Equal(2.5, UG_Curve.CharHoleDia)
+        Finally
+            CloseProgram()
+            UG_Curve.CharHoleDia = Kept
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CharacterDistanceTypeDialogShowsItsPreviewAndSetsTheZonesMeasuringPoint()
         OpenPartAsTheHostDoes("dist_type_test.prt")
