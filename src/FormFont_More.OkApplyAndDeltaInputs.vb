@@ -177,15 +177,19 @@ Partial Public Class FormFont_More
 
         ' Any choice other than width scale is stored as 1.
         If RdbCharWidthScale.Checked Then TheTextFormatParam(ThisLocalBox - 1).ControlCharWidthType = 0 Else TheTextFormatParam(ThisLocalBox - 1).ControlCharWidthType = 1
-        TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName1 = TextBox_WScaleChar1.Text
         ' The width scale and value are stored per char, indexed by the UTF-16 code of the first
-        ' char typed. An empty char box makes AscW throw here with no Catch, so the extension loop
-        ' and the hole and radial settings below are not saved.
-        TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthScale1(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName1)) = Val(TextBox_WScaleValue1.Text)
-        TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthValue1(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName1)) = TextBox_WValue1.Text
-        TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2 = TextBox_WScaleChar2.Text
-        TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthScale2(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2)) = Val(TextBox_WScaleValue2.Text)
-        TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthValue2(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2)) = TextBox_WValue2.Text
+        ' char typed. AscW throws on an empty string, so with an empty char box the stored char and
+        ' its widths stay as they were.
+        If TextBox_WScaleChar1.Text <> "" Then
+            TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName1 = TextBox_WScaleChar1.Text
+            TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthScale1(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName1)) = Val(TextBox_WScaleValue1.Text)
+            TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthValue1(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName1)) = TextBox_WValue1.Text
+        End If
+        If TextBox_WScaleChar2.Text <> "" Then
+            TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2 = TextBox_WScaleChar2.Text
+            TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthScale2(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2)) = Val(TextBox_WScaleValue2.Text)
+            TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthValue2(AscW(TheTextFormatParam(ThisLocalBox - 1).CharFontLibWidthName2)) = TextBox_WValue2.Text
+        End If
 
         '这一步很关键，针对当前文字文本模板，每个字符对应的偏置延伸赋值，区分为前后两种标号
         For I = 0 To TheWindowsCharUpBoundary Step 1

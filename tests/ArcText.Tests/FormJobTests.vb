@@ -73,6 +73,7 @@ Public Class FormJobTests
 
     <Theory>
     <InlineData("TextBoxRad1")>
+    <InlineData("TextBox_WScaleChar1")>
     Public Sub AdvancedSettingsWithABoxLeftEmptyStillStoreTheSettingsAfterIt(ByVal Box As String)
         OpenPartAsTheHostDoes("more_arc_test.prt")
         RunAnswering(Sub() gate.Main())
