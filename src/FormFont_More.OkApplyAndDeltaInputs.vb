@@ -132,8 +132,8 @@ Partial Public Class FormFont_More
         TheTextFormatParam(ThisLocalBox - 1).CharFillLineAngle2 = Val(TextBox_Angle2.Text)
         TheTextFormatParam(ThisLocalBox - 1).CharFillLineDist1 = Val(TextBox_UnitDist1.Text)
         TheTextFormatParam(ThisLocalBox - 1).CharFillLineDist2 = Val(TextBox_UnitDist2.Text)
-        TheTextFormatParam(ThisLocalBox - 1).CharFillLineShow1 = TextBox_DelatChar1.Text
-        TheTextFormatParam(ThisLocalBox - 1).CharFillLineShow2 = TextBox_DelatChar2.Text
+        If TextBox_DelatChar1.Text <> "" Then TheTextFormatParam(ThisLocalBox - 1).CharFillLineShow1 = TextBox_DelatChar1.Text
+        If TextBox_DelatChar2.Text <> "" Then TheTextFormatParam(ThisLocalBox - 1).CharFillLineShow2 = TextBox_DelatChar2.Text
         TheTextFormatParam(ThisLocalBox - 1).Width0_1 = CheckBox_0W1.Checked
         TheTextFormatParam(ThisLocalBox - 1).Width0_2 = CheckBox_0W2.Checked
         TheTextFormatParam(ThisLocalBox - 1).RoughOffset1 = CheckBox_RoughOffset1.Checked

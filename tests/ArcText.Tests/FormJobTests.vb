@@ -74,21 +74,25 @@ Public Class FormJobTests
     <Theory>
     <InlineData("TextBoxRad1")>
     <InlineData("TextBox_WScaleChar1")>
+    <InlineData("TextBox_DelatChar1")>
     Public Sub AdvancedSettingsWithABoxLeftEmptyStillStoreTheSettingsAfterIt(ByVal Box As String)
         OpenPartAsTheHostDoes("more_arc_test.prt")
         RunAnswering(Sub() gate.Main())
         Dim Kept As Double = UG_Curve.CharHoleDia
         Try
             gate.TheMainForm.RtBox1_GotFocus(Nothing, Nothing)
-            RunAnswering(Sub() GetType(FormMain).GetMethod("Label_More_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(gate.TheMainForm, {Nothing, EventArgs.Empty}),
-                         Function(f)
-                             Dim More = TryCast(f, FormFont_More)
-                             If More Is Nothing Then Return False
-                             More.Controls.Find(Box, True)(0).Text = ""
-                             More.TextBoxCharHoleDia.Text = "2.5"
-                             More.BtnOk.PerformClick()
-                             Return True
-                         End Function)
+            ' The second time the dialog opens on what the first OK stored.
+            For Pass As Integer = 1 To 2
+                RunAnswering(Sub() GetType(FormMain).GetMethod("Label_More_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(gate.TheMainForm, {Nothing, EventArgs.Empty}),
+                             Function(f)
+                                 Dim More = TryCast(f, FormFont_More)
+                                 If More Is Nothing Then Return False
+                                 More.Controls.Find(Box, True)(0).Text = ""
+                                 More.TextBoxCharHoleDia.Text = "2.5"
+                                 More.BtnOk.PerformClick()
+                                 Return True
+                             End Function)
+            Next
             Assert.Equal(2.5, UG_Curve.CharHoleDia)
         Finally
             CloseProgram()
