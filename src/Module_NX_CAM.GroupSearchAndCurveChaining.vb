@@ -198,10 +198,14 @@ Partial Module Module_NX_CAM
         Dim TheToolGroupSearch As NCGroup = Nothing
         Dim theNcGroupRoot As NCGroup = Nothing
 
-        ' The name must match a tool group in the machine-tool view, because the result is cast to
-        ' Tool and used directly.
+        ' A name that matches no group in the machine-tool view gives -1, as an unsupported tool
+        ' type does.
         theNcGroupRoot = TheWorkPart.CAMSetup.GetRoot(CAMSetup.View.MachineTool) '得到刀具根节点
         Call SearchCamGroupByName(ThisToolName, theNcGroupRoot, TheToolGroupSearch)
+        If TheToolGroupSearch Is Nothing Then
+            ThisDia = -1
+            Exit Sub
+        End If
         Dim theTool_Mill As Tool = TheToolGroupSearch
         theTool_Mill.GetTypeAndSubtype(MilToolType1, MilToolSubType)
         Select Case MilToolType1
