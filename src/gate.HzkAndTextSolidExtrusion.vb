@@ -24,8 +24,8 @@ Partial Module gate
         Dim LiveExtrudeBuilder As NXOpen.Features.ExtrudeBuilder = Nothing
 
         Try
-            ' True is set before any modelling. Exceptions are swallowed below, so a failed
-            ' extrusion or trim still returns True.
+            ' True is set before any modelling; a failed extrusion, offset or trim gives False
+            ' below.
             CreateSolidHzkExtrusion = True
             '获取拉伸曲线，创建截面线串
             For i = 0 To CurveNum
@@ -213,6 +213,7 @@ Partial Module gate
 
         Catch ex As Exception
             If LiveExtrudeBuilder IsNot Nothing Then LiveExtrudeBuilder.Destroy()
+            CreateSolidHzkExtrusion = False
         End Try
 
 
