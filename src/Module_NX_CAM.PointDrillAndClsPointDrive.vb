@@ -505,10 +505,10 @@ Partial Module Module_NX_CAM
                             ' only up to DrivePointIndex.
                             ThisCamPointToolPathStruct(ThisCamPointToolPathIndex).DrivePointIndex = GridPointIndex
                             ThisPtIndex = -1
-                            ' Resetting the mark means the FEDRAT line that closes a run never
-                            ' opens the next one. Collection resumes at a later FEDRAT whose value
-                            ' matches, or at once when CutFedratMark is 0.
-                            FedRatMark = 0
+                            ' A closing FEDRAT that states the cut feed again opens the next run at
+                            ' once. Any other resets the mark, so collection resumes at a later
+                            ' FEDRAT whose value matches, or at once when CutFedratMark is 0.
+                            If FedRatMark <> CutFedratMark Then FedRatMark = 0
                             drillp.Clear()
                         Else
                             ' ThisPtIndex holds the point count here, so subtracting one gives the
@@ -528,7 +528,7 @@ Partial Module Module_NX_CAM
                                 ThisCamPointToolPathStruct(ThisCamPointToolPathIndex).DrivePointValue(CurrentPtIndex, 2) = Val(My_FieldStringsTemp(2))
                             Next
                             ThisPtIndex = -1
-                            FedRatMark = 0
+                            If FedRatMark <> CutFedratMark Then FedRatMark = 0
                             drillp.Clear()
                         End If
                     End If
