@@ -75,13 +75,13 @@ Partial Public Class FormMain
             TheArcTextUpdateType = 0
 
             Try
-                ' Region 1 has no File.Exists test. Any read error is swallowed, so a missing or
-                ' unreadable main file just leaves RtBox1 empty, and its font block below is
-                ' skipped. Each region has its own Try, so one bad file never stops the others
-                ' from loading.
+                ' Region 1 has no File.Exists test. A missing or unreadable main file just leaves
+                ' RtBox1 empty, and its font block below is skipped; an unreadable one (locked or
+                ' damaged) is also reported. Each region has its own Try, so one bad file never
+                ' stops the others from loading.
                 RtBox1.LoadFile(FilePath, RichTextBoxStreamType.RichText)
             Catch ex As Exception
-
+                If File.Exists(FilePath) Then MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "错误提示")
             End Try
             Try
                 ' The number is appended after the extension, not before it, so "job.abc" pairs

@@ -162,6 +162,16 @@ Public Class WorkspaceAndFontTests
     End Sub
 
     <Fact>
+    Public Sub SourceFileHeldByAnotherProgramIsReportedWhenOpened()
+        Dim Source As String = Path.Combine(Dir, "held.rtf")
+        File.WriteAllText(Source, "{\rtf1 ABC}")
+        Using Held As New FileStream(Source, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Dim Shown As List(Of String) = RunAnswering(Sub() Main.OpenToolStripMenuItem.PerformClick(), Answer(Main.OpenFileDialog1, Source))
+            Assert.Contains("held.rtf", Assert.Single(Shown))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewWorkspaceLoadsTheStartTemplateSavedFromTheMenu()
         Dim Template As String = Module_NX_CAM.IniFilePath & "\inifile\start"
         Dim Kept As New Dictionary(Of String, Byte())
