@@ -235,8 +235,8 @@ Partial Public Class FormMain
             LocalThisIsLinkArcAddComput = True
 
             StartUpdateArcText()
-            ' The checkbox is read before it is restored, so DrawOnlyUsePartProfile takes whatever
-            ' the checkbox holds after the linked update.
+            ' The checkbox is read before it is restored; restoring it then sets DrawOnlyUsePartProfile
+            ' back to the user's choice through CheckBoxOnlyDrawProfile_CheckedChanged.
             DrawOnlyUsePartProfile = CheckBoxOnlyDrawProfile.Checked
             CheckBoxOnlyDrawProfile.Checked = LastText
             RtBox1_GotFocus(sender1, e1)
