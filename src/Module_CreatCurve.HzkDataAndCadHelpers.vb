@@ -152,54 +152,54 @@ Partial Module Module_CreatCurve
     End Sub
 
     ''' <summary>
-    ''' Reverse of the slot mapping above. The matching Radius_N is still written from
-    ''' Radius_HZK_Now, the same as when saving, and Radius_HZK_Now itself is not changed.
+    ''' Reverse of the slot mapping above: the slot's data and its Radius_N are loaded back into
+    ''' HZK_Data_Now and Radius_HZK_Now.
     ''' </summary>
     Public Sub Transform_Local_To_Now()
         Select Case HZK_Data_Index
             Case 0
                 Trans_TwoHZK_Date(HZK_Data_All, HZK_Data_Now)
-                Radius_0 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_0
 
             Case 1
                 Trans_TwoHZK_Date(HZK_Data_Local(0), HZK_Data_Now)
-                Radius_1 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_1
 
             Case 2
                 Trans_TwoHZK_Date(HZK_Data_Local(1), HZK_Data_Now)
-                Radius_2 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_2
 
             Case 3
                 Trans_TwoHZK_Date(HZK_Data_Local(2), HZK_Data_Now)
-                Radius_3 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_3
 
             Case 4
                 Trans_TwoHZK_Date(HZK_Data_Local(3), HZK_Data_Now)
-                Radius_4 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_4
 
             Case 5
                 Trans_TwoHZK_Date(HZK_Data_Local(4), HZK_Data_Now)
-                Radius_5 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_5
 
             Case 6
                 Trans_TwoHZK_Date(HZK_Data_Local(5), HZK_Data_Now)
-                Radius_6 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_6
 
             Case 7
                 Trans_TwoHZK_Date(HZK_Data_Local(6), HZK_Data_Now)
-                Radius_7 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_7
 
             Case 8
                 Trans_TwoHZK_Date(HZK_Data_Local(7), HZK_Data_Now)
-                Radius_8 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_8
 
             Case 9
                 Trans_TwoHZK_Date(HZK_Data_Local(8), HZK_Data_Now)
-                Radius_9 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_9
 
             Case 10
                 Trans_TwoHZK_Date(HZK_Data_Local(9), HZK_Data_Now)
-                Radius_10 = Radius_HZK_Now
+                Radius_HZK_Now = Radius_10
         End Select
     End Sub
 

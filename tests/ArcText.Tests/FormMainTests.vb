@@ -246,6 +246,22 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub BlockSlotLoadedBackBringsItsOwnRadius()
+        Dim kept() As Double = {Comput.Radius_3, Comput.Radius_HZK_Now}
+        Try
+            ' Zone 3's block slot holds radius 120; the current set still has 80 from the last block.
+            Comput.HZK_Data_Index = 3
+            Comput.Radius_3 = 120
+            Comput.Radius_HZK_Now = 80
+            Module_CreatCurve.Transform_Local_To_Now()
+            Assert.Equal(120.0, Comput.Radius_HZK_Now)
+            Assert.Equal(120.0, Comput.Radius_3)
+        Finally
+            Comput.Radius_3 = kept(0) : Comput.Radius_HZK_Now = kept(1)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ResizedWindowsPanesFollowIt()
         Dim f As FormMain = NewMainForm()
         Try
