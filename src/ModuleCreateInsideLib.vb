@@ -1603,7 +1603,7 @@ Module ModuleCreateInsideLib
 
     End Sub
     '从NXObjectTag中读取Handle
-    Public Sub ReadOneHandleStringInfo_From_NXObject(ByVal ThisNXObjectTag As Tag, ByRef ThisOutPutObjTag As Tag, ByVal ThisTitle As String, ByVal CharLineIndex As Integer)
+    Public Sub ReadOneHandleStringInfo_From_NXObject(ByVal ThisNXObjectTag As Tag, ByRef ThisOutPutObjTag As Tag, ByVal ThisTitle As String, ByRef CharLineIndex As Integer)
         Dim TheFindIndex, TheFindIndex1 As Integer
         Dim TempStr1, TempStr2, TempStr3 As String
         ' The object is fetched before the Try. Inside the Try, any failure, including non-numeric

@@ -38,6 +38,23 @@ Public Class NXObjectModelTests
     End Sub
 
     <Fact>
+    Public Sub HandleAttributeWithAnIndexGivesTheObjectAndTheIndex()
+        Dim p As Part = NewWorkPart()
+        gate.TheDisplayPartName = Path.GetFileName(p.FullPath)
+        Dim line As New UFCurve.Line With {.start_point = {0.0, 0, 0}, .end_point = {5.0, 0, 0}}
+        Dim lineTag As Tag, handle As String = Nothing
+        gate.ufSess.Curve.CreateLine(line, lineTag)
+        gate.ufSess.Tag.AskHandleFromTag(lineTag, handle)
+        ' The handle of the curve and, after an underscore, the index of its line.
+        Dim info As New NXObject.AttributeInformation With {.Title = "CharLineHandle", .Type = NXObject.AttributeType.String, .StringValue = handle & "_4"}
+        p.SetUserAttribute(info, Update.Option.Now)
+        Dim found As Tag, index As Integer = -1
+        ModuleCreateInsideLib.ReadOneHandleStringInfo_From_NXObject(p.Tag, found, "CharLineHandle", index)
+        Assert.Equal(lineTag, found)
+        Assert.Equal(4, index)
+    End Sub
+
+    <Fact>
     Public Sub DeletedObjectsLeaveTheirGroupAndComeBackOnUndo()
         Dim p As Part = NewWorkPart()
         Dim a As New Group, b As New Group
