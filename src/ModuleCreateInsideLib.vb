@@ -1641,7 +1641,7 @@ Module ModuleCreateInsideLib
     ''' <summary>
     ''' Same parsing as the tag overload. Any failure gives tag 0.
     ''' </summary>
-    Public Sub ReadOneHandleStringInfo_From_NXObject(ByVal ThisNXObject As NXObject, ByRef ThisOutPutObjTag As Tag, ByVal ThisTitle As String, ByVal CharLineIndex As Integer)
+    Public Sub ReadOneHandleStringInfo_From_NXObject(ByVal ThisNXObject As NXObject, ByRef ThisOutPutObjTag As Tag, ByVal ThisTitle As String, ByRef CharLineIndex As Integer)
         Dim TheFindIndex, TheFindIndex1 As Integer
         Dim TempStr1, TempStr2, TempStr3 As String
         CharLineIndex = 0

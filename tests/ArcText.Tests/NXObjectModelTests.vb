@@ -49,6 +49,10 @@ Public Class NXObjectModelTests
         Dim info As New NXObject.AttributeInformation With {.Title = "CharLineHandle", .Type = NXObject.AttributeType.String, .StringValue = handle & "_4"}
         p.SetUserAttribute(info, Update.Option.Now)
         Dim found As Tag, index As Integer = -1
+        ModuleCreateInsideLib.ReadOneHandleStringInfo_From_NXObject(p, found, "CharLineHandle", index)
+        Assert.Equal(lineTag, found)
+        Assert.Equal(4, index)
+        index = -1
         ModuleCreateInsideLib.ReadOneHandleStringInfo_From_NXObject(p.Tag, found, "CharLineHandle", index)
         Assert.Equal(lineTag, found)
         Assert.Equal(4, index)
