@@ -2555,7 +2555,7 @@ Partial Module UG_Curve
                         nCount1Scale = nCount1Scale + 1
                         If nCount1Scale > 50000 Then ReDim Preserve cTagArrayScale(nCount1Scale)
                         If DrawTextToLine AndAlso DrawTextToCylinder AndAlso Not OUTLineoffsetID AndAlso Not UseTextLineFill AndAlso Not UseLibForTextFillCurve Then
-                            Call CreateArc3_ug_Curve(s31, s32, s33, cTagArrayScale(nCount1Scale))
+                            Call CreateArc3_ug_Curve(s31, s32, s33, cTagArrayScale(nCount1Scale), cCenPt, Radius_1)
                         Else
                             Call CreateArc3_ug_Curve(s31, s32, s33, cTagArrayScale(nCount1Scale))
                         End If
@@ -2659,7 +2659,7 @@ Partial Module UG_Curve
                         nCount1 = nCount1 + 1
                         If nCount1 > 50000 Then ReDim Preserve cTagArray1(nCount1)
                         If DrawTextToLine AndAlso DrawTextToCylinder AndAlso Not OUTLineoffsetID AndAlso Not UseTextLineFill AndAlso Not UseLibForTextFillCurve Then
-                            Call CreateArc3_ug_Curve(s31, s32, s33, cTagArray1(nCount1))
+                            Call CreateArc3_ug_Curve(s31, s32, s33, cTagArray1(nCount1), cCenPt, Radius_1)
                         Else
                             Call CreateArc3_ug_Curve(s31, s32, s33, cTagArray1(nCount1))
                         End If

@@ -737,13 +737,15 @@ Partial Module UG_Curve
     End Sub
 
     ''' <summary>
-    ''' stPt, mdPt and edPt are overwritten with their ACS coordinates. ByVal still passes the array
-    ''' reference, so the caller's arrays change. If start and end are closer than NX_Tolerance,
-    ''' edPt is replaced by the quarter-turn point, in the WCS XY plane, on the circle whose diameter
-    ''' runs from start to middle, and flag 2 builds that full circle.
+    ''' Builds the arc through stPt, mdPt and edPt, given in the WCS XY plane at stPt's Z, on the
+    ''' cylinder as the cylinder CreateArc_ug_Curve does, turning counterclockwise. If start and end
+    ''' are closer than NX_Tolerance, edPt is replaced by the quarter-turn point on the circle whose
+    ''' diameter runs from start to middle, and flag 2 builds that full circle.
     ''' </summary>
     Public Sub CreateArc3_ug_Curve(ByVal stPt() As Double, ByVal mdPt() As Double, ByVal edPt() As Double, ByRef ArcTag As Tag, ByVal ThisCharCenPt() As Double, ByVal ThisRad As Double)
         Dim ArcOK As Integer = 1
+        Dim cPt(2), arcRadius, stAngle, edAngle As Double
+        Dim SptChangeEpt As Boolean
 
         If DistOfTwoPt(stPt, edPt) < NX_Tolerance Then
             ArcOK = 2
@@ -753,34 +755,10 @@ Partial Module UG_Curve
         Else
             ArcOK = 1
         End If
-        inputPoint(0) = stPt(0)
-        inputPoint(1) = stPt(1)
-        inputPoint(2) = stPt(2)
-        ufSess.Csys.MapPoint(The_Wcs_Csys_Const, inputPoint, The_Acs_Csys_Const, outPoint)
-        stPt(0) = outPoint(0)
-        stPt(1) = outPoint(1)
-        stPt(2) = outPoint(2)
-
-        inputPoint(0) = mdPt(0)
-        inputPoint(1) = mdPt(1)
-        inputPoint(2) = mdPt(2)
-        ufSess.Csys.MapPoint(The_Wcs_Csys_Const, inputPoint, The_Acs_Csys_Const, outPoint)
-        mdPt(0) = outPoint(0)
-        mdPt(1) = outPoint(1)
-        mdPt(2) = outPoint(2)
-
-        inputPoint(0) = edPt(0)
-        inputPoint(1) = edPt(1)
-        inputPoint(2) = edPt(2)
-        ufSess.Csys.MapPoint(The_Wcs_Csys_Const, inputPoint, The_Acs_Csys_Const, outPoint)
-        edPt(0) = outPoint(0)
-        edPt(1) = outPoint(1)
-        edPt(2) = outPoint(2)
-
-        ufSess.Curve.CreateArcThru3pts(ArcOK, stPt, mdPt, edPt, ArcTag)
-        ufSess.Obj.SetColor(ArcTag, ObjColor)
-        ufSess.Obj.SetFont(ArcTag, ObjFont)
-        ufSess.Obj.SetLayer(ArcTag, ObjLayer)
+        GetArcDateBy3Point_On_2D_Plan(stPt, mdPt, edPt, cPt, arcRadius, stAngle, edAngle, SptChangeEpt)
+        cPt(2) = stPt(2)
+        If ArcOK = 2 Then edAngle = stAngle + 360.0
+        Call CreateArc_ug_Curve(cPt, arcRadius, stAngle, edAngle, ArcTag, ThisCharCenPt, ThisRad)
     End Sub
 
 End Module

@@ -657,4 +657,25 @@ Public Class TextAndDrawTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub ThreePointArcOfCylinderLineTextIsBuiltOnTheCylinder()
+        ' Line text on a cylinder of radius 50, no offset or fill: a character whose description holds an arc through
+        ' three points, drawn as the draw hands it over.
+        Dim Kept As Object() = {Comput.DrawTextToLine, Comput.DrawTextToCylinder, Comput.Radius_1}
+        Comput.DrawTextToLine = True : Comput.DrawTextToCylinder = True : Comput.Radius_1 = 50
+        Comput.DefStringBuilder.Clear().Append("CharCenter=0/0/0" & vbLf & "* 3Arc" & vbLf & "-10,0,0,0,10,0,10,0,0" & vbLf & "End_Of_ugCurve_Data_File")
+        Try
+            Assert.Empty(RunAnswering(Sub() UG_Curve.ReadAndDraw_ug_Curve()))
+        Finally
+            Comput.DrawTextToLine = Kept(0) : Comput.DrawTextToCylinder = Kept(1) : Comput.Radius_1 = Kept(2)
+        End Try
+        ' As the lines and arcs of such text: every point 50 from the cylinder's axis, along Y, 50 above the centre.
+        Dim Pts As Double()() = TextCurvePoints().Single()
+        Dim AxisZ As Double = 50 + Comput.RotCenterPoint(2)
+        For Each p In Pts
+            Assert.Equal(50.0, Math.Sqrt(p(0) * p(0) + (p(2) - AxisZ) * (p(2) - AxisZ)), 3)
+        Next
+        Assert.Equal(10.0, Pts.Max(Function(p) p(1)), 3)
+    End Sub
+
 End Class
